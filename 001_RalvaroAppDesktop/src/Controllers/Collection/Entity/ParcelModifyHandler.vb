@@ -1,0 +1,18 @@
+Namespace Controllers.Collection.Entity
+    ''' <summary>
+    ''' Edits existing parcels. Every parcel uses the same ParcelFormController, whatever its
+    ''' source.
+    ''' </summary>
+    Class ParcelModifyHandler
+        Inherits EntityModifyHandler(Of Database.Parcel)
+
+        Sub New(DB As Database.Context)
+            MyBase.New(DB)
+        End Sub
+
+        Protected Overrides Function ResolveFormController(Entity As Database.Parcel) As WinFormToolkit.IFormController(Of DialogResult, Database.Parcel)
+            Return New Form.ParcelFormController(DB)
+        End Function
+
+    End Class
+End Namespace

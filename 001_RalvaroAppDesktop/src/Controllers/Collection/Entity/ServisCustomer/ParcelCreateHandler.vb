@@ -1,0 +1,37 @@
+Namespace Controllers.Collection.Entity.ServisCustomer
+    ''' <summary>
+    ''' Creates parcels from a customer service record. Both overloads skip the add when
+    ''' ParcelFactory.Create returns Nothing.
+    ''' </summary>
+    Class ParcelCreateHandler
+        Inherits EntityAddHandler(Of Database.Parcel)
+
+        Private ReadOnly ModelFactory As New Database.Factories.ParcelFactory
+
+        Sub New(DB As Database.Context)
+            MyBase.New(DB)
+        End Sub
+
+        Public Overridable Overloads Sub Create(Source As Database.CustomerServis)
+            Dim toCreate = ModelFactory.Create(Source, DB)
+            If toCreate Is Nothing Then Return
+
+            Add(toCreate)
+        End Sub
+
+        Public Overloads Overridable Sub Create(Collection As ICollection(Of Database.Parcel), Source As Database.CustomerServis)
+            Dim toCreate = ModelFactory.Create(Source, DB)
+            If toCreate Is Nothing Then Return
+
+            Add(Collection, toCreate)
+        End Sub
+
+        ''' <summary>
+        ''' Parcels from any source share ParcelFormController.
+        ''' </summary>
+        Protected Overrides Function ResolveFormController(Entity As Database.Parcel) As WinFormToolkit.IFormController(Of DialogResult, Database.Parcel)
+            Return New Form.ParcelFormController(DB)
+        End Function
+
+    End Class
+End Namespace

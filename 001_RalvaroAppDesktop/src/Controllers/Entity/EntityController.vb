@@ -1,0 +1,256 @@
+Imports Ralvaro.Platform.Database
+
+Namespace Controllers.Entity
+
+    ''' <summary>
+    ''' Controller pro přidání nákupu
+    ''' </summary>
+    Class BuyCreateController
+        Inherits EntityCreateHandler(Of Platform.Database.Buy)
+
+        ''' <summary>
+        ''' A single factory instance serves every Create call made through this controller.
+        ''' </summary>
+        Private ReadOnly EntityFactory As Platform.Database.Factories.BuyFactory = New Platform.Database.Factories.BuyFactory
+
+        Protected Overrides Function ResolveFormController(DB As Platform.Database.Context) As WinFormToolkit.IFormController(Of DialogResult, Platform.Database.Buy)
+            Return New Form.BuyFormController(DB)
+        End Function
+
+        Protected Overrides Function CreateEntity(DB As Platform.Database.Context) As Platform.Database.Buy
+            Return EntityFactory.Create(DB)
+        End Function
+
+    End Class
+
+    ''' <summary>
+    ''' Controller pro úpravu nákupu
+    ''' </summary>
+    Class BuyModifyController
+        Inherits PrimaryEntityModifyController(Of Platform.Database.Buy)
+
+        Protected Overrides Function ResolveFormController(DB As Platform.Database.Context) As IPrimaryEntityFormController(Of Platform.Database.Buy)
+            Return New Form.BuyFormController(DB)
+        End Function
+
+    End Class
+
+    ''' <summary>
+    ''' These modify handlers only choose the modify controller. The row to edit comes from the
+    ''' PrimaryKeyResolver passed to the base.
+    ''' </summary>
+    Class ProductModifyHandler
+        Inherits PrimaryEntityModifyHandler(Of Platform.Database.Product)
+
+        Public Sub New(PrimaryKeyResolver As DataGridView.IPrimaryKeyResolver)
+            MyBase.New(PrimaryKeyResolver)
+        End Sub
+
+        Protected Overrides Function ResolveModifyController() As PrimaryEntityModifyController(Of Platform.Database.Product)
+            Return New ProductModifyController
+        End Function
+
+    End Class
+
+    Class BuyModifyHandler
+        Inherits PrimaryEntityModifyHandler(Of Platform.Database.Buy)
+
+        Public Sub New(PrimaryKeyResolver As DataGridView.IPrimaryKeyResolver)
+            MyBase.New(PrimaryKeyResolver)
+        End Sub
+
+        Protected Overrides Function ResolveModifyController() As PrimaryEntityModifyController(Of Platform.Database.Buy)
+            Return New BuyModifyController
+        End Function
+
+    End Class
+
+    Class SellModifyHandler
+        Inherits PrimaryEntityModifyHandler(Of Platform.Database.Sell)
+
+        Public Sub New(PrimaryKeyResolver As DataGridView.IPrimaryKeyResolver)
+            MyBase.New(PrimaryKeyResolver)
+        End Sub
+
+        Protected Overrides Function ResolveModifyController() As PrimaryEntityModifyController(Of Platform.Database.Sell)
+            Return New SellModifyController
+        End Function
+
+    End Class
+
+    ''' <summary>
+    ''' Opens the offer form for the selected row directly through EntityModifyHandler, with no
+    ''' separate modify controller.
+    ''' </summary>
+    Class IntegrationAukroOfferModifyController
+        Inherits EntityModifyHandler(Of Platform.Database.IntegrationAukroOffer)
+
+        Public Sub New(PrimaryKeyResolver As DataGridView.IPrimaryKeyResolver)
+            MyBase.New(PrimaryKeyResolver)
+        End Sub
+
+        Protected Overrides Function ResolveFormController(DB As Platform.Database.Context) As WinFormToolkit.IFormController(Of DialogResult, Platform.Database.IntegrationAukroOffer)
+            Return New Form.IntegrationAukroOfferFormController(DB)
+        End Function
+
+    End Class
+
+    ''' <summary>
+    ''' Each removed invoice hands its number back to InvoiceNumberHelper. Its Id together with
+    ''' IdPrefix identifies the number within its prefix series.
+    ''' </summary>
+    Class InvoiceRemoveController
+        Inherits EntityRemoveContextHandler(Of Platform.Database.Invoice)
+
+        Sub New(PrimaryKeyResolver As DataGridView.IPrimaryKeyResolver)
+            MyBase.New(PrimaryKeyResolver)
+        End Sub
+
+        Protected Overrides Sub OnEntityRemove(Entity As Platform.Database.Invoice, DB As Model.Context)
+            Platform.InvoiceNumberHelper.ReleaseIdentifier(Entity.Id, Entity.IdPrefix, DB)
+        End Sub
+
+        ''' <summary>
+        ''' Saving goes through InvoiceNumberHelper rather than the context directly, matching how
+        ''' numbers are released above.
+        ''' </summary>
+        Protected Overrides Sub OnSave(DB As Model.Context)
+            Platform.InvoiceNumberHelper.SaveChanges(DB)
+        End Sub
+    End Class
+
+    Class AssemblyCreateController
+        Inherits EntityCreateHandler(Of Platform.Database.Assembly)
+
+        Protected Overrides Function CreateEntity(DB As Platform.Database.Context) As Platform.Database.Assembly
+            ' DbSet.Create builds a new instance without adding it to the set.
+            Return DB.Assembly.Create
+        End Function
+
+        Protected Overrides Function ResolveFormController(DB As Platform.Database.Context) As WinFormToolkit.IFormController(Of DialogResult, Platform.Database.Assembly)
+            Return New Form.AssemblyFormController(DB)
+        End Function
+
+    End Class
+
+    ''' <summary>
+    ''' Modify controllers open the entity form for the row picked by the PrimaryKeyResolver.
+    ''' </summary>
+    Class AssemblyModifyController
+
+        Inherits EntityModifyHandler(Of Platform.Database.Assembly)
+
+        Public Sub New(PrimaryKeyResolver As DataGridView.IPrimaryKeyResolver)
+            MyBase.New(PrimaryKeyResolver)
+        End Sub
+
+        Protected Overrides Function ResolveFormController(DB As Platform.Database.Context) As WinFormToolkit.IFormController(Of DialogResult, Platform.Database.Assembly)
+            Return New Form.AssemblyFormController(DB)
+        End Function
+
+    End Class
+
+    ''' <summary>
+    ''' Creates an invoice whose number is reserved from the prefix resolved for the requested type.
+    ''' </summary>
+    Class InvoiceCreateController
+        Inherits EntityCreateHandler(Of Platform.Database.Invoice)
+
+        Protected ReadOnly ModelFactory As New Platform.Database.Factories.InvoiceFactory
+        Protected ReadOnly PrimaryKeyResolver As DataGridView.IPrimaryKeyResolver
+
+        Public Sub New(PrimaryKeyResolver As DataGridView.IPrimaryKeyResolver)
+            Me.PrimaryKeyResolver = PrimaryKeyResolver
+        End Sub
+
+        ''' <summary>
+        ''' Stays set after Create(Type) and is never cleared, so a later plain Create reuses the
+        ''' last type given.
+        ''' </summary>
+        Private Type As Model.InvoiceType?
+
+        Public Overloads Sub Create(Type As Model.InvoiceType)
+            Me.Type = Type
+            Create()
+        End Sub
+
+        Protected Overrides Function CreateEntity(DB As Platform.Database.Context) As Platform.Database.Invoice
+            Dim PrefixResolver As New Controllers.Invoice.InvoicePrefixResolver(DB)
+            Dim InvoiceType As Model.InvoiceType = GetInvoiceType(DB)
+            Dim Prefix As Model.InvoicePrefix = PrefixResolver.Resolve(InvoiceType)
+            If Prefix IsNot Nothing Then
+                ' The prefix must be resolved first because numbers are reserved per prefix
+                ' series.
+                Dim InvoiceNumber As Integer = Platform.InvoiceNumberHelper.ReserveIdentifier(Prefix.Id, DB)
+                Return ModelFactory.Create(InvoiceNumber, Prefix, DB)
+            Else
+                ' If no prefix exists for the type, no number is reserved and no entity is
+                ' produced.
+                Return Nothing
+            End If
+        End Function
+
+        Private Function GetInvoiceType(DB As Platform.Database.Context) As Model.InvoiceType
+            If Not Type.HasValue Then
+                ' Without an explicit type, the first InvoicePrefix row decides. First throws
+                ' InvalidOperationException when the table is empty.
+                Return DB.InvoicePrefix.First.Type
+            Else
+                Return Type.Value
+            End If
+        End Function
+
+        Protected Overrides Function ResolveFormController(DB As Platform.Database.Context) As WinFormToolkit.IFormController(Of DialogResult, Platform.Database.Invoice)
+            Return New Form.InvoiceFormController(DB)
+        End Function
+
+    End Class
+
+    Class InvoiceModifyController
+        Inherits EntityModifyHandler(Of Platform.Database.Invoice)
+
+        Public Sub New(PrimaryKeyResolver As DataGridView.IPrimaryKeyResolver)
+            MyBase.New(PrimaryKeyResolver)
+        End Sub
+
+        Protected Overrides Function ResolveFormController(DB As Platform.Database.Context) As WinFormToolkit.IFormController(Of DialogResult, Platform.Database.Invoice)
+            Return New Form.InvoiceFormController(DB)
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' Ovladač pro Vytvoření zásilky
+    ''' </summary>
+    Class ParcelCreateController
+        Inherits EntityCreateHandler(Of Platform.Database.Parcel)
+
+        Private ReadOnly ModelFactory As New Platform.Database.Factories.ParcelFactory
+
+        Protected Overrides Function CreateEntity(DB As Platform.Database.Context) As Platform.Database.Parcel
+            Return ModelFactory.Create(DB)
+        End Function
+
+        Protected Overrides Function ResolveFormController(DB As Platform.Database.Context) As WinFormToolkit.IFormController(Of DialogResult, Platform.Database.Parcel)
+            Return New Form.ParcelFormController(DB)
+        End Function
+
+        Protected Overrides Sub AfterSave(Entity As Platform.Database.Parcel, DB As Platform.Database.Context)
+            MyBase.AfterSave(Entity, DB)
+        End Sub
+
+    End Class
+
+    Class ParcelModifyController
+        Inherits EntityModifyHandler(Of Platform.Database.Parcel)
+
+        Public Sub New(PrimaryKeyResolver As DataGridView.IPrimaryKeyResolver)
+            MyBase.New(PrimaryKeyResolver)
+        End Sub
+
+        Protected Overrides Function ResolveFormController(DB As Platform.Database.Context) As WinFormToolkit.IFormController(Of DialogResult, Platform.Database.Parcel)
+            Return New Form.ParcelFormController(DB)
+        End Function
+
+    End Class
+
+End Namespace

@@ -1,0 +1,86 @@
+Imports System.Data.Entity
+Imports Ralvaro.Platform.Database
+Imports Ralvaro.App.Desktop.Controllers.Collection
+Imports Ralvaro.App.Desktop.Forms.Collection
+Imports Ralvaro.App.Desktop.Adapters
+Imports Ralvaro.App.Desktop.ViewModels
+
+Namespace Controllers.Form.Collection.Distribution
+
+    ''' <summary>
+    ''' Lists the payments linked to the chosen source records. Subclasses supply the source type
+    ''' and the form text.
+    ''' </summary>
+    Friend MustInherit Class PaymentCollectionFormController(Of TSource)
+        Inherits DistributionCollectionFormController(Of TSource, Payment, PaymentRowViewModel)
+
+        Public Sub New(DB As Context)
+            MyBase.New(DB)
+        End Sub
+
+        Protected WithEvents ToolBar As PaymentToolBar
+
+
+        Private ReadOnly ModifyController As PaymentModifyHandler
+        Private ReadOnly RemoveController As EntityRemoveHandler(Of Payment)
+        Private ReadOnly PaymentRowAdapter As PaymentRowViewModelAdapter
+
+        Protected Overrides ReadOnly Property ViewName As String
+            Get
+                Return "order_payment"
+            End Get
+        End Property
+
+
+        Protected Overrides Function GetToolBar() As ToolStrip
+            Return ToolBar
+        End Function
+
+        Protected Overrides Function GetViewModel(Model As Payment) As PaymentRowViewModel
+            Return Me.PaymentRowAdapter.GetViewModel(Model, DB)
+        End Function
+
+        ''' <summary>
+        ''' Edit and remove stay disabled while the model list is empty. Their handlers are
+        ''' therefore reached only when at least one row exists.
+        ''' </summary>
+        Protected Overrides Sub RefreshView()
+            MyBase.RefreshView()
+            Dim Model = Me.GetModel()
+            ToolBar.EditButton.Enabled = Model.Any()
+            ToolBar.RemoveButton.Enabled = Model.Any()
+        End Sub
+
+        ''' <summary>
+        ''' Works on the single selected payment. When no row is selected, nothing happens.
+        ''' </summary>
+        Private Sub ToolBar_EditRequest(sender As Object, e As EventArgs) Handles ToolBar.EditRequest
+            Dim SelectedModel As Payment = Me.GetSelectedEntity
+            If SelectedModel Is Nothing Then Return
+            ModifyController.Modify(SelectedModel)
+        End Sub
+
+        ''' <summary>
+        ''' Nothing is removed unless the user confirms. Each selected payment is taken off the
+        ''' on-screen list. A payment still in the Added state has never been saved, so it is only
+        ''' dropped from the list and not passed to DB.Payment.Remove.
+        ''' </summary>
+        Private Sub ToolBar_RemoveRequest(sender As Object, e As EventArgs) Handles ToolBar.RemoveRequest
+            Dim Confirmed As Boolean = (MessageBox.Show("Přejete si označené položky odstranit?", "Potvrzení", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes)
+            If Not Confirmed Then Return
+
+            For Each item As Payment In Me.GetSelectedEntities
+                Me.Collection.Remove(item)
+                If Not DB.Entry(item).State = EntityState.Added Then
+                    DB.Payment.Remove(item)
+                End If
+            Next
+
+            ' Refreshes once after the loop so the button states match the shortened list.
+            RefreshView()
+        End Sub
+
+    End Class
+
+
+End Namespace

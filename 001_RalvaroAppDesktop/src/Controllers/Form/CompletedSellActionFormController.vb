@@ -1,0 +1,74 @@
+Imports Ralvaro.App.Desktop.Forms
+Imports Ralvaro.App.Desktop.ViewModels
+Imports Ralvaro.Platform.Database
+Imports WinFormToolkit
+
+Namespace Controllers.Form
+    ''' <summary>
+    ''' Read-only dialog listing completed actions. Each action becomes one group, and each sell
+    ''' under it becomes one row in that group.
+    ''' </summary>
+    Friend Class CompletedSellActionFormController
+        Implements IFormController(Of DialogResult, IDictionary(Of SellAction, IEnumerable(Of Sell))), IDisposable
+        Private ReadOnly DB As Context
+        Private ReadOnly ActionHandler As Platform.Automation.SellActionCommandHandler
+        Private ReadOnly GroupViewModelMapper As New ViewModelMapper(Of SellAction, ListViewGroup)
+        Private ReadOnly ItemViewModelMapper As New ViewModelMapper(Of SellActionCache, ListViewItem)
+        Private ReadOnly SellActionTitleViewModelAdapter As New Adapters.SellActionTitleViewModelAdapter
+        Public Sub New(ByVal DB As Context)
+            Me.DB = DB
+            ActionHandler = New Platform.Automation.SellActionCommandHandler(DB)
+        End Sub
+        Public Function ShowDialog(Model As System.Collections.Generic.IDictionary(Of SellAction, System.Collections.Generic.IEnumerable(Of Sell))) As System.Windows.Forms.DialogResult Implements IFormController(Of DialogResult, IDictionary(Of SellAction, IEnumerable(Of Sell))).ShowDialog
+            Dim Form = New SellActionForm
+            Form.LoadViewModel(GetViewModel(Model))
+            Return Form.ShowDialog()
+        End Function
+        Private Function GetViewModel(Model As System.Collections.Generic.IDictionary(Of SellAction, System.Collections.Generic.IEnumerable(Of Sell))) As ViewModels.SellActionCollectionViewModel
+            Return New SellActionCollectionViewModel With {
+                .GroupCollection = GetGroupViewModelCollection(Model.Keys.Distinct),
+                .ItemCollection = GetItemViewModelCollection(Model),
+                .RunButtonVisible = False,
+                .Text = "Dokončené akce objednávek"
+            }
+        End Function
+        Private Function GetGroupViewModelCollection(SellActions As IEnumerable(Of SellAction)) As IEnumerable(Of ListViewGroup)
+            Dim vm As New List(Of ListViewGroup)
+            For Each i In SellActions
+                Dim GroupViewModel As New System.Windows.Forms.ListViewGroup(SellActionTitleViewModelAdapter.GetViewModel(i))
+                GroupViewModelMapper.SetViewModel(i, GroupViewModel)
+                vm.Add(GroupViewModel)
+            Next
+            Return vm
+        End Function
+        Private Function GetItemViewModelCollection(Model As Collections.Generic.IDictionary(Of SellAction, IEnumerable(Of Sell))) As Collections.Generic.IEnumerable(Of Windows.Forms.ListViewItem)
+            Dim vm As New List(Of ListViewItem)
+            ' A sell listed under several actions appears once per action, each time in that
+            ' action's group.
+            For Each i In Model
+                For Each j In i.Value
+                    Dim item = GetItemViewModel(i.Key, j)
+                    vm.Add(item)
+                Next
+            Next
+            Return vm
+        End Function
+        Private Function GetItemViewModel(Action As SellAction, S As Sell) As ListViewItem
+            ' Column order is Id, first item title, invoice name, status, delivery, payment, price
+            ' and creation date. The price and the short "d" date format follow the current
+            ' culture.
+            Return New ListViewItem(New String() {
+                                    S.Id.ToString,
+                                    S.FirstItemTitle,
+                                    S.FullInvName,
+                                    S.Status.Value,
+                                    Global.Ralvaro.Platform.SellHelper.GetDeliveryTitle(S.DeliveryType),
+                                    S.PaymentType.Value,
+                                    S.Price.ToString,
+                                    S.DateCreated.ToString("d")
+                                  }, GroupViewModelMapper.GetViewModel(Action))
+        End Function
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,20 @@
+Imports Ralvaro.Platform.Database
+
+Namespace Forms.Entity.Product
+    Class ShopAukroItemToolbar
+        Inherits Entity.ShopAukroItemToolbar
+
+        Sub New(Entity As Object, Grid As BasicGridView, Database As Model.Context)
+            MyBase.New(Entity, Grid, Database)
+        End Sub
+
+        ''' <summary>
+        ''' Owner type passed when linking or unlinking items from a product.
+        ''' </summary>
+        Protected Overrides ReadOnly Property EntityType As String
+            Get
+                Return "product"
+            End Get
+        End Property
+    End Class
+End Namespace

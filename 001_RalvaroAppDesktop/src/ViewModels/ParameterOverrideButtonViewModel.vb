@@ -1,0 +1,9 @@
+Namespace ViewModels
+Friend Class ParameterOverrideButtonViewModel
+
+    ''' <summary>
+    ''' Defaults to False until assigned.
+    ''' </summary>
+    Public Property Enabled As Boolean
+End Class
+End Namespace

@@ -1,0 +1,7 @@
+Namespace ViewModels
+''' <summary>
+''' Declares no members, so an instance carries no data of its own.
+''' </summary>
+Public Class ServisCustomerBulkViewModel
+End Class
+End Namespace

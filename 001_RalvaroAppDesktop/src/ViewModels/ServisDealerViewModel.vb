@@ -1,0 +1,7 @@
+Namespace ViewModels
+''' <summary>
+''' Declares no members, so instances carry no data of their own.
+''' </summary>
+Public Class ServisDealerViewModel
+End Class
+End Namespace

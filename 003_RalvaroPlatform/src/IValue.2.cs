@@ -1,0 +1,13 @@
+namespace Ralvaro.Platform
+{
+    /// <summary>
+    /// Hodnota do textu.
+    /// </summary>
+    public interface IValue<TValue> : IValue
+    {
+        /// <summary>
+        /// Hodnota.
+        /// </summary>
+        TValue Value { get; set; }
+    }
+}

@@ -1,0 +1,129 @@
+using System;
+using System.Collections.Concurrent;
+using System.Net.Http;
+using System.Net.Http.Formatting;
+using System.Threading;
+using System.Threading.Tasks;
+
+namespace Loggify
+{
+    public static class Logger
+    {
+        private static readonly HttpClient client;
+        private static readonly ConcurrentQueue<LoggifyEvent> queue;
+        private static readonly ManualResetEventSlim resetEvent1;
+        private static readonly ManualResetEventSlim resetEvent2;
+
+        /// <summary>
+        /// Write-only; setting it after the first request is sent makes HttpClient throw.
+        /// </summary>
+        public static Uri Url { set => client.BaseAddress = value; }
+        public static string Application { get; set; }
+        public static Guid? Session { get; set; }
+
+        static Logger()
+        {
+            client = new HttpClient();
+            queue = new ConcurrentQueue<LoggifyEvent>();
+            resetEvent1 = new ManualResetEventSlim();
+            resetEvent2 = new ManualResetEventSlim();
+
+            Url = new Uri("http://log.example/");
+
+            Task.Factory.StartNew(async () =>
+            {
+                while (true)
+                {
+                    // Resetting both events before draining means an enqueue after this point sets
+                    // resetEvent1 again, so Wait below returns at once and that entry is picked up
+                    // on the next pass.
+                    resetEvent1.Reset();
+                    resetEvent2.Reset();
+
+                    while (queue.TryPeek(out LoggifyEvent e))
+                    {
+                        try
+                        {
+                            // Any failure, including a refused post, is swallowed and the entry is
+                            // dropped, so each entry gets at most one attempt.
+                            await client.PostAsync("event", new { Application, Session, e.Type, e.Level, e.Value }, new JsonMediaTypeFormatter());
+                        }
+                        catch (Exception) { /*ignore*/ }
+                        // The entry is removed only after its post finishes, so the queue stays
+                        // non-empty while a send is in flight and Flush keeps waiting for it.
+                        queue.TryDequeue(out _);
+                    }
+
+                    // Signals flushers that the queue was seen empty; it stays set until the next
+                    // pass resets it.
+                    resetEvent2.Set();
+                    resetEvent1.Wait();
+                }
+            });
+        }
+
+        public static void LogEvent(string type, EventLevel level)
+        {
+            queue.Enqueue(new LoggifyEvent(type, level));
+            resetEvent1.Set();
+        }
+
+        public static void LogEvent(string type, EventLevel level, object value)
+        {
+            queue.Enqueue(new LoggifyEvent(type, level, value));
+            resetEvent1.Set();
+        }
+
+        public static void LogException(Exception exception)
+        {
+            queue.Enqueue(new LoggifyEvent("Exception", EventLevel.Error, SerializeException(exception)));
+            resetEvent1.Set();
+        }
+
+        public static void Flush()
+        {
+            // An empty queue returns at once without waiting on resetEvent2.
+            if (!queue.IsEmpty)
+                resetEvent2.Wait();
+        }
+
+        public static async Task FlushAsync()
+        {
+            if (!queue.IsEmpty)
+                await Task.Run(() => resetEvent2.Wait());
+        }
+
+        /// <summary>
+        /// Recurses through the inner exception chain, giving one nested object per level.
+        /// </summary>
+        private static object SerializeException(Exception exception) => new
+        {
+            Type = exception.GetType().FullName,
+            exception.Message,
+            exception.StackTrace,
+            InnerException = exception.InnerException != null ? SerializeException(exception.InnerException) : null
+        };
+    }
+
+    internal class LoggifyEvent
+    {
+        public string Type { get; }
+        public EventLevel Level { get; }
+        public object Value { get; }
+
+        public LoggifyEvent(string type, EventLevel level)
+        {
+            Type = type;
+            Level = level;
+        }
+
+        public LoggifyEvent(string type, EventLevel level, object value)
+        {
+            Type = type;
+            Level = level;
+            Value = value;
+        }
+    }
+
+    public enum EventLevel { Information, Warning, Error }
+}
