@@ -37,3 +37,10 @@ public class Version
         return $"{this.Major}.{this.Minor:d2}";
     }
 }
+
+public class SemanticVersion
+{
+    public int Major { get; set; }
+    public int Minor { get; set; }
+    public int Patch { get; set; }
+}
