@@ -104,7 +104,7 @@ namespace Ralvaro.Platform.Integration.Aukro
             int quantityLeft = 0, quantitySold = 0;
             try
             {
-                AukroService.doChangeQuantityItem(sessionString, ref itemId, itemQuantity, ref quantityLeft, ref quantitySold);
+                AukroService.doChangeQuantityItem(sessionString, ref itemId, itemQuantity, out quantityLeft, out quantitySold);
                 item.Quantity = itemQuantity;
             }
             catch (System.Web.Services.Protocols.SoapException ex)

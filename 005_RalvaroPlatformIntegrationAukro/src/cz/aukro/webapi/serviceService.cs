@@ -613,5 +613,61 @@ namespace Ralvaro.Platform.Integration.Aukro.cz.aukro.webapi {
                 this.doFeedbackCompleted(this, new doFeedbackCompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState));
             }
         }
+        
+        [System.Web.Services.Protocols.SoapDocumentMethodAttribute("#doQuerySysStatus", RequestElementName="DoQuerySysStatusRequest", RequestNamespace="https://webapi.aukro.cz/service.php", ResponseNamespace="https://webapi.aukro.cz/service.php", Use=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)]
+        [return: System.Xml.Serialization.XmlElementAttribute("info")]
+        public string doQuerySysStatus(int sysvar, int countryId, string webapiKey, out long verKey) {
+            object[] results = this.Invoke("doQuerySysStatus", new object[] {
+                        sysvar,
+                        countryId,
+                        webapiKey});
+            verKey = ((long)(results[1]));
+            return ((string)(results[0]));
+        }
+        
+        [System.Web.Services.Protocols.SoapDocumentMethodAttribute("#doLoginEnc", RequestElementName="DoLoginEncRequest", RequestNamespace="https://webapi.aukro.cz/service.php", ResponseNamespace="https://webapi.aukro.cz/service.php", Use=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)]
+        [return: System.Xml.Serialization.XmlElementAttribute("sessionHandlePart")]
+        public string doLoginEnc(string userLogin, string userHashPassword, int countryCode, string webapiKey, long localVersion, out long userId, out long serverTime) {
+            object[] results = this.Invoke("doLoginEnc", new object[] {
+                        userLogin,
+                        userHashPassword,
+                        countryCode,
+                        webapiKey,
+                        localVersion});
+            userId = ((long)(results[1]));
+            serverTime = ((long)(results[2]));
+            return ((string)(results[0]));
+        }
+        
+        [System.Web.Services.Protocols.SoapDocumentMethodAttribute("#doNewAuctionExt", RequestElementName="DoNewAuctionExtRequest", RequestNamespace="https://webapi.aukro.cz/service.php", ResponseNamespace="https://webapi.aukro.cz/service.php", Use=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)]
+        [return: System.Xml.Serialization.XmlElementAttribute("itemId")]
+        public long doNewAuctionExt(string sessionHandle, [System.Xml.Serialization.XmlArrayItemAttribute("item", IsNullable=false)] FieldsValue[] fields, int itemTemplateId, [System.Xml.Serialization.XmlIgnoreAttribute()] bool itemTemplateIdSpecified, int localId, [System.Xml.Serialization.XmlIgnoreAttribute()] bool localIdSpecified, ItemTemplateCreateStruct itemTemplateCreate, [System.Xml.Serialization.XmlArrayItemAttribute("item", IsNullable=false)] VariantStruct[] variants, [System.Xml.Serialization.XmlArrayItemAttribute("item", IsNullable=false)] TagNameStruct[] tags, out string itemInfo, out int itemIsAllegroStandard) {
+            object[] results = this.Invoke("doNewAuctionExt", new object[] {
+                        sessionHandle,
+                        fields,
+                        itemTemplateId,
+                        itemTemplateIdSpecified,
+                        localId,
+                        localIdSpecified,
+                        itemTemplateCreate,
+                        variants,
+                        tags});
+            itemInfo = ((string)(results[1]));
+            itemIsAllegroStandard = ((int)(results[2]));
+            return ((long)(results[0]));
+        }
+        
+        private bool IsLocalFileSystemWebService(string url) {
+            if (((url == null) 
+                        || (url == string.Empty))) {
+                return false;
+            }
+            System.Uri wsUri = new System.Uri(url);
+            if (((wsUri.Port >= 1024) 
+                        && (string.Compare(wsUri.Host, "localHost", System.StringComparison.OrdinalIgnoreCase) == 0))) {
+                return true;
+            }
+            return false;
+        }
     }
 }
