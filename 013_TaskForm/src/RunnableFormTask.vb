@@ -6,7 +6,7 @@ Friend Class RunnableFormTask
     Public Event FileDialogRequest(Sender As RunnableTask, Parameter As FileDialog)
 
     Private Sub Task_FileDialogRequest(Sender As Task, Parameter As FileDialog)
-        _Status = RunnableTaskStatus.DIALOG_REQUEST
+        _Status = RunnableTaskStatus.REQUESTING
         RaiseEvent FileDialogRequest(Me, Parameter)
         EventPerformer.WaitOne()
         _Status = RunnableTaskStatus.RUNNING

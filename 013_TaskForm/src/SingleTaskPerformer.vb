@@ -78,7 +78,7 @@ Public Class SingleTaskPerformer
                 Select Case CType(Parameter.Parameter, ProgressStyle)
                     Case ProgressStyle.MARQUEE
                         Form.Progress.Style = ProgressBarStyle.Marquee
-                    Case ProgressStyle.PERCENTAGE
+                    Case ProgressStyle.CONTINUOUS
                         Form.Progress.Style = ProgressBarStyle.Continuous
                 End Select
             Case RequestType.SHOW_FILEDIALOG
@@ -103,22 +103,22 @@ Public Class SingleTaskPerformer
     Private Function ShowMessageBox(Request As MessageBoxRequest) As MessageBoxResponse
         Dim MessageBoxButtons As MessageBoxButtons
         Select Case Request.Options
-            Case MessageBoxOptions.YES_NO
+            Case MessageBoxOptions.YESNO
                 MessageBoxButtons = MessageBoxButtons.YesNo
             Case MessageBoxOptions.OK
                 MessageBoxButtons = MessageBoxButtons.OK
-            Case MessageBoxOptions.OK_CANCEL
+            Case MessageBoxOptions.OKCANCEL
                 MessageBoxButtons = MessageBoxButtons.OKCancel
         End Select
         Dim MessageBoxIcon As System.Windows.Forms.MessageBoxIcon
         Select Case Request.Icon
-            Case Global.Task.MessageBoxIcon.ERROR
+            Case Global.Task.MessageBoxIcon.FAULT
                 MessageBoxIcon = System.Windows.Forms.MessageBoxIcon.Error
-            Case Global.Task.MessageBoxIcon.INFORMATION
+            Case Global.Task.MessageBoxIcon.INFO
                 MessageBoxIcon = System.Windows.Forms.MessageBoxIcon.Information
             Case Global.Task.MessageBoxIcon.QUESTION
                 MessageBoxIcon = System.Windows.Forms.MessageBoxIcon.Question
-            Case Global.Task.MessageBoxIcon.WARNING
+            Case Global.Task.MessageBoxIcon.ALERT
                 MessageBoxIcon = System.Windows.Forms.MessageBoxIcon.Warning
         End Select
         Dim Response As DialogResult = MessageBox.Show(Request.Message, Request.Title, MessageBoxButtons, MessageBoxIcon)
@@ -130,7 +130,7 @@ Public Class SingleTaskPerformer
             Case DialogResult.Cancel
                 ShowMessageBox = MessageBoxResponse.CANCEL
             Case Else
-                ShowMessageBox = MessageBoxResponse.NONE
+                ShowMessageBox = MessageBoxResponse.OK
         End Select
     End Function
 

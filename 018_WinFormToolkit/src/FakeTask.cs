@@ -22,7 +22,7 @@ namespace WinFormToolkit
 
         public override void Run()
         {
-            ChangeProgressStyle(ProgressStyle.Unloaded);
+            ChangeProgressStyle(ProgressStyle.MARQUEE);
             _action();
         }
     }
@@ -46,7 +46,7 @@ namespace WinFormToolkit
 
         public override void Run()
         {
-            ChangeProgressStyle(ProgressStyle.Unloaded);
+            ChangeProgressStyle(ProgressStyle.MARQUEE);
             Result = _func();
         }
     }

@@ -5,6 +5,7 @@ using System.Windows.Forms;
 using Task;
 using Task.Form;
 using TaskKit;
+using MessageBoxIcon = System.Windows.Forms.MessageBoxIcon;
 
 namespace WinFormToolkit
 {
