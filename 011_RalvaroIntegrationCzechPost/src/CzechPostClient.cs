@@ -13,13 +13,17 @@ namespace Ralvaro.Integration.CzechPost
     {
         private readonly HttpClient httpClient;
 
-        public CzechPostClient(X509Certificate2 certificate)
+        /// <summary>
+        /// The operations are paths relative to baseAddress, so it ends with a slash; the service
+        /// itself is https://b2b.postaonline.cz/services/POLService/v1/.
+        /// </summary>
+        public CzechPostClient(X509Certificate2 certificate, string baseAddress)
         {
             WebRequestHandler handler = new WebRequestHandler();
             handler.ClientCertificates.Add(certificate);
             httpClient = new HttpClient(handler)
             {
-                BaseAddress = new Uri("https://b2b.postaonline.cz/services/POLService/v1"),
+                BaseAddress = new Uri(baseAddress),
             };
         }
 
@@ -39,7 +43,7 @@ namespace Ralvaro.Integration.CzechPost
             };
 
             var requestString = SerializeContent(content);
-            var response = await (await httpClient.PostAsync("https://b2b.postaonline.cz/services/POLService/v1/getStats", new StringContent(requestString)))
+            var response = await (await httpClient.PostAsync("getStats", new StringContent(requestString)))
                 .Content.ReadAsStringAsync();
 
             DeserializeContent<b2bSyncResponse>(response);
@@ -48,7 +52,7 @@ namespace Ralvaro.Integration.CzechPost
         public async Task<b2bASyncResponse> SendParcelsAsync(b2bRequest content)
         {
             var requestString = SerializeContent(content);
-            var response = await (await httpClient.PostAsync($"https://b2b.postaonline.cz/services/POLService/v1/sendParcels", new StringContent(requestString)))
+            var response = await (await httpClient.PostAsync("sendParcels", new StringContent(requestString)))
                 .Content.ReadAsStringAsync();
 
             return DeserializeContent<b2bASyncResponse>(response);
@@ -60,7 +64,7 @@ namespace Ralvaro.Integration.CzechPost
             string response;
             while (true)
             {
-                response = await (await httpClient.PostAsync($"https://b2b.postaonline.cz/services/POLService/v1/getResultParcels", new StringContent(requestString)))
+                response = await (await httpClient.PostAsync("getResultParcels", new StringContent(requestString)))
                     .Content.ReadAsStringAsync();
                 if (!response.Contains("UNFINISHED_PROCESS"))
                     break;
