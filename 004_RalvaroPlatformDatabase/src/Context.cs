@@ -101,6 +101,7 @@ namespace Ralvaro.Platform.Database
         public virtual DbSet<IntegrationAukroItemParameterOption> IntegrationAukroItemParameterOption { get; set; }
         public virtual DbSet<IntegrationAukroItemShipment> IntegrationAukroItemShipment { get; set; }
         public virtual DbSet<IntegrationAukroOffer> IntegrationAukroOffer { get; set; }
+        public virtual DbSet<IntegrationAukroOfferImage> IntegrationAukroOfferImage { get; set; }
         public virtual DbSet<IntegrationAukroOfferParameter> IntegrationAukroOfferParameter { get; set; }
         public virtual DbSet<IntegrationAukroOfferParameterOption> IntegrationAukroOfferParameterOption { get; set; }
         public virtual DbSet<IntegrationAukroOfferShipment> IntegrationAukroOfferShipment { get; set; }
@@ -161,7 +162,7 @@ namespace Ralvaro.Platform.Database
         {
             // A null initializer keeps Entity Framework from creating, checking or migrating the
             // schema. The model in OnModelCreating must match the existing database by hand.
-            Database.SetInitializer<Context>(null);
+            System.Data.Entity.Database.SetInitializer<Context>(null);
             // Timeout in seconds for commands sent through this context, including stored
             // procedure calls: 5 * 60 = 300 seconds.
             Database.CommandTimeout = 5 * 60;   // timeout pri zavolani SP (sekund)
@@ -207,7 +208,7 @@ namespace Ralvaro.Platform.Database
 
             modelBuilder.Entity<Assembly>()
                 .HasMany(e => e.SellItem)
-                .WithRequired(e => e.Assembly)
+                .WithOptional(e => e.Assembly)
                 .HasForeignKey(e => e.IdAssembly);
 
             // Buy items may exist without a buy, since the key is optional. Those that do

@@ -191,9 +191,14 @@ namespace Ralvaro.Platform.Database
             return null;
         }
 
-        public List<IExportable>? GetRelatedObjects(string name, Context context)
+        public List<IExportable>? GetRelatedObjects(string name, Ralvaro.Model.Context context)
         {
             return null;
+        }
+
+        public object GetValue(string name)
+        {
+            throw new System.NotSupportedException();
         }
 
         /// <summary>
@@ -201,7 +206,7 @@ namespace Ralvaro.Platform.Database
         /// case-sensitively, unlike GetAttribute keys, and an unknown type leaves the record
         /// unchanged. Entity must be of the type that matches EntityType, or the cast throws.
         /// </summary>
-        public void Load(string EntityType, object Entity, Context DB)
+        public void Load(string EntityType, object Entity, Ralvaro.Model.Context DB)
         {
             if (EntityType == "customer")
             {

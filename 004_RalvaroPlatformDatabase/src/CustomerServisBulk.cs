@@ -108,7 +108,7 @@ namespace Ralvaro.Platform.Database
 			}
 		}
 
-		public void ChangeStatus(object NewStatus, Context Database)
+		public void ChangeStatus(object NewStatus, Ralvaro.Model.Context Database)
 		{
 			// Every item is changed before the single history entry is written, so the history
 			// records the bulk change once rather than once per item.
@@ -205,7 +205,7 @@ namespace Ralvaro.Platform.Database
 			return null;
 		}
 
-		public List<IExportable> GetRelatedObjects(string name, Context context)
+		public List<IExportable> GetRelatedObjects(string name, Ralvaro.Model.Context context)
 		{
 			if (name.ToLower() == "items")
 			{
@@ -217,7 +217,12 @@ namespace Ralvaro.Platform.Database
 			return null;
 		}
 
-		public void Load(string EntityType, object Entity, Context DB)
+		public object GetValue(string name)
+		{
+			throw new System.NotSupportedException();
+		}
+
+		public void Load(string EntityType, object Entity, Ralvaro.Model.Context DB)
 		{
 			if (EntityType == "customer")
 			{

@@ -174,16 +174,21 @@ namespace Ralvaro.Platform.Database
             return null;
         }
 
-        public List<IExportable>? GetRelatedObjects(string name, Context context)
+        public List<IExportable>? GetRelatedObjects(string name, Ralvaro.Model.Context context)
         {
             return null;
+        }
+
+        public object GetValue(string name)
+        {
+            throw new System.NotSupportedException();
         }
 
         /// <summary>
         /// Fills this record from a customer or from a customer claim. EntityType is matched
         /// case-sensitively, and any other value changes nothing.
         /// </summary>
-        public void Load(string EntityType, object Entity, Context DB)
+        public void Load(string EntityType, object Entity, Ralvaro.Model.Context DB)
         {
             if (EntityType == "customer")
             {

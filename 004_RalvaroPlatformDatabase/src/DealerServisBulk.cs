@@ -167,7 +167,7 @@ namespace Ralvaro.Platform.Database
         /// Each child claim changes and records its own status first, then one bulk history entry
         /// is added.
         /// </summary>
-        public void ChangeStatus(object NewStatus, Context Database)
+        public void ChangeStatus(object NewStatus, Ralvaro.Model.Context Database)
         {
             foreach(var DealerServis in DealerServisCollection)
             {
@@ -285,7 +285,7 @@ namespace Ralvaro.Platform.Database
         /// <summary>
         /// Only "items" is known; any other name gives null rather than an empty list.
         /// </summary>
-        public List<IExportable> GetRelatedObjects(string name, Context context)
+        public List<IExportable> GetRelatedObjects(string name, Ralvaro.Model.Context context)
         {
             switch (name.ToLower())
             {
@@ -296,6 +296,11 @@ namespace Ralvaro.Platform.Database
                 default:
                     return null;
             }
+        }
+
+        public object GetValue(string name)
+        {
+            throw new NotSupportedException();
         }
 
         #endregion
@@ -310,7 +315,7 @@ namespace Ralvaro.Platform.Database
         /// <summary>
         /// Only "customer" is handled; other entity types are ignored without error.
         /// </summary>
-        public void Load(string EntityType, object Entity, Context DB)
+        public void Load(string EntityType, object Entity, Ralvaro.Model.Context DB)
         {
             switch (EntityType)
             {

@@ -1,6 +1,4 @@
 using Ralvaro.Model;
-using Ralvaro.Platform.Helper;
-using Ralvaro.Platform.Service;
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;
@@ -33,6 +31,7 @@ namespace Ralvaro.Platform.Database
             Items = new BindingList<IntegrationAukroItem>();
             ParameterCollection = new BindingList<IntegrationAukroOfferParameter>();
             ShipmentCollection = new BindingList<IntegrationAukroOfferShipment>();
+            ImageCollection = new BindingList<IntegrationAukroOfferImage>();
         }
 
         [NotMapped]
@@ -47,6 +46,14 @@ namespace Ralvaro.Platform.Database
         }
 
         public int Id { get; set; }
+
+        [StringLength(255)]
+        public string Title { get; set; } = string.Empty;
+
+        public string Description { get; set; } = string.Empty;
+
+        [Column(TypeName = "datetime")]
+        public DateTime? Date { get; set; }
 
         public decimal? PriceStart { get; set; }
 
@@ -281,6 +288,8 @@ namespace Ralvaro.Platform.Database
         public virtual BindingList<IntegrationAukroOfferParameter> ParameterCollection { get; set; }
 
         public virtual BindingList<IntegrationAukroOfferShipment> ShipmentCollection { get; set; }
+
+        public virtual BindingList<IntegrationAukroOfferImage> ImageCollection { get; set; }
 
         [ForeignKey("TemplateId")]
         public virtual IntegrationAukroTemplate Template { get; set; }

@@ -26,7 +26,7 @@ namespace Ralvaro.Platform.Database
 		/// ForeignKey("ImageId")
 		/// </summary>
 		[ForeignKey("ImageId")]
-		public virtual ProductImage Image { get; set; }
+		public virtual Image Image { get; set; }
 		public virtual IntegrationAukroOffer IntegrationAukroOffer { get; set; }
 	}
 }

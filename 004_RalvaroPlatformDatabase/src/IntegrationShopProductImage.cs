@@ -47,7 +47,7 @@ namespace Ralvaro.Platform.Database
             throw new NotSupportedException();
         }
 
-        public List<IExportable> GetRelatedObjects(string Name, Context DB)
+        public List<IExportable> GetRelatedObjects(string Name, Ralvaro.Model.Context DB)
         {
             throw new NotSupportedException();
         }

@@ -280,9 +280,9 @@ namespace Ralvaro.Platform.Database
         }
 
         /// <summary>
-        /// Reads the first Setting row, and First throws when the table is empty. Catalog passes
+        /// Reads the first Setting row, and First throws when the table is empty. Order passes
         /// the value through, rounded up to the next thousand when ParcelPriceRound is set.
-        /// Constant ignores the value, and any other source gives 0.
+        /// Fixed ignores the value, and any other source gives 0.
         /// </summary>
         public decimal GetPrice(decimal value, Context context)
         {
@@ -290,9 +290,9 @@ namespace Ralvaro.Platform.Database
 
             switch (setting.ParcelPriceSource)
             {
-                case Setting.ParcelPriceSourceType.Catalog:
+                case Setting.ParcelPriceSourceType.Order:
                     return setting.ParcelPriceRound ? RoundUp(value) : value;
-                case Setting.ParcelPriceSourceType.Constant:
+                case Setting.ParcelPriceSourceType.Fixed:
                     return setting.ParcelPriceValue;
             }
 

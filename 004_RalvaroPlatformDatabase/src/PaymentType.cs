@@ -25,7 +25,7 @@ namespace Ralvaro.Platform.Database
 			Sequence = (byte)value;
 		}
 
-		public void Load(string EntityType, object Entity, Context DB)
+		public void Load(string EntityType, object Entity, Ralvaro.Model.Context DB)
 		{
 			// Only an "order_payment" source is copied; any other entity type leaves this instance
 			// unchanged.

@@ -178,9 +178,9 @@ namespace Ralvaro.Platform.Database
         {
             get
             {
-                // A buy item with no Buy, or whose buy status is Plus, counts as received stock.
-                // PlusPrognosis buys are left out here and counted as ongoing instead.
-                return (this.BuyItemCollection.Where(x => x.Buy == null || x.Buy.Status.Stock == BuyStatusStockType.Plus).Sum(x => x.QuantityWithoutConfiguration));
+                // A buy item with no Buy, or whose buy status is Stock, counts as received stock.
+                // Ongoing buys are left out here and counted as ongoing instead.
+                return (this.BuyItemCollection.Where(x => x.Buy == null || x.Buy.Status.Stock == BuyStatusStockType.Stock).Sum(x => x.QuantityWithoutConfiguration));
             }
         }
         public int QuantityBuyOngoing
@@ -194,7 +194,7 @@ namespace Ralvaro.Platform.Database
         {
             get
             {
-                return (this.BuyItemCollection.Where(x => x.Buy != null && x.Buy.Status.Stock == BuyStatusStockType.PlusPrognosis).Sum(x => x.QuantityWithoutConfiguration));
+                return (this.BuyItemCollection.Where(x => x.Buy != null && x.Buy.Status.Stock == BuyStatusStockType.Ongoing).Sum(x => x.QuantityWithoutConfiguration));
             }
         }
         public decimal QuantityAvailable

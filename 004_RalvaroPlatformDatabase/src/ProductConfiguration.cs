@@ -51,14 +51,14 @@ namespace Ralvaro.Platform.Database
 		public string Parameter => string.Join(", ", ProductParameterCollection.Where(x => x.ValueCollection.Any()).Select(x => x.Name + ": " + x.ValueCollection.First().Value));
 		/// <summary>
 		/// Purchase lines with no Buy header count as owned, as do those whose buy status has stock
-		/// type JestWlasnosdia.
+		/// type Stock.
 		/// </summary>
-		public int QuantityBuy => BuyItemConfiguration.Where(x => x.BuyItem.Buy == null || x.BuyItem.Buy.Status.Stock == BuyStatusStockType.JestWlasnosdia).Sum(x => x.Quantity);
+		public int QuantityBuy => BuyItemConfiguration.Where(x => x.BuyItem.Buy == null || x.BuyItem.Buy.Status.Stock == BuyStatusStockType.Stock).Sum(x => x.Quantity);
 		/// <summary>
 		/// Incoming quantity counts only lines with a Buy header whose stock type is
-		/// JestWMagazynie.
+		/// Ongoing.
 		/// </summary>
-		public int QuantityBuyOngoing => BuyItemConfiguration.Where(x => x.BuyItem.Buy != null && x.BuyItem.Buy.Status.Stock == BuyStatusStockType.JestWMagazynie).Sum(x => x.Quantity);
+		public int QuantityBuyOngoing => BuyItemConfiguration.Where(x => x.BuyItem.Buy != null && x.BuyItem.Buy.Status.Stock == BuyStatusStockType.Ongoing).Sum(x => x.Quantity);
 		/// <summary>
 		/// Clamped at zero: stock 5 with 8 in ongoing sells gives 0, not -3.
 		/// </summary>

@@ -51,7 +51,7 @@ namespace Ralvaro.Platform.Database {
         public int Quantity {
             get {
                 // A buy item not yet attached to a Buy still counts as received.
-                var in_buy = BuyItemUnitCollection.Count(x => x.BuyItem.Buy == null || x.BuyItem.Buy.Status.Stock == BuyStatusStockType.In);
+                var in_buy = BuyItemUnitCollection.Count(x => x.BuyItem.Buy == null || x.BuyItem.Buy.Status.Stock == BuyStatusStockType.Stock);
                 // A sell item not yet attached to a Sell still counts as gone out of stock.
                 var out_sell = SellItemUnitCollection.Count(x => x.SellItem.Sell == null || x.SellItem.Sell.Status.OutOfStock);
                 var in_servis_customer = ProductUnitUsageCollection.Where(U => U.ServisCustomerItemIn != null).Count();

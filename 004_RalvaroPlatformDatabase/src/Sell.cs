@@ -173,7 +173,7 @@ namespace Ralvaro.Platform.Database {
 		/// </summary>
 		public decimal AmountToPay { get { return Price - Paid; } }
 
-		public string FirstItemTitle { get { return ItemCollection.Where(x => x.Type != SellItemType.Payment && x.Type != SellItemType.Transport).Select(x => x.Title).FirstOrDefault(); } }
+		public string FirstItemTitle { get { return ItemCollection.Where(x => x.Type != SellItemType.Discount && x.Type != SellItemType.Postage).Select(x => x.Title).FirstOrDefault(); } }
 
 		/// <summary>
 		/// The non-short-circuit &amp; always evaluates Price and Paid. The result is true only

@@ -139,13 +139,13 @@ namespace Ralvaro.Platform.Database
                     // the price source.
                     Ralvaro.Platform.Database.Context db = (Ralvaro.Platform.Database.Context)DB;
                     Ralvaro.Platform.Database.Setting setting = db.Setting.First();
-                    if (setting.SellItemPriceSource == Ralvaro.Model.SellItemPriceSource.Defined)
+                    if (setting.SellItemPriceSource == Ralvaro.Model.SellItemPriceSource.Product)
                     {
                         this.Price = ((Product)Entity).GetPrice();
                     }
                     else
                     {
-                        // Any source other than Defined uses the product's last order price.
+                        // Any source other than Product uses the product's last order price.
                         this.Price = ((Product)Entity).LastOrderPrice;
                     }
                     break;

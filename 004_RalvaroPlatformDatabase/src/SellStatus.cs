@@ -59,7 +59,7 @@ namespace Ralvaro.Platform.Database
 			Sequence = (byte)value;
 		}
 
-		public void Load(string entityType, object entity, Context context)
+		public void Load(string entityType, object entity, Ralvaro.Model.Context context)
 		{
 			// Id is not copied, so the target keeps its own key and only takes the other status's
 			// settings.

@@ -152,6 +152,17 @@ namespace Ralvaro.Platform.Database
         #endregion
 
 
+        #region Integration - SMS gateway
+
+        public string IntegrationSmsGatewayApiKey { get; set; }
+
+        public int? IntegrationSmsGatewayDevice { get; set; }
+
+        public string IntegrationSmsGatewayPhoneNumber { get; set; }
+
+        #endregion
+
+
         public string ProductFeedConfiguration { get; set; }
 
         public string ProductDescriptionTemplate { get; set; } = string.Empty;
@@ -186,14 +197,14 @@ namespace Ralvaro.Platform.Database
         /// The stream is not disposed, because an image from FromStream needs its stream kept open
         /// for as long as the image is used.
         /// </summary>
-        public static Image GetOwnerLogoImage(Context context)
+        public static System.Drawing.Image GetOwnerLogoImage(Context context)
         {
             var Setting = context.Setting.First();
             // Unlike the signature helper, there is no null check; an empty OwnerLogo makes the
             // MemoryStream constructor throw.
             var MemoryStream = new MemoryStream(Setting.OwnerLogo);
 
-            var Result = Image.FromStream(MemoryStream);
+            var Result = System.Drawing.Image.FromStream(MemoryStream);
 
             return Result;
         }
@@ -202,7 +213,7 @@ namespace Ralvaro.Platform.Database
         /// <summary>
         /// Returns null when no signature is stored.
         /// </summary>
-        public static Image GetOwnerLogoSignature(Context context)
+        public static System.Drawing.Image GetOwnerLogoSignature(Context context)
         {
             var Setting = context.Setting.First();
 
@@ -211,7 +222,7 @@ namespace Ralvaro.Platform.Database
             {
                 var MemoryStream = new MemoryStream(Setting.OwnerSignature);
 
-                var Result = Image.FromStream(MemoryStream);
+                var Result = System.Drawing.Image.FromStream(MemoryStream);
 
                 return Result;
             }

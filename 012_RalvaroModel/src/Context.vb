@@ -190,7 +190,7 @@ Public Class Context
     Private Function GetCurrentState() As List(Of EntryState)
         Dim State As List(Of EntryState) = New List(Of EntryState)
 
-        For Each Entry In Me.ChangeTracker.Entries
+        For Each Entry As DbEntityEntry In Me.ChangeTracker.Entries
             Select Case Entry.State
                 Case EntityState.Detached
                 Case EntityState.Deleted
@@ -210,7 +210,7 @@ Public Class Context
     Public Sub RevertChanges()
         Dim OriginalState As List(Of EntryState) = ChangesStack.Pop()
 
-        For Each Entry In Me.ChangeTracker.Entries().ToList
+        For Each Entry As DbEntityEntry In Me.ChangeTracker.Entries().ToList
             Dim State As EntryState = OriginalState.Where(Function(E) E.Entry Is Entry.Entity) _
                                                    .Select(Function(E) E) _
                                                    .FirstOrDefault()

@@ -1,5 +1,4 @@
 using System.Linq;
-using leniwiec;
 
 namespace Ralvaro.Platform.Database.Factories
 {

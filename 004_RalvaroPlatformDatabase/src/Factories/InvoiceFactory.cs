@@ -35,9 +35,9 @@ namespace Ralvaro.Platform.Database.Factories
         {
             Invoice result = Create(id, prefix, context);
             MapInvoice(source, result);
-            // For proforma prefixes, payment and deposit-product lines are left out; other types
+            // For proforma prefixes, discount and postage lines are left out; other types
             // copy every line.
-            var items = source.ItemCollection.Where(x => prefix.Type != InvoiceType.Proforma || (x.Type != SellItemType.Payment && x.Type != SellItemType.ProductWithDeposit));
+            var items = source.ItemCollection.Where(x => prefix.Type != InvoiceType.Proforma || (x.Type != SellItemType.Discount && x.Type != SellItemType.Postage));
             foreach (SellItem item in items)
             {
                 InvoiceItem itemCopy = ItemFactory.Create(item, prefix.Type, context);

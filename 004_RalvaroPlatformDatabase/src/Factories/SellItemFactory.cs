@@ -26,7 +26,7 @@ namespace Ralvaro.Platform.Database.Factories
 
             Result.Type = SellItemType.Product;
             Result.Title = source.GetTitle();
-            Result.Price = context.Setting.First().SellItemPriceSource == SellItemPriceSource.CurrentPriceStoreIn ? source.GetPrice() : source.LastOrderPrice;
+            Result.Price = context.Setting.First().SellItemPriceSource == SellItemPriceSource.Product ? source.GetPrice() : source.LastOrderPrice;
 
             return Result;
         }
