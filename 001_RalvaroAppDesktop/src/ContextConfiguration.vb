@@ -11,6 +11,7 @@ Public Class ContextConfiguration
     MyBase.New()
 
     SetDefaultConnectionFactory(New MySqlConnectionFactory())
+    SetProviderFactory(MySqlProviderInvariantName.ProviderName, MySqlClientFactory.Instance)
     SetProviderServices(MySqlProviderInvariantName.ProviderName, _
                         CType(New MySqlProviderServices(), DbProviderServices))
 

@@ -38,11 +38,11 @@ Friend Class RalvaroViewProvider
             Else
                 Temp = New DataGridViewTextBoxColumn()
 
-                If Column.Type = ViewColumnType.Money Then
+                If Column.Type = ViewColumnType.Decimal Then
                     Temp.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                 End If
 
-                If Column.Type = ViewColumnType.Number Then
+                If Column.Type = ViewColumnType.Integer Then
                     Temp.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
 
                     If ViewName = "assembly_product" AndAlso Column.Header = "Quantity" Then

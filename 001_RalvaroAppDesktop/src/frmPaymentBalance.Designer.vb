@@ -33,7 +33,7 @@ Partial Class frmPaymentBalance
         '
         'BindingSource
         '
-        Me.BindingSource.DataSource = GetType(Platform.Database.BankPayment)
+        Me.BindingSource.DataSource = GetType(Ralvaro.Platform.Database.BankPayment)
         '
         'tsbCancel
         '
@@ -93,7 +93,7 @@ Partial Class frmPaymentBalance
         Me.Controls.Add(Me.Label7)
         Me.Controls.Add(Me.Panel1)
         Me.Controls.Add(Me.tsMain)
-        Me.DataSource = GetType(Platform.Database.BankPayment)
+        Me.DataSource = GetType(Ralvaro.Platform.Database.BankPayment)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.Name = "frmPaymentBalance"

@@ -4,7 +4,7 @@ Namespace Adapters
   ''' the first item's title is shown.
   ''' </summary>
   Friend Class BuyRowViewModelAdapter
-    Public Function GetViewModel(ByVal Model As Platform.Database.Buy) As ViewModels.BuyRowViewModel
+    Public Function GetViewModel(ByVal Model As Ralvaro.Platform.Database.Buy) As ViewModels.BuyRowViewModel
       Return New ViewModels.BuyRowViewModel With {
         .Seller = GetSellerViewModel(Model),
         .Date = Model.DateCreated,
@@ -17,7 +17,7 @@ Namespace Adapters
       }
     End Function
 
-    Private Function GetItemViewModel(ByVal Model As Platform.Database.Buy) As String
+    Private Function GetItemViewModel(ByVal Model As Ralvaro.Platform.Database.Buy) As String
       ' A purchase with no items gives Nothing, not an empty string.
       If Model.ItemCollection.Any Then
         Return Model.ItemCollection.First.Title
@@ -26,7 +26,7 @@ Namespace Adapters
       End If
     End Function
 
-    Private Function GetSellerViewModel(ByVal Model As Platform.Database.Buy) As String
+    Private Function GetSellerViewModel(ByVal Model As Ralvaro.Platform.Database.Buy) As String
       ' A company that is only whitespace counts as missing. Trim drops the stray space when the
       ' name or the surname is absent.
       If String.IsNullOrWhiteSpace(Model.Company) Then

@@ -5,9 +5,9 @@ Namespace Adapters
   Friend Class CustomerScoreViewModelAdapter
 #Region "Constants & Readonly"
     Private ReadOnly ScoreMapping As IDictionary(Of Model.CustomerBase.ScoreType, Bitmap) = New Dictionary(Of Model.CustomerBase.ScoreType, Bitmap) From {
-      {Model.CustomerBase.ScoreType.None, My.Resources.bullet_green},
-      {Model.CustomerBase.ScoreType.Stamp, My.Resources.bullet_yellow},
-      {Model.CustomerBase.ScoreType.Delay, My.Resources.bullet_red}
+      {Model.CustomerBase.ScoreType.Positive, My.Resources.bullet_green},
+      {Model.CustomerBase.ScoreType.Neutral, My.Resources.bullet_yellow},
+      {Model.CustomerBase.ScoreType.Negative, My.Resources.bullet_red}
     }
 #End Region
 

@@ -1,7 +1,7 @@
 Namespace Adapters
   Friend Class InvoiceRowViewModelAdapter
 #Region "Constants & Readonly"
-    Private ReadOnly NumberFactory As New Platform.Database.Factories.InvoiceNumberFactory
+    Private ReadOnly NumberFactory As New Ralvaro.Platform.Database.Factories.InvoiceNumberFactory
     Private ReadOnly TypeAdapter As New Adapters.InvoiceTypeViewModelAdapter
 #End Region
 
@@ -9,7 +9,7 @@ Namespace Adapters
     ''' <summary>
     ''' Prefix must be loaded, because the type label comes from Prefix.Type.
     ''' </summary>
-    Public Function GetViewModel(ByVal Model As Platform.Database.Invoice, ByVal DB As Model.Context) As ViewModels.InvoiceRowViewModel
+    Public Function GetViewModel(ByVal Model As Ralvaro.Platform.Database.Invoice, ByVal DB As Model.Context) As ViewModels.InvoiceRowViewModel
       Return New ViewModels.InvoiceRowViewModel With {
         .DateCreated = Model.DateCreated,
         .DateTaxed = Model.DateTaxed,
@@ -23,7 +23,7 @@ Namespace Adapters
     ''' <summary>
     ''' Example: value 1000 with payments 400 gives "Částečně". Payments of 1200 give "Přeplaceno".
     ''' </summary>
-    Private Function GetStatusViewModel(ByVal Model As Platform.Database.Invoice) As String
+    Private Function GetStatusViewModel(ByVal Model As Ralvaro.Platform.Database.Invoice) As String
       Dim InvoicePrice As Decimal = Model.Value
       Dim PaidPrice As Decimal = Model.PaymentCollection.Sum(Function(x) x.Amount)
 

@@ -2,8 +2,8 @@ Namespace Adapters
   Friend Class InvoiceTypeViewModelAdapter
 #Region "Constants & Readonly"
     Private ReadOnly Mapping As IDictionary(Of Model.InvoiceType, String) = New Dictionary(Of Model.InvoiceType, String) From {
-      {Model.InvoiceType.Common, "Faktura"},
-      {Model.InvoiceType.DownPayment, "Zálohová faktura"},
+      {Model.InvoiceType.Invoice, "Faktura"},
+      {Model.InvoiceType.Proforma, "Zálohová faktura"},
       {Model.InvoiceType.Tax, "Daňový doklad"},
       {Model.InvoiceType.Credit, "Dobropis"}
     }

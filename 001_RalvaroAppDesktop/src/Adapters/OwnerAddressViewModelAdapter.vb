@@ -7,7 +7,7 @@ Namespace Adapters
     ''' With no owner country stored, the editor defaults to the Czech Republic. The full country
     ''' list feeds the selector.
     ''' </summary>
-    Public Function GetViewModel(ByVal Model As Platform.Database.Setting, ByVal DB As Platform.Database.Context)
+    Public Function GetViewModel(ByVal Model As Ralvaro.Platform.Database.Setting, ByVal DB As Ralvaro.Platform.Database.Context)
       Dim value As New ViewModels.AddressViewModel With {
         .Company = Model.OwnerCompany,
         .Name = Model.OwnerName,
@@ -15,7 +15,7 @@ Namespace Adapters
         .Street = Model.OwnerStreet,
         .Zip = Model.OwnerZip,
         .City = Model.OwnerCity,
-        .Country = If(Model.OwnerCountry, DB.Country.Find(Platform.Database.CountryCode.CzechRepublic)),
+        .Country = If(Model.OwnerCountry, DB.Country.Find(Ralvaro.Platform.Database.CountryCode.CzechRepublic)),
         .Countries = DB.Country.ToList
       }
       Return value
@@ -25,7 +25,7 @@ Namespace Adapters
     ''' Only assigns fields and never saves. The defaulted country is written back too, so saving
     ''' stores it.
     ''' </summary>
-    Public Sub SaveViewModel(ByVal Model As Platform.Database.Setting, ByVal ViewModel As AddressViewModel)
+    Public Sub SaveViewModel(ByVal Model As Ralvaro.Platform.Database.Setting, ByVal ViewModel As AddressViewModel)
       With ViewModel
         Model.OwnerCompany = .Company
         Model.OwnerName = .Name

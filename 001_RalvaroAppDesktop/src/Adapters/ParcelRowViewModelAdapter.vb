@@ -1,7 +1,7 @@
 Namespace Adapters
   Friend Class ParcelRowViewModelAdapter
 #Region "Functions"
-    Public Function GetViewModel(ByVal Model As Platform.Database.Parcel, ByVal DB As Model.Context) As ViewModels.ParcelRowViewModel
+    Public Function GetViewModel(ByVal Model As Ralvaro.Platform.Database.Parcel, ByVal DB As Model.Context) As ViewModels.ParcelRowViewModel
       Return New ViewModels.ParcelRowViewModel With {
         .Account = Model.Account,
         .Bank = Model.Bank,
@@ -18,7 +18,7 @@ Namespace Adapters
         .Postage = Model.Postage,
         .Price = Model.Price,
         .Recipient = GetRecipientViewModel(Model),
-        .StatusName = Platform.ParcelHelper.GetStatusTitle(Model.IdStatus),
+        .StatusName = Ralvaro.Platform.ParcelHelper.GetStatusTitle(Model.IdStatus),
         .Street = Model.Street,
         .Surname = Model.Surname,
         .Variab = Model.Variab,
@@ -30,11 +30,11 @@ Namespace Adapters
     ''' <summary>
     ''' Codes are joined by a bare comma in unit order, and a parcel with no units gives "".
     ''' </summary>
-    Private Function GetBarcodeViewModel(ByVal Model As Platform.Database.Parcel) As String
+    Private Function GetBarcodeViewModel(ByVal Model As Ralvaro.Platform.Database.Parcel) As String
       Return String.Join(",", Model.Units.Select(Function(x) x.Code).ToList)
     End Function
 
-    Private Function GetRecipientViewModel(ByVal Model As Platform.Database.Parcel) As String
+    Private Function GetRecipientViewModel(ByVal Model As Ralvaro.Platform.Database.Parcel) As String
       ' A Nothing company equals String.Empty in Visual Basic, so it falls back to the name. A
       ' whitespace-only company is shown as is.
       If (Model.Company <> String.Empty) Then
@@ -45,7 +45,7 @@ Namespace Adapters
       End If
     End Function
 
-    Private Function GetWeightViewModel(ByVal Model As Platform.Database.Parcel) As String
+    Private Function GetWeightViewModel(ByVal Model As Ralvaro.Platform.Database.Parcel) As String
       ' Example: units of 500 g and 2 kg give "500 g,2 kg".
       Return String.Join(",", Model.Units.Select(Function(x) String.Format("{0} {1}", x.Weight, GetWeightUnitViewModel(x.WeightUnit))).ToList)
     End Function

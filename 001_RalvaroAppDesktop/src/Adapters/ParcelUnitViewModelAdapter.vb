@@ -5,7 +5,7 @@ Namespace Adapters
     ''' A unit without a ProductParcel shows empty titles. When one is present, its Product must be
     ''' loaded.
     ''' </summary>
-    Public Function GetViewModel(ByVal Model As Platform.Database.ParcelUnit, ByVal DB As Model.Context) As ViewModels.Parcel.UnitViewModel
+    Public Function GetViewModel(ByVal Model As Ralvaro.Platform.Database.ParcelUnit, ByVal DB As Model.Context) As ViewModels.Parcel.UnitViewModel
       Return New ViewModels.Parcel.UnitViewModel With {
         .Code = Model.Code,
         .ProductParcelTitle = If(Model.ProductParcel IsNot Nothing, Model.ProductParcel.Title, String.Empty),

@@ -13,7 +13,7 @@ Namespace Adapters
     ''' <summary>
     ''' Account, sender and source can each be Nothing for payment types these adapters do not list.
     ''' </summary>
-    Public Function GetViewModel(ByVal Model As Platform.Database.Payment, ByVal DB As Model.Context) As ViewModels.PaymentRowViewModel
+    Public Function GetViewModel(ByVal Model As Ralvaro.Platform.Database.Payment, ByVal DB As Model.Context) As ViewModels.PaymentRowViewModel
       Return New ViewModels.PaymentRowViewModel With {
         .AccountName = AccountNameAdapter.GetViewModel(Model),
         .Amount = Model.Amount,

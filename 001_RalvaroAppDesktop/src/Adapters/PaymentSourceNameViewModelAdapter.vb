@@ -5,13 +5,13 @@ Namespace Adapters
     ''' Dispatches on the runtime payment type, and the first matching TypeOf wins. Any other
     ''' payment type gives Nothing, leaving the cell empty.
     ''' </summary>
-    Public Function GetViewModel(ByVal Model As Platform.Database.Payment) As String
-      If TypeOf Model Is Platform.Database.CashPayment Then
-        Return GetViewModel(CType(Model, Platform.Database.CashPayment))
-      ElseIf TypeOf Model Is Platform.Database.BankPayment Then
-        Return GetViewModel(CType(Model, Platform.Database.BankPayment))
-      ElseIf TypeOf Model Is Platform.Database.IntegrationAukroPayment Then
-        Return GetViewModel(CType(Model, Platform.Database.IntegrationAukroPayment))
+    Public Function GetViewModel(ByVal Model As Ralvaro.Platform.Database.Payment) As String
+      If TypeOf Model Is Ralvaro.Platform.Database.CashPayment Then
+        Return GetViewModel(CType(Model, Ralvaro.Platform.Database.CashPayment))
+      ElseIf TypeOf Model Is Ralvaro.Platform.Database.BankPayment Then
+        Return GetViewModel(CType(Model, Ralvaro.Platform.Database.BankPayment))
+      ElseIf TypeOf Model Is Ralvaro.Platform.Database.IntegrationAukroPayment Then
+        Return GetViewModel(CType(Model, Ralvaro.Platform.Database.IntegrationAukroPayment))
       Else
         Return Nothing
       End If
@@ -20,15 +20,15 @@ Namespace Adapters
     ''' <summary>
     ''' The source label depends only on the type, so the payment's fields are never read.
     ''' </summary>
-    Private Function GetViewModel(ByVal Model As Platform.Database.CashPayment) As String
+    Private Function GetViewModel(ByVal Model As Ralvaro.Platform.Database.CashPayment) As String
       Return "Hotově"
     End Function
 
-    Private Function GetViewModel(ByVal Model As Platform.Database.BankPayment) As String
+    Private Function GetViewModel(ByVal Model As Ralvaro.Platform.Database.BankPayment) As String
       Return "Banka"
     End Function
 
-    Private Function GetViewModel(ByVal Model As Platform.Database.IntegrationAukroPayment) As String
+    Private Function GetViewModel(ByVal Model As Ralvaro.Platform.Database.IntegrationAukroPayment) As String
       Return "Aukro Platba"
     End Function
 #End Region

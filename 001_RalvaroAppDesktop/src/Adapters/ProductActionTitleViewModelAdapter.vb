@@ -4,7 +4,7 @@ Namespace Adapters
     ''' <summary>
     ''' Only one action is described here. The first letter is upper-cased and a period is appended.
     ''' </summary>
-    Public Function GetViewModel(ByVal ProductAction As Platform.Database.ProductAction) As String
+    Public Function GetViewModel(ByVal ProductAction As Ralvaro.Platform.Database.ProductAction) As String
       Dim parts As New List(Of String)
       If ProductAction.CreateIntegrationShopProductByShop IsNot Nothing Then parts.Add("vystavit produkt na internetový obchod")
       Dim value As String = GetIDsString(parts)

@@ -5,9 +5,9 @@ Namespace Adapters
     ''' Maps availability to the Czech label shown in product lists.
     ''' </summary>
     Private ReadOnly Mapper As IDictionary(Of Model.ProductAvailabilityType, String) = New Dictionary(Of Model.ProductAvailabilityType, String) From {
-      {Model.ProductAvailabilityType.Ordering, "Objednat"},
+      {Model.ProductAvailabilityType.ToOrder, "Objednat"},
       {Model.ProductAvailabilityType.Ordered, "Objednáno"},
-      {Model.ProductAvailabilityType.InStock, "Skladem"}
+      {Model.ProductAvailabilityType.OnStock, "Skladem"}
     }
 #End Region
 

@@ -5,7 +5,7 @@ Namespace Adapters
     ''' Builds a one-sentence Czech summary of what a sell action does, listing its steps in a fixed
     ''' order.
     ''' </summary>
-    Public Function GetViewModel(ByVal SellAction As Platform.Database.SellAction) As String
+    Public Function GetViewModel(ByVal SellAction As Ralvaro.Platform.Database.SellAction) As String
       Dim value As String
 
       Dim parts As New List(Of String)
@@ -56,7 +56,7 @@ Namespace Adapters
       Return value
     End Function
 
-    Private Function GetCreateEverythingTitle(ByVal SellAction As Platform.Database.SellAction) As String
+    Private Function GetCreateEverythingTitle(ByVal SellAction As Ralvaro.Platform.Database.SellAction) As String
       Dim parts As New List(Of String)
       If SellAction.CreateInvoicePrefix IsNot Nothing Then parts.Add(GetInvoiceTypeTitle(SellAction.CreateInvoicePrefix))
       If SellAction.CreateInvoiceCashPayment Then parts.Add("hotovostní platbu")
@@ -64,14 +64,14 @@ Namespace Adapters
     End Function
 
     ''' <summary>
-    ''' Gives the accusative form used after "vytvořit" or "vytisknout". Common and any unmapped
+    ''' Gives the accusative form used after "vytvořit" or "vytisknout". Invoice and any unmapped
     ''' type read as "fakturu".
     ''' </summary>
     Private Function GetInvoiceTypeTitle(ByVal Prefix As Ralvaro.Model.InvoicePrefix) As String
       Dim value As String
 
       Select Case Prefix.Type
-        Case Ralvaro.Model.InvoiceType.DownPayment : value = "zálohovou fakturu"
+        Case Ralvaro.Model.InvoiceType.Proforma : value = "zálohovou fakturu"
         Case Ralvaro.Model.InvoiceType.Credit : value = "dobropis"
         Case Ralvaro.Model.InvoiceType.Tax : value = "daňový doklad"
         Case Else : value = "fakturu"
@@ -80,7 +80,7 @@ Namespace Adapters
       Return value
     End Function
 
-    Private Function GetPrintTitle(ByVal SellAction As Platform.Database.SellAction) As String
+    Private Function GetPrintTitle(ByVal SellAction As Ralvaro.Platform.Database.SellAction) As String
       Dim parts As New List(Of String)
       If SellAction.PrintInvoiceTemplateId.HasValue Then parts.Add(GetInvoiceTypeTitle(SellAction.CreateInvoicePrefix))
       If SellAction.PrintInvoiceCashPaymentTemplateId.HasValue Then parts.Add("potvrzení o platbě")

@@ -12,14 +12,14 @@ Namespace Adapters
         .Date = Model.DateCreated,
         .Delivery = SellHelper.GetDeliveryTitle(Model.DeliveryType),
         .Id = Model.Id,
-        .Item = Model.ItemCollection.Where(Function(x) x.Type <> Ralvaro.Model.SellItemType.Fee And x.Type <> Ralvaro.Model.SellItemType.Fine).Select(Function(x) x.Title).DefaultIfEmpty(String.Empty).FirstOrDefault,
+        .Item = Model.ItemCollection.Where(Function(x) x.Type <> Ralvaro.Model.SellItemType.Postage And x.Type <> Ralvaro.Model.SellItemType.Discount).Select(Function(x) x.Title).DefaultIfEmpty(String.Empty).FirstOrDefault,
         .Payment = Model.PaymentType.Value,
         .Price = Model.Price,
         .Status = Model.Status.Value
       }
     End Function
 
-    Private Function GetCustomerViewModel(ByVal Model As Platform.Database.Sell) As String
+    Private Function GetCustomerViewModel(ByVal Model As Ralvaro.Platform.Database.Sell) As String
       ' A whitespace-only invoicing company falls back to the trimmed name and surname.
       If String.IsNullOrWhiteSpace(Model.InvCompany) Then
         Return String.Format("{0} {1}", Model.InvName, Model.InvSurname).Trim

@@ -8,7 +8,7 @@ Namespace Adapters
     ''' With no country set, the editor defaults to the Czech Republic. The full country list feeds
     ''' the selector.
     ''' </summary>
-    Public Function GetViewModel(ByVal Model As Platform.Database.ISimpleCustomer, ByVal DB As Platform.Database.Context) As ViewModels.AddressViewModel
+    Public Function GetViewModel(ByVal Model As Ralvaro.Platform.Database.ISimpleCustomer, ByVal DB As Ralvaro.Platform.Database.Context) As ViewModels.AddressViewModel
       Dim value As New ViewModels.AddressViewModel With {
         .Company = Model.Company,
         .Name = Model.Name,
@@ -16,7 +16,7 @@ Namespace Adapters
         .Street = Model.Street,
         .Zip = Model.Zip,
         .City = Model.City,
-        .Country = If(Model.Country, DB.Country.Find(Database.CountryCode.CzechRepublic)),
+        .Country = If(Model.Country, DB.Country.Find(Ralvaro.Platform.Database.CountryCode.CzechRepublic)),
         .Countries = DB.Country.ToList
       }
       Return value
@@ -26,7 +26,7 @@ Namespace Adapters
     ''' Only assigns fields and never saves. The defaulted country is written back too, so saving
     ''' stores it.
     ''' </summary>
-    Public Sub SaveViewModel(ByVal Model As Platform.Database.ISimpleCustomer, ByVal ViewModel As AddressViewModel)
+    Public Sub SaveViewModel(ByVal Model As Ralvaro.Platform.Database.ISimpleCustomer, ByVal ViewModel As AddressViewModel)
       With ViewModel
         Model.Company = .Company
         Model.Name = .Name

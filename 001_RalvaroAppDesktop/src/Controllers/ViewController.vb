@@ -1640,7 +1640,7 @@ Namespace Controllers
                     End If
                 Else
                     Select Case Column.Type
-                        Case ViewColumnType.Checkbox
+                        Case ViewColumnType.Boolean
                             NewColumn = New DataGridViewCheckBoxColumn With {
                         .DataPropertyName = Column.Header,
                         .SortMode = DataGridViewColumnSortMode.Automatic
@@ -1653,9 +1653,9 @@ Namespace Controllers
                     }
 
                             Select Case Column.Type
-                                Case ViewColumnType.Amount
+                                Case ViewColumnType.Decimal
                                     NewColumn.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-                                Case ViewColumnType.Number
+                                Case ViewColumnType.Integer
                                     NewColumn.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
 
                                     ' Pokud se jedná o zaokrouhlení míry v montáži, respektujte nastavení ve Skladu a odeberte desetinná místa
@@ -1663,7 +1663,7 @@ Namespace Controllers
                                         ' F0 shows the quantity with no decimal places.
                                         NewColumn.DefaultCellStyle.Format = "F0"
                                     End If
-                                Case ViewColumnType.Datum
+                                Case ViewColumnType.Date
                                     NewColumn.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
 
                                     NewColumn.DefaultCellStyle.Format = "d.M.yyyy"

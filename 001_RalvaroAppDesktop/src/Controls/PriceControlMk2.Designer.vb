@@ -24,7 +24,7 @@ Partial Class PriceControl
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.Button = New System.Windows.Forms.Button()
-        Me.PriceTextBox = New Ralvaro.App.Desktop.DecimalTextBox()
+        Me.PriceTextBox = New Ralvaro.App.Desktop.Controls.DecimalTextBox()
         Me.VatControl = New Ralvaro.App.Desktop.Controls.VatControl()
         Me.SuspendLayout()
         '

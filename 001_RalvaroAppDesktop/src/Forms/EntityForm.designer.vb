@@ -24,7 +24,7 @@ Partial Class EntityForm
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Me.ToolStripContainer1 = New System.Windows.Forms.ToolStripContainer()
-        Me.Grid = New Ralvaro.App.Desktop.Forms.BasicGridView(Me.components)
+        Me.Grid = New Ralvaro.App.Desktop.BasicGridView(Me.components)
         Me.toolMain = New System.Windows.Forms.ToolStrip()
         Me.tsbCancel = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripContainer1.ContentPanel.SuspendLayout

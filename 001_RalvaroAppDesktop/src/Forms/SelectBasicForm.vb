@@ -21,27 +21,27 @@ Friend Class SelectBasicForm
 
             Case "order_parcel"
                 Me.Text = "Výběr zásilky"
-                Me.Grid.DataSource = New BindingListView(Of Platform.Database.Parcel)(Data)
+                Me.Grid.DataSource = New BindingListView(Of Ralvaro.Platform.Database.Parcel)(Data)
 
             Case "order_payment"
                 Me.Text = "Výběr platby"
-                Me.Grid.DataSource = New BindingListView(Of Platform.Database.Payment)(Data)
+                Me.Grid.DataSource = New BindingListView(Of Ralvaro.Platform.Database.Payment)(Data)
 
             Case "product_configuration"
                 Me.Text = "Výběr konfigurace zboží"
-                Me.Grid.DataSource = New BindingListView(Of Platform.Database.Product)(Data)
+                Me.Grid.DataSource = New BindingListView(Of Ralvaro.Platform.Database.Product)(Data)
 
             Case "sell_item"
                 Me.Text = "Výběr položky objednávky"
-                Me.Grid.DataSource = New BindingListView(Of Platform.Database.SellItem)(Data)
+                Me.Grid.DataSource = New BindingListView(Of Ralvaro.Platform.Database.SellItem)(Data)
 
             Case "product_serial"
                 Me.Text = "Výběr seriového čísla"
-                Me.Grid.DataSource = New BindingListView(Of Platform.Database.ProductUnit)(Data)
+                Me.Grid.DataSource = New BindingListView(Of Ralvaro.Platform.Database.ProductUnit)(Data)
 
             Case "integration_aukro_shipment"
                 Me.Text = "Výběr způsobu dopravy"
-                Me.Grid.DataSource = New BindingListView(Of Platform.Database.IntegrationAukroShipment)(Data)
+                Me.Grid.DataSource = New BindingListView(Of Ralvaro.Platform.Database.IntegrationAukroShipment)(Data)
 
         End Select
     End Sub

@@ -28,7 +28,7 @@ Partial Class SelectImageForm
         Dim DataGridViewCellStyle3 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Me.ToolStripContainer3 = New System.Windows.Forms.ToolStripContainer()
         Me.ImageListView = New System.Windows.Forms.ListView()
-        Me.BasicGridView1 = New Ralvaro.App.Desktop.Forms.BasicGridView(Me.components)
+        Me.BasicGridView1 = New Ralvaro.App.Desktop.BasicGridView(Me.components)
         Me.toolMain = New System.Windows.Forms.ToolStrip()
         Me.tsbOK = New System.Windows.Forms.ToolStripButton()
         Me.tsbCancel = New System.Windows.Forms.ToolStripButton()

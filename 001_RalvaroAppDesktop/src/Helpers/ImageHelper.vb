@@ -25,7 +25,7 @@ Class ImageHelper
 #End Region
 
 #Region " Methods "
-    Public Shared Function AddImagesToProduct(Paths As String(), Product As Product, Database As Platform.Database.Context) As List(Of ProductImage)
+    Public Shared Function AddImagesToProduct(Paths As String(), Product As Product, Database As Ralvaro.Platform.Database.Context) As List(Of ProductImage)
         Dim ProductImages As New List(Of ProductImage)
 
         ' Zkontrolujeme, zda se neopakují názvy obrázků.
@@ -51,7 +51,7 @@ Class ImageHelper
                 Product.ImageCollection.Add(ProductImage)
             End If
 
-            Platform.ImageHelper.SaveImage(ProductImage, File.ReadAllBytes(Path), Database)
+            Ralvaro.Platform.ImageHelper.SaveImage(ProductImage, File.ReadAllBytes(Path), Database)
 
             ProductImages.Add(ProductImage)
         Next
@@ -182,7 +182,7 @@ Class ImageHelper
     End Sub 'ShowImage
 
 
-    Public Shared Sub UploadImages(ListView As ListView, ImageList As ImageList, Product As Platform.Database.Product, Database As Model.Context)
+    Public Shared Sub UploadImages(ListView As ListView, ImageList As ImageList, Product As Ralvaro.Platform.Database.Product, Database As Model.Context)
         Dim OpenFileDialog As New OpenFileDialog() With {
             .Multiselect = True,
             .Filter = GetImageFilter(),
@@ -258,7 +258,7 @@ Class ImageHelper
     ''' <summary>
     ''' Nová metoda vytvoření miniatury obrázku.
     ''' </summary>
-    Private Shared Function GetMiniature(Image As Image) As Bitmap
+    Private Shared Function GetMiniature(Image As System.Drawing.Image) As Bitmap
         ' Optimální velikosti musíme aproximovat.
         Dim OriginalImageRatio As Double = Image.Width / Image.Height
         Dim Width As Integer
@@ -302,7 +302,7 @@ Class ImageHelper
             ' the return sits inside Using; the stream is disposed only after the thumbnail bitmap
             ' is finished.
             Using MemoryStream As New System.IO.MemoryStream(ProductImage.Image?.ImageMiniature.Value)
-                Return GetMiniature(Image.FromStream(MemoryStream))
+                Return GetMiniature(System.Drawing.Image.FromStream(MemoryStream))
             End Using
         Else
             Return My.Resources.file_96

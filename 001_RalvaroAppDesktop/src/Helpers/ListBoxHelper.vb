@@ -13,14 +13,14 @@ Namespace Helpers
     ''' </summary>
     Friend Class ListBoxHelper
         Public Shared Sub AddForm(ByVal EntityType As String, ByVal ListBox As ListBox, ByVal DB As Ralvaro.Model.Context)
-            AddForm(EntityType, Ralvaro.Platform.Database.Common.GetDBSet(EntityType, DB).Create(), ListBox, DB)
+            AddForm(EntityType, Common.GetDBSet(EntityType, DB).Create(), ListBox, DB)
         End Sub
         Public Shared Sub AddFormSequence(ByVal EntityType As String, ByVal ListBox As ListBox, ByVal DB As Ralvaro.Model.Context)
-            Dim Entity As Ralvaro.Model.ISequence = Ralvaro.Platform.Database.Common.GetDBSet(EntityType, DB).Create()
+            Dim Entity As Ralvaro.Model.ISequence = Common.GetDBSet(EntityType, DB).Create()
             AddFormSequence(EntityType, Entity, ListBox, DB)
         End Sub
         Private Shared Sub AddForm(ByVal EntityType As String, Entity As Object, ByVal ListBox As ListBox, ByVal DB As Ralvaro.Model.Context)
-            Dim EntityForm As Ralvaro.App.Desktop.Controls.Form.BindingForm = Ralvaro.Platform.Database.Common.GetNewForm(EntityType)
+            Dim EntityForm As BindingForm = Common.GetNewForm(EntityType)
             EntityForm.DataSource = Entity
             EntityForm.Database = DB
             EntityForm.NewEntry = True
@@ -33,7 +33,7 @@ Namespace Helpers
         End Sub
         Private Shared Sub AddFormSequence(ByVal EntityType As String, Entity As Object, ByVal ListBox As ListBox, ByVal DB As Ralvaro.Model.Context)
             ' The sequence number is set before the form opens, so the dialog already shows it.
-            Ralvaro.Platform.Database.Common.SetSequenceNumber(EntityType, Entity, DB)
+            Common.SetSequenceNumber(EntityType, Entity, DB)
             AddForm(EntityType, Entity, ListBox, DB)
         End Sub
         Public Shared Sub CopyForm(ByVal EntityType As String, ByVal ListBox As ListBox, ByVal DB As Ralvaro.Model.Context)
@@ -42,7 +42,7 @@ Namespace Helpers
             If SelectedEntity IsNot Nothing Then
                 ' A new entity is created and loaded from the selection; the dialog works on that
                 ' new entity, not on the selected one.
-                Dim Entity As Ralvaro.Model.ILoadable = Ralvaro.Platform.Database.Common.GetDBSet(EntityType, DB).Create()
+                Dim Entity As Ralvaro.Model.ILoadable = Common.GetDBSet(EntityType, DB).Create()
                 Entity.Load(EntityType, SelectedEntity, DB)
                 AddForm(EntityType, Entity, ListBox, DB)
             End If
@@ -51,7 +51,7 @@ Namespace Helpers
             Dim SelectedEntity = GetSelectedEntity(ListBox)
 
             If SelectedEntity IsNot Nothing Then
-                Dim Entity As Ralvaro.Model.ILoadable = Ralvaro.Platform.Database.Common.GetDBSet(EntityType, DB).Create()
+                Dim Entity As Ralvaro.Model.ILoadable = Common.GetDBSet(EntityType, DB).Create()
                 Entity.Load(EntityType, SelectedEntity, DB)
                 AddFormSequence(EntityType, Entity, ListBox, DB)
             End If
@@ -64,7 +64,7 @@ Namespace Helpers
                 ' entity in place; RevertChanges is called only when the dialog is not confirmed
                 ' with OK.
                 DB.StoreChanges()
-                Dim EntityForm As Ralvaro.App.Desktop.Controls.Form.BindingForm = Ralvaro.Platform.Database.Common.GetNewForm(EntityType)
+                Dim EntityForm As BindingForm = Common.GetNewForm(EntityType)
                 EntityForm.DataSource = SelectedEntity
                 EntityForm.Database = DB
                 If EntityForm.ShowDialog() = DialogResult.OK Then
@@ -84,7 +84,7 @@ Namespace Helpers
             If SelectedEntity IsNot Nothing Then
                 ' Removes from the database set; RemoveRelated only removes from the list's own
                 ' data source.
-                Ralvaro.Platform.Database.Common.GetDBSet(EntityType, DB).Remove(SelectedEntity)
+                Common.GetDBSet(EntityType, DB).Remove(SelectedEntity)
             End If
         End Sub
         Public Shared Sub RemoveRelated(ByVal EntityType As String, ByVal ListBox As ListBox, ByVal DB As Ralvaro.Model.Context)

@@ -4,6 +4,7 @@ Imports System.Data.Entity
 Imports System.Net
 Imports System.Threading
 Imports Loggify
+Imports Logger = Loggify.Logger
 
 Namespace My
     Partial Friend Class Application
@@ -18,9 +19,10 @@ Namespace My
 
             ' Or adds TLS 1.2 to the protocols already enabled instead of replacing them.
             ServicePointManager.SecurityProtocol = ServicePointManager.SecurityProtocol Or SecurityProtocolType.Tls12
+            Logger.Url = New Uri(My.Settings.LoggifyUrl)
             Logger.Application = "Ralvaro"
             Logger.Session = Guid.NewGuid()
-            Logger.LogEvent("Application.Start", EventLevel.Info, New With {.User = Environment.UserName, .Login = My.Settings.DBOnlineEmail, .Host = Environment.MachineName})
+            Logger.LogEvent("Application.Start", EventLevel.Information, New With {.User = Environment.UserName, .Login = My.Settings.DBOnlineEmail, .Host = Environment.MachineName})
 
             ' Entity Framework accepts this only before any context is first used, so it must run
             ' before the handler starts.
@@ -29,7 +31,7 @@ Namespace My
                 handler.Execute()
             End Using
 
-            Logger.LogEvent("Application.End", EventLevel.Info)
+            Logger.LogEvent("Application.End", EventLevel.Information)
             My.Settings.Save()
             Logger.Flush()
         End Sub

@@ -5,15 +5,15 @@ Namespace Controllers.Buy
     ''' </summary>
     Friend Class ParameterController
 
-        Private ReadOnly DB As Platform.Database.Context
+        Private ReadOnly DB As Ralvaro.Platform.Database.Context
         Private ReadOnly ModelMapping As IDictionary(Of Object, Object)
 
-        Public Sub New(DB As Platform.Database.Context)
+        Public Sub New(DB As Ralvaro.Platform.Database.Context)
             Me.DB = DB
             ModelMapping = New Dictionary(Of Object, Object)
         End Sub
 
-        Public Sub Edit(Model As Platform.Database.BuyItem)
+        Public Sub Edit(Model As Ralvaro.Platform.Database.BuyItem)
             ' Runs before the dialog opens. Each way out of the dialog ends with a matching
             ' CancelChanges or RevertChanges call on the same context.
             DB.StoreChanges()
@@ -30,7 +30,7 @@ Namespace Controllers.Buy
             End If
         End Sub
 
-        Private Function GetParameterList(Model As Platform.Database.BuyItem) As IList(Of Controls.IViewParameter)
+        Private Function GetParameterList(Model As Ralvaro.Platform.Database.BuyItem) As IList(Of Controls.IViewParameter)
             Dim List As IList(Of Controls.IViewParameter) = New List(Of Controls.IViewParameter)
             Return List
         End Function

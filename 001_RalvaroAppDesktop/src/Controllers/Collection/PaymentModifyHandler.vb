@@ -1,8 +1,8 @@
 Namespace Controllers.Collection
     Class PaymentModifyHandler
-        Inherits EntityModifyHandler(Of Database.Payment)
+        Inherits EntityModifyHandler(Of Ralvaro.Platform.Database.Payment)
 
-        Sub New(DB As Database.Context)
+        Sub New(DB As Ralvaro.Platform.Database.Context)
             MyBase.New(DB)
         End Sub
 
@@ -11,8 +11,8 @@ Namespace Controllers.Collection
         ''' then asks the list to refresh and reselect the entity. Every other type goes through
         ''' ResolveFormController.
         ''' </summary>
-        Public Overrides Sub Modify(Entity As Database.Payment)
-            If TypeOf Entity Is Database.IntegrationAukroPayment Then
+        Public Overrides Sub Modify(Entity As Ralvaro.Platform.Database.Payment)
+            If TypeOf Entity Is Ralvaro.Platform.Database.IntegrationAukroPayment Then
                 Common.EditRelatedForm("payment", Entity, DB)
 
                 RaiseRefreshRequest()
@@ -26,12 +26,12 @@ Namespace Controllers.Collection
         ''' Only bank and cash payments have forms here, and any other type throws. Modify diverts
         ''' IntegrationAukroPayment before this point.
         ''' </summary>
-        Protected Overrides Function ResolveFormController(Entity As Database.Payment) As WinFormToolkit.IFormController(Of DialogResult, Database.Payment)
-            Dim formController As WinFormToolkit.IFormController(Of DialogResult, Database.Payment)
+        Protected Overrides Function ResolveFormController(Entity As Ralvaro.Platform.Database.Payment) As WinFormToolkit.IFormController(Of DialogResult, Ralvaro.Platform.Database.Payment)
+            Dim formController As WinFormToolkit.IFormController(Of DialogResult, Ralvaro.Platform.Database.Payment)
 
-            If TypeOf Entity Is Database.BankPayment Then
+            If TypeOf Entity Is Ralvaro.Platform.Database.BankPayment Then
                 formController = New Form.BankPaymentFormController(DB)
-            ElseIf TypeOf Entity Is Database.CashPayment Then
+            ElseIf TypeOf Entity Is Ralvaro.Platform.Database.CashPayment Then
                 formController = New Form.CashPaymentFormController(DB)
             Else
                 Throw New NotImplementedException

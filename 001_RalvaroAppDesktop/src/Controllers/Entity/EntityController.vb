@@ -6,18 +6,18 @@ Namespace Controllers.Entity
     ''' Controller pro přidání nákupu
     ''' </summary>
     Class BuyCreateController
-        Inherits EntityCreateHandler(Of Platform.Database.Buy)
+        Inherits EntityCreateHandler(Of Ralvaro.Platform.Database.Buy)
 
         ''' <summary>
         ''' A single factory instance serves every Create call made through this controller.
         ''' </summary>
-        Private ReadOnly EntityFactory As Platform.Database.Factories.BuyFactory = New Platform.Database.Factories.BuyFactory
+        Private ReadOnly EntityFactory As Ralvaro.Platform.Database.Factories.BuyFactory = New Ralvaro.Platform.Database.Factories.BuyFactory
 
-        Protected Overrides Function ResolveFormController(DB As Platform.Database.Context) As WinFormToolkit.IFormController(Of DialogResult, Platform.Database.Buy)
+        Protected Overrides Function ResolveFormController(DB As Ralvaro.Platform.Database.Context) As WinFormToolkit.IFormController(Of DialogResult, Ralvaro.Platform.Database.Buy)
             Return New Form.BuyFormController(DB)
         End Function
 
-        Protected Overrides Function CreateEntity(DB As Platform.Database.Context) As Platform.Database.Buy
+        Protected Overrides Function CreateEntity(DB As Ralvaro.Platform.Database.Context) As Ralvaro.Platform.Database.Buy
             Return EntityFactory.Create(DB)
         End Function
 
@@ -27,9 +27,9 @@ Namespace Controllers.Entity
     ''' Controller pro úpravu nákupu
     ''' </summary>
     Class BuyModifyController
-        Inherits PrimaryEntityModifyController(Of Platform.Database.Buy)
+        Inherits PrimaryEntityModifyController(Of Ralvaro.Platform.Database.Buy)
 
-        Protected Overrides Function ResolveFormController(DB As Platform.Database.Context) As IPrimaryEntityFormController(Of Platform.Database.Buy)
+        Protected Overrides Function ResolveFormController(DB As Ralvaro.Platform.Database.Context) As IPrimaryEntityFormController(Of Ralvaro.Platform.Database.Buy)
             Return New Form.BuyFormController(DB)
         End Function
 
@@ -40,39 +40,39 @@ Namespace Controllers.Entity
     ''' PrimaryKeyResolver passed to the base.
     ''' </summary>
     Class ProductModifyHandler
-        Inherits PrimaryEntityModifyHandler(Of Platform.Database.Product)
+        Inherits PrimaryEntityModifyHandler(Of Ralvaro.Platform.Database.Product)
 
         Public Sub New(PrimaryKeyResolver As DataGridView.IPrimaryKeyResolver)
             MyBase.New(PrimaryKeyResolver)
         End Sub
 
-        Protected Overrides Function ResolveModifyController() As PrimaryEntityModifyController(Of Platform.Database.Product)
+        Protected Overrides Function ResolveModifyController() As PrimaryEntityModifyController(Of Ralvaro.Platform.Database.Product)
             Return New ProductModifyController
         End Function
 
     End Class
 
     Class BuyModifyHandler
-        Inherits PrimaryEntityModifyHandler(Of Platform.Database.Buy)
+        Inherits PrimaryEntityModifyHandler(Of Ralvaro.Platform.Database.Buy)
 
         Public Sub New(PrimaryKeyResolver As DataGridView.IPrimaryKeyResolver)
             MyBase.New(PrimaryKeyResolver)
         End Sub
 
-        Protected Overrides Function ResolveModifyController() As PrimaryEntityModifyController(Of Platform.Database.Buy)
+        Protected Overrides Function ResolveModifyController() As PrimaryEntityModifyController(Of Ralvaro.Platform.Database.Buy)
             Return New BuyModifyController
         End Function
 
     End Class
 
     Class SellModifyHandler
-        Inherits PrimaryEntityModifyHandler(Of Platform.Database.Sell)
+        Inherits PrimaryEntityModifyHandler(Of Ralvaro.Platform.Database.Sell)
 
         Public Sub New(PrimaryKeyResolver As DataGridView.IPrimaryKeyResolver)
             MyBase.New(PrimaryKeyResolver)
         End Sub
 
-        Protected Overrides Function ResolveModifyController() As PrimaryEntityModifyController(Of Platform.Database.Sell)
+        Protected Overrides Function ResolveModifyController() As PrimaryEntityModifyController(Of Ralvaro.Platform.Database.Sell)
             Return New SellModifyController
         End Function
 
@@ -83,13 +83,13 @@ Namespace Controllers.Entity
     ''' separate modify controller.
     ''' </summary>
     Class IntegrationAukroOfferModifyController
-        Inherits EntityModifyHandler(Of Platform.Database.IntegrationAukroOffer)
+        Inherits EntityModifyHandler(Of Ralvaro.Platform.Database.IntegrationAukroOffer)
 
         Public Sub New(PrimaryKeyResolver As DataGridView.IPrimaryKeyResolver)
             MyBase.New(PrimaryKeyResolver)
         End Sub
 
-        Protected Overrides Function ResolveFormController(DB As Platform.Database.Context) As WinFormToolkit.IFormController(Of DialogResult, Platform.Database.IntegrationAukroOffer)
+        Protected Overrides Function ResolveFormController(DB As Ralvaro.Platform.Database.Context) As WinFormToolkit.IFormController(Of DialogResult, Ralvaro.Platform.Database.IntegrationAukroOffer)
             Return New Form.IntegrationAukroOfferFormController(DB)
         End Function
 
@@ -100,14 +100,14 @@ Namespace Controllers.Entity
     ''' IdPrefix identifies the number within its prefix series.
     ''' </summary>
     Class InvoiceRemoveController
-        Inherits EntityRemoveContextHandler(Of Platform.Database.Invoice)
+        Inherits EntityRemoveContextHandler(Of Ralvaro.Platform.Database.Invoice)
 
         Sub New(PrimaryKeyResolver As DataGridView.IPrimaryKeyResolver)
             MyBase.New(PrimaryKeyResolver)
         End Sub
 
-        Protected Overrides Sub OnEntityRemove(Entity As Platform.Database.Invoice, DB As Model.Context)
-            Platform.InvoiceNumberHelper.ReleaseIdentifier(Entity.Id, Entity.IdPrefix, DB)
+        Protected Overrides Sub OnEntityRemove(Entity As Ralvaro.Platform.Database.Invoice, DB As Model.Context)
+            Ralvaro.Platform.InvoiceNumberHelper.ReleaseIdentifier(Entity.Id, Entity.IdPrefix, DB)
         End Sub
 
         ''' <summary>
@@ -115,19 +115,19 @@ Namespace Controllers.Entity
         ''' numbers are released above.
         ''' </summary>
         Protected Overrides Sub OnSave(DB As Model.Context)
-            Platform.InvoiceNumberHelper.SaveChanges(DB)
+            Ralvaro.Platform.InvoiceNumberHelper.SaveChanges(DB)
         End Sub
     End Class
 
     Class AssemblyCreateController
-        Inherits EntityCreateHandler(Of Platform.Database.Assembly)
+        Inherits EntityCreateHandler(Of Ralvaro.Platform.Database.Assembly)
 
-        Protected Overrides Function CreateEntity(DB As Platform.Database.Context) As Platform.Database.Assembly
+        Protected Overrides Function CreateEntity(DB As Ralvaro.Platform.Database.Context) As Ralvaro.Platform.Database.Assembly
             ' DbSet.Create builds a new instance without adding it to the set.
             Return DB.Assembly.Create
         End Function
 
-        Protected Overrides Function ResolveFormController(DB As Platform.Database.Context) As WinFormToolkit.IFormController(Of DialogResult, Platform.Database.Assembly)
+        Protected Overrides Function ResolveFormController(DB As Ralvaro.Platform.Database.Context) As WinFormToolkit.IFormController(Of DialogResult, Ralvaro.Platform.Database.Assembly)
             Return New Form.AssemblyFormController(DB)
         End Function
 
@@ -138,13 +138,13 @@ Namespace Controllers.Entity
     ''' </summary>
     Class AssemblyModifyController
 
-        Inherits EntityModifyHandler(Of Platform.Database.Assembly)
+        Inherits EntityModifyHandler(Of Ralvaro.Platform.Database.Assembly)
 
         Public Sub New(PrimaryKeyResolver As DataGridView.IPrimaryKeyResolver)
             MyBase.New(PrimaryKeyResolver)
         End Sub
 
-        Protected Overrides Function ResolveFormController(DB As Platform.Database.Context) As WinFormToolkit.IFormController(Of DialogResult, Platform.Database.Assembly)
+        Protected Overrides Function ResolveFormController(DB As Ralvaro.Platform.Database.Context) As WinFormToolkit.IFormController(Of DialogResult, Ralvaro.Platform.Database.Assembly)
             Return New Form.AssemblyFormController(DB)
         End Function
 
@@ -154,9 +154,9 @@ Namespace Controllers.Entity
     ''' Creates an invoice whose number is reserved from the prefix resolved for the requested type.
     ''' </summary>
     Class InvoiceCreateController
-        Inherits EntityCreateHandler(Of Platform.Database.Invoice)
+        Inherits EntityCreateHandler(Of Ralvaro.Platform.Database.Invoice)
 
-        Protected ReadOnly ModelFactory As New Platform.Database.Factories.InvoiceFactory
+        Protected ReadOnly ModelFactory As New Ralvaro.Platform.Database.Factories.InvoiceFactory
         Protected ReadOnly PrimaryKeyResolver As DataGridView.IPrimaryKeyResolver
 
         Public Sub New(PrimaryKeyResolver As DataGridView.IPrimaryKeyResolver)
@@ -174,14 +174,14 @@ Namespace Controllers.Entity
             Create()
         End Sub
 
-        Protected Overrides Function CreateEntity(DB As Platform.Database.Context) As Platform.Database.Invoice
+        Protected Overrides Function CreateEntity(DB As Ralvaro.Platform.Database.Context) As Ralvaro.Platform.Database.Invoice
             Dim PrefixResolver As New Controllers.Invoice.InvoicePrefixResolver(DB)
             Dim InvoiceType As Model.InvoiceType = GetInvoiceType(DB)
             Dim Prefix As Model.InvoicePrefix = PrefixResolver.Resolve(InvoiceType)
             If Prefix IsNot Nothing Then
                 ' The prefix must be resolved first because numbers are reserved per prefix
                 ' series.
-                Dim InvoiceNumber As Integer = Platform.InvoiceNumberHelper.ReserveIdentifier(Prefix.Id, DB)
+                Dim InvoiceNumber As Integer = Ralvaro.Platform.InvoiceNumberHelper.ReserveIdentifier(Prefix.Id, DB)
                 Return ModelFactory.Create(InvoiceNumber, Prefix, DB)
             Else
                 ' If no prefix exists for the type, no number is reserved and no entity is
@@ -190,7 +190,7 @@ Namespace Controllers.Entity
             End If
         End Function
 
-        Private Function GetInvoiceType(DB As Platform.Database.Context) As Model.InvoiceType
+        Private Function GetInvoiceType(DB As Ralvaro.Platform.Database.Context) As Model.InvoiceType
             If Not Type.HasValue Then
                 ' Without an explicit type, the first InvoicePrefix row decides. First throws
                 ' InvalidOperationException when the table is empty.
@@ -200,20 +200,20 @@ Namespace Controllers.Entity
             End If
         End Function
 
-        Protected Overrides Function ResolveFormController(DB As Platform.Database.Context) As WinFormToolkit.IFormController(Of DialogResult, Platform.Database.Invoice)
+        Protected Overrides Function ResolveFormController(DB As Ralvaro.Platform.Database.Context) As WinFormToolkit.IFormController(Of DialogResult, Ralvaro.Platform.Database.Invoice)
             Return New Form.InvoiceFormController(DB)
         End Function
 
     End Class
 
     Class InvoiceModifyController
-        Inherits EntityModifyHandler(Of Platform.Database.Invoice)
+        Inherits EntityModifyHandler(Of Ralvaro.Platform.Database.Invoice)
 
         Public Sub New(PrimaryKeyResolver As DataGridView.IPrimaryKeyResolver)
             MyBase.New(PrimaryKeyResolver)
         End Sub
 
-        Protected Overrides Function ResolveFormController(DB As Platform.Database.Context) As WinFormToolkit.IFormController(Of DialogResult, Platform.Database.Invoice)
+        Protected Overrides Function ResolveFormController(DB As Ralvaro.Platform.Database.Context) As WinFormToolkit.IFormController(Of DialogResult, Ralvaro.Platform.Database.Invoice)
             Return New Form.InvoiceFormController(DB)
         End Function
     End Class
@@ -222,32 +222,32 @@ Namespace Controllers.Entity
     ''' Ovladač pro Vytvoření zásilky
     ''' </summary>
     Class ParcelCreateController
-        Inherits EntityCreateHandler(Of Platform.Database.Parcel)
+        Inherits EntityCreateHandler(Of Ralvaro.Platform.Database.Parcel)
 
-        Private ReadOnly ModelFactory As New Platform.Database.Factories.ParcelFactory
+        Private ReadOnly ModelFactory As New Ralvaro.Platform.Database.Factories.ParcelFactory
 
-        Protected Overrides Function CreateEntity(DB As Platform.Database.Context) As Platform.Database.Parcel
+        Protected Overrides Function CreateEntity(DB As Ralvaro.Platform.Database.Context) As Ralvaro.Platform.Database.Parcel
             Return ModelFactory.Create(DB)
         End Function
 
-        Protected Overrides Function ResolveFormController(DB As Platform.Database.Context) As WinFormToolkit.IFormController(Of DialogResult, Platform.Database.Parcel)
+        Protected Overrides Function ResolveFormController(DB As Ralvaro.Platform.Database.Context) As WinFormToolkit.IFormController(Of DialogResult, Ralvaro.Platform.Database.Parcel)
             Return New Form.ParcelFormController(DB)
         End Function
 
-        Protected Overrides Sub AfterSave(Entity As Platform.Database.Parcel, DB As Platform.Database.Context)
+        Protected Overrides Sub AfterSave(Entity As Ralvaro.Platform.Database.Parcel, DB As Ralvaro.Platform.Database.Context)
             MyBase.AfterSave(Entity, DB)
         End Sub
 
     End Class
 
     Class ParcelModifyController
-        Inherits EntityModifyHandler(Of Platform.Database.Parcel)
+        Inherits EntityModifyHandler(Of Ralvaro.Platform.Database.Parcel)
 
         Public Sub New(PrimaryKeyResolver As DataGridView.IPrimaryKeyResolver)
             MyBase.New(PrimaryKeyResolver)
         End Sub
 
-        Protected Overrides Function ResolveFormController(DB As Platform.Database.Context) As WinFormToolkit.IFormController(Of DialogResult, Platform.Database.Parcel)
+        Protected Overrides Function ResolveFormController(DB As Ralvaro.Platform.Database.Context) As WinFormToolkit.IFormController(Of DialogResult, Ralvaro.Platform.Database.Parcel)
             Return New Form.ParcelFormController(DB)
         End Function
 

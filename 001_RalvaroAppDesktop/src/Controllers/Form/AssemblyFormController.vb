@@ -6,10 +6,10 @@ Namespace Controllers.Form
     ''' Edits an assembly's title and its component rows on the shared DB context.
     ''' </summary>
     Friend Class AssemblyFormController
-        Inherits FormController(Of Platform.Database.Assembly, ViewModels.AssemblyViewModel)
+        Inherits FormController(Of Ralvaro.Platform.Database.Assembly, ViewModels.AssemblyViewModel)
 
         Private ReadOnly ProductFormController As AssemblyProductFormController
-        Private ReadOnly ProductViewModelMapper As ViewModelMapper(Of Platform.Database.AssemblyProduct, ViewModels.Assembly.ProductRowViewModel)
+        Private ReadOnly ProductViewModelMapper As ViewModelMapper(Of Ralvaro.Platform.Database.AssemblyProduct, ViewModels.Assembly.ProductRowViewModel)
 
         ''' <summary>
         ''' These three overrides keep this window's placement in its own settings, separate from
@@ -42,11 +42,11 @@ Namespace Controllers.Form
             End Set
         End Property
 
-        Public Sub New(DB As Platform.Database.Context)
+        Public Sub New(DB As Ralvaro.Platform.Database.Context)
             MyBase.New(DB)
-            ProductViewModelMapper = New ViewModelMapper(Of Platform.Database.AssemblyProduct, ViewModels.Assembly.ProductRowViewModel)
+            ProductViewModelMapper = New ViewModelMapper(Of Ralvaro.Platform.Database.AssemblyProduct, ViewModels.Assembly.ProductRowViewModel)
             ProductFormController = New AssemblyProductFormController(DB)
-            ProductViewModelMapper = New ViewModelMapper(Of Platform.Database.AssemblyProduct, ViewModels.Assembly.ProductRowViewModel)
+            ProductViewModelMapper = New ViewModelMapper(Of Ralvaro.Platform.Database.AssemblyProduct, ViewModels.Assembly.ProductRowViewModel)
         End Sub
 
         Protected Overrides Function CreateForm() As Forms.IForm(Of ViewModels.AssemblyViewModel)
@@ -58,7 +58,7 @@ Namespace Controllers.Form
             Return Form
         End Function
 
-        Protected Overrides Function GetViewModel(Model As Platform.Database.Assembly) As ViewModels.AssemblyViewModel
+        Protected Overrides Function GetViewModel(Model As Ralvaro.Platform.Database.Assembly) As ViewModels.AssemblyViewModel
             Dim ViewModel As New ViewModels.AssemblyViewModel With {
                 .Title = Model.Title,
                 .Text = If(Model.Id > 0, $"Výrobek {Model.Id}", $"Nový výrobek")
@@ -69,7 +69,7 @@ Namespace Controllers.Form
             Return ViewModel
         End Function
 
-        Private Sub PopulateUnits(Model As ICollection(Of Platform.Database.AssemblyProduct), ViewModel As ICollection(Of ViewModels.Assembly.ProductRowViewModel))
+        Private Sub PopulateUnits(Model As ICollection(Of Ralvaro.Platform.Database.AssemblyProduct), ViewModel As ICollection(Of ViewModels.Assembly.ProductRowViewModel))
             For Each Product In Model
                 Dim Child As New ViewModels.Assembly.ProductRowViewModel
                 Child.Title = Product.Product.GetTitle
@@ -85,7 +85,7 @@ Namespace Controllers.Form
         End Sub
 
         Private Sub Form_AddRequest(Sender As Forms.AssemblyForm)
-            Dim Product As Platform.Database.Product = New Forms.SelectForm("product", DB, Nothing).GetSelectedEntity(Of Platform.Database.Product)
+            Dim Product As Ralvaro.Platform.Database.Product = New Forms.SelectForm("product", DB, Nothing).GetSelectedEntity(Of Ralvaro.Platform.Database.Product)
             If Product Is Nothing Then Return
             ' This compares entity references, not Ids, so it finds the product only as the
             ' instance tracked by this context.
@@ -95,7 +95,7 @@ Namespace Controllers.Form
             Else
                 ' The new row joins the assembly only when its dialog ends with OK. On cancel it
                 ' is never added to Model.
-                Dim Unit As Platform.Database.AssemblyProduct = DB.AssemblyProduct.Create()
+                Dim Unit As Ralvaro.Platform.Database.AssemblyProduct = DB.AssemblyProduct.Create()
                 Unit.Product = Product
                 If ProductFormController.ShowDialog(Unit) = DialogResult.OK Then
                     Model.AssemblyProduct.Add(Unit)

@@ -4,9 +4,9 @@ Namespace Controllers.Form
 ''' decimal quantities are allowed comes from a global setting, not from the record.
 ''' </summary>
 Friend Class AssemblyProductFormController
-    Inherits FormController(Of Platform.Database.AssemblyProduct, ViewModels.Assembly.ProductViewModel)
+    Inherits FormController(Of Ralvaro.Platform.Database.AssemblyProduct, ViewModels.Assembly.ProductViewModel)
 
-    Public Sub New(DB As Platform.Database.Context)
+    Public Sub New(DB As Ralvaro.Platform.Database.Context)
         MyBase.New(DB)
     End Sub
 
@@ -17,7 +17,7 @@ Friend Class AssemblyProductFormController
         Return Form
     End Function
 
-    Protected Overrides Function GetViewModel(Model As Platform.Database.AssemblyProduct) As ViewModels.Assembly.ProductViewModel
+    Protected Overrides Function GetViewModel(Model As Ralvaro.Platform.Database.AssemblyProduct) As ViewModels.Assembly.ProductViewModel
         Return New ViewModels.Assembly.ProductViewModel With {
             .Title = Model.Product.GetTitle,
             .Quantity = Model.Quantity,

@@ -9,7 +9,7 @@ Imports WinFormToolkit
 
 Namespace Controllers.Form
 Friend Class BuyFormController
-    Inherits PrimaryEntityFormController(Of Platform.Database.Buy, BuyViewModel)
+    Inherits PrimaryEntityFormController(Of Ralvaro.Platform.Database.Buy, BuyViewModel)
 
     Private ReadOnly ItemFormController As BuyItemFormController
     Private ReadOnly ItemViewModelMapper As ViewModelMapper(Of Ralvaro.Platform.Database.BuyItem, ViewModels.Buy.ItemRowViewModel)
@@ -41,7 +41,7 @@ Friend Class BuyFormController
         End Set
     End Property
 
-    Sub New(DB As Platform.Database.Context)
+    Sub New(DB As Ralvaro.Platform.Database.Context)
         MyBase.New(DB)
 
         ItemFormController = New BuyItemFormController(DB)
@@ -63,7 +63,7 @@ Friend Class BuyFormController
         Return Form
     End Function
 
-    Protected Overrides Function GetViewModel(Model As Platform.Database.Buy) As ViewModels.BuyViewModel
+    Protected Overrides Function GetViewModel(Model As Ralvaro.Platform.Database.Buy) As ViewModels.BuyViewModel
         Dim ViewModel = New BuyViewModel With
             {
                 .ItemCollection = GetItemCollectionViewModel(Model)
@@ -71,7 +71,7 @@ Friend Class BuyFormController
         Return ViewModel
     End Function
 
-    Private Function GetItemViewModel(Model As Platform.Database.BuyItem) As ViewModels.Buy.ItemRowViewModel
+    Private Function GetItemViewModel(Model As Ralvaro.Platform.Database.BuyItem) As ViewModels.Buy.ItemRowViewModel
         Dim ViewModel = New ViewModels.Buy.ItemRowViewModel With
             {
             .Id = Model.Id,
@@ -101,7 +101,7 @@ Friend Class BuyFormController
         Return ViewModel
     End Function
 
-    Private Function GetItemCollectionViewModel(Model As Platform.Database.Buy) As System.ComponentModel.BindingList(Of ViewModels.Buy.ItemRowViewModel)
+    Private Function GetItemCollectionViewModel(Model As Ralvaro.Platform.Database.Buy) As System.ComponentModel.BindingList(Of ViewModels.Buy.ItemRowViewModel)
         Dim ItemCollection = New System.ComponentModel.BindingList(Of ViewModels.Buy.ItemRowViewModel)
 
         For Each Item In Model.ItemCollection
@@ -113,7 +113,7 @@ Friend Class BuyFormController
 
     Private Sub Form_ItemAddRequest(Sender As BuyForm)
         'Musím vytvořit nový záznam pro formulář a nemohu rovnou použít ještě tady nepřidaný záznam dle FK z ID, protože doposud nemá pole ID vyplněné!
-        Dim Item As Platform.Database.BuyItem = DB.BuyItem.Create
+        Dim Item As Ralvaro.Platform.Database.BuyItem = DB.BuyItem.Create
         Item.Load("buy", Model, DB)
 
 
@@ -132,7 +132,7 @@ Friend Class BuyFormController
         Dim SelectForm = New SelectForm("product", DB, Nothing)
         Dim Product As Ralvaro.Model.ProductBase = SelectForm.GetSelectedEntity(Of Ralvaro.Model.ProductBase)
         If Product IsNot Nothing Then
-            Dim Item As Platform.Database.BuyItem = DB.BuyItem.Create
+            Dim Item As Ralvaro.Platform.Database.BuyItem = DB.BuyItem.Create
             Item.Load("product", Product, DB)
 
 

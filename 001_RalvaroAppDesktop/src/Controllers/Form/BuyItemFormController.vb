@@ -3,7 +3,7 @@ Namespace Controllers.Form
 	''' <summary>
 	''' Opens buy items through the plain item dialog.
 	''' </summary>
-	Friend Class BuyItemFormController : Implements WinFormToolkit.IFormController(Of DialogResult, Platform.Database.BuyItem)
+	Friend Class BuyItemFormController : Implements WinFormToolkit.IFormController(Of DialogResult, Ralvaro.Platform.Database.BuyItem)
 
 		Enum SourceType
 			None
@@ -15,7 +15,7 @@ Namespace Controllers.Form
 		Private ReadOnly ItemFormController As Buy.ItemFormController
 		Private ReadOnly ItemWithConfigurationFormController As Buy.ItemWithConfigurationFormController
 
-		Public Sub New(ByVal DB As Platform.Database.Context)
+		Public Sub New(ByVal DB As Ralvaro.Platform.Database.Context)
 			Me.DB = DB
 			Me.ItemFormController = New Buy.ItemFormController(DB)
 			Me.ItemWithConfigurationFormController = New Buy.ItemWithConfigurationFormController(DB)
@@ -24,14 +24,14 @@ Namespace Controllers.Form
 		''' <summary>
 		''' Interface entry point. It opens the item with no source.
 		''' </summary>
-		Public Overloads Function ShowDialog(Model As Platform.Database.BuyItem) As DialogResult Implements WinFormToolkit.IFormController(Of DialogResult, Platform.Database.BuyItem).ShowDialog
+		Public Overloads Function ShowDialog(Model As Ralvaro.Platform.Database.BuyItem) As DialogResult Implements WinFormToolkit.IFormController(Of DialogResult, Ralvaro.Platform.Database.BuyItem).ShowDialog
 			Return Show(Model, SourceType.None)
 		End Function
 
 		''' <summary>
 		''' Source is passed on unchanged to the item dialog.
 		''' </summary>
-		Public Overloads Function Show(Model As Platform.Database.BuyItem, Source As SourceType) As DialogResult
+		Public Overloads Function Show(Model As Ralvaro.Platform.Database.BuyItem, Source As SourceType) As DialogResult
 			Return ItemFormController.Show(Model, Source)
 		End Function
 

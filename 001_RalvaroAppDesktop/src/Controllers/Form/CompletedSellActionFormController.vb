@@ -9,7 +9,7 @@ Namespace Controllers.Form
     ''' under it becomes one row in that group.
     ''' </summary>
     Friend Class CompletedSellActionFormController
-        Implements IFormController(Of DialogResult, IDictionary(Of SellAction, IEnumerable(Of Sell))), IDisposable
+        Implements IFormController(Of DialogResult, IDictionary(Of SellAction, IEnumerable(Of Ralvaro.Platform.Database.Sell))), IDisposable
         Private ReadOnly DB As Context
         Private ReadOnly ActionHandler As Platform.Automation.SellActionCommandHandler
         Private ReadOnly GroupViewModelMapper As New ViewModelMapper(Of SellAction, ListViewGroup)
@@ -19,12 +19,12 @@ Namespace Controllers.Form
             Me.DB = DB
             ActionHandler = New Platform.Automation.SellActionCommandHandler(DB)
         End Sub
-        Public Function ShowDialog(Model As System.Collections.Generic.IDictionary(Of SellAction, System.Collections.Generic.IEnumerable(Of Sell))) As System.Windows.Forms.DialogResult Implements IFormController(Of DialogResult, IDictionary(Of SellAction, IEnumerable(Of Sell))).ShowDialog
+        Public Function ShowDialog(Model As System.Collections.Generic.IDictionary(Of SellAction, System.Collections.Generic.IEnumerable(Of Ralvaro.Platform.Database.Sell))) As System.Windows.Forms.DialogResult Implements IFormController(Of DialogResult, IDictionary(Of SellAction, IEnumerable(Of Ralvaro.Platform.Database.Sell))).ShowDialog
             Dim Form = New SellActionForm
             Form.LoadViewModel(GetViewModel(Model))
             Return Form.ShowDialog()
         End Function
-        Private Function GetViewModel(Model As System.Collections.Generic.IDictionary(Of SellAction, System.Collections.Generic.IEnumerable(Of Sell))) As ViewModels.SellActionCollectionViewModel
+        Private Function GetViewModel(Model As System.Collections.Generic.IDictionary(Of SellAction, System.Collections.Generic.IEnumerable(Of Ralvaro.Platform.Database.Sell))) As ViewModels.SellActionCollectionViewModel
             Return New SellActionCollectionViewModel With {
                 .GroupCollection = GetGroupViewModelCollection(Model.Keys.Distinct),
                 .ItemCollection = GetItemViewModelCollection(Model),
@@ -41,7 +41,7 @@ Namespace Controllers.Form
             Next
             Return vm
         End Function
-        Private Function GetItemViewModelCollection(Model As Collections.Generic.IDictionary(Of SellAction, IEnumerable(Of Sell))) As Collections.Generic.IEnumerable(Of Windows.Forms.ListViewItem)
+        Private Function GetItemViewModelCollection(Model As Collections.Generic.IDictionary(Of SellAction, IEnumerable(Of Ralvaro.Platform.Database.Sell))) As Collections.Generic.IEnumerable(Of Windows.Forms.ListViewItem)
             Dim vm As New List(Of ListViewItem)
             ' A sell listed under several actions appears once per action, each time in that
             ' action's group.
@@ -53,7 +53,7 @@ Namespace Controllers.Form
             Next
             Return vm
         End Function
-        Private Function GetItemViewModel(Action As SellAction, S As Sell) As ListViewItem
+        Private Function GetItemViewModel(Action As SellAction, S As Ralvaro.Platform.Database.Sell) As ListViewItem
             ' Column order is Id, first item title, invoice name, status, delivery, payment, price
             ' and creation date. The price and the short "d" date format follow the current
             ' culture.

@@ -7,7 +7,7 @@ Friend Class IntegrationAukroCategoryFormModel
     ''' Nothing until a category is picked in the tree or found by ID. An ID lookup that finds no
     ''' match also resets it to Nothing.
     ''' </summary>
-    Public Property SelectedCategory As Platform.Database.IntegrationAukroCategory
+    Public Property SelectedCategory As Ralvaro.Platform.Database.IntegrationAukroCategory
 
 #End Region
 

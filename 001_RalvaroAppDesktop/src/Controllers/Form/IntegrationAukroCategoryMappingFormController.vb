@@ -111,7 +111,7 @@ Namespace Controllers.Form
 #Region "Event Handlers"
 
         Private Sub Form_ItemSelected(ByVal Sender As IntegrationAukroCategoryMappingForm, ByVal ViewModel As ListViewItem)
-            Dim Category As Database.Category = CategoryViewModelMapper.GetModel(ViewModel)
+            Dim Category As Ralvaro.Platform.Database.Category = CategoryViewModelMapper.GetModel(ViewModel)
 
             Using Form As New IntegrationAukroCategorySelectionFormController(DB)
                 Dim Model As New IntegrationAukroCategoryFormModel() With {

@@ -7,7 +7,7 @@ Friend Class IntegrationAukroItemChangeFormController
 
 #Region "Constructor"
 
-    Sub New(ByVal DB As Platform.Database.Context)
+    Sub New(ByVal DB As Ralvaro.Platform.Database.Context)
         MyBase.New(DB)
     End Sub
 
@@ -45,7 +45,7 @@ Friend Class IntegrationAukroItemChangeFormController
 
             If Model.PriceChange Is Nothing Then
 
-                Model.PriceChange = New Platform.Integration.Aukro.AukroItemPriceChangeModel()
+                Model.PriceChange = New Ralvaro.Platform.Integration.Aukro.AukroItemPriceChangeModel()
 
             End If
 
@@ -85,7 +85,7 @@ Friend Class IntegrationAukroItemChangeFormController
 
             If Model.QuantityChange Is Nothing Then
 
-                Model.QuantityChange = New Platform.Integration.Aukro.AukroItemQuantityChangeModel()
+                Model.QuantityChange = New Ralvaro.Platform.Integration.Aukro.AukroItemQuantityChangeModel()
 
             End If
 

@@ -19,10 +19,10 @@ Namespace Controllers.Form
         ''' are built.
         ''' </summary>
         Private ReadOnly ParameterViewModelGetterMapping As Dictionary(Of IntegrationAukroParameterType, Func(Of IntegrationAukroCategoryParameter, IParameterViewModel)) = New Dictionary(Of IntegrationAukroParameterType, Func(Of IntegrationAukroCategoryParameter, IParameterViewModel)) From {
-            {IntegrationAukroParameterType.Number, AddressOf GetDecimalParameterViewModel},
-            {IntegrationAukroParameterType.String, AddressOf GetStringParameterViewModel},
-            {IntegrationAukroParameterType.SingleSelection, AddressOf GetSingleSelectionParameterViewModel},
-            {IntegrationAukroParameterType.MultipleSelection, AddressOf GetMultiSelectionParameterViewModel}
+            {IntegrationAukroParameterType.FLOAT_TYPE, AddressOf GetDecimalParameterViewModel},
+            {IntegrationAukroParameterType.STRING_TYPE, AddressOf GetStringParameterViewModel},
+            {IntegrationAukroParameterType.SELECT_ONE, AddressOf GetSingleSelectionParameterViewModel},
+            {IntegrationAukroParameterType.SELECT_MANY, AddressOf GetMultiSelectionParameterViewModel}
         }
 
         ''' <summary>
@@ -30,10 +30,10 @@ Namespace Controllers.Form
         ''' TextBoxParameterViewModel(Of Decimal?), so both dictionaries must change together.
         ''' </summary>
         Private ReadOnly ParameterViewModelSetterMapping As Dictionary(Of IntegrationAukroParameterType, Action(Of IParameterViewModel, IntegrationAukroCategoryParameter)) = New Dictionary(Of IntegrationAukroParameterType, Action(Of IParameterViewModel, IntegrationAukroCategoryParameter)) From {
-            {IntegrationAukroParameterType.Number, AddressOf SetDecimalParameterViewModel},
-            {IntegrationAukroParameterType.String, AddressOf SetStringParameterViewModel},
-            {IntegrationAukroParameterType.SingleSelection, AddressOf SetSingleSelectionParameterViewModel},
-            {IntegrationAukroParameterType.MultipleSelection, AddressOf SetMultiSelectionParameterViewModel}
+            {IntegrationAukroParameterType.FLOAT_TYPE, AddressOf SetDecimalParameterViewModel},
+            {IntegrationAukroParameterType.STRING_TYPE, AddressOf SetStringParameterViewModel},
+            {IntegrationAukroParameterType.SELECT_ONE, AddressOf SetSingleSelectionParameterViewModel},
+            {IntegrationAukroParameterType.SELECT_MANY, AddressOf SetMultiSelectionParameterViewModel}
         }
 
         Private ReadOnly AccountViewModelMapper As New ViewModelMapper(Of IntegrationAukroAccount, ComboBoxItemViewModel)()
@@ -184,18 +184,18 @@ Namespace Controllers.Form
         End Sub
 
         ''' <summary>
-        ''' Automatic listing forces iterative listing with the Time type on the panel.
+        ''' Automatic listing forces iterative listing with the IterateStartingQuantity type on the panel.
         ''' Model.IterationType changes here only through the panel's own change events.
         ''' </summary>
         Private Sub Form_PropertyPanel_AutomaticListingChanged(AutomaticListingChecked As Boolean)
             Model.ListingType = If(AutomaticListingChecked,
-            IntegrationAukroOfferListingType.Auto,
-            IntegrationAukroOfferListingType.MadeToMeasure
+            IntegrationAukroOfferListingType.Automatic,
+            IntegrationAukroOfferListingType.OneTime
             )
 
             If AutomaticListingChecked Then
                 PropertyComponent.IterativeListingChecked = True
-                PropertyComponent.IterationType = IntegrationAukroOfferIterationType.Time
+                PropertyComponent.IterationType = IntegrationAukroOfferIterationType.IterateStartingQuantity
             End If
         End Sub
 
@@ -218,9 +218,9 @@ Namespace Controllers.Form
             DirectCast(Form, IntegrationAukroOfferForm).CategoryOverrideButtonEnabled = Model.Category IsNot Nothing
             DirectCast(Form, IntegrationAukroOfferForm).CategoryOverrideButtonStatus = Model.HasDynamicCategory
 
-            PropertyComponent.AutomaticListingChecked = Model.ListingType = IntegrationAukroOfferListingType.Auto
+            PropertyComponent.AutomaticListingChecked = Model.ListingType = IntegrationAukroOfferListingType.Automatic
             ' For Auto listings the iterative checkbox is not set from the model here.
-            If Model.ListingType <> IntegrationAukroOfferListingType.Auto Then
+            If Model.ListingType <> IntegrationAukroOfferListingType.Automatic Then
                 PropertyComponent.IterativeListingChecked = Not Model.IterationType = IntegrationAukroOfferIterationType.None
             End If
 

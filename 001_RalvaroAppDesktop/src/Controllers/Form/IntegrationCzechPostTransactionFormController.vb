@@ -7,7 +7,7 @@ Namespace Controllers.Form
 Friend Class IntegrationCzechPostTransactionFormController
     Inherits FormController(Of IntegrationCzechPostTransactionModel, CzechPostTransactionViewModel)
 
-    Sub New(DB As Platform.Database.Context)
+    Sub New(DB As Ralvaro.Platform.Database.Context)
         MyBase.New(DB)
     End Sub
 

@@ -7,7 +7,7 @@ Namespace Controllers.Form
 	''' Invoice editor. Most fields are written to the entity straight from form change events, so
 	''' only the address is saved from the view model.
 	''' </summary>
-	Friend Class InvoiceFormController : Inherits FormController(Of Invoice, App.Desktop.ViewModels.InvoiceViewModel)
+	Friend Class InvoiceFormController : Inherits FormController(Of Ralvaro.Platform.Database.Invoice, App.Desktop.ViewModels.InvoiceViewModel)
 
 		Private ReadOnly AddressAdapter As New Adapters.SimpleAddressViewModelAdapter
 		Private ReadOnly InvoiceTypeAdapter As New Adapters.InvoiceTypeViewModelAdapter
@@ -49,7 +49,7 @@ Namespace Controllers.Form
 			Me.ItemFormController = New InvoiceItemFormController(Me.DB)
 		End Sub
 
-		Public Overrides Function ShowDialog(Model As Invoice) As DialogResult
+		Public Overrides Function ShowDialog(Model As Ralvaro.Platform.Database.Invoice) As DialogResult
 			' Renumbers items 1..n by current Sequence, breaking ties by the linked sell item's
 			' Sequence (0 when there is none). For example, Sequences 3, 3, 7 become 1, 2, 3.
 			Dim i As Integer = 1
@@ -80,7 +80,7 @@ Namespace Controllers.Form
 		''' Payments are turned off for cash bills. Adding sell items is only offered when the
 		''' invoice has a sale.
 		''' </summary>
-		Protected Overrides Function GetViewModel(Model As Invoice) As App.Desktop.ViewModels.InvoiceViewModel
+		Protected Overrides Function GetViewModel(Model As Ralvaro.Platform.Database.Invoice) As App.Desktop.ViewModels.InvoiceViewModel
 			Return New App.Desktop.ViewModels.InvoiceViewModel() With {
 					.Address = AddressAdapter.GetViewModel(Model, DB),
 					.Ico = Model.Ico,
@@ -93,20 +93,20 @@ Namespace Controllers.Form
 					.Number = InvoiceNumberFactory.Create(Model),
 					.Text = InvoiceTypeAdapter.GetViewModel(Model.Prefix.Type),
 					.SellEnabled = Model.Sell IsNot Nothing,
-					.PaymentEnabled = Model.Prefix.Type <> Ralvaro.Model.InvoiceType.Cashbill
+					.PaymentEnabled = Model.Prefix.Type <> Ralvaro.Model.InvoiceType.Tax
 				}
 		End Function
 		''' <summary>
 		''' Only the address lives solely in the view model. Every item or payment handler calls
 		''' this first so the rebuilt view model keeps unsaved address edits.
 		''' </summary>
-		Protected Overrides Sub SaveViewModel(ViewModel As App.Desktop.ViewModels.InvoiceViewModel, Model As Invoice)
+		Protected Overrides Sub SaveViewModel(ViewModel As App.Desktop.ViewModels.InvoiceViewModel, Model As Ralvaro.Platform.Database.Invoice)
 			With ViewModel
 				AddressAdapter.SaveViewModel(Model, .Address)
 			End With
 		End Sub
 
-		Private Function CreateInvoiceItem(Invoice As Invoice) As InvoiceItem
+		Private Function CreateInvoiceItem(Invoice As Ralvaro.Platform.Database.Invoice) As InvoiceItem
 			Dim Item = DB.InvoiceItem.Create()
 			Item.Invoice = Invoice
 			Return Item

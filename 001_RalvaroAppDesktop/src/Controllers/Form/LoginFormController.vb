@@ -20,7 +20,7 @@ Friend Class LoginFormController
             AddHandler Form.SignInLinkClicked, AddressOf Form_SignInLinkClicked
 
             If Form.ShowDialog() = DialogResult.OK Then
-                Return If(SignInRequested, LogInFormControllerResult.SignInRequest, LogInFormControllerResult.OK)
+                Return If(SignInRequested, LogInFormControllerResult.SignIn, LogInFormControllerResult.Success)
             End If
         End Using
 

@@ -41,7 +41,7 @@ Namespace Controllers.Form
             End Set
         End Property
 
-        Public Sub New(DB As Platform.Database.Context)
+        Public Sub New(DB As Ralvaro.Platform.Database.Context)
             MyBase.New(DB)
         End Sub
 

@@ -7,15 +7,15 @@ Namespace Controllers.Form
 ''' items through TypeViewModelMapper.
 ''' </summary>
 Friend Class ParcelCarrierFormController
-    Inherits FormController(Of Platform.Database.ParcelCarrier, ViewModels.ParcelCarrierViewModel)
+    Inherits FormController(Of Ralvaro.Platform.Database.ParcelCarrier, ViewModels.ParcelCarrierViewModel)
 
     Private ReadOnly TypeFormController As ParcelTypeFormController
-    Private ReadOnly TypeViewModelMapper As New ViewModelMapper(Of Platform.Database.ParcelType, ViewModels.ComboBoxItemViewModel)
+    Private ReadOnly TypeViewModelMapper As New ViewModelMapper(Of Ralvaro.Platform.Database.ParcelType, ViewModels.ComboBoxItemViewModel)
 
-    Public Sub New(DB As Platform.Database.Context)
+    Public Sub New(DB As Ralvaro.Platform.Database.Context)
         MyBase.New(DB)
         TypeFormController = New ParcelTypeFormController(DB)
-        TypeViewModelMapper = New ViewModelMapper(Of Platform.Database.ParcelType, ViewModels.ComboBoxItemViewModel)
+        TypeViewModelMapper = New ViewModelMapper(Of Ralvaro.Platform.Database.ParcelType, ViewModels.ComboBoxItemViewModel)
     End Sub
 
     Protected Overrides Function CreateForm() As Forms.IForm(Of ViewModels.ParcelCarrierViewModel)
@@ -28,7 +28,7 @@ Friend Class ParcelCarrierFormController
         Return Form
     End Function
 
-    Protected Overrides Function GetViewModel(Model As Platform.Database.ParcelCarrier) As ViewModels.ParcelCarrierViewModel
+    Protected Overrides Function GetViewModel(Model As Ralvaro.Platform.Database.ParcelCarrier) As ViewModels.ParcelCarrierViewModel
         Dim NewViewModel As New ViewModels.ParcelCarrierViewModel With {
             .Title = Model.Title,
             .TitleAbbreviation = Model.TitleAbbreviation}
@@ -43,7 +43,7 @@ Friend Class ParcelCarrierFormController
     ''' a selected item can be traced back to its ParcelType. Items are appended to the list, not
     ''' replacing what is already there.
     ''' </summary>
-    Private Sub PopulateTypes(Model As ICollection(Of Platform.Database.ParcelType), ViewModel As ICollection(Of ViewModels.ComboBoxItemViewModel))
+    Private Sub PopulateTypes(Model As ICollection(Of Ralvaro.Platform.Database.ParcelType), ViewModel As ICollection(Of ViewModels.ComboBoxItemViewModel))
         For Each MODEL_TYPE In Model
             Dim NewViewModel As New ViewModels.ComboBoxItemViewModel With {
                 .Value = MODEL_TYPE.Title}
@@ -80,7 +80,7 @@ Friend Class ParcelCarrierFormController
     End Sub
 
     Private Sub Form_EditRequest(Sender As Forms.ParcelCarrierForm, TypeViewModel As ViewModels.ComboBoxItemViewModel)
-        Dim ModelType As Platform.Database.ParcelType = TypeViewModelMapper.GetModel(TypeViewModel)
+        Dim ModelType As Ralvaro.Platform.Database.ParcelType = TypeViewModelMapper.GetModel(TypeViewModel)
 
         If TypeFormController.ShowDialog(ModelType) = DialogResult.OK Then
             Sender.ViewModel = GetViewModel(Model)

@@ -27,7 +27,7 @@ Namespace Controllers.Form
         Private ReadOnly UnitViewModelAdapter As New ParcelUnitViewModelAdapter
         Private ReadOnly UnitViewModelMapper As New ViewModelMapper(Of ParcelUnit, UnitRowViewModel)
 
-        Public Sub New(ByVal DB As Database.Context)
+        Public Sub New(ByVal DB As Ralvaro.Platform.Database.Context)
             MyBase.New(DB)
         End Sub
 

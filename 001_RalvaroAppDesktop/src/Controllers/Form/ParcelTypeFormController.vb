@@ -3,9 +3,9 @@ Namespace Controllers.Form
 ''' Edits a parcel type's title, using the combo box item view model as the form's data.
 ''' </summary>
 Friend Class ParcelTypeFormController
-    Inherits FormController(Of Platform.Database.ParcelType, ViewModels.ComboBoxItemViewModel)
+    Inherits FormController(Of Ralvaro.Platform.Database.ParcelType, ViewModels.ComboBoxItemViewModel)
 
-    Public Sub New(DB As Platform.Database.Context)
+    Public Sub New(DB As Ralvaro.Platform.Database.Context)
         MyBase.New(DB)
     End Sub
 
@@ -15,7 +15,7 @@ Friend Class ParcelTypeFormController
         Return Form
     End Function
 
-    Protected Overrides Function GetViewModel(Model As Platform.Database.ParcelType) As ViewModels.ComboBoxItemViewModel
+    Protected Overrides Function GetViewModel(Model As Ralvaro.Platform.Database.ParcelType) As ViewModels.ComboBoxItemViewModel
         Return New ViewModels.ComboBoxItemViewModel With {
             .Value = Model.Title}
     End Function

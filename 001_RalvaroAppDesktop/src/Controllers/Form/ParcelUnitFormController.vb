@@ -12,7 +12,7 @@ Namespace Controllers.Form
     ''' </summary>
     Private ReadOnly ViewModelAdapter As New ParcelUnitViewModelAdapter
 
-    Public Sub New(ByVal DB As Database.Context)
+    Public Sub New(ByVal DB As Ralvaro.Platform.Database.Context)
       MyBase.New(DB)
 
     End Sub

@@ -197,13 +197,13 @@ Namespace Controllers.Form
             Dim Offer = IntegrationAukroOfferViewModelMapper.GetModel(OfferViewModel)
             If Offer Is Nothing Then Return
             Using Handler = New AukroItemCancelHandler(DB)
-                ' Only items that are Created or Listed are cancelled. Items in any other status
+                ' Only items that are Planned or Running are cancelled. Items in any other status
                 ' are left as they are.
-                Handler.Execute(New AukroItemCancelArgs With {.ItemCollection = Offer.Items.Where(Function(x) x.IdStatus = IntegrationAukroItem.StatusType.Listed OrElse x.IdStatus = IntegrationAukroItem.StatusType.Created)})
+                Handler.Execute(New AukroItemCancelArgs With {.ItemCollection = Offer.Items.Where(Function(x) x.IdStatus = IntegrationAukroItem.StatusType.RUNNING OrElse x.IdStatus = IntegrationAukroItem.StatusType.PLANNED)})
             End Using
-            ' The offer is marked Terminated only after the cancel handler has run and been
+            ' The offer is marked None only after the cancel handler has run and been
             ' disposed.
-            Offer.ListingType = IntegrationAukroOfferListingType.Terminated
+            Offer.ListingType = IntegrationAukroOfferListingType.None
             ' SaveChanges writes every pending change in the shared context, including unsaved
             ' edits to the product and any offers assigned or removed in this form, not just the
             ' terminated offer.
@@ -253,14 +253,14 @@ Namespace Controllers.Form
             Destination.UnitString = Source.UnitString
         End Sub
         Private Function IsIntegrationAukroOfferPlayEnabled(ByVal Offer As IntegrationAukroOffer) As Boolean
-            ' Play is enabled only when no item is Created or Listed, so an offer with no items
+            ' Play is enabled only when no item is Planned or Running, so an offer with no items
             ' can always be played.
-            Return Not Offer.Items.Any(Function(x) (x.IdStatus = IntegrationAukroItem.StatusType.Created Or x.IdStatus = IntegrationAukroItem.StatusType.Listed))
+            Return Not Offer.Items.Any(Function(x) (x.IdStatus = IntegrationAukroItem.StatusType.PLANNED Or x.IdStatus = IntegrationAukroItem.StatusType.RUNNING))
         End Function
         Private Function IsIntegrationAukroOfferStopEnabled(ByVal Offer As IntegrationAukroOffer) As Boolean
-            ' Stop is enabled when any item is Created or Listed, and also whenever the offer's
-            ' listing type is Terminated.
-            Return (Offer.ListingType = IntegrationAukroOfferListingType.Terminated) Or Offer.Items.Any(Function(x) (x.IdStatus = IntegrationAukroItem.StatusType.Created Or x.IdStatus = IntegrationAukroItem.StatusType.Listed))
+            ' Stop is enabled when any item is Planned or Running, and also whenever the offer's
+            ' listing type is None.
+            Return (Offer.ListingType = IntegrationAukroOfferListingType.None) Or Offer.Items.Any(Function(x) (x.IdStatus = IntegrationAukroItem.StatusType.PLANNED Or x.IdStatus = IntegrationAukroItem.StatusType.RUNNING))
         End Function
     End Class
 End Namespace

@@ -9,10 +9,10 @@ Namespace Controllers.Form
 Friend Class SellActionFormController
     Implements WinFormToolkit.IFormController(Of DialogResult), IDisposable
 
-    Private ReadOnly DB As Platform.Database.Context
+    Private ReadOnly DB As Ralvaro.Platform.Database.Context
     Private ReadOnly ActionHandler As SellActionCommandHandler
-    Private ReadOnly GroupViewModelMapper As New WinFormToolkit.ViewModelMapper(Of Platform.Database.SellAction, ListViewGroup)
-    Private ReadOnly ItemViewModelMapper As New WinFormToolkit.ViewModelMapper(Of Platform.Database.Views.SellActionUserInterfaceView, ListViewItem)
+    Private ReadOnly GroupViewModelMapper As New WinFormToolkit.ViewModelMapper(Of Ralvaro.Platform.Database.SellAction, ListViewGroup)
+    Private ReadOnly ItemViewModelMapper As New WinFormToolkit.ViewModelMapper(Of Ralvaro.Platform.Database.Views.SellActionUserInterfaceView, ListViewItem)
     Private ReadOnly SellActionTitleViewModelAdapter As Adapters.SellActionTitleViewModelAdapter = New Adapters.SellActionTitleViewModelAdapter
     ''' <summary>
     ''' Window location, size and state are kept in user settings; they are restored on Load and
@@ -20,7 +20,7 @@ Friend Class SellActionFormController
     ''' </summary>
     Private ReadOnly FormStateManager As WinFormToolkit.FormStateManager = New WinFormToolkit.FormStateManager(Function() My.Settings.SellActionFormLocation, Sub(Value) My.Settings.SellActionFormLocation = Value, Function() My.Settings.SellActionFormSize, Sub(Value) My.Settings.SellActionFormSize = Value, Function() My.Settings.SellActionFormState, Sub(Value) My.Settings.SellActionFormState = Value)
 
-    Sub New(DB As Platform.Database.Context)
+    Sub New(DB As Ralvaro.Platform.Database.Context)
         Me.DB = DB
         ActionHandler = New SellActionCommandHandler(DB)
     End Sub
@@ -59,7 +59,7 @@ Friend Class SellActionFormController
         Return ViewModel
     End Function
 
-    Private Function GetGroupViewModelCollection(SellActions As IEnumerable(Of Platform.Database.SellAction)) As IEnumerable(Of ListViewGroup)
+    Private Function GetGroupViewModelCollection(SellActions As IEnumerable(Of Ralvaro.Platform.Database.SellAction)) As IEnumerable(Of ListViewGroup)
         Dim ViewModel As List(Of ListViewGroup) = New List(Of ListViewGroup)
         For Each Action In SellActions
             Dim Group As ListViewGroup = New ListViewGroup(SellActionTitleViewModelAdapter.GetViewModel(Action))
@@ -69,7 +69,7 @@ Friend Class SellActionFormController
         Return ViewModel
     End Function
 
-    Private Function GetItemViewModelCollection(SellActions As IEnumerable(Of Platform.Database.Views.SellActionUserInterfaceView)) As IEnumerable(Of ListViewItem)
+    Private Function GetItemViewModelCollection(SellActions As IEnumerable(Of Ralvaro.Platform.Database.Views.SellActionUserInterfaceView)) As IEnumerable(Of ListViewItem)
         Dim ViewModel As List(Of ListViewItem) = New List(Of ListViewItem)
         For Each SellAction In SellActions
             Dim Item As ListViewItem = GetItemViewModel(SellAction)
@@ -79,7 +79,7 @@ Friend Class SellActionFormController
         Return ViewModel
     End Function
 
-    Private Function GetItemViewModel(SellAction As Platform.Database.Views.SellActionUserInterfaceView) As ListViewItem
+    Private Function GetItemViewModel(SellAction As Ralvaro.Platform.Database.Views.SellActionUserInterfaceView) As ListViewItem
 
         ' The group lookup relies on the group mapping built from this same result set. Column
         ' order is Id, item, customer, status, delivery, payment, value and created date.

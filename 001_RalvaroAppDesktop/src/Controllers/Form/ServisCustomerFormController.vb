@@ -60,7 +60,7 @@ Namespace Controllers.Form
 
 #Region " Constructors "
 
-        Public Sub New(DB As Platform.Database.Context)
+        Public Sub New(DB As Ralvaro.Platform.Database.Context)
             MyBase.New(DB)
 
             ' Both parcel controllers share this controller's database context, so all three

@@ -60,7 +60,7 @@ Namespace Controllers.Form
 
 #Region " Constructors "
 
-        Public Sub New(DB As Platform.Database.Context)
+        Public Sub New(DB As Ralvaro.Platform.Database.Context)
             MyBase.New(DB)
 
             ' Both parcel controllers get the same database context as this controller, so parcel

@@ -59,7 +59,7 @@ Namespace Controllers.Form
 
 #Region " Constructors "
 
-        Public Sub New(DB As Platform.Database.Context)
+        Public Sub New(DB As Ralvaro.Platform.Database.Context)
             MyBase.New(DB)
 
             ' Shares this controller's database context with both parcel controllers.

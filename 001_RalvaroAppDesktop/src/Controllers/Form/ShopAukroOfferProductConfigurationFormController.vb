@@ -46,7 +46,7 @@ Namespace Controllers.Form
 
 #End Region
 
-    Public Sub New(ByVal DB As Database.Context)
+    Public Sub New(ByVal DB As Ralvaro.Platform.Database.Context)
       MyBase.New(DB)
     End Sub
 

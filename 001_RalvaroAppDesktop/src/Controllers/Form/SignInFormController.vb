@@ -29,7 +29,7 @@ Namespace Controllers.Form
             If ViewForm.ShowDialog = DialogResult.OK Then
                 ' Both sign-in and the log-in link close the dialog with OK, so LogInRequested is
                 ' what tells the two apart.
-                Return If(LogInRequested, SingInFormControllerResult.LogIn, SingInFormControllerResult.SignIn)
+                Return If(LogInRequested, SingInFormControllerResult.LogIn, SingInFormControllerResult.Success)
             Else
                 Return SingInFormControllerResult.Cancel
             End If

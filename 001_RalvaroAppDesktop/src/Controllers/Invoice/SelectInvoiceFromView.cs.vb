@@ -27,12 +27,12 @@ Namespace Controllers.Invoice
                 PrintBySpecification(Invoices, New Forms.Select.TemplatePrint.InvoiceSpecification(Me.DB))
             End If
 
-            Dim ProformaInvoices = InvoiceList.Where(Function(x) x.Prefix.Type = Ralvaro.Model.InvoiceType.ProformaInvoice).OfType(Of Ralvaro.Model.IExportable).ToList
+            Dim ProformaInvoices = InvoiceList.Where(Function(x) x.Prefix.Type = Ralvaro.Model.InvoiceType.Proforma).OfType(Of Ralvaro.Model.IExportable).ToList
             If ProformaInvoices.Any Then
                 PrintBySpecification(ProformaInvoices, New Forms.Select.TemplatePrint.InvoiceProformaSpecification(Me.DB))
             End If
 
-            Dim TaxInvoices = InvoiceList.Where(Function(x) x.Prefix.Type = Ralvaro.Model.InvoiceType.TaxDuty).OfType(Of Ralvaro.Model.IExportable).ToList
+            Dim TaxInvoices = InvoiceList.Where(Function(x) x.Prefix.Type = Ralvaro.Model.InvoiceType.Tax).OfType(Of Ralvaro.Model.IExportable).ToList
             If TaxInvoices.Any Then
                 PrintBySpecification(TaxInvoices, New Forms.Select.TemplatePrint.InvoiceTaxSpecification(Me.DB))
             End If

@@ -18,7 +18,7 @@ Namespace Controllers.View
 
 		Private ReadOnly CreateController As BuyCreateController
 		Private ReadOnly ModifyController As BuyModifyHandler
-		Private ReadOnly RemoveController As EntityRemoveHandler(Of Buy)
+		Private ReadOnly RemoveController As EntityRemoveHandler(Of Ralvaro.Platform.Database.Buy)
 		Private Property ToolBar As BuyToolBar
 
 		Public Sub New(ByVal Grid As Windows.Forms.DataGridView)
@@ -29,7 +29,7 @@ Namespace Controllers.View
 
 			CreateController = New BuyCreateController
 			ModifyController = New BuyModifyHandler(PrimaryKeyResolver)
-			RemoveController = New EntityRemoveHandler(Of Buy)(PrimaryKeyResolver)
+			RemoveController = New EntityRemoveHandler(Of Ralvaro.Platform.Database.Buy)(PrimaryKeyResolver)
 
 			' Create and modify can also reselect a row by key, while remove only triggers a
 			' refresh.

@@ -10,6 +10,7 @@ Imports Ralvaro.App.Desktop.Controls.ToolBars
 Imports Ralvaro.Platform.Database
 Imports Ralvaro.Platform.Database.Factories
 Imports Ralvaro.Model
+Imports Context = Ralvaro.Platform.Database.Context
 
 Namespace Controllers.View
 
@@ -85,7 +86,7 @@ Namespace Controllers.View
 			' and they are persisted only if SaveChanges runs after OK.
 			Using DB As New RalvaroContext
 				Dim Form As ParcelCollectionFormController = New ParcelCollectionFormController("Vytvoření zásilek k zákazníkům", DB)
-				Dim SelectedCustomers As List(Of Platform.Database.Customer) = Helpers.AdvancedGridViewHelper.GetSelectedEntities(Of Platform.Database.Customer)("customer", DB, Grid)
+				Dim SelectedCustomers As List(Of Ralvaro.Platform.Database.Customer) = Helpers.AdvancedGridViewHelper.GetSelectedEntities(Of Ralvaro.Platform.Database.Customer)("customer", DB, Grid)
 				' A Nothing result ends the action, and leaving the Using block still disposes the
 				' context.
 				If SelectedCustomers Is Nothing Then
@@ -108,11 +109,11 @@ Namespace Controllers.View
 		''' and also added to DB.Parcel so that SaveChanges inserts it. An empty list gives an empty
 		''' result.
 		''' </summary>
-		Private Function CreateParcels(ByVal Customers As IList(Of Platform.Database.Customer), ByVal DB As Context) As IList(Of Parcel)
+		Private Function CreateParcels(ByVal Customers As IList(Of Ralvaro.Platform.Database.Customer), ByVal DB As Context) As IList(Of Parcel)
 			Dim NewParcels As New List(Of Parcel)
 			Dim ParcelFactory As New ParcelFactory
 
-			For Each Customer As Platform.Database.Customer In Customers
+			For Each Customer As Ralvaro.Platform.Database.Customer In Customers
 				Dim NewParcel As Parcel = ParcelFactory.Create(Customer, DB)
 
 				NewParcels.Add(NewParcel)
@@ -126,7 +127,7 @@ Namespace Controllers.View
 
 			Using DB As New RalvaroContext
 				Dim Form As ParcelCollectionFormController = New ParcelCollectionFormController("Zásilky k zákazníkům", DB)
-				Dim SelectedCustomers As List(Of Platform.Database.Customer) = Helpers.AdvancedGridViewHelper.GetSelectedEntities(Of Platform.Database.Customer)("customer", DB, Grid)
+				Dim SelectedCustomers As List(Of Ralvaro.Platform.Database.Customer) = Helpers.AdvancedGridViewHelper.GetSelectedEntities(Of Ralvaro.Platform.Database.Customer)("customer", DB, Grid)
 				If SelectedCustomers Is Nothing Then
 					Exit Sub
 				End If
@@ -186,7 +187,7 @@ Namespace Controllers.View
 
 			Using DB As New RalvaroContext
 				Dim Form As SellCollectionFormController = New SellCollectionFormController("Objednávky zákazníků", DB)
-				Dim SelectedCustomers As List(Of Platform.Database.Customer) = Helpers.AdvancedGridViewHelper.GetSelectedEntities(Of Platform.Database.Customer)("customer", DB, Grid)
+				Dim SelectedCustomers As List(Of Ralvaro.Platform.Database.Customer) = Helpers.AdvancedGridViewHelper.GetSelectedEntities(Of Ralvaro.Platform.Database.Customer)("customer", DB, Grid)
 				If SelectedCustomers Is Nothing Then
 					Exit Sub
 				End If

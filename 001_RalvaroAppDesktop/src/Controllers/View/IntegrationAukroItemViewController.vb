@@ -160,10 +160,10 @@ Namespace Controllers.View
                                                                ' is set, the offer keeps the form and prices the
                                                                ' factory gave it.
                                                                If auctionListing Then
-                                                                   offer.Form = IntegrationAukroOffer.FormType.AuctionSale
+                                                                   offer.Form = IntegrationAukroOffer.FormType.AUCTION
                                                                    offer.PriceStart = item.Price
                                                                ElseIf buyNowListing Then
-                                                                   offer.Form = IntegrationAukroOffer.FormType.PriceBuyNow
+                                                                   offer.Form = IntegrationAukroOffer.FormType.BUYNOW
                                                                    offer.PriceBuyNow = item.Price
                                                                End If
                                                                handler.Execute(sessionID, offer, activationDate)

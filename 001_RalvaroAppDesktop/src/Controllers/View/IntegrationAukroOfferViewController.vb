@@ -96,7 +96,7 @@ Namespace Controllers.View
                     Dim SelectedOffer = (From x In Database.IntegrationAukroOffer Where WhereByPrimaryKey.Contains(x.Id)).ToList()
 
                     ' Pokud se vystavuje jiný záznam, než standardní (nový) 
-                    If Not SelectedOffer.Any(Function(o) o.Items.Any(Function(i) Not i.IdStatus = IntegrationAukroItem.StatusType.Offered)) OrElse MessageBox.Show("Označené zboží je již vystaveno. Přejete si pokračovat?", "Vystavení nabídek na Aukro.cz", MessageBoxButtons.YesNo, MessageBoxIcon.Error) = DialogResult.Yes Then
+                    If Not SelectedOffer.Any(Function(o) o.Items.Any(Function(i) Not i.IdStatus = IntegrationAukroItem.StatusType.ENDED)) OrElse MessageBox.Show("Označené zboží je již vystaveno. Přejete si pokračovat?", "Vystavení nabídek na Aukro.cz", MessageBoxButtons.YesNo, MessageBoxIcon.Error) = DialogResult.Yes Then
 
                         ' Spacing by an interval only makes sense for several offers, so the
                         ' dialog enables it only when more than one offer is selected.

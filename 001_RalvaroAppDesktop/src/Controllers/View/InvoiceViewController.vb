@@ -108,10 +108,10 @@ Namespace Controllers.View
       ' Selection can change before GetToolBar has run, so there may be no toolbar to update yet.
       If ToolBar IsNot Nothing Then
         Dim SelectedType As Ralvaro.Model.InvoiceType? = GetSelectedInvoiceType()
-        ' Credit notes can be made only from an Invoice or TaxInvoice. With no current row or no
+        ' Credit notes can be made only from an Invoice or Tax. With no current row or no
         ' TypeId column, the button stays disabled.
         ToolBar.CreditButton.Enabled = SelectedType.HasValue _
-              AndAlso {Ralvaro.Model.InvoiceType.Invoice, Ralvaro.Model.InvoiceType.TaxInvoice}.Contains(SelectedType.Value)
+              AndAlso {Ralvaro.Model.InvoiceType.Invoice, Ralvaro.Model.InvoiceType.Tax}.Contains(SelectedType.Value)
       End If
     End Sub
 
@@ -152,15 +152,15 @@ Namespace Controllers.View
     End Sub
 
     Private Sub ToolBar_CreateProformaInvoiceButtonClicked(e As EventArgs)
-      CreateController.Create(Ralvaro.Model.InvoiceType.ProformaInvoice)
+      CreateController.Create(Ralvaro.Model.InvoiceType.Proforma)
     End Sub
 
     Private Sub ToolBar_CreateTaxInvoiceButtonClicked(e As EventArgs)
-      CreateController.Create(Ralvaro.Model.InvoiceType.TaxInvoice)
+      CreateController.Create(Ralvaro.Model.InvoiceType.Tax)
     End Sub
 
     Private Sub ToolBar_CreateCreditInvoiceButtonClicked(e As EventArgs)
-      CreateController.Create(Ralvaro.Model.InvoiceType.CreditInvoice)
+      CreateController.Create(Ralvaro.Model.InvoiceType.Credit)
     End Sub
 
     Private ReadOnly ProductFactory As New ProductFactory()
@@ -236,7 +236,7 @@ Namespace Controllers.View
       Using Db As New RalvaroContext
         Dim InvoiceSelection As IEnumerable(Of Ralvaro.Platform.Database.Invoice) = TaskRunner.Execute(Of IEnumerable(Of Ralvaro.Platform.Database.Invoice))("Vyčkejte prosím...", Function() Helpers.AdvancedGridViewHelper.GetSelectedEntities(Of Ralvaro.Platform.Database.Invoice)("invoice", Db, Grid))
         If InvoiceSelection IsNot Nothing Then
-          Dim FileName As String = Helper.SaveFile(New FileDialogQuery With {.FileName = String.Format("{0}.money.xml", Date.Today.ToString("yyyy-MM-dd")), .Type = FileType.MoneyXml})
+          Dim FileName As String = Helper.SaveFile(New FileDialogQuery With {.FileName = String.Format("{0}.money.xml", Date.Today.ToString("yyyy-MM-dd")), .Type = FileType.XML})
           If FileName IsNot Nothing Then
             Dim Serializer As New Xml.Serialization.XmlSerializer(GetType(Ralvaro.Platform.Integration.Money.MoneyData))
             Dim Handler As New Ralvaro.Platform.Integration.Money.MoneyS3ExportHandler(Db)

@@ -17,7 +17,7 @@ Friend Class PaymentViewController
     Private ReadOnly BankFactory As BankPaymentFactory
     Private ReadOnly CashFactory As CashPaymentFactory
 
-    Private ReadOnly RemoveController As EntityRemoveHandler(Of Platform.Database.Payment)
+    Private ReadOnly RemoveController As EntityRemoveHandler(Of Ralvaro.Platform.Database.Payment)
     Private ReadOnly Grid As System.Windows.Forms.DataGridView
     Private ReadOnly PrimaryKeyResolver As PrimaryKeyResolver
     Private ReadOnly PrimaryKeySelector As PrimaryKeySelector
@@ -30,7 +30,7 @@ Friend Class PaymentViewController
         CashFactory = New CashPaymentFactory
         PrimaryKeyResolver = New PrimaryKeyResolver(Grid)
         PrimaryKeySelector = New PrimaryKeySelector(Grid)
-        RemoveController = New EntityRemoveHandler(Of Platform.Database.Payment)(PrimaryKeyResolver)
+        RemoveController = New EntityRemoveHandler(Of Ralvaro.Platform.Database.Payment)(PrimaryKeyResolver)
         ' Refresh requests from the remove handler are passed on as this controller's own.
         AddHandler RemoveController.RefreshRequest, Sub()
                                                         RaiseEvent RefreshRequest(Me)
@@ -109,7 +109,7 @@ Friend Class PaymentViewController
 
     Private Sub ToolBar_CreateBankPaymentButtonClicked(e As EventArgs)
         Using dbContext As New RalvaroContext
-            Dim Payment As Platform.Database.BankPayment = Me.BankFactory.Create(dbContext)
+            Dim Payment As Ralvaro.Platform.Database.BankPayment = Me.BankFactory.Create(dbContext)
             Dim FormResult As DialogResult = New Form.BankPaymentFormController(dbContext).ShowDialog(Payment)
             If FormResult = DialogResult.OK Then
                 ' The factory-made payment is only added when the dialog returns OK. On cancel it
@@ -126,7 +126,7 @@ Friend Class PaymentViewController
 
     Private Sub ToolBar_CreateCashPaymentButtonClicked(e As EventArgs)
         Using dbContext As New RalvaroContext
-            Dim Payment As Platform.Database.CashPayment = Me.CashFactory.Create(dbContext)
+            Dim Payment As Ralvaro.Platform.Database.CashPayment = Me.CashFactory.Create(dbContext)
             Dim FormResult As DialogResult = New Form.CashPaymentFormController(dbContext).ShowDialog(Payment)
             If FormResult = DialogResult.OK Then
                 dbContext.Payment.Add(Payment)
@@ -143,16 +143,16 @@ Friend Class PaymentViewController
         ' generic form.
         If PrimaryKey IsNot Nothing AndAlso PrimaryKey.Length = 1 Then
             Using dbContext As New RalvaroContext
-                Dim Payment As Platform.Database.Payment = dbContext.Payment.Find(PrimaryKey)
+                Dim Payment As Ralvaro.Platform.Database.Payment = dbContext.Payment.Find(PrimaryKey)
                 If Payment IsNot Nothing Then
-                    If TypeOf Payment Is Platform.Database.BankPayment Then
+                    If TypeOf Payment Is Ralvaro.Platform.Database.BankPayment Then
                         If New Form.BankPaymentFormController(dbContext).ShowDialog(Payment) = DialogResult.OK Then
                             dbContext.SaveChanges()
                             RaiseEvent RefreshRequest(Me)
                         End If
                         ' Return so the generic edit form does not open after the typed dialog.
                         Return
-                    ElseIf TypeOf Payment Is Platform.Database.CashPayment Then
+                    ElseIf TypeOf Payment Is Ralvaro.Platform.Database.CashPayment Then
                         If New Form.CashPaymentFormController(dbContext).ShowDialog(Payment) = DialogResult.OK Then
                             dbContext.SaveChanges()
                             RaiseEvent RefreshRequest(Me)
@@ -184,7 +184,7 @@ Friend Class PaymentViewController
 
     Private Sub ToolBar_PairButtonClicked(e As EventArgs)
         Using dbContext As New RalvaroContext
-            Dim Payments As List(Of Platform.Database.Payment) = Helpers.AdvancedGridViewHelper.GetSelectedEntities(Of Platform.Database.Payment)("payment", dbContext, Grid)
+            Dim Payments As List(Of Ralvaro.Platform.Database.Payment) = Helpers.AdvancedGridViewHelper.GetSelectedEntities(Of Ralvaro.Platform.Database.Payment)("payment", dbContext, Grid)
             If Payments Is Nothing Then
                 Return
             End If
@@ -212,9 +212,9 @@ Friend Class PaymentViewController
     End Sub
 
     Private Sub ToolBar_NotPairButtonClicked(e As EventArgs)
-        Dim Payments As List(Of Platform.Database.Payment)
+        Dim Payments As List(Of Ralvaro.Platform.Database.Payment)
         Using dbContext As New RalvaroContext
-            Payments = Helpers.AdvancedGridViewHelper.GetSelectedEntities(Of Platform.Database.Payment)("payment", dbContext, Grid)
+            Payments = Helpers.AdvancedGridViewHelper.GetSelectedEntities(Of Ralvaro.Platform.Database.Payment)("payment", dbContext, Grid)
             If Payments IsNot Nothing Then
                 For Each Payment In Payments
                     ' Clearing both links unpairs the payment from its order and its invoice at

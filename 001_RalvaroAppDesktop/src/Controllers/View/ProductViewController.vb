@@ -377,7 +377,7 @@ Friend Class ProductViewController
         Dim CurrentQuantityWithoutConfiguration As Decimal = Product.QuantityStock
 
         'Process buys
-        For Each Buy In Product.BuyItemCollection.OrderByDescending(Function(x) x.Date).ToList
+        For Each Buy As BuyItem In Product.BuyItemCollection.OrderByDescending(Function(x) x.Date).ToList
             'Calculate used quantity and value
             Dim UsedQuantityWithoutConfiguration As Decimal = Math.Min(CurrentQuantityWithoutConfiguration, Buy.QuantityWithoutConfiguration)
 
@@ -424,8 +424,8 @@ Friend Class ProductViewController
     ''' current price. Both the key and the navigation properties are set, so the item is linked
     ''' whether read by Id or by reference.
     ''' </summary>
-    Private Function CreateBuys(Products As IList(Of Product), DB As Ralvaro.Platform.Database.Context) As IList(Of Buy)
-        Dim Buys As New List(Of Buy)
+    Private Function CreateBuys(Products As IList(Of Product), DB As Ralvaro.Platform.Database.Context) As IList(Of Ralvaro.Platform.Database.Buy)
+        Dim Buys As New List(Of Ralvaro.Platform.Database.Buy)
         Dim Factory As New BuyFactory
 
         For Each Product In Products

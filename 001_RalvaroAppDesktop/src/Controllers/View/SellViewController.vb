@@ -680,7 +680,7 @@ Namespace Controllers.View
         End Sub
 
         Private Sub ToolBar_ProformaInvoiceCreateButtonClicked(e As EventArgs)
-            CreateInvoices(InvoiceType.ProformaInvoice)
+            CreateInvoices(InvoiceType.Proforma)
         End Sub
 
         Private Sub ToolBar_InvoiceDisplayButtonClicked(e As EventArgs)
@@ -750,7 +750,7 @@ Namespace Controllers.View
         ''' </summary>
         Private Function CreateTaxInvoices(Sells As IList(Of Sell), DB As Ralvaro.Platform.Database.Context) As IList(Of Ralvaro.Platform.Database.Invoice)
             Dim Resolver As New InvoicePrefixResolver(DB)
-            Dim Prefix As InvoicePrefix = Resolver.Resolve(InvoiceType.TaxInvoice)
+            Dim Prefix As InvoicePrefix = Resolver.Resolve(InvoiceType.Tax)
             If Prefix IsNot Nothing Then
                 Dim Container As New List(Of Ralvaro.Platform.Database.Invoice)
                 Dim Factory As New InvoiceFactory
@@ -773,7 +773,7 @@ Namespace Controllers.View
 
 #Region "BuyHandler"
         ''' <summary>
-        ''' For each Debt item, turns the unit-less quantity into individual product units. It then
+        ''' For each Product item, turns the unit-less quantity into individual product units. It then
         ''' links every unit of the item to a buy item. ResolveBuy creates a new Buy for every item.
         ''' </summary>
         Private Sub ToolBar_CreateBuyButtonClicked(sender As Object, e As EventArgs)
@@ -785,11 +785,11 @@ Namespace Controllers.View
                     For Each Sell As Sell In Sells
                         For Each Item As SellItem In Sell.ItemCollection.Where(
                             Function(x)
-                                Return x.Type = SellItemType.Debt
+                                Return x.Type = SellItemType.Product
                             End Function
                         )
 
-                            Dim Buy As Buy = ResolveBuy(Item, Context)
+                            Dim Buy As Ralvaro.Platform.Database.Buy = ResolveBuy(Item, Context)
                             Dim BuyItem As BuyItem = ResolveBuyItem(Item, Buy, Context)
                             ' Items whose buy item has no product are left unchanged.
                             If BuyItem.Product IsNot Nothing Then
@@ -881,11 +881,11 @@ Namespace Controllers.View
             End Using
         End Sub
 
-        Private Function ResolveBuy(SellItem As SellItem, DB As Ralvaro.Platform.Database.Context) As Buy
+        Private Function ResolveBuy(SellItem As SellItem, DB As Ralvaro.Platform.Database.Context) As Ralvaro.Platform.Database.Buy
             Return BuyFactory.Create(DB)
         End Function
 
-        Private Function ResolveBuyItem(SellItem As SellItem, Buy As Buy, DB As Ralvaro.Platform.Database.Context) As BuyItem
+        Private Function ResolveBuyItem(SellItem As SellItem, Buy As Ralvaro.Platform.Database.Buy, DB As Ralvaro.Platform.Database.Context) As BuyItem
             ' Reuses a buy item only when it refers to the same product instance. Otherwise it
             ' adds a new one with quantity 0 and the order line's title and price.
             Dim ExistingBuyItem As BuyItem = Buy.ItemCollection.FirstOrDefault(Function(x) x.Product Is SellItem.Product)
@@ -1031,17 +1031,17 @@ Namespace Controllers.View
                     If Sells IsNot Nothing Then
 
                         Dim ExportableSells As IEnumerable(Of IExportable)
-                        ' The sell_item view exports one row per order line, leaving out Delivery
+                        ' The sell_item view exports one row per order line, leaving out Postage
                         ' lines. Any other view exports one row per order.
                         If SelectedTemplate.View.Id <> "sell_item" Then
                             ExportableSells = Sells.Cast(Of IExportable)
                         Else
-                            ExportableSells = Sells.SelectMany(Function(x) x.ItemCollection.Where(Function(i) i.Type <> SellItemType.Delivery)).Cast(Of IExportable).ToList
+                            ExportableSells = Sells.SelectMany(Function(x) x.ItemCollection.Where(Function(i) i.Type <> SellItemType.Postage)).Cast(Of IExportable).ToList
                         End If
 
                         Dim FileName As String = Helper.SaveFile(New FileDialogQuery With {
                             .FileName = String.Format("objednavky-{0:yyyy-MM-dd}.ralvaro.xlsx", Date.Today),
-                            .Type = FileType.Excel2007File
+                            .Type = FileType.XLSX
                         })
                         If FileName IsNot Nothing Then
                             Using Stream As New FileStream(FileName, FileMode.Create)

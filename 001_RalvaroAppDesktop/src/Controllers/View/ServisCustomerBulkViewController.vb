@@ -11,6 +11,7 @@ Imports Ralvaro.Model
 Imports Ralvaro.Platform.Database
 Imports Ralvaro.Platform.Database.Factories
 Imports Ralvaro.App.Desktop.Controllers.View
+Imports Context = Ralvaro.Platform.Database.Context
 
 Namespace Controllers.View
 ''' <summary>
@@ -27,11 +28,11 @@ Friend Class ServisCustomerBulkViewController
     Private ReadOnly ModifyController As ServisCustomerBulkModifyController
     Private ReadOnly RemoveController As EntityRemoveHandler(Of CustomerServisBulk)
 
-    Private ReadOnly Grid As DataGridView
+    Private ReadOnly Grid As System.Windows.Forms.DataGridView
 
     Private Property ToolBar As ServisCustomerBulkToolBar
 
-    Public Sub New(Grid As DataGridView)
+    Public Sub New(Grid As System.Windows.Forms.DataGridView)
         Me.Grid = Grid
 
         ' Resolver and selector both work on this grid. Edit and remove read the current row's key

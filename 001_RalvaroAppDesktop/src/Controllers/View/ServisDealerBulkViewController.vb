@@ -10,6 +10,7 @@ Imports Ralvaro.Platform.Database
 Imports Ralvaro.Platform.Database.Factories
 Imports Ralvaro.Model
 Imports System.Data.Entity
+Imports Context = Ralvaro.Platform.Database.Context
 
 Namespace Controllers.View
 ''' <summary>
@@ -24,11 +25,11 @@ Class ServisDealerBulkViewController
     Private ReadOnly CreateController As ServisDealerBulkCreateController
     Private ReadOnly ModifyController As ServisDealerBulkModifyController
     Private ReadOnly RemoveController As EntityRemoveHandler(Of DealerServisBulk)
-    Private ReadOnly Grid As DataGridView
+    Private ReadOnly Grid As System.Windows.Forms.DataGridView
 
     Private Property ToolBar As ServisDealerBulkToolBar
 
-    Public Sub New(Grid As DataGridView)
+    Public Sub New(Grid As System.Windows.Forms.DataGridView)
         Me.Grid = Grid
 
         Dim PrimaryKeyResolver = New PrimaryKeyResolver(Grid)

@@ -25,7 +25,7 @@ Partial Class ItemPairForm
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Me.ToolStripContainer1 = New System.Windows.Forms.ToolStripContainer()
-        Me.Grid = New Ralvaro.BasicGridView(Me.components)
+        Me.Grid = New Ralvaro.App.Desktop.BasicGridView(Me.components)
         Me.toolMain = New System.Windows.Forms.ToolStrip()
         Me.tsbOK = New System.Windows.Forms.ToolStripButton()
         Me.tsbCancel = New System.Windows.Forms.ToolStripButton()
@@ -158,7 +158,7 @@ Partial Class ItemPairForm
     Friend WithEvents toolMain As System.Windows.Forms.ToolStrip
     Friend WithEvents tsbOK As System.Windows.Forms.ToolStripButton
     Friend WithEvents tsbCancel As System.Windows.Forms.ToolStripButton
-    Friend WithEvents Grid As Ralvaro.BasicGridView
+    Friend WithEvents Grid As Ralvaro.App.Desktop.BasicGridView
     Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
     Friend WithEvents tsbPair As ToolStripButton
     Friend WithEvents tsbNotPair As ToolStripButton

@@ -75,7 +75,7 @@ Public Class ItemPairForm
 
     Private Sub tsbPair_Click(sender As Object, e As EventArgs) Handles tsbPair.Click
         If (Me.Grid.CurrentRow IsNot Nothing) Then
-            Dim NewProduct = New Desktop.SelectForm("product", Database, Nothing).GetSelectedEntity(Of Product)()
+            Dim NewProduct = New Forms.SelectForm("product", Database, Nothing).GetSelectedEntity(Of Ralvaro.Platform.Database.Product)()
             If (NewProduct IsNot Nothing) Then
                 With CType(Me.Grid.CurrentRow.DataBoundItem, BuyItem)
                     ' Find loads the product from this form's Database, so the item points to an

@@ -1,7 +1,7 @@
 Namespace Forms.Category
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class SelectParameterForm
-    Inherits Ralvaro.App.Desktop.Forms.BindingForm
+    Inherits Ralvaro.App.Desktop.BindingForm
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -21,6 +21,7 @@ Partial Class InvoiceToolBar
     ''' toolbar.
     ''' </summary>
     Public Sub New(DB As Model.Context)
+        MyBase.New()
         Me.InitializeComponent()
 
         'Druhy dokladů
@@ -84,10 +85,10 @@ Partial Class InvoiceToolBar
 #End Region
 
 
-    Public Sub EntitySelected(Entity As Platform.Database.Invoice)
+    Public Sub EntitySelected(Entity As Ralvaro.Platform.Database.Invoice)
         ' Only these types can be credited, so any other type disables CreditButton.
         Dim CreditableTypes As Model.InvoiceType() = New Model.InvoiceType() {
-         Model.InvoiceType.Bill,
+         Model.InvoiceType.Invoice,
          Model.InvoiceType.Tax
         }
         ' A selection without a prefix leaves CreditButton in the state set by the previous

@@ -10,7 +10,7 @@ Namespace Forms.Entity
         ''' </summary>
         Protected MustOverride ReadOnly Property EntityType As String
 
-        Sub New(Entity As Object, Grid As BasicGridView, Database As Platform.Database.Context)
+        Sub New(Entity As Object, Grid As BasicGridView, Database As Ralvaro.Platform.Database.Context)
             MyBase.New(Entity, Grid, Database)
 
             Me.InitializeComponent()
@@ -42,13 +42,13 @@ Namespace Forms.Entity
                     ' an error and send nothing. For example, "5" sends 5 and "0" is rejected.
                     If Integer.TryParse(InputForm.Input, NewQuantity) AndAlso NewQuantity > 0 Then
                         ' Sends one change for one item. The value is the number entered.
-                        Dim Args As New Platform.Integration.Aukro.AukroItemChangeArgs With {.ItemCollection = {AukroItem},
-                                                                                             .ChangeCollection = New List(Of Platform.Integration.Aukro.IAukroItemChangeModel) From {New Platform.Integration.Aukro.AukroItemQuantityChangeModel With {.Type = Platform.Integration.Aukro.AukroItemQuantityChangeType.Change,
+                        Dim Args As New Ralvaro.Platform.Integration.Aukro.AukroItemChangeArgs With {.ItemCollection = {AukroItem},
+                                                                                             .ChangeCollection = New List(Of Ralvaro.Platform.Integration.Aukro.IAukroItemChangeModel) From {New Ralvaro.Platform.Integration.Aukro.AukroItemQuantityChangeModel With {.Type = Ralvaro.Platform.Integration.Aukro.AukroItemQuantityChangeType.Absolute,
                                                                                                                                                                                                                        .Value = NewQuantity}}}
                         ' The handler is disposed when the Using block ends, so its task must
                         ' finish before then.
-                        Using Change As New Platform.Integration.Aukro.AukroItemChangeHandler(Me.Database)
-                            WinFormToolkit.TaskRunner.Execute(Of Platform.Integration.Aukro.AukroItemChangeResult)("Změna nabídky na Aukro.cz...", Function() Change.Execute(Args))
+                        Using Change As New Ralvaro.Platform.Integration.Aukro.AukroItemChangeHandler(Me.Database)
+                            WinFormToolkit.TaskRunner.Execute(Of Ralvaro.Platform.Integration.Aukro.AukroItemChangeResult)("Změna nabídky na Aukro.cz...", Function() Change.Execute(Args))
                         End Using
                         ' Reloads the grid so the row shows the state after the change.
                         Me.Grid.RefreshView()
@@ -66,9 +66,9 @@ Namespace Forms.Entity
         Private Sub tsbCancelOffer_Click(sender As Object, e As EventArgs) Handles tsbCancel.Click
             Dim AukroItem As IntegrationAukroItem = Helpers.BasicGridViewHelper.GetSelectedEntity(Of IntegrationAukroItem)(Me.Grid)
             If AukroItem IsNot Nothing Then
-                Dim Args As New Platform.Integration.Aukro.AukroItemCancelArgs With {.ItemCollection = {AukroItem}}
-                Using Cancel As New Platform.Integration.Aukro.AukroItemCancelHandler(Me.Database)
-                    WinFormToolkit.TaskRunner.Execute(Of Platform.Integration.Aukro.AukroItemCancelResult)("Ukončení nabídky na Aukro.cz...", Function() Cancel.Execute(Args))
+                Dim Args As New Ralvaro.Platform.Integration.Aukro.AukroItemCancelArgs With {.ItemCollection = {AukroItem}}
+                Using Cancel As New Ralvaro.Platform.Integration.Aukro.AukroItemCancelHandler(Me.Database)
+                    WinFormToolkit.TaskRunner.Execute(Of Ralvaro.Platform.Integration.Aukro.AukroItemCancelResult)("Ukončení nabídky na Aukro.cz...", Function() Cancel.Execute(Args))
                 End Using
                 Me.Grid.RefreshView()
             End If

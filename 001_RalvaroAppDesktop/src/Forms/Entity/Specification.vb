@@ -9,12 +9,12 @@ Namespace Forms.Entity
         Public MustOverride Function GetToolbar(Grid As BasicGridView) As Toolbar
         Public MustOverride Function GetDatasource() As Object
 
-        Public ReadOnly Property Database As Platform.Database.Context
+        Public ReadOnly Property Database As Ralvaro.Platform.Database.Context
         ''' <summary>
         ''' Typed as Object, so subclasses cast it to their own entity type.
         ''' </summary>
         Public ReadOnly Property Entity As Object
-        Sub New(Database As Platform.Database.Context, Entity As Object)
+        Sub New(Database As Ralvaro.Platform.Database.Context, Entity As Object)
             Me._Database = Database
             Me._Entity = Entity
         End Sub

@@ -6,7 +6,7 @@ Namespace Forms.Entity
 Friend MustInherit Class Toolbar
     Inherits ToolStrip
 
-    Friend Database As Platform.Database.Context
+    Friend Database As Ralvaro.Platform.Database.Context
     Friend Entity As Object
 
     Friend WithEvents Grid As BasicGridView
@@ -16,7 +16,8 @@ Friend MustInherit Class Toolbar
     ''' </summary>
     Protected MustOverride Sub OpenRow()
 
-    Public Sub New(ByVal Entity As Object, ByVal Grid As BasicGridView, ByVal Database As Platform.Database.Context)
+    Public Sub New(ByVal Entity As Object, ByVal Grid As BasicGridView, ByVal Database As Ralvaro.Platform.Database.Context)
+        MyBase.New()
         ' Assigning the WithEvents field wires up the Handles clauses on Grid, both here and in
         ' derived toolbars.
         Me.Grid = Grid
@@ -24,7 +25,7 @@ Friend MustInherit Class Toolbar
         Me.Entity = Entity
     End Sub
 
-    Public Sub New(ByVal Entity As Object, ByVal Grid As BasicGridView, ByVal Database As Platform.Database.Context,
+    Public Sub New(ByVal Entity As Object, ByVal Grid As BasicGridView, ByVal Database As Ralvaro.Platform.Database.Context,
                    ByVal ParamArray items() As ToolStripItem)
 
         MyBase.New(items)

@@ -8,7 +8,7 @@ Namespace Forms.Integration
         Implements IForm(Of ViewModels.Shop.Aukro.OfferViewModel)
 
         Private ConfigurationFormController As ShopAukroOfferProductConfigurationFormController
-        Private ShipmentBLV As Equin.ApplicationFramework.BindingListView(Of Platform.Database.IntegrationAukroOfferShipment)
+        Private ShipmentBLV As Equin.ApplicationFramework.BindingListView(Of Ralvaro.Platform.Database.IntegrationAukroOfferShipment)
 
 
         ''' <summary>
@@ -122,7 +122,7 @@ Namespace Forms.Integration
         ''' "A" gives "A &gt; B". A parent whose name is empty is skipped, and Nothing gives an
         ''' empty string.
         ''' </summary>
-        Private Function GetCategoryName(ByVal Category As Platform.Database.IntegrationAukroCategory) As String
+        Private Function GetCategoryName(ByVal Category As Ralvaro.Platform.Database.IntegrationAukroCategory) As String
             If Not Category Is Nothing Then
                 Dim ParentsName As String = GetCategoryName(Category.Parent)
                 If ParentsName = String.Empty Then
@@ -200,7 +200,7 @@ Namespace Forms.Integration
             Next
         End Sub
 
-        Private Function GetImagesToChoose() As List(Of Platform.Database.ProductImage)
+        Private Function GetImagesToChoose() As List(Of Ralvaro.Platform.Database.ProductImage)
 
         End Function
 

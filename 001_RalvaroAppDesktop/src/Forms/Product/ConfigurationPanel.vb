@@ -9,12 +9,12 @@ Namespace Forms.Product
 Friend Class ConfigurationPanel
 
     Private Controller As ProductFormController
-    Private Model As Platform.Database.Product
+    Private Model As Ralvaro.Platform.Database.Product
 
     ''' <summary>
     ''' Must run before any double-click, since it creates Controller.
     ''' </summary>
-    Public Sub LoadData(ByVal Product As Platform.Database.Product, ByVal DB As Ralvaro.Model.Context)
+    Public Sub LoadData(ByVal Product As Ralvaro.Platform.Database.Product, ByVal DB As Ralvaro.Model.Context)
         'Init
         Controller = New App.Desktop.Controllers.Form.ProductFormController(DB)
 
@@ -23,7 +23,7 @@ Friend Class ConfigurationPanel
         ' Must stay before DataSource is set, or the grid builds a column for every Product
         ' property instead of using the saved layout.
         ConfigurationBGV.AutoGenerateColumns = False
-        ConfigurationBGV.DataSource = New BindingListView(Of Platform.Database.Product)(Product.ChildProductCollection)
+        ConfigurationBGV.DataSource = New BindingListView(Of Ralvaro.Platform.Database.Product)(Product.ChildProductCollection)
         ' Needs ViewProvider set first.
         ConfigurationBGV.LoadView()
 
@@ -34,7 +34,7 @@ Friend Class ConfigurationPanel
     End Sub
 
     Private Sub ConfigurationBGV_CellMouseDoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles ConfigurationBGV.CellMouseDoubleClick
-        Dim SelectedEntity = BasicGridViewHelper.GetSelectedEntity(Of Platform.Database.Product)(ConfigurationBGV)
+        Dim SelectedEntity = BasicGridViewHelper.GetSelectedEntity(Of Ralvaro.Platform.Database.Product)(ConfigurationBGV)
         If Not SelectedEntity Is Nothing Then
             Dim Result = Controller.ShowDialog(SelectedEntity)
             If Result = DialogResult.OK Then

@@ -15,13 +15,13 @@ Friend Class DetailForm
         ProcessTabKey(False)
         ' VatComboBox has no data binding, so the rate is copied by hand. With nothing selected,
         ' Convert.ToByte(Nothing) gives 0.
-        CType(DataSource, Platform.Database.Product).Vat = Convert.ToByte(VatComboBox.SelectedValue)
+        CType(DataSource, Ralvaro.Platform.Database.Product).Vat = Convert.ToByte(VatComboBox.SelectedValue)
         If DepositCheckBox.Checked Then
-            CType(DataSource, Platform.Database.Product).Deposit = DepositTextBox.Value
+            CType(DataSource, Ralvaro.Platform.Database.Product).Deposit = DepositTextBox.Value
         Else
             ' Unchecked means no fixed amount, so Deposit is cleared rather than set to the box's
             ' value.
-            CType(DataSource, Platform.Database.Product).Deposit = Nothing
+            CType(DataSource, Ralvaro.Platform.Database.Product).Deposit = Nothing
         End If
         DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub
@@ -42,12 +42,12 @@ Friend Class DetailForm
                             Select New ViewModels.KeyValueViewModel(Of Byte, String) With {
                                 .Key = x.Value,
                                 .Value = String.Format("{0} %", x.Value)}).ToList()
-        VatComboBox.SelectedValue = CType(DataSource, Platform.Database.Product).Vat
+        VatComboBox.SelectedValue = CType(DataSource, Ralvaro.Platform.Database.Product).Vat
         ' Checked is set before Value because the CheckedChanged handler overwrites the value with
         ' the default when unchecked.
-        DepositCheckBox.Checked = CType(DataSource, Platform.Database.Product).Deposit.HasValue
-        If CType(DataSource, Platform.Database.Product).Deposit.HasValue Then
-            DepositTextBox.Value = CType(DataSource, Platform.Database.Product).Deposit.Value
+        DepositCheckBox.Checked = CType(DataSource, Ralvaro.Platform.Database.Product).Deposit.HasValue
+        If CType(DataSource, Ralvaro.Platform.Database.Product).Deposit.HasValue Then
+            DepositTextBox.Value = CType(DataSource, Ralvaro.Platform.Database.Product).Deposit.Value
         Else
             DepositTextBox.Value = GetDefaultDepositValue()
         End If
@@ -61,7 +61,7 @@ Friend Class DetailForm
         ' Default deposit is the product price times the proforma percent from the first Setting
         ' row, over 100. Math.Round on a Decimal rounds half to even, so price 125 at 10 % gives
         ' 12.5, which becomes 12.
-        Return Math.Round((CType(DataSource, Platform.Database.Product).GetPrice() * CType(Database.Setting.First().InvoiceProformaPercent, Decimal)) / 100)
+        Return Math.Round((CType(DataSource, Ralvaro.Platform.Database.Product).GetPrice() * CType(Database.Setting.First().InvoiceProformaPercent, Decimal)) / 100)
     End Function
     Private Sub Me_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ParcelBGV.SaveView()

@@ -9,9 +9,9 @@ Friend Class DetailPanel
     Public Event ReleaseReturnRequest()
 
     Private DB As Context
-    Private Product As Platform.Database.Product
+    Private Product As Ralvaro.Platform.Database.Product
 
-    Public Sub LoadData(Product As Platform.Database.Product, DB As Context)
+    Public Sub LoadData(Product As Ralvaro.Platform.Database.Product, DB As Context)
         Me.DB = DB
         Me.Product = Product
         BindingSource.DataSource = Product

@@ -30,7 +30,7 @@ Partial Class ImagePanel
         Me.ToolTip = New System.Windows.Forms.ToolTip(Me.components)
         Me.ToolStripContainer3 = New System.Windows.Forms.ToolStripContainer()
         Me.ImageListView = New System.Windows.Forms.ListView()
-        Me.BasicGridView1 = New Ralvaro.App.Desktop.Forms.BasicGridView(Me.components)
+        Me.BasicGridView1 = New Ralvaro.App.Desktop.BasicGridView(Me.components)
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
         Me.tsbImageUpload = New System.Windows.Forms.ToolStripButton()
         Me.tsbImageDownload = New System.Windows.Forms.ToolStripButton()
@@ -190,7 +190,7 @@ Partial Class ImagePanel
     Friend WithEvents ToolStripContainer3 As System.Windows.Forms.ToolStripContainer
     Friend WithEvents ImageListView As System.Windows.Forms.ListView
     Friend WithEvents ImageList As System.Windows.Forms.ImageList
-    Friend WithEvents BasicGridView1 As Ralvaro.App.Desktop.Forms.BasicGridView
+    Friend WithEvents BasicGridView1 As Ralvaro.App.Desktop.BasicGridView
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
     Friend WithEvents tsbImageUpload As System.Windows.Forms.ToolStripButton
     Friend WithEvents tsbImageDownload As System.Windows.Forms.ToolStripButton

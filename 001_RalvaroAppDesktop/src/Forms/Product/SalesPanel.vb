@@ -4,13 +4,14 @@ Imports Ralvaro.Model
 Imports Ralvaro.Model.Extensions
 Imports Ralvaro.Platform.Database
 Imports Ralvaro.Platform.Database.Factories
+Imports Context = Ralvaro.Platform.Database.Context
 
 Namespace Forms.Product
 Friend Class SalesPanel
 
     Private DB As Context
 
-    Private Product As Platform.Database.Product
+    Private Product As Ralvaro.Platform.Database.Product
 
     Private BuyItemController As Form.BuyItemFormController
 
@@ -29,7 +30,7 @@ Friend Class SalesPanel
     ''' controllers stay Nothing until then.
     ''' </summary>
     Public Sub LoadData(
-                       ByVal Product As Platform.Database.Product,
+                       ByVal Product As Ralvaro.Platform.Database.Product,
                        ByVal DB As Context
                        )
         Me.DB = DB
@@ -43,9 +44,9 @@ Friend Class SalesPanel
         Me.SellDGV.ViewProvider = ViewProvider
 
         Me.BuyDGV.AutoGenerateColumns = False
-        Me.BuyDGV.DataSource = New Equin.ApplicationFramework.BindingListView(Of Platform.Database.BuyItem)(Product.BuyItemCollection)
+        Me.BuyDGV.DataSource = New Equin.ApplicationFramework.BindingListView(Of Ralvaro.Platform.Database.BuyItem)(Product.BuyItemCollection)
         Me.SellDGV.AutoGenerateColumns = False
-        Me.SellDGV.DataSource = New Equin.ApplicationFramework.BindingListView(Of Platform.Database.SellItem)(Product.SellItemCollection)
+        Me.SellDGV.DataSource = New Equin.ApplicationFramework.BindingListView(Of Ralvaro.Platform.Database.SellItem)(Product.SellItemCollection)
 
         ' Views are loaded only after the provider and data source are set, because the designer
         ' leaves ViewProvider as Nothing.

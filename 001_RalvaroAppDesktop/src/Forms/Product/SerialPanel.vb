@@ -10,7 +10,7 @@ Namespace Forms.Product
 Friend Class SerialPanel
 
     Private DB As Model.Context
-    Private Product As Platform.Database.Product
+    Private Product As Ralvaro.Platform.Database.Product
 
     Public Delegate Sub SuppressReturnRequestEventHandler()
     Public Event SuppressReturnRequest As SuppressReturnRequestEventHandler
@@ -26,7 +26,7 @@ Friend Class SerialPanel
 
         Me.DB = DB
         ' Throws InvalidCastException unless the given product is a Platform.Database.Product.
-        Me.Product = CType(CObj(Product), Platform.Database.Product)
+        Me.Product = CType(CObj(Product), Ralvaro.Platform.Database.Product)
 
         Me.SerialBGV.ViewProvider = New RalvaroViewProvider
         ' Must be set before ReloadData assigns the DataSource, or the grid generates a column for
@@ -43,7 +43,7 @@ Friend Class SerialPanel
     ''' Builds a fresh list each call, so run it again after quantities change.
     ''' </summary>
     Public Sub ReloadData()
-        Dim SerialList As New List(Of Platform.Database.ProductUnit)
+        Dim SerialList As New List(Of Ralvaro.Platform.Database.ProductUnit)
         For Each Item In Product.ProductUnitCollection
             ' Only units with a positive quantity are listed; zero or negative ones are left out.
             If Item.Quantity > 0 Then SerialList.Add(Item)

@@ -2,6 +2,7 @@ Imports Ralvaro.Model
 Imports Ralvaro.App.Desktop.Helpers
 Imports Ralvaro.Platform.Database
 Imports Equin.ApplicationFramework
+Imports Context = Ralvaro.Platform.Database.Context
 
 Namespace Forms.Product
 Class ServisPanel

@@ -23,7 +23,7 @@ Class InvoicePrefixSpecification
         End Get
     End Property
 
-    Public Sub New(Type As InvoiceType, DB As Platform.Database.Context)
+    Public Sub New(Type As InvoiceType, DB As Ralvaro.Platform.Database.Context)
         MyBase.New(DB)
         Me.Type = Type
     End Sub

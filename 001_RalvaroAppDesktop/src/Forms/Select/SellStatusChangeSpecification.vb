@@ -23,7 +23,7 @@ Class SellStatusChangeSpecification
         End Get
     End Property
 
-    Public Sub New(DB As Platform.Database.Context, StatusCollection As IList)
+    Public Sub New(DB As Ralvaro.Platform.Database.Context, StatusCollection As IList)
         MyBase.New(DB)
         Me.StatusCollection = StatusCollection
     End Sub

@@ -11,7 +11,7 @@ Namespace Forms.Select
         ''' <summary>
         ''' The context is shared with the caller, and every GetResult reads through it.
         ''' </summary>
-        Protected _DB As Platform.Database.Context
+        Protected _DB As Ralvaro.Platform.Database.Context
         ''' <summary>
         ''' Holds the last list returned. It only decides whether GetEntries must reload the items.
         ''' </summary>
@@ -22,7 +22,7 @@ Namespace Forms.Select
         Public MustOverride Function GetResult() As IList
 
 
-        Public Sub New(DB As Platform.Database.Context)
+        Public Sub New(DB As Ralvaro.Platform.Database.Context)
             _DB = DB
         End Sub
 
@@ -41,7 +41,7 @@ Namespace Forms.Select
                 Entities = GetResult()
                 ' From the second call on, every item is passed to Entry, so GetResult must return
                 ' entities that the context maps.
-                For Each Entity In Entities
+                For Each Entity As Object In Entities
                     _DB.Entry(Entity).Reload()
                 Next
             End If

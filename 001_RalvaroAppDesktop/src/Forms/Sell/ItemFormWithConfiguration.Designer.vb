@@ -58,7 +58,7 @@ Partial Class ItemFormWithConfiguration
         Me.AddExistingConfigurationButton = New System.Windows.Forms.ToolStripMenuItem()
         Me.EditConfigurationButton = New System.Windows.Forms.ToolStripButton()
         Me.RemoveConfigurationButton = New System.Windows.Forms.ToolStripButton()
-        Me.ConfigurationBGV = New Ralvaro.BasicGridView(Me.components)
+        Me.ConfigurationBGV = New Ralvaro.App.Desktop.BasicGridView(Me.components)
         CType(Me.SplitContainer1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SplitContainer1.Panel1.SuspendLayout()
         Me.SplitContainer1.Panel2.SuspendLayout()

@@ -72,7 +72,7 @@ Friend Class StatusForm
             .AllowPayment = PaymentAllowCheckBox.Checked
             ' An unchecked box stores Nothing whatever the combo shows, and LoadView checks the
             ' box only when a status is stored.
-            .OrderStatusAfterPay = If(ChangeStateCheckBox.Checked, CType(OrderStateNextComboBox.SelectedItem, Platform.Database.SellStatus), Nothing)
+            .OrderStatusAfterPay = If(ChangeStateCheckBox.Checked, CType(OrderStateNextComboBox.SelectedItem, Ralvaro.Platform.Database.SellStatus), Nothing)
             .Color = ColorPanel.BackColor
         End With
     End Sub

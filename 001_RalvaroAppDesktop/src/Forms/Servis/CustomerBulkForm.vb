@@ -127,10 +127,10 @@ Public Class CustomerBulkForm
             ' A claim counts as lacking a serial link when either product allows units and its
             ' quantity is above zero. One such claim is enough to ask.
             If (servis.IncomingProduct IsNot Nothing _
-                    AndAlso CType(servis.IncomingProduct, Product).AllowUnit _
+                    AndAlso CType(servis.IncomingProduct, Ralvaro.Platform.Database.Product).AllowUnit _
                     AndAlso servis.ProductInQuantity > 0) _
                OrElse (servis.OutgoingProduct IsNot Nothing _
-                    AndAlso CType(servis.OutgoingProduct, Product).AllowUnit _
+                    AndAlso CType(servis.OutgoingProduct, Ralvaro.Platform.Database.Product).AllowUnit _
                     AndAlso servis.ProductOutQuantity > 0) Then
 
                 hasQuantityWithoutSerial = True
@@ -271,7 +271,7 @@ Public Class CustomerBulkForm
 
     Private Sub tsbCopyAddress_Click(sender As Object, e As EventArgs) Handles tsbCopyAddress.Click
         ' The copy direction follows the visible address tab.
-        CustomerHelper.CopyAddress(InvAddressPanel, PostAddressPanel, AddressViewModelAdapter, CType(DataSource, ICustomer), If(tcAddress.SelectedTab Is tpInvAddress, CustomerHelper.DirectionType.Invoice, CustomerHelper.DirectionType.Postage), Database)
+        CustomerHelper.CopyAddress(InvAddressPanel, PostAddressPanel, AddressViewModelAdapter, CType(DataSource, ICustomer), If(tcAddress.SelectedTab Is tpInvAddress, CustomerHelper.DirectionType.InvToPost, CustomerHelper.DirectionType.PostToInv), Database)
     End Sub
 
     Private Sub tsbAddBlank_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbAdd.ButtonClick

@@ -142,7 +142,7 @@ Public Class CustomerForm
     End Sub
 
     Private Sub tsbCopyAddress_Click(sender As System.Object, e As System.EventArgs) Handles tsbCopyAddress.Click
-        CustomerHelper.CopyAddress(InvAddressPanel, PostAddressPanel, AddressViewModelAdapter, DataSource, If(tcAddress.SelectedTab Is tpInvAddress, CustomerHelper.DirectionType.InvoiceToPostage, CustomerHelper.DirectionType.PostageToInvoice), Database)
+        CustomerHelper.CopyAddress(InvAddressPanel, PostAddressPanel, AddressViewModelAdapter, DataSource, If(tcAddress.SelectedTab Is tpInvAddress, CustomerHelper.DirectionType.InvToPost, CustomerHelper.DirectionType.PostToInv), Database)
     End Sub
 
 

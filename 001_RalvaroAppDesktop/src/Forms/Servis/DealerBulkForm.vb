@@ -106,13 +106,13 @@ Public Class DealerBulkForm
             ' The first claim whose outgoing or incoming product has AllowUnit and a quantity
             ' above zero stops the scan. A missing product or a zero quantity never flags a claim.
             If Item.OutgoingProduct IsNot Nothing AndAlso
-                DirectCast(Item.OutgoingProduct, Product).AllowUnit AndAlso
+                DirectCast(Item.OutgoingProduct, Ralvaro.Platform.Database.Product).AllowUnit AndAlso
                 Item.ProductOutQuantity > 0 Then
                 hasEmptyProducts = True
                 Exit For
             Else
                 If Item.IncomingProduct IsNot Nothing AndAlso
-                    DirectCast(Item.IncomingProduct, Product).AllowUnit AndAlso
+                    DirectCast(Item.IncomingProduct, Ralvaro.Platform.Database.Product).AllowUnit AndAlso
                     Item.ProductInQuantity > 0 Then
                     hasEmptyProducts = True
                     Exit For
@@ -236,7 +236,7 @@ Public Class DealerBulkForm
             PostAddressPanel,
             AddressViewModelAdapter,
             DirectCast(DataSource, ICustomer),
-            If(tcAddress.SelectedTab Is tpInvAddress, CustomerHelper.DirectionType.InvoiceToPostage, CustomerHelper.DirectionType.PostageToInvoice),
+            If(tcAddress.SelectedTab Is tpInvAddress, CustomerHelper.DirectionType.InvToPost, CustomerHelper.DirectionType.PostToInv),
             Database)
     End Sub
 

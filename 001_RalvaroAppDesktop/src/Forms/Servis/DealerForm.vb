@@ -9,6 +9,7 @@ Imports Ralvaro.App.Desktop.Platform.Drawing
 Imports Ralvaro.App.Desktop.ViewModels
 Imports Ralvaro.Model
 Imports Ralvaro.Platform.Database
+Imports Context = Ralvaro.Platform.Database.Context
 
 Namespace Forms.Servis
   Public Class DealerForm
@@ -140,11 +141,11 @@ Namespace Forms.Servis
 
       Dim numberNoSerial As Boolean = False
       With CType(DataSource, ServisDealerBase)
-        If .IncomingProduct IsNot Nothing AndAlso CType(.IncomingProduct, Product).AllowUnit Then
+        If .IncomingProduct IsNot Nothing AndAlso CType(.IncomingProduct, Ralvaro.Platform.Database.Product).AllowUnit Then
           numberNoSerial = .ProductInQuantity > 0
         End If
 
-        If .OutgoingProduct IsNot Nothing AndAlso CType(.OutgoingProduct, Product).AllowUnit Then
+        If .OutgoingProduct IsNot Nothing AndAlso CType(.OutgoingProduct, Ralvaro.Platform.Database.Product).AllowUnit Then
           numberNoSerial = numberNoSerial OrElse .ProductOutQuantity > 0
         End If
       End With
@@ -194,7 +195,7 @@ Namespace Forms.Servis
       Dim select_window As New SelectForm("product", Me.Database, Nothing)
 
       ' Get the object
-      Dim selected As Product = CType(select_window.GetSelectedEntity(), Product)
+      Dim selected As Ralvaro.Platform.Database.Product = CType(select_window.GetSelectedEntity(), Ralvaro.Platform.Database.Product)
       If selected IsNot Nothing Then
         With CType(DataSource, ServisDealerBase)
           .ClearOutgoingItem()
@@ -248,7 +249,7 @@ Namespace Forms.Servis
       Using select_window As New SelectForm("product", Me.Database, Nothing)
 
         ' Get the object
-        Dim selected As Product = CType(select_window.GetSelectedEntity(), Product)
+        Dim selected As Ralvaro.Platform.Database.Product = CType(select_window.GetSelectedEntity(), Ralvaro.Platform.Database.Product)
         If selected IsNot Nothing Then
           With CType(DataSource, ServisDealerBase)
             .ClearIncomingItem()
@@ -304,7 +305,7 @@ Namespace Forms.Servis
         ' Outgoing
         Dim serialLayout As Boolean = False
         If .OutgoingProduct IsNot Nothing Then
-          serialLayout = CType(.OutgoingProduct, Product).AllowUnit
+          serialLayout = CType(.OutgoingProduct, Ralvaro.Platform.Database.Product).AllowUnit
         End If
         ' Panel1 must hold exactly one of the two panels. Clearing it first keeps a re-run from
         ' stacking both.
@@ -321,7 +322,7 @@ Namespace Forms.Servis
         ' Incoming
         serialLayout = False
         If .IncomingProduct IsNot Nothing Then
-          serialLayout = CType(.IncomingProduct, Product).AllowUnit
+          serialLayout = CType(.IncomingProduct, Ralvaro.Platform.Database.Product).AllowUnit
         End If
         splitIncoming.Panel1.Controls.Clear()
         If serialLayout Then

@@ -10,7 +10,7 @@ Friend Class ExternalPanel
 
 #Region "Fields"
     Private DB As RalvaroContext
-    Private Model As Platform.Database.Setting
+    Private Model As Ralvaro.Platform.Database.Setting
     Private SettingBS As BindingSource
     Private OrderStatusBS As New BindingSource
     Private OrderPaymentBS As New BindingSource
@@ -55,8 +55,8 @@ Friend Class ExternalPanel
         If OrderDeliveryComboBox.SelectedItem Is Nothing Then Return
         Dim selectedModel As Object = DeliveryTypeViewModelMapper.GetModel(CType(OrderDeliveryComboBox.SelectedItem, ComboBoxItemViewModel))
         If selectedModel Is Nothing Then Return
-        If TypeOf selectedModel Is Platform.DeliveryTypeDefinition Then
-            Me.Model.SellDefaultDeliveryTypeId = DirectCast(selectedModel, Platform.DeliveryTypeDefinition).Id
+        If TypeOf selectedModel Is Ralvaro.Platform.DeliveryTypeDefinition Then
+            Me.Model.SellDefaultDeliveryTypeId = DirectCast(selectedModel, Ralvaro.Platform.DeliveryTypeDefinition).Id
         End If
 
         ' Reloads the navigation property from the Id, which is unchanged when the selection is
@@ -68,7 +68,7 @@ Friend Class ExternalPanel
 #End Region
 #Region "Private Methods"
 
-    Private Function GetDeliveryTypeViewModel(Model As Platform.Database.DeliveryType, Collection As IEnumerable(Of IViewModel)) As IViewModel
+    Private Function GetDeliveryTypeViewModel(Model As Ralvaro.Platform.Database.DeliveryType, Collection As IEnumerable(Of IViewModel)) As IViewModel
         ' SingleOrDefault throws if two definitions share an Id. It gives Nothing when none match,
         ' so nothing is selected.
         Dim definition = My.Application.DefinitionRepository.DeliveryType.SingleOrDefault(Function(x) x.Id = Model.Id)

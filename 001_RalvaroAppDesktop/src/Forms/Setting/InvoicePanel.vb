@@ -63,7 +63,7 @@ Friend Class InvoicePanel
 
         ' Reads only entities tracked by the context, so prefixes added or removed here show up
         ' before anything is saved.
-        For Each Model In Me.DB.InvoicePrefix.Local.ToList
+        For Each Model As InvoicePrefix In Me.DB.InvoicePrefix.Local.ToList
             Dim item As New ListViewItem({Model.Id, Me.TypeAdapter.GetViewModel(Model.Type)})
             Me.ModelMapping(item) = Model
             Me.PrefixListView.Items.Add(item)

@@ -1,5 +1,6 @@
 Imports Ralvaro.App.Desktop.Adapters
 Imports Ralvaro.Platform.Database
+Imports Image = System.Drawing.Image
 
 Namespace Forms.Setting
 Partial Friend Class OwnerPanel

@@ -1,7 +1,7 @@
 Namespace Forms.Template
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class DocumentTemplateForm
-    Inherits Global.Ralvaro.App.Desktop.Forms.BindingForm
+    Inherits Global.Ralvaro.App.Desktop.BindingForm
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()>

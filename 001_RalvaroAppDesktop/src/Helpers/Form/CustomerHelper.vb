@@ -34,7 +34,7 @@ Namespace Helpers.Form
 
     End Sub
 
-    Public Shared Sub SelectCustomer(Form As BindingForm, InvoicePanel As AddressPanel, PostagePanel As AddressPanel, Adapter As AddressViewModelAdapter, Model As Platform.Database.ICustomer, DB As Model.Context)
+    Public Shared Sub SelectCustomer(Form As BindingForm, InvoicePanel As AddressPanel, PostagePanel As AddressPanel, Adapter As AddressViewModelAdapter, Model As Ralvaro.Platform.Database.ICustomer, DB As Model.Context)
 
       Dim Customer = CType((New SelectForm("customer", Form.Database, Nothing)).GetSelectedEntity(), Model.CustomerBase)
       If Customer IsNot Nothing Then
@@ -69,7 +69,7 @@ Namespace Helpers.Form
 
     End Sub
 
-    Public Shared Sub CopyAddress(InvoicePanel As AddressPanel, PostagePanel As AddressPanel, Adapter As AddressViewModelAdapter, Model As Platform.Database.ICustomer, Direction As DirectionType, DB As Model.Context)
+    Public Shared Sub CopyAddress(InvoicePanel As AddressPanel, PostagePanel As AddressPanel, Adapter As AddressViewModelAdapter, Model As Ralvaro.Platform.Database.ICustomer, Direction As DirectionType, DB As Model.Context)
 
       ' The source panel's view model is saved into both address types, so unsaved edits in the
       ' source panel survive. Unsaved edits in the other panel are overwritten.
@@ -95,7 +95,7 @@ Namespace Helpers.Form
 
     Private Shared Sub ClearCustomer(Form As BindingForm)
 
-      With CType(Form.DataSource, Platform.Database.ICustomer)
+      With CType(Form.DataSource, Ralvaro.Platform.Database.ICustomer)
         .Customer = Nothing
         .InvCompany = String.Empty
         .InvName = String.Empty
@@ -105,7 +105,7 @@ Namespace Helpers.Form
         .InvZip = String.Empty
         ' The country code and country navigation are reset together, so the code and the
         ' looked-up country row stay consistent.
-        .InvCountryCode = Platform.Database.CountryCode.CzechRepublic
+        .InvCountryCode = Ralvaro.Platform.Database.CountryCode.CzechRepublic
         .InvCountry = Form.Database.Country.Find(.InvCountryCode)
         .PostCompany = String.Empty
         .PostName = String.Empty
@@ -113,7 +113,7 @@ Namespace Helpers.Form
         .PostStreet = String.Empty
         .PostCity = String.Empty
         .PostZip = String.Empty
-        .PostCountryCode = Platform.Database.CountryCode.CzechRepublic
+        .PostCountryCode = Ralvaro.Platform.Database.CountryCode.CzechRepublic
         .PostCountry = Form.Database.Country.Find(.PostCountryCode)
         .Email = String.Empty
         .Phone = String.Empty

@@ -16,7 +16,7 @@ Namespace Helpers.Form
 
     Public Shared Sub Initialize(Form As BindingForm)
 
-      Dim Customer = CType(CType(Form.DataSource, IExportable).GetRelatedObject("customer"), Platform.Database.Customer)
+      Dim Customer = CType(CType(Form.DataSource, IExportable).GetRelatedObject("customer"), Ralvaro.Platform.Database.Customer)
 
       Dim ToolStrip = CType(Form.Controls.Find("tsMain", True).First(), ToolStrip)
       ' A linked customer locks the address box. Editing is unlocked again only through
@@ -28,9 +28,9 @@ Namespace Helpers.Form
 
     End Sub
 
-    Public Shared Sub SelectCustomer(Form As BindingForm, AddressPanel As AddressPanel, Adapter As SimpleAddressViewModelAdapter, Model As Platform.Database.ISimpleCustomer, DB As Platform.Database.Context)
+    Public Shared Sub SelectCustomer(Form As BindingForm, AddressPanel As AddressPanel, Adapter As SimpleAddressViewModelAdapter, Model As Ralvaro.Platform.Database.ISimpleCustomer, DB As Ralvaro.Platform.Database.Context)
 
-      Dim Customer = CType((New SelectForm("customer", Form.Database, Nothing)).GetSelectedEntity(), Platform.Database.Customer)
+      Dim Customer = CType((New SelectForm("customer", Form.Database, Nothing)).GetSelectedEntity(), Ralvaro.Platform.Database.Customer)
       If Customer IsNot Nothing Then
         ' A cancelled selection returns Nothing and leaves the model and panel untouched, but
         ' Initialize still runs.
@@ -44,7 +44,7 @@ Namespace Helpers.Form
     Public Shared Sub RemoveCustomer(Form As BindingForm)
 
       Form.ProcessTab()
-      ClearCustomer(CType(Form.DataSource, Platform.Database.ISimpleCustomer))
+      ClearCustomer(CType(Form.DataSource, Ralvaro.Platform.Database.ISimpleCustomer))
       Form.ResetBinding()
       ' Initialize runs after clearing so Select shows and Remove hides.
       Initialize(Form)
@@ -66,7 +66,7 @@ Namespace Helpers.Form
 
 #Region "Private"
 
-    Private Shared Sub ClearCustomer(Model As Platform.Database.ISimpleCustomer)
+    Private Shared Sub ClearCustomer(Model As Ralvaro.Platform.Database.ISimpleCustomer)
 
       ' Text fields are reset to empty strings rather than Nothing.
       Model.Customer = Nothing

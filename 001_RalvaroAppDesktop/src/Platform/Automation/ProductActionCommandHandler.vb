@@ -12,7 +12,7 @@ Namespace Platform.Automation
         End Sub
 
         '===============================================
-        Public Async Function ExecuteAsync(ByVal Command As Dictionary(Of ProductAction, IEnumerable(Of Product))) As Task
+        Public Async Function ExecuteAsync(ByVal Command As Dictionary(Of ProductAction, IEnumerable(Of Product))) As System.Threading.Tasks.Task
             ' Each product is awaited in turn, so actions never overlap.
             For Each Action In Command
                 For Each Product In Action.Value
@@ -20,7 +20,7 @@ Namespace Platform.Automation
                 Next
             Next
         End Function
-        Private Async Function ExecuteActionAsync(ByVal ProductAction As ProductAction, ByVal Product As Product) As Task
+        Private Async Function ExecuteActionAsync(ByVal ProductAction As ProductAction, ByVal Product As Product) As System.Threading.Tasks.Task
             'vytvoření nového produktu na obchodě
             If ProductAction.CreateIntegrationShopProductByShop IsNot Nothing Then
                 Await CreateIntegrationShopProductAsync(ProductAction.CreateIntegrationShopProductByShop, Product)
@@ -28,7 +28,7 @@ Namespace Platform.Automation
         End Function
         '===============================================
         'vytvoření nového produktu na obchodě
-        Private Async Function CreateIntegrationShopProductAsync(ByVal Shop As IntegrationShop, ByVal Product As Product) As Task
+        Private Async Function CreateIntegrationShopProductAsync(ByVal Shop As IntegrationShop, ByVal Product As Product) As System.Threading.Tasks.Task
 
         End Function
     End Class

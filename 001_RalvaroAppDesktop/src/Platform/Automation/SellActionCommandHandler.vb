@@ -4,6 +4,7 @@ Imports Ralvaro.Platform
 Imports Ralvaro.Platform.Database
 Imports System.Drawing.Printing
 Imports System.Windows.Forms
+Imports Context = Ralvaro.Platform.Database.Context
 
 Namespace Platform.Automation
 ''' <summary>
@@ -54,7 +55,7 @@ Class SellActionCommandHandler
     Private Sub ShowErrorMessage(ByVal Result As IDictionary(Of Sell, IList(Of SellActionErrorType)))
         ' Only MailError entries are listed; other error types in the collection never appear in
         ' this message.
-        Dim ErrorRows = Result.Where(Function(x) x.Value.Any(Function(y) y = SellActionErrorType.MailError)).Select(Function(x) x.Key)
+        Dim ErrorRows = Result.Where(Function(x) x.Value.Any(Function(y) y = SellActionErrorType.SendMail)).Select(Function(x) x.Key)
 
         MessageBox.Show(String.Join(vbCrLf, ErrorRows.Select(Function(x) $"Objednávka ID {x.Id}: Chyba při odesílání emailu.")), "Varování", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub

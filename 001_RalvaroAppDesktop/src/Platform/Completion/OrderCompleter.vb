@@ -38,7 +38,7 @@ Namespace Platform.Completion
 
             If Setting.OrderCompleteParcel Then
                 For Each Parcel As Parcel In Model.ParcelCollection()
-                    Parcel.IdStatus = ParcelStatusType.ReadyToShip
+                    Parcel.IdStatus = ParcelStatusType.ReadyToSend
                 Next
             End If
 

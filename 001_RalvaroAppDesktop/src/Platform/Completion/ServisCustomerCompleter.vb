@@ -23,7 +23,7 @@ Friend Class ServisCustomerCompleter
         Model.ChangeStatus(Setting.ServisCustomerStatusComplete, DB)
         If Setting.ServisCustomerCompleteRemovePrints Then
             For Each Parcel In Model.ParcelCollection
-                Parcel.IdStatus = ParcelStatusType.Delivered
+                Parcel.IdStatus = ParcelStatusType.Completed
             Next
         End If
 

@@ -6,6 +6,7 @@ Imports Ralvaro.Platform.Text.Resolve
 Imports PdfSharp.Pdf
 Imports System.IO
 Imports System.Windows.Forms
+Imports Context = Ralvaro.Platform.Database.Context
 
 Namespace Platform.Drawing
 Class PdfHandler
@@ -58,7 +59,7 @@ Class PdfHandler
 
         If TargetFolder IsNot Nothing Then
 
-            For Each Entity In Entities
+            For Each Entity As IExportable In Entities
                 Dim Document = DocumentComposer.Compose(Entity, Template)
                 Dim DocumentName = $"{DocumentNameResolver.Resolve(Entity, Template)}.pdf"
                 ' Entities that resolve to the same name target the same path.

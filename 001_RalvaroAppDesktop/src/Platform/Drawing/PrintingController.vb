@@ -4,6 +4,7 @@ Imports Ralvaro.Platform.Database
 Imports Ralvaro.Platform.Models
 Imports Ralvaro.Platform.Text.Resolve.Values
 Imports System.Drawing.Printing
+Imports Context = Ralvaro.Platform.Database.Context
 
 Namespace Platform.Drawing
 ''' <summary>

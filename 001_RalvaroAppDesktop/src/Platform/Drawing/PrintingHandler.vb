@@ -3,6 +3,7 @@ Imports Ralvaro.Platform
 Imports Ralvaro.Platform.Database
 Imports Ralvaro.Platform.Drawing
 Imports System.Drawing.Printing
+Imports Context = Ralvaro.Platform.Database.Context
 
 Namespace Platform.Drawing
 ''' <summary>

@@ -13,7 +13,7 @@ Namespace Platform.Messaging
         Public Shared Function SendByTemplate(Template As Model.TemplateEmail, Source As List(Of Model.IExportable), DB As Model.Context) As List(Of Model.IExportable)
             Dim Failed As New List(Of Model.IExportable)
             Using Handler As New SellMailHandler(DirectCast(DB, Global.Ralvaro.Platform.Database.Context))
-                For Each Entity In Source
+                For Each Entity As Model.IExportable In Source
                     Try
                         Handler.Execute(Entity.GetAttribute("email"), Entity, Template)
                     Catch ex As Exception

@@ -104,19 +104,19 @@ Namespace Platform.Messaging
             Select Case True
                 Case TypeOf Entity Is Global.Ralvaro.Platform.Database.Sell AndAlso Template.Scope = "invoice"
                     If Template.InvoiceType IsNot Nothing Then
-                        ' InvoiceType 0 selects Debit, 1 selects Worksheet and 2 selects Credit.
+                        ' InvoiceType 0 selects Proforma, 1 selects Credit and 2 selects Tax.
                         ' If the sale lacks that type, Nothing is returned without falling back to
-                        ' Normal.
+                        ' Invoice.
                         If Template.InvoiceType = 0 Then
-                            Return DirectCast(Entity, Global.Ralvaro.Platform.Database.Sell).InvoiceCollection.FirstOrDefault(Function(x) x.Prefix.Type = Model.InvoiceType.Debit)
+                            Return DirectCast(Entity, Global.Ralvaro.Platform.Database.Sell).InvoiceCollection.FirstOrDefault(Function(x) x.Prefix.Type = Model.InvoiceType.Proforma)
                         ElseIf Template.InvoiceType = 2 Then
-                            Return DirectCast(Entity, Global.Ralvaro.Platform.Database.Sell).InvoiceCollection.FirstOrDefault(Function(x) x.Prefix.Type = Model.InvoiceType.Credit)
+                            Return DirectCast(Entity, Global.Ralvaro.Platform.Database.Sell).InvoiceCollection.FirstOrDefault(Function(x) x.Prefix.Type = Model.InvoiceType.Tax)
                         ElseIf Template.InvoiceType = 1 Then
-                            Return DirectCast(Entity, Global.Ralvaro.Platform.Database.Sell).InvoiceCollection.FirstOrDefault(Function(x) x.Prefix.Type = Model.InvoiceType.Worksheet)
+                            Return DirectCast(Entity, Global.Ralvaro.Platform.Database.Sell).InvoiceCollection.FirstOrDefault(Function(x) x.Prefix.Type = Model.InvoiceType.Credit)
                         End If
                     End If
                     ' Reached when InvoiceType is Nothing or any value other than 0, 1 or 2.
-                    Return DirectCast(Entity, Global.Ralvaro.Platform.Database.Sell).InvoiceCollection.FirstOrDefault(Function(x) x.Prefix.Type = Model.InvoiceType.Normal)
+                    Return DirectCast(Entity, Global.Ralvaro.Platform.Database.Sell).InvoiceCollection.FirstOrDefault(Function(x) x.Prefix.Type = Model.InvoiceType.Invoice)
                 Case Else
                     Return Entity
             End Select

@@ -17,11 +17,11 @@ Friend Class ExpressionValidator
         ' Gives each constant class the column type it is treated as. An operand that is neither a
         ' Column nor one of these five classes makes GetOperandType throw KeyNotFoundException.
         ConstantMapping = New Dictionary(Of Type, ViewColumnType) From {
-            {GetType(BooleanConstant), ViewColumnType.tinyint},
-            {GetType(IntegerConstant), ViewColumnType.int},
+            {GetType(BooleanConstant), ViewColumnType.Boolean},
+            {GetType(IntegerConstant), ViewColumnType.Integer},
             {GetType(DecimalConstant), ViewColumnType.decimal},
             {GetType(DateConstant), ViewColumnType.date},
-            {GetType(StringConstant), ViewColumnType.varchar}
+            {GetType(StringConstant), ViewColumnType.String}
         }
 
 
@@ -29,43 +29,43 @@ Friend Class ExpressionValidator
         ' and decimal may be compared with each other. Pairs not listed, such as date with int,
         ' are rejected.
         EqualOperatorMapping = New List(Of Tuple(Of ViewColumnType, ViewColumnType)) From {
-            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.tinyint, ViewColumnType.tinyint),
-            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.tinyint, ViewColumnType.varchar),
-            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.int, ViewColumnType.int),
-            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.int, ViewColumnType.decimal),
-            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.int, ViewColumnType.varchar),
-            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.decimal, ViewColumnType.int),
+            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.Boolean, ViewColumnType.Boolean),
+            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.Boolean, ViewColumnType.String),
+            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.Integer, ViewColumnType.Integer),
+            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.Integer, ViewColumnType.decimal),
+            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.Integer, ViewColumnType.String),
+            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.decimal, ViewColumnType.Integer),
             New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.decimal, ViewColumnType.decimal),
-            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.decimal, ViewColumnType.varchar),
+            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.decimal, ViewColumnType.String),
             New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.date, ViewColumnType.date),
-            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.date, ViewColumnType.varchar),
-            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.varchar, ViewColumnType.tinyint),
-            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.varchar, ViewColumnType.int),
-            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.varchar, ViewColumnType.decimal),
-            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.varchar, ViewColumnType.date),
-            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.varchar, ViewColumnType.varchar)
+            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.date, ViewColumnType.String),
+            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.String, ViewColumnType.Boolean),
+            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.String, ViewColumnType.Integer),
+            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.String, ViewColumnType.decimal),
+            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.String, ViewColumnType.date),
+            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.String, ViewColumnType.String)
         }
         ' Ordering operators accept only numbers against numbers or dates against dates. No
         ' tinyint or varchar pair is listed, so a text column compared with > is rejected.
         NumericOperatorMapping = New List(Of Tuple(Of ViewColumnType, ViewColumnType)) From {
-            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.int, ViewColumnType.int),
-            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.int, ViewColumnType.decimal),
-            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.decimal, ViewColumnType.int),
+            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.Integer, ViewColumnType.Integer),
+            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.Integer, ViewColumnType.decimal),
+            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.decimal, ViewColumnType.Integer),
             New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.decimal, ViewColumnType.decimal),
             New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.date, ViewColumnType.date)
         }
         ' Pairs are ordered: (varchar, date) passes while (date, varchar) does not, and
         ' decimal-decimal or date-date are rejected for Similar.
         SimilarOperatorMapping = New List(Of Tuple(Of ViewColumnType, ViewColumnType)) From {
-            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.tinyint, ViewColumnType.tinyint),
-            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.tinyint, ViewColumnType.varchar),
-            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.int, ViewColumnType.int),
-            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.int, ViewColumnType.varchar),
-            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.varchar, ViewColumnType.tinyint),
-            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.varchar, ViewColumnType.int),
-            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.varchar, ViewColumnType.decimal),
-            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.varchar, ViewColumnType.date),
-            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.varchar, ViewColumnType.varchar)
+            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.Boolean, ViewColumnType.Boolean),
+            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.Boolean, ViewColumnType.String),
+            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.Integer, ViewColumnType.Integer),
+            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.Integer, ViewColumnType.String),
+            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.String, ViewColumnType.Boolean),
+            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.String, ViewColumnType.Integer),
+            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.String, ViewColumnType.decimal),
+            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.String, ViewColumnType.date),
+            New Tuple(Of ViewColumnType, ViewColumnType)(ViewColumnType.String, ViewColumnType.String)
         }
     End Sub
     ''' <summary>

@@ -8,7 +8,7 @@ Namespace Service.Entity
         Private Sub New()
         End Sub
 
-        Public Shared Async Function PingAsync() As Task
+        Public Shared Async Function PingAsync() As System.Threading.Tasks.Task
 
             ' No online email means no service account, so the call is skipped.
             If String.IsNullOrEmpty(My.Settings.DBOnlineEmail) Then

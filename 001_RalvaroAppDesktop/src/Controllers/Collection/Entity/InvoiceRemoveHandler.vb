@@ -13,11 +13,11 @@ Friend Class InvoiceRemoveHandler
     ''' Runs after the invoice is marked removed and uses its Id and IdPrefix from the in-memory
     ''' entity.
     ''' </summary>
-    Protected Overrides Sub AfterEntityRemove(Entity As Platform.Database.Invoice)
+    Protected Overrides Sub AfterEntityRemove(Entity As Ralvaro.Platform.Database.Invoice)
         Ralvaro.Platform.InvoiceNumberHelper.ReleaseIdentifier(Entity.Id, Entity.IdPrefix, Me.DB)
     End Sub
 
-    Protected Overrides Sub BeforeEntityRemove(Entity As Platform.Database.Invoice)
+    Protected Overrides Sub BeforeEntityRemove(Entity As Ralvaro.Platform.Database.Invoice)
         ' Payments are moved to the invoice's sale before removal. Without a sale, payments are
         ' left unchanged.
         For Each Payment As Ralvaro.Platform.Database.Payment In Entity.PaymentCollection

@@ -4,13 +4,13 @@ Namespace Controllers.Collection.Entity
     ''' source.
     ''' </summary>
     Class ParcelModifyHandler
-        Inherits EntityModifyHandler(Of Database.Parcel)
+        Inherits EntityModifyHandler(Of Ralvaro.Platform.Database.Parcel)
 
-        Sub New(DB As Database.Context)
+        Sub New(DB As Ralvaro.Platform.Database.Context)
             MyBase.New(DB)
         End Sub
 
-        Protected Overrides Function ResolveFormController(Entity As Database.Parcel) As WinFormToolkit.IFormController(Of DialogResult, Database.Parcel)
+        Protected Overrides Function ResolveFormController(Entity As Ralvaro.Platform.Database.Parcel) As WinFormToolkit.IFormController(Of DialogResult, Ralvaro.Platform.Database.Parcel)
             Return New Form.ParcelFormController(DB)
         End Function
 

@@ -11,12 +11,12 @@ Namespace Controllers.Entity.Invoice
             MyBase.New(PrimaryKeyResolver)
         End Sub
 
-        Protected Overrides Function CreateEntity(DB As Platform.Database.Context) As Platform.Database.Invoice
+        Protected Overrides Function CreateEntity(DB As Ralvaro.Platform.Database.Context) As Ralvaro.Platform.Database.Invoice
             Dim PrefixResolver As New Controllers.Invoice.InvoicePrefixResolver(DB)
             Dim Prefix As Model.InvoicePrefix = PrefixResolver.Resolve(Model.InvoiceType.Credit)
             If Prefix IsNot Nothing Then
-                Dim InvoiceNumber As Integer = Platform.InvoiceNumberHelper.ReserveIdentifier(Prefix.Id, DB)
-                Dim CreditedInvoice As Platform.Database.Invoice = DB.Invoice.Find(PrimaryKeyResolver.GetPrimaryKey)
+                Dim InvoiceNumber As Integer = Ralvaro.Platform.InvoiceNumberHelper.ReserveIdentifier(Prefix.Id, DB)
+                Dim CreditedInvoice As Ralvaro.Platform.Database.Invoice = DB.Invoice.Find(PrimaryKeyResolver.GetPrimaryKey)
                 If CreditedInvoice IsNot Nothing Then
                     Return ModelFactory.CreateByInvoice(InvoiceNumber, Prefix, CreditedInvoice, DB)
                 End If

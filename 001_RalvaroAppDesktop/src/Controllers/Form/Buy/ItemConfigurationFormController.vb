@@ -4,7 +4,7 @@ Namespace Controllers.Form.Buy
 ''' placement is kept in the OrderParameterForm settings.
 ''' </summary>
 Friend Class ItemConfigurationFormController
-    Inherits FormController(Of Platform.Database.BuyItemConfiguration, ViewModels.Trade.ItemConfigurationViewModel)
+    Inherits FormController(Of Ralvaro.Platform.Database.BuyItemConfiguration, ViewModels.Trade.ItemConfigurationViewModel)
 
     Protected Overrides Property FormLocation As Point
         Get
@@ -33,7 +33,7 @@ Friend Class ItemConfigurationFormController
         End Set
     End Property
 
-    Public Sub New(DB As Platform.Database.Context)
+    Public Sub New(DB As Ralvaro.Platform.Database.Context)
         MyBase.New(DB)
     End Sub
 
@@ -44,13 +44,13 @@ Friend Class ItemConfigurationFormController
     ''' <summary>
     ''' The parameter list holds a single entry, the configuration quantity.
     ''' </summary>
-    Protected Overrides Function GetViewModel(Model As Platform.Database.BuyItemConfiguration) As ViewModels.Trade.ItemConfigurationViewModel
+    Protected Overrides Function GetViewModel(Model As Ralvaro.Platform.Database.BuyItemConfiguration) As ViewModels.Trade.ItemConfigurationViewModel
         Dim NewViewModel As New ViewModels.Trade.ItemConfigurationViewModel
         NewViewModel.Add(GetQuantityViewModel(Model.Quantity))
         Return NewViewModel
     End Function
 
-    Protected Overrides Sub SaveViewModel(ViewModel As ViewModels.Trade.ItemConfigurationViewModel, Model As Platform.Database.BuyItemConfiguration)
+    Protected Overrides Sub SaveViewModel(ViewModel As ViewModels.Trade.ItemConfigurationViewModel, Model As Ralvaro.Platform.Database.BuyItemConfiguration)
 
     End Sub
 

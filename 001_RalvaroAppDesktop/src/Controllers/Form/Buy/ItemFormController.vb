@@ -8,17 +8,17 @@ Namespace Controllers.Form.Buy
 ''' which dialog opened this one, so the link back to that dialog can be disabled.
 ''' </summary>
 Friend Class ItemFormController
-    Inherits FormController(Of Platform.Database.BuyItem, ViewModels.Buy.ItemViewModel)
+    Inherits FormController(Of Ralvaro.Platform.Database.BuyItem, ViewModels.Buy.ItemViewModel)
 
     ''' <summary>
     ''' Field initializers run after MyBase.New, so DB is already set when the parameter controller
     ''' is created.
     ''' </summary>
     Private ReadOnly ParameterController As New Controllers.Buy.ParameterController(DB)
-    Private ReadOnly Mapper As New ViewModelMapper(Of Platform.Database.BuyItemConfiguration, ViewModels.Buy.ItemConfigurationRowViewModel)
+    Private ReadOnly Mapper As New ViewModelMapper(Of Ralvaro.Platform.Database.BuyItemConfiguration, ViewModels.Buy.ItemConfigurationRowViewModel)
     Private Source As BuyItemFormController.SourceType
 
-    Public Sub New(DB As Platform.Database.Context)
+    Public Sub New(DB As Ralvaro.Platform.Database.Context)
         MyBase.New(DB)
     End Sub
 
@@ -26,7 +26,7 @@ Friend Class ItemFormController
     ''' Source must be assigned before ShowDialog, because GetViewModel reads it while building the
     ''' view model.
     ''' </summary>
-    Public Overloads Function Show(Model As Platform.Database.BuyItem, Source As BuyItemFormController.SourceType) As DialogResult
+    Public Overloads Function Show(Model As Ralvaro.Platform.Database.BuyItem, Source As BuyItemFormController.SourceType) As DialogResult
         Me.Source = Source
         Return MyBase.ShowDialog(Model)
     End Function
@@ -43,7 +43,7 @@ Friend Class ItemFormController
     ''' A link is enabled only when the related record exists and is not the dialog this one was
     ''' opened from. This keeps the caller from being opened again on top of itself.
     ''' </summary>
-    Protected Overrides Function GetViewModel(Model As Platform.Database.BuyItem) As ViewModels.Buy.ItemViewModel
+    Protected Overrides Function GetViewModel(Model As Ralvaro.Platform.Database.BuyItem) As ViewModels.Buy.ItemViewModel
         Return New ViewModels.Buy.ItemViewModel With {
             .Title = Model.Title,
             .Code = Model.Code,
@@ -55,7 +55,7 @@ Friend Class ItemFormController
             .ProductEnabled = (Model.Product IsNot Nothing AndAlso Source <> BuyItemFormController.SourceType.Product)}
     End Function
 
-    Protected Overrides Sub SaveViewModel(ViewModel As App.Desktop.ViewModels.Buy.ItemViewModel, Model As Platform.Database.BuyItem)
+    Protected Overrides Sub SaveViewModel(ViewModel As App.Desktop.ViewModels.Buy.ItemViewModel, Model As Ralvaro.Platform.Database.BuyItem)
         With ViewModel
             Model.Title = .Title
             Model.Code = .Code

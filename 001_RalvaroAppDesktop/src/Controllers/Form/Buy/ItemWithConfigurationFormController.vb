@@ -7,14 +7,14 @@ Namespace Controllers.Form.Buy
 ''' Mapper, and window placement is kept in the frmItemBuySerial settings.
 ''' </summary>
 Friend Class ItemWithConfigurationFormController
-    Inherits FormController(Of Platform.Database.BuyItem, ViewModels.Buy.ItemWithConfigurationViewModel)
+    Inherits FormController(Of Ralvaro.Platform.Database.BuyItem, ViewModels.Buy.ItemWithConfigurationViewModel)
 
     ''' <summary>
     ''' One configuration controller is created per instance and reused for every edit; it shares
     ''' this form's DB context. Field initializers run after MyBase.New, so DB is already set here.
     ''' </summary>
     Private ReadOnly Controller As New ItemConfigurationFormController(DB)
-    Private ReadOnly Mapper As New ViewModelMapper(Of Platform.Database.BuyItemConfiguration, ViewModels.Buy.ItemConfigurationRowViewModel)
+    Private ReadOnly Mapper As New ViewModelMapper(Of Ralvaro.Platform.Database.BuyItemConfiguration, ViewModels.Buy.ItemConfigurationRowViewModel)
     Private Source As BuyItemFormController.SourceType
 
     Protected Overrides Property FormLocation As Point
@@ -44,11 +44,11 @@ Friend Class ItemWithConfigurationFormController
         End Set
     End Property
 
-    Public Sub New(DB As Platform.Database.Context)
+    Public Sub New(DB As Ralvaro.Platform.Database.Context)
         MyBase.New(DB)
     End Sub
 
-    Public Overloads Function Show(Model As Platform.Database.BuyItem, Source As BuyItemFormController.SourceType) As DialogResult
+    Public Overloads Function Show(Model As Ralvaro.Platform.Database.BuyItem, Source As BuyItemFormController.SourceType) As DialogResult
         ' Source is kept for the lifetime of the dialog and must be set before it opens.
         Me.Source = Source
         Return MyBase.ShowDialog(Model)
@@ -69,11 +69,11 @@ Friend Class ItemWithConfigurationFormController
         Return Form
     End Function
 
-    Protected Overrides Function GetViewModel(Model As Platform.Database.BuyItem) As App.Desktop.ViewModels.Buy.ItemWithConfigurationViewModel
+    Protected Overrides Function GetViewModel(Model As Ralvaro.Platform.Database.BuyItem) As App.Desktop.ViewModels.Buy.ItemWithConfigurationViewModel
         Return Nothing
     End Function
 
-    Private Function GetConfigurationRowViewModel(Model As Platform.Database.BuyItem) As ComponentModel.BindingList(Of ViewModels.Buy.ItemConfigurationRowViewModel)
+    Private Function GetConfigurationRowViewModel(Model As Ralvaro.Platform.Database.BuyItem) As ComponentModel.BindingList(Of ViewModels.Buy.ItemConfigurationRowViewModel)
         Return New ComponentModel.BindingList(Of ViewModels.Buy.ItemConfigurationRowViewModel)
     End Function
 
@@ -105,7 +105,7 @@ Friend Class ItemWithConfigurationFormController
     End Sub
 
     Private Sub Form_EditConfigurationRequest(Row As ViewModels.Buy.ItemConfigurationRowViewModel, Sender As Forms.Buy.ItemFormWithConfiguration, e As EventArgs)
-        Dim ConfigurationModel As Platform.Database.BuyItemConfiguration = Mapper.GetModel(Row)
+        Dim ConfigurationModel As Ralvaro.Platform.Database.BuyItemConfiguration = Mapper.GetModel(Row)
 
         If Controller.ShowDialog(ConfigurationModel) = DialogResult.OK Then
             Sender.ViewModel = GetViewModel(Model)
@@ -114,7 +114,7 @@ Friend Class ItemWithConfigurationFormController
     End Sub
 
     Private Sub Form_RemoveConfigurationRequest(Row As ViewModels.Buy.ItemConfigurationRowViewModel, Sender As Forms.Buy.ItemFormWithConfiguration, e As EventArgs)
-        Dim ConfigurationModel As Platform.Database.BuyItemConfiguration = Mapper.GetModel(Row)
+        Dim ConfigurationModel As Ralvaro.Platform.Database.BuyItemConfiguration = Mapper.GetModel(Row)
 
         ' Removing a configuration returns its quantity to the item's unassigned quantity. For
         ' example, an item with 3 unassigned and a configuration of 2 ends up with 5. Zero or

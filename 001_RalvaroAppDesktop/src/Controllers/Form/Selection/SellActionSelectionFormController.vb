@@ -4,14 +4,14 @@ Namespace Controllers.Form.Selection
 ''' entity, so the selection returns the entity rather than the displayed text.
 ''' </summary>
 Friend Class SellActionSelectionFormController
-    Inherits SelectionFormController(Of Platform.Database.SellAction)
+    Inherits SelectionFormController(Of Ralvaro.Platform.Database.SellAction)
     Private ReadOnly TitleViewModelAdapter As Adapters.SellActionTitleViewModelAdapter = New Adapters.SellActionTitleViewModelAdapter
 
-    Protected Overrides Function GetViewModel(Model As IEnumerable(Of Platform.Database.SellAction)) As ViewModels.Selection.ListViewSelectionViewModel
+    Protected Overrides Function GetViewModel(Model As IEnumerable(Of Ralvaro.Platform.Database.SellAction)) As ViewModels.Selection.ListViewSelectionViewModel
         Return New ViewModels.Selection.ListViewSelectionViewModel With {.ItemCollection = GetItemCollectionViewModel(Model), .Text = "Výběr akce", .ViewName = "action"}
     End Function
 
-    Private Function GetItemCollectionViewModel(Model As IEnumerable(Of Platform.Database.SellAction)) As IEnumerable(Of ListViewItem)
+    Private Function GetItemCollectionViewModel(Model As IEnumerable(Of Ralvaro.Platform.Database.SellAction)) As IEnumerable(Of ListViewItem)
         Dim ViewModel As List(Of ListViewItem) = New List(Of ListViewItem)
 
         For Each Action In Model

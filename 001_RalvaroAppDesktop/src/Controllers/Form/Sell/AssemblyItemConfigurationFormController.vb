@@ -4,9 +4,9 @@ Namespace Controllers.Form.Sell
 ''' ItemConfigurationFormController.
 ''' </summary>
 Friend Class AssemblyItemConfigurationFormController
-    Inherits FormController(Of Platform.Database.SellItem, ViewModels.Trade.ItemConfigurationViewModel)
+    Inherits FormController(Of Ralvaro.Platform.Database.SellItem, ViewModels.Trade.ItemConfigurationViewModel)
 
-    Public Sub New(DB As Platform.Database.Context)
+    Public Sub New(DB As Ralvaro.Platform.Database.Context)
         MyBase.New(DB)
     End Sub
 
@@ -14,14 +14,14 @@ Friend Class AssemblyItemConfigurationFormController
         Return New Forms.Sell.ItemConfigurationForm
     End Function
 
-    Protected Overrides Function GetViewModel(Model As Platform.Database.SellItem) As ViewModels.Trade.ItemConfigurationViewModel
+    Protected Overrides Function GetViewModel(Model As Ralvaro.Platform.Database.SellItem) As ViewModels.Trade.ItemConfigurationViewModel
 
         ' The model is not read here; the form receives an empty configuration view model.
         Return New ViewModels.Trade.ItemConfigurationViewModel
 
     End Function
 
-    Protected Overrides Sub SaveViewModel(ViewModel As ViewModels.Trade.ItemConfigurationViewModel, Model As Platform.Database.SellItem)
+    Protected Overrides Sub SaveViewModel(ViewModel As ViewModels.Trade.ItemConfigurationViewModel, Model As Ralvaro.Platform.Database.SellItem)
         ' Model.Assembly must be set, or reading AssemblyProduct throws.
         For Each AssemblyProduct In Model.Assembly.AssemblyProduct
 

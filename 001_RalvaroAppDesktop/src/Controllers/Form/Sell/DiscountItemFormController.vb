@@ -3,20 +3,20 @@ Namespace Controllers.Form.Sell
 ''' Edits a discount line of a sale. The discount is stored as a negative item price.
 ''' </summary>
 Friend Class DiscountItemFormController
-    Inherits FormController(Of Platform.Database.SellItem, ViewModels.Sell.DiscountItemViewModel)
+    Inherits FormController(Of Ralvaro.Platform.Database.SellItem, ViewModels.Sell.DiscountItemViewModel)
 
     Private ReadOnly AssemblyItemConfigurationController As AssemblyItemConfigurationFormController
     Private ReadOnly ParameterController As Controllers.Order.ParameterController
     Private Source As SellItemFormController.SourceType
 
-    Sub New(DB As Platform.Database.Context)
+    Sub New(DB As Ralvaro.Platform.Database.Context)
         MyBase.New(DB)
         AssemblyItemConfigurationController = New AssemblyItemConfigurationFormController(DB)
         ParameterController = New Controllers.Order.ParameterController(DB)
     End Sub
 
 
-    Public Overloads Function Show(Model As Platform.Database.SellItem, Source As SellItemFormController.SourceType) As DialogResult
+    Public Overloads Function Show(Model As Ralvaro.Platform.Database.SellItem, Source As SellItemFormController.SourceType) As DialogResult
         Me.Source = Source
         ' Only Discount items are accepted; any other type throws before a form is created.
         If Model.Type <> Ralvaro.Model.SellItemType.Discount Then Throw New ArgumentException("SellItem.Type is not Discount")
@@ -30,7 +30,7 @@ Friend Class DiscountItemFormController
         Return Form
     End Function
 
-    Protected Overrides Function GetViewModel(Model As Platform.Database.SellItem) As ViewModels.Sell.DiscountItemViewModel
+    Protected Overrides Function GetViewModel(Model As Ralvaro.Platform.Database.SellItem) As ViewModels.Sell.DiscountItemViewModel
         ' SubTotal adds the discount back onto the sale price. With a sale price of 900 and an
         ' item price of -100, SubTotal is 1000 and Discount is 100.
         Dim ViewModel As ViewModels.Sell.DiscountItemViewModel = New ViewModels.Sell.DiscountItemViewModel With {.SubTotal = Model.Sell.Price - Model.Price, .Discount = -Model.Price}

@@ -3,9 +3,9 @@ Namespace Controllers.Form.Sell
 ''' Edits a sell item configuration; quantity is currently the only parameter shown.
 ''' </summary>
 Friend Class ItemConfigurationFormController
-    Inherits FormController(Of Platform.Database.SellItemConfiguration, ViewModels.Trade.ItemConfigurationViewModel)
+    Inherits FormController(Of Ralvaro.Platform.Database.SellItemConfiguration, ViewModels.Trade.ItemConfigurationViewModel)
 
-    Public Sub New(DB As Platform.Database.Context)
+    Public Sub New(DB As Ralvaro.Platform.Database.Context)
         MyBase.New(DB)
     End Sub
 
@@ -13,7 +13,7 @@ Friend Class ItemConfigurationFormController
         Return New Forms.Sell.ItemConfigurationForm
     End Function
 
-    Protected Overrides Function GetViewModel(Model As Platform.Database.SellItemConfiguration) As ViewModels.Trade.ItemConfigurationViewModel
+    Protected Overrides Function GetViewModel(Model As Ralvaro.Platform.Database.SellItemConfiguration) As ViewModels.Trade.ItemConfigurationViewModel
 
         ' The parameter order in this collection is the order the form receives them in.
         Return New ViewModels.Trade.ItemConfigurationViewModel From {
@@ -28,7 +28,7 @@ Friend Class ItemConfigurationFormController
 
     End Function
 
-    Protected Overrides Sub SaveViewModel(ViewModel As ViewModels.Trade.ItemConfigurationViewModel, Model As Platform.Database.SellItemConfiguration)
+    Protected Overrides Sub SaveViewModel(ViewModel As ViewModels.Trade.ItemConfigurationViewModel, Model As Ralvaro.Platform.Database.SellItemConfiguration)
 
     End Sub
 End Class

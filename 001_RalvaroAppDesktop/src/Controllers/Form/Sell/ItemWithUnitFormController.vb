@@ -4,15 +4,15 @@ Namespace Controllers.Form.Sell
 ''' price, rate and inclusion changes.
 ''' </summary>
 Friend Class ItemWithUnitFormController
-    Inherits FormController(Of Platform.Database.SellItem, ViewModels.Sell.ItemWithUnitViewModel)
+    Inherits FormController(Of Ralvaro.Platform.Database.SellItem, ViewModels.Sell.ItemWithUnitViewModel)
 
     Private Source As SellItemFormController.SourceType
 
-    Sub New(DB As Platform.Database.Context)
+    Sub New(DB As Ralvaro.Platform.Database.Context)
         MyBase.New(DB)
     End Sub
 
-    Public Overloads Function Show(Model As Platform.Database.SellItem, Source As SellItemFormController.SourceType) As DialogResult
+    Public Overloads Function Show(Model As Ralvaro.Platform.Database.SellItem, Source As SellItemFormController.SourceType) As DialogResult
         Me.Source = Source
         Return MyBase.ShowDialog(Model)
     End Function
@@ -29,7 +29,7 @@ Friend Class ItemWithUnitFormController
         Return Form
     End Function
 
-    Protected Overrides Function GetViewModel(Model As Platform.Database.SellItem) As ViewModels.Sell.ItemWithUnitViewModel
+    Protected Overrides Function GetViewModel(Model As Ralvaro.Platform.Database.SellItem) As ViewModels.Sell.ItemWithUnitViewModel
         Return New ViewModels.Sell.ItemWithUnitViewModel
     End Function
 

@@ -16,7 +16,7 @@ Namespace Forms.Entity.Product
         ''' Deals from all linked items go into one list, taken once per call.
         ''' </summary>
         Public Overrides Function GetDatasource() As Object
-            Return New Equin.ApplicationFramework.BindingListView(Of IntegrationAukroDeal)(DirectCast(Me.Entity, Platform.Database.Product).IntegrationAukroItemCollection.SelectMany(Function(x) x.DealCollection).ToList)
+            Return New Equin.ApplicationFramework.BindingListView(Of IntegrationAukroDeal)(DirectCast(Me.Entity, Ralvaro.Platform.Database.Product).IntegrationAukroItemCollection.SelectMany(Function(x) x.DealCollection).ToList)
         End Function
     End Class
 End Namespace

@@ -16,12 +16,12 @@ Namespace Forms.Entity.Product
         ''' Entity must be a Product, not just any ProductBase, or DirectCast throws.
         ''' </summary>
         Public Overrides Function GetDatasource() As Object
-            Return New Equin.ApplicationFramework.BindingListView(Of IntegrationAukroItem)(DirectCast(Me.Entity, Platform.Database.Product).IntegrationAukroItemCollection)
+            Return New Equin.ApplicationFramework.BindingListView(Of IntegrationAukroItem)(DirectCast(Me.Entity, Ralvaro.Platform.Database.Product).IntegrationAukroItemCollection)
         End Function
         ''' <summary>
         ''' Uses the product toolbar, which links and unlinks items against a product.
         ''' </summary>
-        Public Overrides Function GetToolbar(Grid As Forms.BasicGridView) As Forms.Toolbar
+        Public Overrides Function GetToolbar(Grid As BasicGridView) As Toolbar
             Return New ShopAukroItemToolbar(Me.Entity, Grid, Me.Database)
         End Function
     End Class

@@ -28,14 +28,14 @@ Namespace Forms.Setting.Order
                 Return "Způsob platby nelze smazat, existuje objednávka s tímto způsobem platby."
             End Get
         End Property
-        Public Overloads Sub Initialize(OrderPanel As SellPanel, ExternalPanel As ExternalPanel, DB As Platform.Database.Context)
-            Initialize(New Equin.ApplicationFramework.BindingListView(Of Platform.Database.PaymentType)(DB.PaymentType.Local.ToBindingList), DB)
+        Public Overloads Sub Initialize(OrderPanel As SellPanel, ExternalPanel As ExternalPanel, DB As Ralvaro.Platform.Database.Context)
+            Initialize(New Equin.ApplicationFramework.BindingListView(Of Ralvaro.Platform.Database.PaymentType)(DB.PaymentType.Local.ToBindingList), DB)
             ' The panels must be set before any delete check runs, because IsEntityUsed reads
             ' ExternalPanel.
             Me.OrderPanel = OrderPanel
             Me.ExternalPanel = ExternalPanel
         End Sub
-        Public Overrides Function IsEntityUsed(Entity As Platform.Database.PaymentType) As Boolean
+        Public Overrides Function IsEntityUsed(Entity As Ralvaro.Platform.Database.PaymentType) As Boolean
             ' The selection on the panel counts as use even when no saved order has this method
             ' yet.
             Return ExternalPanel.OrderPaymentComboBox.SelectedItem Is Entity OrElse DB.Sell.Where(Function(O) O.IdPayment = Entity.Id).Count > 0

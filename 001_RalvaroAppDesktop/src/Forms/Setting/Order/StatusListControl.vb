@@ -35,7 +35,7 @@ Namespace Forms.Setting.Order
                 Return "Stav nelze smazat, existuje objednávka s tímto stavem nebo stav je používán při importu z Aukro.cz."
             End Get
         End Property
-        Public Overloads Sub Initialize(OrderPanel As SellPanel, ExternalPanel As ExternalPanel, ShopAukroPanel As ShopAukroPanel, DB As Platform.Database.Context)
+        Public Overloads Sub Initialize(OrderPanel As SellPanel, ExternalPanel As ExternalPanel, ShopAukroPanel As ShopAukroPanel, DB As Ralvaro.Platform.Database.Context)
             Initialize(New Equin.ApplicationFramework.BindingListView(Of SellStatus)(DB.SellStatus.Local.ToBindingList), DB)
             Me.OrderPanel = OrderPanel
             Me.ExternalPanel = ExternalPanel

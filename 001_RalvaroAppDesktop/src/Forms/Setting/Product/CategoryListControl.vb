@@ -7,7 +7,7 @@ Namespace Forms.Setting.Product
 ''' <summary>
 ''' Categories are shown by Title, sorted ascending, through the "category" view.
 ''' </summary>
-Friend Class CategoryListControl : Inherits ListControl(Of Category)
+Friend Class CategoryListControl : Inherits ListControl(Of Ralvaro.Platform.Database.Category)
 
     ' Constructor.
     Public Sub New()
@@ -44,14 +44,14 @@ Friend Class CategoryListControl : Inherits ListControl(Of Category)
     ''' </summary>
     Public Overloads Sub Initialize(DB As Context)
         MyBase.Initialize(
-            New BindingListView(Of Category)(DB.Category.Local.ToBindingList), DB)
+            New BindingListView(Of Ralvaro.Platform.Database.Category)(DB.Category.Local.ToBindingList), DB)
     End Sub
 
     ''' <summary>
     ''' Always False, so every category can be removed and the empty EntityUsedMessage is never
     ''' shown.
     ''' </summary>
-    Public Overrides Function IsEntityUsed(Entity As Category) As Boolean
+    Public Overrides Function IsEntityUsed(Entity As Ralvaro.Platform.Database.Category) As Boolean
         Return False
     End Function
 End Class

@@ -5,7 +5,7 @@ Friend Class ItemForm
 
     Private Sub Me_Load(sender As Object, e As System.EventArgs) Handles Me.Load
         ' DataSource must hold an IntegrationAukroItem when the form loads.
-        Dim item As Platform.Database.IntegrationAukroItem = DataSource
+        Dim item As Ralvaro.Platform.Database.IntegrationAukroItem = DataSource
         lblName.Text = item.Title
         lblStatus.Text = item.Status
         lblDateStart.Text = item.DateStartLocalString
@@ -22,7 +22,7 @@ Friend Class ItemForm
 
         ' Columns come from the saved view, not from the deal properties.
         BGV.AutoGenerateColumns = False
-        BGV.DataSource = New Equin.ApplicationFramework.BindingListView(Of Platform.Database.IntegrationAukroDeal)(item.DealCollection)
+        BGV.DataSource = New Equin.ApplicationFramework.BindingListView(Of Ralvaro.Platform.Database.IntegrationAukroDeal)(item.DealCollection)
 
         item = Nothing
         ' The provider must be set before LoadView.
@@ -48,7 +48,7 @@ Friend Class ItemForm
     End Sub
 
     Private Sub lblName_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lblName.LinkClicked
-        System.Diagnostics.Process.Start("https://aukro.cz/item-" & DirectCast(DataSource, Platform.Database.IntegrationAukroItem).Id)
+        System.Diagnostics.Process.Start("https://aukro.cz/item-" & DirectCast(DataSource, Ralvaro.Platform.Database.IntegrationAukroItem).Id)
     End Sub
 
     ''' <summary>

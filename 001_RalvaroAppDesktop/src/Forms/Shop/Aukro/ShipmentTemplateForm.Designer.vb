@@ -35,7 +35,7 @@ Partial Class ShipmentTemplateForm
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
         Me.Label17 = New System.Windows.Forms.Label()
         Me.txtTitle = New System.Windows.Forms.TextBox()
-        Me.ShipmentBGV = New Ralvaro.App.Desktop.Forms.BasicGridView(Me.components)
+        Me.ShipmentBGV = New Ralvaro.App.Desktop.BasicGridView(Me.components)
         Me.ParamsToolStrip = New System.Windows.Forms.ToolStrip()
         Me.ToolStripLabel1 = New System.Windows.Forms.ToolStripLabel()
         Me.tsbAdd = New System.Windows.Forms.ToolStripButton()

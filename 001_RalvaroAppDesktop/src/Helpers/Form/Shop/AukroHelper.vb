@@ -12,7 +12,7 @@ Namespace Helpers.Form.Shop
 
       ' Only the shipments passed in AllowedShipments are offered. A cancelled selection returns
       ' Nothing and creates nothing.
-      Dim IntegrationAukroShipment = (New SelectBasicForm("integration_aukro_shipment", AllowedShipments)).GetSelectedEntity(Of Platform.Database.IntegrationAukroShipment)()
+      Dim IntegrationAukroShipment = (New SelectBasicForm("integration_aukro_shipment", AllowedShipments)).GetSelectedEntity(Of Ralvaro.Platform.Database.IntegrationAukroShipment)()
       If IntegrationAukroShipment IsNot Nothing Then
         Dim LoadableEntity = CType(Common.CreateEntity(RelatedEntityType, DB), ILoadable)
         LoadableEntity.Load("integration_aukro_shipment", IntegrationAukroShipment, DB)

@@ -14,12 +14,12 @@ Friend Class ImportTask
         End Get
     End Property
 
-    Private CustomerFactory As New Platform.Database.Factories.CustomerFactory
+    Private CustomerFactory As New Ralvaro.Platform.Database.Factories.CustomerFactory
 
     Public Overrides Sub Run()
         Dim Result As New Result
 
-        ChangeProgressStyle(Task.ProgressStyle.ImportOrder)
+        ChangeProgressStyle(Task.ProgressStyle.MARQUEE)
         ChangeMessage("Příprava importu...")
         Dim FilePath = GetFilePath()
         ' Cancelling the file dialog ends the run without a summary.
@@ -97,8 +97,8 @@ Friend Class ImportTask
 
         Return Nodes
     End Function
-    Private Function CreateOrder(ByVal DB As RalvaroContext) As Platform.Database.Sell
-        Dim Order As Platform.Database.Sell = DB.Sell.Create
+    Private Function CreateOrder(ByVal DB As RalvaroContext) As Ralvaro.Platform.Database.Sell
+        Dim Order As Ralvaro.Platform.Database.Sell = DB.Sell.Create
         With Order
             .Status = DB.SellStatus.Find(1) 'převzeto vydáno
             .DeliveryType = DB.DeliveryType.Find(1)
@@ -110,8 +110,8 @@ Friend Class ImportTask
 
         Return Order
     End Function
-    Private Function CreateOrderItem(ByVal Node As OrderItemNode, ByVal DB As RalvaroContext) As Platform.Database.SellItem
-        Dim Item As Platform.Database.SellItem = DB.SellItem.Create
+    Private Function CreateOrderItem(ByVal Node As OrderItemNode, ByVal DB As RalvaroContext) As Ralvaro.Platform.Database.SellItem
+        Dim Item As Ralvaro.Platform.Database.SellItem = DB.SellItem.Create
         Item.Title = Node.Title
         Item.QuantityWithoutUnit = Node.Quantity
         Item.Price = Node.Price
@@ -284,7 +284,7 @@ Friend Class ImportTask
             Result.AddedOrders.Add(Order)
         End If
     End Sub
-    Private Sub SaveOrderCustomer(ByVal IdCustomer As String, ByVal Order As Platform.Database.Sell, ByVal Account As Model.IntegrationXml, ByVal DB As RalvaroContext)
+    Private Sub SaveOrderCustomer(ByVal IdCustomer As String, ByVal Order As Ralvaro.Platform.Database.Sell, ByVal Account As Model.IntegrationXml, ByVal DB As RalvaroContext)
         'nemá identifikátor zákazníka, vystaveno bez registrace
         If IdCustomer = String.Empty Then Exit Sub
 
@@ -297,10 +297,10 @@ Friend Class ImportTask
             Order.Load("customer", ShopXmlCustomer.Customer, DB)
 
             'aktualizuje
-            CType(ShopXmlCustomer.Customer, Platform.Database.Customer).SellCollection.Add(Order)
+            CType(ShopXmlCustomer.Customer, Ralvaro.Platform.Database.Customer).SellCollection.Add(Order)
         End If
     End Sub
-    Private Sub SaveOrderItems(ByVal Nodes As IList(Of OrderItemNode), ByVal Order As Platform.Database.Sell, ByVal DB As RalvaroContext)
+    Private Sub SaveOrderItems(ByVal Nodes As IList(Of OrderItemNode), ByVal Order As Ralvaro.Platform.Database.Sell, ByVal DB As RalvaroContext)
         For Each Node In Nodes
             Dim Item = CreateOrderItem(Node, DB)
             Item.Sell = Order

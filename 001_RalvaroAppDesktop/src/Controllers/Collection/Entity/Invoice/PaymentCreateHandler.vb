@@ -3,29 +3,29 @@ Namespace Controllers.Collection.Entity.Invoice
     ''' Creates bank or cash payments for an invoice and opens the matching payment form for each.
     ''' </summary>
     Class PaymentCreateHandler
-        Inherits EntityAddHandler(Of Database.Payment)
+        Inherits EntityAddHandler(Of Ralvaro.Platform.Database.Payment)
 
-        Private ReadOnly BankFactory As New Database.Factories.BankPaymentFactory
+        Private ReadOnly BankFactory As New Ralvaro.Platform.Database.Factories.BankPaymentFactory
         Private ReadOnly BankController As New Form.BankPaymentFormController(DB)
 
-        Private ReadOnly CashFactory As New Database.Factories.CashPaymentFactory
+        Private ReadOnly CashFactory As New Ralvaro.Platform.Database.Factories.CashPaymentFactory
         Private ReadOnly CashController As New Form.CashPaymentFormController(DB)
 
-        Public Sub New(DB As Database.Context)
+        Public Sub New(DB As Ralvaro.Platform.Database.Context)
             MyBase.New(DB)
         End Sub
 
         ''' <summary>
         ''' If the factory returns Nothing, the call ends and nothing is added.
         ''' </summary>
-        Public Overloads Sub Create(Of TModel As Database.Payment)(Invoice As Database.Invoice)
+        Public Overloads Sub Create(Of TModel As Ralvaro.Platform.Database.Payment)(Invoice As Ralvaro.Platform.Database.Invoice)
             Dim ToCreate = CreateEntity(Of TModel)(Invoice)
             If ToCreate Is Nothing Then Return
 
             Add(ToCreate)
         End Sub
 
-        Public Overloads Sub Create(Of TModel As Database.Payment)(Collection As ICollection(Of Database.Payment), Invoice As Database.Invoice)
+        Public Overloads Sub Create(Of TModel As Ralvaro.Platform.Database.Payment)(Collection As ICollection(Of Ralvaro.Platform.Database.Payment), Invoice As Ralvaro.Platform.Database.Invoice)
             Dim ToCreate = CreateEntity(Of TModel)(Invoice)
             If ToCreate Is Nothing Then Return
 
@@ -37,12 +37,12 @@ Namespace Controllers.Collection.Entity.Invoice
         ''' argument, so any other type, including a subclass of either, throws
         ''' NotImplementedException.
         ''' </summary>
-        Protected Overridable Overloads Function CreateEntity(Of TModel As Database.Payment)(Invoice As Database.Invoice) As Database.Payment
-            Dim toCreate As Database.Payment
+        Protected Overridable Overloads Function CreateEntity(Of TModel As Ralvaro.Platform.Database.Payment)(Invoice As Ralvaro.Platform.Database.Invoice) As Ralvaro.Platform.Database.Payment
+            Dim toCreate As Ralvaro.Platform.Database.Payment
 
-            If GetType(TModel) Is GetType(Database.BankPayment) Then
+            If GetType(TModel) Is GetType(Ralvaro.Platform.Database.BankPayment) Then
                 toCreate = BankFactory.Create(Invoice, DB)
-            ElseIf GetType(TModel) Is GetType(Database.CashPayment) Then
+            ElseIf GetType(TModel) Is GetType(Ralvaro.Platform.Database.CashPayment) Then
                 toCreate = CashFactory.Create(Invoice, DB)
             Else
                 Throw New NotImplementedException
@@ -51,13 +51,13 @@ Namespace Controllers.Collection.Entity.Invoice
             Return toCreate
         End Function
 
-        Protected Overrides Function ResolveFormController(Entity As Database.Payment) As WinFormToolkit.IFormController(Of DialogResult, Database.Payment)
-            Dim formController As WinFormToolkit.IFormController(Of DialogResult, Database.Payment)
+        Protected Overrides Function ResolveFormController(Entity As Ralvaro.Platform.Database.Payment) As WinFormToolkit.IFormController(Of DialogResult, Ralvaro.Platform.Database.Payment)
+            Dim formController As WinFormToolkit.IFormController(Of DialogResult, Ralvaro.Platform.Database.Payment)
 
             ' TypeOf also accepts subclasses, unlike the exact type check in CreateEntity.
-            If TypeOf Entity Is Database.BankPayment Then
+            If TypeOf Entity Is Ralvaro.Platform.Database.BankPayment Then
                 formController = New Form.BankPaymentFormController(DB)
-            ElseIf TypeOf Entity Is Database.CashPayment Then
+            ElseIf TypeOf Entity Is Ralvaro.Platform.Database.CashPayment Then
                 formController = New Form.CashPaymentFormController(DB)
             Else
                 Throw New NotImplementedException

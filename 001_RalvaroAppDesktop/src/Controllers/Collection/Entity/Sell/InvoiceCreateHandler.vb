@@ -6,13 +6,13 @@ Namespace Controllers.Collection.Entity.Sell
     ''' Each one gets an identifier reserved under its prefix before the entity is built.
     ''' </summary>
     Class InvoiceCreateHandler
-        Inherits EntityAddHandler(Of Database.Invoice)
+        Inherits EntityAddHandler(Of Ralvaro.Platform.Database.Invoice)
 
-        Private ReadOnly ModelFactory As New Database.Factories.InvoiceFactory
+        Private ReadOnly ModelFactory As New Ralvaro.Platform.Database.Factories.InvoiceFactory
 
         Private ReadOnly PrefixResolver As New InvoicePrefixResolver(DB)
 
-        Sub New(DB As Database.Context)
+        Sub New(DB As Ralvaro.Platform.Database.Context)
             MyBase.New(DB)
         End Sub
 
@@ -20,22 +20,22 @@ Namespace Controllers.Collection.Entity.Sell
         ''' The prefix is resolved first, so a Nothing prefix returns before any identifier is
         ''' reserved.
         ''' </summary>
-        Public Overridable Overloads Sub Create(Source As Database.Sell, Type As Model.InvoiceType)
+        Public Overridable Overloads Sub Create(Source As Ralvaro.Platform.Database.Sell, Type As Model.InvoiceType)
             Dim prefix = PrefixResolver.Resolve(Type)
             If prefix Is Nothing Then Return
 
-            Dim identifier = Platform.InvoiceNumberHelper.ReserveIdentifier(prefix.Id, DB)
+            Dim identifier = Ralvaro.Platform.InvoiceNumberHelper.ReserveIdentifier(prefix.Id, DB)
             Dim toCreate = ModelFactory.CreateBySell(identifier, prefix, Source, DB)
             If toCreate Is Nothing Then Return
 
             Add(toCreate)
         End Sub
 
-        Public Overloads Overridable Sub Create(Source As Database.Invoice, Type As Model.InvoiceType)
+        Public Overloads Overridable Sub Create(Source As Ralvaro.Platform.Database.Invoice, Type As Model.InvoiceType)
             Dim prefix = PrefixResolver.Resolve(Type)
             If prefix Is Nothing Then Return
 
-            Dim identifier = Platform.InvoiceNumberHelper.ReserveIdentifier(prefix.Id, DB)
+            Dim identifier = Ralvaro.Platform.InvoiceNumberHelper.ReserveIdentifier(prefix.Id, DB)
             Dim toCreate = ModelFactory.CreateByInvoice(identifier, prefix, Source, DB)
             If toCreate Is Nothing Then Return
 
@@ -47,25 +47,25 @@ Namespace Controllers.Collection.Entity.Sell
         ''' resolved before the identifier is reserved, so leaving the payment choice empty reserves
         ''' no number.
         ''' </summary>
-        Public Overloads Overridable Sub CreateTaxInvoice(Source As Database.Sell)
+        Public Overloads Overridable Sub CreateTaxInvoice(Source As Ralvaro.Platform.Database.Sell)
             Dim prefix = PrefixResolver.Resolve(Model.InvoiceType.Tax)
             If prefix Is Nothing Then Return
 
             Dim payment = Me.ResolvePayment(Source)
             If payment Is Nothing Then Return
 
-            Dim identifier = Platform.InvoiceNumberHelper.ReserveIdentifier(prefix.Id, DB)
+            Dim identifier = Ralvaro.Platform.InvoiceNumberHelper.ReserveIdentifier(prefix.Id, DB)
             Dim toCreate = ModelFactory.CreateTaxInvoice(identifier, prefix, Source, payment, DB)
             If toCreate Is Nothing Then Return
 
             Add(toCreate)
         End Sub
 
-        Public Overloads Overridable Sub CreateWithCollection(Collection As ICollection(Of Database.Invoice), Source As Database.Sell, Type As Model.InvoiceType)
+        Public Overloads Overridable Sub CreateWithCollection(Collection As ICollection(Of Ralvaro.Platform.Database.Invoice), Source As Ralvaro.Platform.Database.Sell, Type As Model.InvoiceType)
             Dim prefix = PrefixResolver.Resolve(Type)
             If prefix Is Nothing Then Return
 
-            Dim identifier = Platform.InvoiceNumberHelper.ReserveIdentifier(prefix.Id, DB)
+            Dim identifier = Ralvaro.Platform.InvoiceNumberHelper.ReserveIdentifier(prefix.Id, DB)
             Dim toCreate = ModelFactory.CreateBySell(identifier, prefix, Source, DB)
             If toCreate Is Nothing Then Return
 
@@ -75,25 +75,25 @@ Namespace Controllers.Collection.Entity.Sell
         ''' <summary>
         ''' Same order of steps as CreateTaxInvoice: prefix, then payment, then identifier.
         ''' </summary>
-        Public Overloads Overridable Sub CreateTaxInvoiceWithCollection(Collection As ICollection(Of Database.Invoice), Source As Database.Sell)
+        Public Overloads Overridable Sub CreateTaxInvoiceWithCollection(Collection As ICollection(Of Ralvaro.Platform.Database.Invoice), Source As Ralvaro.Platform.Database.Sell)
             Dim prefix = PrefixResolver.Resolve(Model.InvoiceType.Tax)
             If prefix Is Nothing Then Return
 
             Dim payment = Me.ResolvePayment(Source)
             If payment Is Nothing Then Return
 
-            Dim identifier = Platform.InvoiceNumberHelper.ReserveIdentifier(prefix.Id, DB)
+            Dim identifier = Ralvaro.Platform.InvoiceNumberHelper.ReserveIdentifier(prefix.Id, DB)
             Dim toCreate = ModelFactory.CreateTaxInvoice(identifier, prefix, Source, payment, DB)
             If toCreate Is Nothing Then Return
 
             Add(Collection, toCreate)
         End Sub
 
-        Public Overloads Overridable Sub CreateWithCollection(Collection As ICollection(Of Database.Invoice), Source As Database.Invoice, Type As Model.InvoiceType)
+        Public Overloads Overridable Sub CreateWithCollection(Collection As ICollection(Of Ralvaro.Platform.Database.Invoice), Source As Ralvaro.Platform.Database.Invoice, Type As Model.InvoiceType)
             Dim prefix = PrefixResolver.Resolve(Type)
             If prefix Is Nothing Then Return
 
-            Dim identifier = Platform.InvoiceNumberHelper.ReserveIdentifier(prefix.Id, DB)
+            Dim identifier = Ralvaro.Platform.InvoiceNumberHelper.ReserveIdentifier(prefix.Id, DB)
             Dim toCreate = ModelFactory.CreateByInvoice(identifier, prefix, Source, DB)
             If toCreate Is Nothing Then Return
 
@@ -104,11 +104,11 @@ Namespace Controllers.Collection.Entity.Sell
         ''' Hands back the identifier reserved in Create when the edit form is cancelled. It is
         ''' keyed by the entity's Id and IdPrefix and uses the context passed in, not the DB field.
         ''' </summary>
-        Protected Overrides Sub AfterCancel(Entity As Database.Invoice, DB As Model.Context)
-            Platform.InvoiceNumberHelper.ReleaseIdentifier(Entity.Id, Entity.IdPrefix, DB)
+        Protected Overrides Sub AfterCancel(Entity As Ralvaro.Platform.Database.Invoice, DB As Model.Context)
+            Ralvaro.Platform.InvoiceNumberHelper.ReleaseIdentifier(Entity.Id, Entity.IdPrefix, DB)
         End Sub
 
-        Protected Overrides Function ResolveFormController(Entity As Database.Invoice) As WinFormToolkit.IFormController(Of DialogResult, Database.Invoice)
+        Protected Overrides Function ResolveFormController(Entity As Ralvaro.Platform.Database.Invoice) As WinFormToolkit.IFormController(Of DialogResult, Ralvaro.Platform.Database.Invoice)
             Return New Form.InvoiceFormController(DB)
         End Function
 
@@ -117,10 +117,10 @@ Namespace Controllers.Collection.Entity.Sell
         ''' selection form is shown. A Nothing result makes the caller return before any number is
         ''' reserved.
         ''' </summary>
-        Private Function ResolvePayment(Source As Database.Sell) As Database.Payment
-            Dim candidates = Platform.SellHelper.GetPaymentsWithoutTaxInvoice(Source).ToList
+        Private Function ResolvePayment(Source As Ralvaro.Platform.Database.Sell) As Ralvaro.Platform.Database.Payment
+            Dim candidates = Ralvaro.Platform.SellHelper.GetPaymentsWithoutTaxInvoice(Source).ToList
 
-            Return If(candidates.Count = 1, candidates.First, New Forms.SelectBasicForm("order_payment", candidates).GetSelectedEntity(Of Database.Payment))
+            Return If(candidates.Count = 1, candidates.First, New Forms.SelectBasicForm("order_payment", candidates).GetSelectedEntity(Of Ralvaro.Platform.Database.Payment))
         End Function
 
     End Class

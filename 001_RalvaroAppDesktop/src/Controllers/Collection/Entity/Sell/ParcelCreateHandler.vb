@@ -4,22 +4,22 @@ Namespace Controllers.Collection.Entity.Sell
     ''' Nothing.
     ''' </summary>
     Class ParcelCreateHandler
-        Inherits EntityAddHandler(Of Database.Parcel)
+        Inherits EntityAddHandler(Of Ralvaro.Platform.Database.Parcel)
 
-        Private ReadOnly ModelFactory As New Database.Factories.ParcelFactory
+        Private ReadOnly ModelFactory As New Ralvaro.Platform.Database.Factories.ParcelFactory
 
-        Sub New(DB As Database.Context)
+        Sub New(DB As Ralvaro.Platform.Database.Context)
             MyBase.New(DB)
         End Sub
 
-        Public Overridable Overloads Sub Create(Sell As Database.Sell)
+        Public Overridable Overloads Sub Create(Sell As Ralvaro.Platform.Database.Sell)
             Dim toCreate = ModelFactory.Create(Sell, DB)
             If toCreate Is Nothing Then Return
 
             Add(toCreate)
         End Sub
 
-        Public Overloads Overridable Sub Create(Collection As ICollection(Of Database.Parcel), Sell As Database.Sell)
+        Public Overloads Overridable Sub Create(Collection As ICollection(Of Ralvaro.Platform.Database.Parcel), Sell As Ralvaro.Platform.Database.Sell)
             Dim toCreate = ModelFactory.Create(Sell, DB)
             If toCreate Is Nothing Then Return
 
@@ -29,7 +29,7 @@ Namespace Controllers.Collection.Entity.Sell
         ''' <summary>
         ''' Every parcel is edited in ParcelFormController, whatever it was created from.
         ''' </summary>
-        Protected Overrides Function ResolveFormController(Entity As Database.Parcel) As WinFormToolkit.IFormController(Of DialogResult, Database.Parcel)
+        Protected Overrides Function ResolveFormController(Entity As Ralvaro.Platform.Database.Parcel) As WinFormToolkit.IFormController(Of DialogResult, Ralvaro.Platform.Database.Parcel)
             Return New Form.ParcelFormController(DB)
         End Function
 

@@ -4,22 +4,22 @@ Namespace Controllers.Collection.Entity.Sell
     ''' here.
     ''' </summary>
     Class PaymentCreateHandler
-        Inherits EntityAddHandler(Of Database.Payment)
+        Inherits EntityAddHandler(Of Ralvaro.Platform.Database.Payment)
 
-        Private ReadOnly BankFactory As New Database.Factories.BankPaymentFactory
+        Private ReadOnly BankFactory As New Ralvaro.Platform.Database.Factories.BankPaymentFactory
         Private ReadOnly BankController As New Form.BankPaymentFormController(DB)
 
-        Private ReadOnly CashFactory As New Database.Factories.CashPaymentFactory
+        Private ReadOnly CashFactory As New Ralvaro.Platform.Database.Factories.CashPaymentFactory
         Private ReadOnly CashController As New Form.CashPaymentFormController(DB)
 
-        Public Sub New(DB As Database.Context)
+        Public Sub New(DB As Ralvaro.Platform.Database.Context)
             MyBase.New(DB)
         End Sub
 
         ''' <summary>
         ''' If the factory returns Nothing, nothing is added to the collection.
         ''' </summary>
-        Public Overloads Sub Create(Of TModel As Database.Payment)(Collection As ICollection(Of Database.Payment), Sell As Database.Sell)
+        Public Overloads Sub Create(Of TModel As Ralvaro.Platform.Database.Payment)(Collection As ICollection(Of Ralvaro.Platform.Database.Payment), Sell As Ralvaro.Platform.Database.Sell)
             Dim ToCreate = CreateEntity(Of TModel)(Sell)
             If ToCreate Is Nothing Then Return
 
@@ -30,12 +30,12 @@ Namespace Controllers.Collection.Entity.Sell
         ''' The check compares the exact type argument. Any type other than BankPayment or
         ''' CashPayment, including a subclass, throws NotImplementedException.
         ''' </summary>
-        Protected Overridable Overloads Function CreateEntity(Of TModel As Database.Payment)(Sell As Database.Sell) As Database.Payment
-            Dim toCreate As Database.Payment
+        Protected Overridable Overloads Function CreateEntity(Of TModel As Ralvaro.Platform.Database.Payment)(Sell As Ralvaro.Platform.Database.Sell) As Ralvaro.Platform.Database.Payment
+            Dim toCreate As Ralvaro.Platform.Database.Payment
 
-            If GetType(TModel) Is GetType(Database.BankPayment) Then
+            If GetType(TModel) Is GetType(Ralvaro.Platform.Database.BankPayment) Then
                 toCreate = BankFactory.Create(Sell, DB)
-            ElseIf GetType(TModel) Is GetType(Database.CashPayment) Then
+            ElseIf GetType(TModel) Is GetType(Ralvaro.Platform.Database.CashPayment) Then
                 toCreate = CashFactory.Create(Sell, DB)
             Else
                 Throw New NotImplementedException
@@ -44,13 +44,13 @@ Namespace Controllers.Collection.Entity.Sell
             Return toCreate
         End Function
 
-        Protected Overrides Function ResolveFormController(Entity As Database.Payment) As WinFormToolkit.IFormController(Of DialogResult, Database.Payment)
-            Dim formController As WinFormToolkit.IFormController(Of DialogResult, Database.Payment)
+        Protected Overrides Function ResolveFormController(Entity As Ralvaro.Platform.Database.Payment) As WinFormToolkit.IFormController(Of DialogResult, Ralvaro.Platform.Database.Payment)
+            Dim formController As WinFormToolkit.IFormController(Of DialogResult, Ralvaro.Platform.Database.Payment)
 
             ' TypeOf also accepts subclasses of BankPayment and CashPayment.
-            If TypeOf Entity Is Database.BankPayment Then
+            If TypeOf Entity Is Ralvaro.Platform.Database.BankPayment Then
                 formController = New Form.BankPaymentFormController(DB)
-            ElseIf TypeOf Entity Is Database.CashPayment Then
+            ElseIf TypeOf Entity Is Ralvaro.Platform.Database.CashPayment Then
                 formController = New Form.CashPaymentFormController(DB)
             Else
                 Throw New NotImplementedException

@@ -4,22 +4,22 @@ Namespace Controllers.Collection.Entity.ServisCustomerBulk
     ''' ParcelFactory.Create returns Nothing.
     ''' </summary>
     Class ParcelCreateHandler
-        Inherits EntityAddHandler(Of Database.Parcel)
+        Inherits EntityAddHandler(Of Ralvaro.Platform.Database.Parcel)
 
-        Private ReadOnly ModelFactory As New Database.Factories.ParcelFactory
+        Private ReadOnly ModelFactory As New Ralvaro.Platform.Database.Factories.ParcelFactory
 
-        Sub New(DB As Database.Context)
+        Sub New(DB As Ralvaro.Platform.Database.Context)
             MyBase.New(DB)
         End Sub
 
-        Public Overridable Overloads Sub Create(Source As Database.CustomerServisBulk)
+        Public Overridable Overloads Sub Create(Source As Ralvaro.Platform.Database.CustomerServisBulk)
             Dim toCreate = ModelFactory.Create(Source, DB)
             If toCreate Is Nothing Then Return
 
             Add(toCreate)
         End Sub
 
-        Public Overloads Overridable Sub Create(Collection As ICollection(Of Database.Parcel), Source As Database.CustomerServisBulk)
+        Public Overloads Overridable Sub Create(Collection As ICollection(Of Ralvaro.Platform.Database.Parcel), Source As Ralvaro.Platform.Database.CustomerServisBulk)
             Dim toCreate = ModelFactory.Create(Source, DB)
             If toCreate Is Nothing Then Return
 
@@ -29,7 +29,7 @@ Namespace Controllers.Collection.Entity.ServisCustomerBulk
         ''' <summary>
         ''' Parcels from any source share ParcelFormController.
         ''' </summary>
-        Protected Overrides Function ResolveFormController(Entity As Database.Parcel) As WinFormToolkit.IFormController(Of DialogResult, Database.Parcel)
+        Protected Overrides Function ResolveFormController(Entity As Ralvaro.Platform.Database.Parcel) As WinFormToolkit.IFormController(Of DialogResult, Ralvaro.Platform.Database.Parcel)
             Return New Form.ParcelFormController(DB)
         End Function
 

@@ -17,7 +17,7 @@ Namespace Controllers.Form.Collection.Distribution
     ''' Base buy list. Subclasses decide how Add builds a new purchase.
     ''' </summary>
     Friend MustInherit Class BuyCollectionFormController(Of TEntity)
-        Inherits DistributionCollectionFormController(Of TEntity, Buy, BuyRowViewModel)
+        Inherits DistributionCollectionFormController(Of TEntity, Ralvaro.Platform.Database.Buy, BuyRowViewModel)
 
         Public Sub New(DB As Context)
             MyBase.New(DB)
@@ -26,7 +26,7 @@ Namespace Controllers.Form.Collection.Distribution
         Private WithEvents ToolBar As BuyToolBar
 
         Private ReadOnly ModifyController As BuyModifyHandler
-        Private ReadOnly RemoveController As EntityRemoveHandler(Of Buy)
+        Private ReadOnly RemoveController As EntityRemoveHandler(Of Ralvaro.Platform.Database.Buy)
         Private ReadOnly BuyFactory As Factories.BuyFactory
         Private ReadOnly BuyViewModelAdapter As BuyRowViewModelAdapter
 
@@ -47,7 +47,7 @@ Namespace Controllers.Form.Collection.Distribution
             Return Me.ToolBar
         End Function
 
-        Protected Overrides Function GetViewModel(Model As Buy) As BuyRowViewModel
+        Protected Overrides Function GetViewModel(Model As Ralvaro.Platform.Database.Buy) As BuyRowViewModel
             Return Me.BuyViewModelAdapter.GetViewModel(Model)
         End Function
 
@@ -67,9 +67,9 @@ Namespace Controllers.Form.Collection.Distribution
         ''' With no selection, nothing happens.
         ''' </summary>
         Private Sub Toolbar_CopyRequest(sendr As Object, e As EventArgs) Handles ToolBar.CopyRequest
-            Dim SelectedModel As Buy = Me.GetSelectedEntity
+            Dim SelectedModel As Ralvaro.Platform.Database.Buy = Me.GetSelectedEntity
             If SelectedModel Is Nothing Then Return
-            Dim NewBuy As Buy = BuyFactory.Create(SelectedModel, DB)
+            Dim NewBuy As Ralvaro.Platform.Database.Buy = BuyFactory.Create(SelectedModel, DB)
             Dim BuyForm As New BuyFormController(DB)
             If BuyForm.ShowDialog(NewBuy) <> DialogResult.OK Then Return
             Me.Collection.Add(NewBuy)
@@ -82,7 +82,7 @@ Namespace Controllers.Form.Collection.Distribution
         ''' Works on the single selected purchase. When no row is selected, nothing happens.
         ''' </summary>
         Private Sub EditButton_Click(sender As Object, e As EventArgs) Handles ToolBar.EditRequest
-            Dim SelectedModel As Buy = Me.GetSelectedEntity
+            Dim SelectedModel As Ralvaro.Platform.Database.Buy = Me.GetSelectedEntity
             If SelectedModel Is Nothing Then Return
             ModifyController.Modify(SelectedModel)
         End Sub

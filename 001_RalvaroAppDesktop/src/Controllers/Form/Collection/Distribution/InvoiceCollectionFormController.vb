@@ -9,7 +9,7 @@ Namespace Controllers.Form.Collection.Distribution
 ''' subclasses.
 ''' </summary>
 Friend MustInherit Class InvoiceCollectionFormController(Of TEntity)
-    Inherits DistributionCollectionFormController(Of TEntity, Platform.Database.Invoice, ViewModels.InvoiceRowViewModel)
+    Inherits DistributionCollectionFormController(Of TEntity, Ralvaro.Platform.Database.Invoice, ViewModels.InvoiceRowViewModel)
 
     Protected WithEvents ToolBar As Forms.Collection.InvoiceToolBar
 
@@ -20,7 +20,7 @@ Friend MustInherit Class InvoiceCollectionFormController(Of TEntity)
     Private PrintController As InvoicePrintController
     Private PdfHandler As InvoicePdfHandler
 
-    Sub New(DB As Platform.Database.Context)
+    Sub New(DB As Ralvaro.Platform.Database.Context)
         MyBase.New(DB)
     End Sub
 
@@ -34,7 +34,7 @@ Friend MustInherit Class InvoiceCollectionFormController(Of TEntity)
         Return ToolBar
     End Function
 
-    Protected Overrides Function GetViewModel(Model As Platform.Database.Invoice) As ViewModels.InvoiceRowViewModel
+    Protected Overrides Function GetViewModel(Model As Ralvaro.Platform.Database.Invoice) As ViewModels.InvoiceRowViewModel
         Return InvoiceRowAdapter.GetViewModel(Model, DB)
     End Function
 
@@ -78,7 +78,7 @@ Friend MustInherit Class InvoiceCollectionFormController(Of TEntity)
         PdfHandler.Execute(GetSelectedEntities())
     End Sub
 
-    Private Sub Me_EntitySelected(Entity As Platform.Database.Invoice) Handles Me.EntitySelected
+    Private Sub Me_EntitySelected(Entity As Ralvaro.Platform.Database.Invoice) Handles Me.EntitySelected
         ' A credit note is offered only for an invoice that has a prefix of type invoice or tax.
         ' No selection, no prefix or any other type disables the button.
         ToolBar.CreditButton.Enabled = Not Entity Is Nothing AndAlso Not Entity.Prefix Is Nothing AndAlso {InvoiceType.invoice, InvoiceType.tax}.Contains(Entity.Prefix.Type)

@@ -4,19 +4,19 @@ Namespace Controllers.Form.Collection.Distribution
 ''' what Add does by overriding ToolBar_AddRequest.
 ''' </summary>
 Friend MustInherit Class SellCollectionFormController(Of TEntity)
-    Inherits DistributionCollectionFormController(Of TEntity, Platform.Database.Sell, ViewModels.SellRowViewModel)
+    Inherits DistributionCollectionFormController(Of TEntity, Ralvaro.Platform.Database.Sell, ViewModels.SellRowViewModel)
 
     Private WithEvents ToolBar As Forms.Collection.SellToolBar
 
     Private ReadOnly ModifyController As New Controllers.Collection.Entity.SellModifyHandler(DB)
-    Private ReadOnly RemoveController As New Controllers.Collection.EntityRemoveHandler(Of Platform.Database.Sell)(DB)
+    Private ReadOnly RemoveController As New Controllers.Collection.EntityRemoveHandler(Of Ralvaro.Platform.Database.Sell)(DB)
 
-    Protected ReadOnly SellFactory As New Platform.Database.Factories.SellFactory
+    Protected ReadOnly SellFactory As New Ralvaro.Platform.Database.Factories.SellFactory
     Protected ReadOnly SellFormController As New SellFormController
 
     Private ReadOnly ViewModelAdapter As New Adapters.SellRowViewModelAdapter
 
-    Sub New(DB As Platform.Database.Context)
+    Sub New(DB As Ralvaro.Platform.Database.Context)
         MyBase.New(DB)
     End Sub
 
@@ -30,7 +30,7 @@ Friend MustInherit Class SellCollectionFormController(Of TEntity)
         Return ToolBar
     End Function
 
-    Protected Overrides Function GetViewModel(Model As Platform.Database.Sell) As ViewModels.SellRowViewModel
+    Protected Overrides Function GetViewModel(Model As Ralvaro.Platform.Database.Sell) As ViewModels.SellRowViewModel
         Return ViewModelAdapter.GetViewModel(Model, DB)
     End Function
 

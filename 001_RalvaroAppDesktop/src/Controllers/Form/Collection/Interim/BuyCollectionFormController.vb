@@ -6,7 +6,7 @@ Namespace Controllers.Form.Collection.Interim
 ''' Base for a list of purchases under an owner of type TSource, with its own toolbar.
 ''' </summary>
 Friend MustInherit Class BuyCollectionFormController(Of TSource)
-    Inherits InterimCollectionFormController(Of TSource, Platform.Database.Buy, ViewModels.BuyRowViewModel)
+    Inherits InterimCollectionFormController(Of TSource, Ralvaro.Platform.Database.Buy, ViewModels.BuyRowViewModel)
 
     Protected WithEvents ToolBar As New Forms.Collection.BuyToolBar
 
@@ -18,7 +18,7 @@ Friend MustInherit Class BuyCollectionFormController(Of TSource)
         End Get
     End Property
 
-    Sub New(DB As Platform.Database.Context)
+    Sub New(DB As Ralvaro.Platform.Database.Context)
         MyBase.New(DB)
     End Sub
 
@@ -26,7 +26,7 @@ Friend MustInherit Class BuyCollectionFormController(Of TSource)
         Return ToolBar
     End Function
 
-    Protected Overrides Function GetViewModel(Model As Platform.Database.Buy) As ViewModels.BuyRowViewModel
+    Protected Overrides Function GetViewModel(Model As Ralvaro.Platform.Database.Buy) As ViewModels.BuyRowViewModel
         ' This adapter builds the row from the model alone, without the context.
         Return ViewModelAdapter.GetViewModel(Model)
     End Function

@@ -8,7 +8,7 @@ Namespace Controllers.Form.Collection.Interim
     ''' credit-note actions.
     ''' </summary>
     Friend MustInherit Class InvoiceCollectionFormController(Of TSource)
-        Inherits InterimCollectionFormController(Of TSource, Database.Invoice, ViewModels.InvoiceRowViewModel)
+        Inherits InterimCollectionFormController(Of TSource, Ralvaro.Platform.Database.Invoice, ViewModels.InvoiceRowViewModel)
 
         Protected WithEvents ToolBar As Forms.Collection.InvoiceToolBar
         Private ReadOnly InvoiceRowAdapter As New Adapters.InvoiceRowViewModelAdapter
@@ -36,7 +36,7 @@ Namespace Controllers.Form.Collection.Interim
             Return ToolBar
         End Function
 
-        Protected Overrides Function GetViewModel(ByVal Model As Database.Invoice) As ViewModels.InvoiceRowViewModel
+        Protected Overrides Function GetViewModel(ByVal Model As Ralvaro.Platform.Database.Invoice) As ViewModels.InvoiceRowViewModel
             Return InvoiceRowAdapter.GetViewModel(Model, DB)
         End Function
 
@@ -64,11 +64,11 @@ Namespace Controllers.Form.Collection.Interim
             PdfHandler.Execute(Me.GetSelectedEntities)
         End Sub
 
-        Private Sub Me_EntitySelected(ByVal Entity As Database.Invoice) Handles MyBase.EntitySelected
-            ' Credit notes are offered only for a selected invoice whose prefix is Normal or
-            ' Interim, and only when a credit prefix exists. A credit invoice itself cannot be
+        Private Sub Me_EntitySelected(ByVal Entity As Ralvaro.Platform.Database.Invoice) Handles MyBase.EntitySelected
+            ' Credit notes are offered only for a selected invoice whose prefix is Invoice or
+            ' Tax, and only when a credit prefix exists. A credit invoice itself cannot be
             ' credited again.
-            ToolBar.CreditButton.Enabled = Entity IsNot Nothing AndAlso Entity.Prefix IsNot Nothing AndAlso {InvoiceType.Normal, InvoiceType.Interim}.Contains(Entity.Prefix.Type) AndAlso DB.InvoicePrefix.Any(Function(x) x.Type = InvoiceType.Credit)
+            ToolBar.CreditButton.Enabled = Entity IsNot Nothing AndAlso Entity.Prefix IsNot Nothing AndAlso {InvoiceType.Invoice, InvoiceType.Tax}.Contains(Entity.Prefix.Type) AndAlso DB.InvoicePrefix.Any(Function(x) x.Type = InvoiceType.Credit)
         End Sub
 
     End Class

@@ -5,7 +5,7 @@ Namespace Controllers.Form.Collection.Interim
 Friend MustInherit Class MailCollectionFormController(Of TSource)
     Inherits InterimCollectionFormController(Of TSource, Ralvaro.Platform.Database.Mail, Ralvaro.App.Desktop.ViewModels.MailRowViewModel)
 
-    Sub New(DB As Platform.Database.Context)
+    Sub New(DB As Ralvaro.Platform.Database.Context)
         MyBase.New(DB)
     End Sub
 

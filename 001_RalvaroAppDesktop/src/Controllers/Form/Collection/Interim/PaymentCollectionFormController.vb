@@ -5,7 +5,7 @@ Namespace Controllers.Form.Collection.Interim
     ''' GetModel.
     ''' </summary>
     Friend MustInherit Class PaymentCollectionFormController(Of TSource)
-        Inherits InterimCollectionFormController(Of TSource, Platform.Database.Payment, ViewModels.PaymentRowViewModel)
+        Inherits InterimCollectionFormController(Of TSource, Ralvaro.Platform.Database.Payment, ViewModels.PaymentRowViewModel)
 
         Protected Overrides ReadOnly Property ViewName As String
             Get
@@ -17,7 +17,7 @@ Namespace Controllers.Form.Collection.Interim
 
         Protected WithEvents ToolBar As New Forms.Collection.PaymentToolBar
 
-        Public Sub New(DB As Platform.Database.Context)
+        Public Sub New(DB As Ralvaro.Platform.Database.Context)
             MyBase.New(DB)
         End Sub
 
@@ -25,7 +25,7 @@ Namespace Controllers.Form.Collection.Interim
             Return ToolBar
         End Function
 
-        Protected Overrides Function GetViewModel(Model As Platform.Database.Payment) As ViewModels.PaymentRowViewModel
+        Protected Overrides Function GetViewModel(Model As Ralvaro.Platform.Database.Payment) As ViewModels.PaymentRowViewModel
             Return PaymentRowAdapter.GetViewModel(Model, DB)
         End Function
 

@@ -4,7 +4,7 @@ Namespace Controllers.Form.Collection.Interim
     ''' name.
     ''' </summary>
     Friend MustInherit Class SellCollectionFormController(Of TSource)
-        Inherits Ralvaro.App.Desktop.Controllers.Form.Collection.Interim.InterimCollectionFormController(Of TSource, Platform.Database.Sell, ViewModels.SellRowViewModel)
+        Inherits Ralvaro.App.Desktop.Controllers.Form.Collection.Interim.InterimCollectionFormController(Of TSource, Ralvaro.Platform.Database.Sell, ViewModels.SellRowViewModel)
 
         Protected Overrides ReadOnly Property ViewName As String
             Get
@@ -12,7 +12,7 @@ Namespace Controllers.Form.Collection.Interim
             End Get
         End Property
 
-        Sub New(ByVal DB As Platform.Database.Context)
+        Sub New(ByVal DB As Ralvaro.Platform.Database.Context)
             MyBase.New(DB)
 
             ' The toolbar and the adapter are set before any derived constructor runs.
@@ -25,14 +25,14 @@ Namespace Controllers.Form.Collection.Interim
         End Function
 
         Private ReadOnly ViewModelAdapter As Ralvaro.App.Desktop.Adapters.SellRowViewModelAdapter
-        Protected Overrides Function GetViewModel(ByVal Model As Platform.Database.Sell) As ViewModels.SellRowViewModel
+        Protected Overrides Function GetViewModel(ByVal Model As Ralvaro.Platform.Database.Sell) As ViewModels.SellRowViewModel
             Return ViewModelAdapter.GetViewModel(Model, DB)
         End Function
 
         Protected Overrides Sub RefreshView()
             MyBase.RefreshView()
 
-            Dim ModelCollection As ICollection(Of Platform.Database.Sell) = GetModel()
+            Dim ModelCollection As ICollection(Of Ralvaro.Platform.Database.Sell) = GetModel()
 
             ' Edit and remove are enabled only when the list has rows. GetModel runs again after
             ' the base refresh.

@@ -18,7 +18,7 @@ Namespace Forms.Entity.Shop.AukroOffer
         ''' <summary>
         ''' Uses the offer toolbar, so items are linked and unlinked against the offer.
         ''' </summary>
-        Public Overrides Function GetToolbar(Grid As Forms.BasicGridView) As Forms.Toolbar
+        Public Overrides Function GetToolbar(Grid As BasicGridView) As Toolbar
             Return New ShopAukroItemToolbar(Me.Entity, Grid, Me.Database)
         End Function
     End Class

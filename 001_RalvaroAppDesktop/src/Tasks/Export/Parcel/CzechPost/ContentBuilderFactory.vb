@@ -3,7 +3,7 @@ Namespace Tasks.Export.Parcel.CzechPost
         ''' <summary>
         ''' Maps each EntryType to its builder and passes DB to it unchanged.
         ''' </summary>
-        Public Shared Function Instantiate(ByVal Type As EntryType, ByVal DB As Platform.Database.Context) As IContentBuilder
+        Public Shared Function Instantiate(ByVal Type As EntryType, ByVal DB As Ralvaro.Platform.Database.Context) As IContentBuilder
             Select Case Type
                 Case EntryType.RegisteredLetter : Return New ContentBuilders.RegisteredLetterContentBuilder(DB)
                 Case EntryType.Standard : Return New ContentBuilders.StandardContentBuilder(DB)

@@ -1,5 +1,6 @@
 Imports Ralvaro.Model
 Imports Ralvaro.Platform.Database
+Imports Context = Ralvaro.Platform.Database.Context
 
 Namespace Controllers.Form.Collection.Distribution.Customer
     ''' <summary>

@@ -18,7 +18,7 @@ Namespace Controllers.Form.Collection.Distribution.Product
     ''' them.
     ''' </summary>
     Friend Class BuyCollectionFormController
-        Inherits Distribution.BuyCollectionFormController(Of Platform.Database.Product)
+        Inherits Distribution.BuyCollectionFormController(Of Ralvaro.Platform.Database.Product)
 
         Public Sub New(Text As String, DB As Context)
             MyBase.New(DB)
@@ -43,8 +43,8 @@ Namespace Controllers.Form.Collection.Distribution.Product
         ''' the item is linked before anything is saved.
         ''' </summary>
         Protected Overrides Sub ToolBar_AddRequest(sender As Object, e As EventArgs)
-            Dim NewEntity As Buy = Me.ModelFactory.Create(Me.DB)
-            For Each item As Platform.Database.Product In Me.Source
+            Dim NewEntity As Ralvaro.Platform.Database.Buy = Me.ModelFactory.Create(Me.DB)
+            For Each item As Ralvaro.Platform.Database.Product In Me.Source
                 Dim buyItem As BuyItem = DB.BuyItem.Create()
                 buyItem.IdProduct = item.Id
                 buyItem.Product = item
@@ -71,7 +71,7 @@ Namespace Controllers.Form.Collection.Distribution.Product
     ''' them.
     ''' </summary>
     Friend Class SellCollectionFormController
-        Inherits Distribution.SellCollectionFormController(Of Platform.Database.Product)
+        Inherits Distribution.SellCollectionFormController(Of Ralvaro.Platform.Database.Product)
 
         Public Sub New(Text As String, DB As Context)
             MyBase.New(DB)
@@ -92,8 +92,8 @@ Namespace Controllers.Form.Collection.Distribution.Product
         ''' new sale. The sale reaches the context and the list only when the dialog returns OK.
         ''' </summary>
         Protected Overrides Sub ToolBar_AddRequest(sender As Object, e As EventArgs)
-            Dim NewSell As Sell = Me.SellFactory.Create(DB)
-            For Each Item As Platform.Database.Product In Me.Source
+            Dim NewSell As Ralvaro.Platform.Database.Sell = Me.SellFactory.Create(DB)
+            For Each Item As Ralvaro.Platform.Database.Product In Me.Source
                 Dim SellItem As SellItem = Me._SellItemFactory.Create(Item, DB)
                 SellItem.Sell = NewSell
                 NewSell.ItemCollection.Add(SellItem)

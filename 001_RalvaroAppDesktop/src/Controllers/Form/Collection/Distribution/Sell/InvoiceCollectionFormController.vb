@@ -2,6 +2,7 @@ Imports Ralvaro.App.Desktop.Forms
 Imports Ralvaro.Model
 Imports Ralvaro.Platform
 Imports Ralvaro.Platform.Database
+Imports Context = Ralvaro.Platform.Database.Context
 
 Namespace Controllers.Form.Collection.Distribution.Sell
     ''' <summary>
@@ -50,7 +51,7 @@ Namespace Controllers.Form.Collection.Distribution.Sell
         End Sub
 
         Protected Overrides Sub ToolBar_AddProformaRequest(sender As Object, e As EventArgs)
-            CreateInvoice(InvoiceType.ProformaInvoice)
+            CreateInvoice(InvoiceType.Proforma)
         End Sub
 
         Protected Overrides Sub ToolBar_AddTaxRequest(sender As Object, e As EventArgs)
@@ -63,7 +64,7 @@ Namespace Controllers.Form.Collection.Distribution.Sell
         End Sub
 
         Protected Overrides Sub ToolBar_AddCreditRequest(sender As Object, e As EventArgs)
-            CreateInvoice(InvoiceType.CreditNote)
+            CreateInvoice(InvoiceType.Credit)
         End Sub
 
         Protected Overrides Sub ToolBar_CreditRequest(sender As Object, e As EventArgs)
@@ -71,7 +72,7 @@ Namespace Controllers.Form.Collection.Distribution.Sell
             ' happens.
             Dim Invoice = GetSelectedEntity()
             If Invoice IsNot Nothing Then
-                CreateController.CreateWithCollection(Collection, Invoice, InvoiceType.CreditNote)
+                CreateController.CreateWithCollection(Collection, Invoice, InvoiceType.Credit)
             End If
         End Sub
 #End Region
@@ -90,7 +91,7 @@ Namespace Controllers.Form.Collection.Distribution.Sell
         Private Sub CreateInvoice()
             Dim Sell As Ralvaro.Platform.Database.Sell = ResolveSell(Source)
             ' Single needs exactly one distinct type among enabled prefixes. For example, Invoice
-            ' and Invoice give Invoice, while Invoice and ProformaInvoice throw. This runs after
+            ' and Invoice give Invoice, while Invoice and Proforma throw. This runs after
             ' the order is chosen.
             Dim Type As InvoiceType = DB.InvoicePrefix.Where(Function(x) x.Enabled).Select(Function(x) x.Type).Distinct().Single()
             If Sell IsNot Nothing Then

@@ -1,6 +1,7 @@
 Imports System.Net.Mail
 Imports Ralvaro.Model
 Imports Ralvaro.Platform.Database
+Imports Context = Ralvaro.Platform.Database.Context
 
 Namespace Controllers.Form.Collection.Distribution.Sell
     Friend Class MailCreateCollectionFormController

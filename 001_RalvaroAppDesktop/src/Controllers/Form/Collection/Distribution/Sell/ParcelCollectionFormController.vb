@@ -2,6 +2,7 @@ Imports Ralvaro.App.Desktop.Controllers
 Imports Ralvaro.App.Desktop.Controllers.Collection
 Imports Ralvaro.Model
 Imports Ralvaro.Platform.Database
+Imports Context = Ralvaro.Platform.Database.Context
 
 Namespace Controllers.Form.Collection.Distribution.Sell
     ''' <summary>

@@ -6,7 +6,7 @@ Namespace Controllers.Form.Collection.Interim.Customer
 ''' Lists the orders of one customer, taken from its SellCollection.
 ''' </summary>
 Friend Class SellCollectionFormController
-    Inherits Interim.SellCollectionFormController(Of Platform.Database.Customer)
+    Inherits Interim.SellCollectionFormController(Of Ralvaro.Platform.Database.Customer)
 
     Private ReadOnly CreateController As New SellCreateHandler(DB)
     Private ReadOnly ModifyController As New Controllers.Collection.Entity.SellModifyHandler(DB)
@@ -18,7 +18,7 @@ Friend Class SellCollectionFormController
         End Get
     End Property
 
-    Sub New(ByVal DB As Platform.Database.Context)
+    Sub New(ByVal DB As Ralvaro.Platform.Database.Context)
         MyBase.New(DB)
 
         ' The handlers raise these events after they finish, so the grid is reloaded and the new
@@ -40,7 +40,7 @@ Friend Class SellCollectionFormController
     ''' The grid shows the customer's own collection, so changes the handlers make to it appear
     ''' after a refresh.
     ''' </summary>
-    Protected Overrides Function GetModel() As ICollection(Of Platform.Database.Sell)
+    Protected Overrides Function GetModel() As ICollection(Of Ralvaro.Platform.Database.Sell)
         Return Me.Source().SellCollection
     End Function
 
@@ -68,11 +68,11 @@ End Class
 ''' the order list.
 ''' </summary>
 Friend Class ParcelCollectionFormController
-    Inherits Interim.ParcelCollectionFormController(Of Platform.Database.Customer)
+    Inherits Interim.ParcelCollectionFormController(Of Ralvaro.Platform.Database.Customer)
 
     Private ReadOnly CreateController As New ParcelCreateHandler(DB)
     Private ReadOnly ModifyController As New Controllers.Collection.Entity.ParcelModifyHandler(DB)
-    Private ReadOnly RemoveController As New Controllers.Collection.EntityRemoveHandler(Of Platform.Database.Parcel)(DB)
+    Private ReadOnly RemoveController As New Controllers.Collection.EntityRemoveHandler(Of Ralvaro.Platform.Database.Parcel)(DB)
 
     Protected Overrides ReadOnly Property Text() As String
         Get
@@ -80,7 +80,7 @@ Friend Class ParcelCollectionFormController
         End Get
     End Property
 
-    Sub New(DB As Platform.Database.Context)
+    Sub New(DB As Ralvaro.Platform.Database.Context)
         MyBase.New(DB)
 
         AddHandler CreateController.RefreshRequest, AddressOf Me.RefreshView
@@ -96,7 +96,7 @@ Friend Class ParcelCollectionFormController
         AddHandler EntityDoubleClicked, AddressOf ModifyController.Modify
     End Sub
 
-    Protected Overrides Function GetModel() As ICollection(Of Platform.Database.Parcel)
+    Protected Overrides Function GetModel() As ICollection(Of Ralvaro.Platform.Database.Parcel)
         Return Me.Source.ParcelCollection
     End Function
 

@@ -6,13 +6,13 @@ Namespace Controllers.Form.Collection.Interim.Invoice
     ''' editing and removal.
     ''' </summary>
     Friend Class PaymentCollectionFormController
-        Inherits Form.Collection.Interim.PaymentCollectionFormController(Of Database.Invoice)
+        Inherits Form.Collection.Interim.PaymentCollectionFormController(Of Ralvaro.Platform.Database.Invoice)
 
         Private ReadOnly CreateController As New Controllers.Collection.Entity.Invoice.PaymentCreateHandler
 
         Private ReadOnly ModifyController As New Controllers.Collection.PaymentModifyHandler
 
-        Private ReadOnly RemoveController As New Controllers.Collection.EntityRemoveHandler(Of Database.Payment)
+        Private ReadOnly RemoveController As New Controllers.Collection.EntityRemoveHandler(Of Ralvaro.Platform.Database.Payment)
 
 #Region "Properties"
 
@@ -24,23 +24,23 @@ Namespace Controllers.Form.Collection.Interim.Invoice
 
 #End Region
 
-        Protected Overrides Function GetModel() As ICollection(Of Database.Payment)
+        Protected Overrides Function GetModel() As ICollection(Of Ralvaro.Platform.Database.Payment)
             ' The list is the invoice's own collection, so additions made here show up directly on
             ' the invoice entity.
             Return Source.PaymentCollection
         End Function
 
         Private Sub ToolBar_AddBankRequest(sender As Object, e As EventArgs) Handles ToolBar.AddBankRequest
-            CreateController.Create(Of Database.BankPayment)(Source.PaymentCollection, Source)
+            CreateController.Create(Of Ralvaro.Platform.Database.BankPayment)(Source.PaymentCollection, Source)
         End Sub
 
         Private Sub ToolBar_AddCashRequest(sender As Object, e As EventArgs) Handles ToolBar.AddCashRequest
-            CreateController.Create(Of Database.CashPayment)(Source.PaymentCollection, Source)
+            CreateController.Create(Of Ralvaro.Platform.Database.CashPayment)(Source.PaymentCollection, Source)
         End Sub
 
         Private Sub ToolBar_AddChooseRequest(sender As Object, e As EventArgs) Handles ToolBar.AddChooseRequest
             ' A cancelled selection returns Nothing and leaves the invoice unchanged.
-            Dim Result As Database.Payment = New Forms.SelectForm("payment", DB, Nothing).GetSelectedEntity(Of Database.Payment)()
+            Dim Result As Ralvaro.Platform.Database.Payment = New Forms.SelectForm("payment", DB, Nothing).GetSelectedEntity(Of Ralvaro.Platform.Database.Payment)()
 
             If Result IsNot Nothing Then
                 ' Reloading drops any unsaved in-memory edits to the chosen payment, so only the
@@ -59,7 +59,7 @@ Namespace Controllers.Form.Collection.Interim.Invoice
         End Sub
 
         Private Sub EditButton_Click(sender As Object, e As EventArgs) Handles ToolBar.EditRequest
-            Dim Entity As Database.Payment = GetSelectedEntity()
+            Dim Entity As Ralvaro.Platform.Database.Payment = GetSelectedEntity()
 
             If Entity IsNot Nothing Then
                 ModifyController.Modify(Entity)
@@ -74,7 +74,7 @@ Namespace Controllers.Form.Collection.Interim.Invoice
         ''' Moves a payment onto this invoice: it is detached from any order or sale, so it belongs
         ''' to one owner only.
         ''' </summary>
-        Private Sub MapPayment(ByVal Result As Database.Payment)
+        Private Sub MapPayment(ByVal Result As Ralvaro.Platform.Database.Payment)
             With Result
                 Result.IdOrder = Nothing
                 .Sell = Nothing

@@ -5,7 +5,7 @@ Namespace Controllers.Form.Collection.Interim.Product
     ''' row to select.
     ''' </summary>
     Friend Class BuyCollectionFormController
-        Inherits Ralvaro.App.Desktop.Controllers.Form.Collection.Interim.BuyCollectionFormController(Of Platform.Database.Product)
+        Inherits Ralvaro.App.Desktop.Controllers.Form.Collection.Interim.BuyCollectionFormController(Of Ralvaro.Platform.Database.Product)
 
         Private ReadOnly EntityCreateHandler As Controllers.Collection.Entity.Product.BuyCreateHandler
         Private ReadOnly EntityModifyHandler As Controllers.Collection.Entity.BuyModifyHandler
@@ -17,7 +17,7 @@ Namespace Controllers.Form.Collection.Interim.Product
             End Get
         End Property
 
-        Public Sub New(ByVal DB As Platform.Database.Context)
+        Public Sub New(ByVal DB As Ralvaro.Platform.Database.Context)
             MyBase.New(DB)
 
             EntityCreateHandler = New Controllers.Collection.Entity.Product.BuyCreateHandler(DB)
@@ -41,7 +41,7 @@ Namespace Controllers.Form.Collection.Interim.Product
             AddHandler EntityDoubleClicked, AddressOf EntityModifyHandler.Modify
         End Sub
 
-        Protected Overrides Function GetModel() As ICollection(Of Platform.Database.Buy)
+        Protected Overrides Function GetModel() As ICollection(Of Ralvaro.Platform.Database.Buy)
             ' Several items can belong to one purchase, so Distinct lists each purchase once.
             ' Items with no purchase are left out.
             Return (From x In Source.BuyItemCollection Where x.Buy IsNot Nothing Select x.Buy).Distinct().ToList()
@@ -54,7 +54,7 @@ Namespace Controllers.Form.Collection.Interim.Product
         End Sub
 
         Private Sub ToolBar_CopyRequest(sender As Object, e As EventArgs) Handles ToolBar.CopyRequest
-            Dim Model As Platform.Database.Buy = GetSelectedEntity()
+            Dim Model As Ralvaro.Platform.Database.Buy = GetSelectedEntity()
 
             If Model IsNot Nothing Then
                 ' Copy hands the selected purchase to the same create handler. Nothing happens
@@ -64,7 +64,7 @@ Namespace Controllers.Form.Collection.Interim.Product
         End Sub
 
         Private Sub ToolBar_EditRequest(sender As Object, e As EventArgs) Handles ToolBar.EditRequest
-            Dim Model As Platform.Database.Buy = GetSelectedEntity()
+            Dim Model As Ralvaro.Platform.Database.Buy = GetSelectedEntity()
 
             If Model IsNot Nothing Then
                 EntityModifyHandler.Modify(Model)

@@ -5,7 +5,7 @@ Namespace Controllers.Form.Collection.Interim.Product
     ''' select.
     ''' </summary>
     Friend Class SellCollectionFormController
-        Inherits Ralvaro.App.Desktop.Controllers.Form.Collection.Interim.SellCollectionFormController(Of Platform.Database.Product)
+        Inherits Ralvaro.App.Desktop.Controllers.Form.Collection.Interim.SellCollectionFormController(Of Ralvaro.Platform.Database.Product)
 
         Private ReadOnly EntityCreateHandler As Controllers.Collection.Entity.Product.SellCreateHandler
         Private ReadOnly EntityModifyHandler As Controllers.Collection.Entity.SellModifyHandler
@@ -17,7 +17,7 @@ Namespace Controllers.Form.Collection.Interim.Product
             End Get
         End Property
 
-        Public Sub New(ByVal DB As Platform.Database.Context)
+        Public Sub New(ByVal DB As Ralvaro.Platform.Database.Context)
             MyBase.New(DB)
 
             EntityCreateHandler = New Controllers.Collection.Entity.Product.SellCreateHandler(DB)
@@ -40,7 +40,7 @@ Namespace Controllers.Form.Collection.Interim.Product
             AddHandler EntityDoubleClicked, AddressOf EntityModifyHandler.Modify
         End Sub
 
-        Protected Overrides Function GetModel() As ICollection(Of Platform.Database.Sell)
+        Protected Overrides Function GetModel() As ICollection(Of Ralvaro.Platform.Database.Sell)
             ' Several items can belong to one order, so Distinct lists each order once. Items with
             ' no order are left out.
             Return (From x In Source.SellItemCollection Where x.Sell IsNot Nothing Select x.Sell).Distinct().ToList()
@@ -53,7 +53,7 @@ Namespace Controllers.Form.Collection.Interim.Product
         End Sub
 
         Private Sub ToolBar_CopyRequest(sender As Object, e As EventArgs) Handles ToolBar.CopyRequest
-            Dim Model As Platform.Database.Sell = GetSelectedEntity()
+            Dim Model As Ralvaro.Platform.Database.Sell = GetSelectedEntity()
 
             If Model IsNot Nothing Then
                 ' Copy hands the selected order to the same create handler. Nothing happens when
@@ -63,7 +63,7 @@ Namespace Controllers.Form.Collection.Interim.Product
         End Sub
 
         Private Sub ToolBar_EditRequest(sender As Object, e As EventArgs) Handles ToolBar.EditRequest
-            Dim Model As Platform.Database.Sell = GetSelectedEntity()
+            Dim Model As Ralvaro.Platform.Database.Sell = GetSelectedEntity()
 
             If Model IsNot Nothing Then
                 EntityModifyHandler.Modify(Model)

@@ -7,7 +7,7 @@ Namespace Controllers.Form.Collection.Interim.Sell
     ''' removal use the shared invoice handlers.
     ''' </summary>
     Friend Class InvoiceCollectionFormController
-        Inherits Form.Collection.Interim.InvoiceCollectionFormController(Of Platform.Database.Sell)
+        Inherits Form.Collection.Interim.InvoiceCollectionFormController(Of Ralvaro.Platform.Database.Sell)
 
         Private ReadOnly CreateController As InvoiceCreateHandler
         Private ReadOnly ModifyController As Controllers.Collection.Entity.InvoiceModifyHandler
@@ -19,7 +19,7 @@ Namespace Controllers.Form.Collection.Interim.Sell
             End Get
         End Property
 
-        Public Sub New(DB As Platform.Database.Context)
+        Public Sub New(DB As Ralvaro.Platform.Database.Context)
             MyBase.New(DB)
             CreateController = New InvoiceCreateHandler(DB)
             ModifyController = New Controllers.Collection.Entity.InvoiceModifyHandler(DB)
@@ -37,7 +37,7 @@ Namespace Controllers.Form.Collection.Interim.Sell
             AddHandler EntityDoubleClicked, AddressOf ModifyController.Modify
         End Sub
 
-        Protected Overrides Function GetModel() As ICollection(Of Platform.Database.Invoice)
+        Protected Overrides Function GetModel() As ICollection(Of Ralvaro.Platform.Database.Invoice)
             Return Source.InvoiceCollection
         End Function
 
@@ -45,7 +45,7 @@ Namespace Controllers.Form.Collection.Interim.Sell
             MyBase.RefreshView()
             ' Runs after the base list is rebuilt. The tax button stays enabled only while some
             ' payment of the order has no tax invoice.
-            ToolBar.AddTaxButton.Enabled = Platform.SellHelper.GetPaymentsWithoutTaxInvoice(Source).Any()
+            ToolBar.AddTaxButton.Enabled = Ralvaro.Platform.SellHelper.GetPaymentsWithoutTaxInvoice(Source).Any()
         End Sub
 
         Private Sub ToolBar_AddRequest(sender As Object, e As EventArgs) Handles ToolBar.AddRequest

@@ -1,6 +1,6 @@
 Namespace Controllers.Form.Collection.Interim.Sell
     Friend Class MailCollectionFormController
-        Inherits Controllers.Form.Collection.Interim.MailCollectionFormController(Of Platform.Database.Sell)
+        Inherits Controllers.Form.Collection.Interim.MailCollectionFormController(Of Ralvaro.Platform.Database.Sell)
 
         Protected Overrides ReadOnly Property Text As String
             Get
@@ -8,7 +8,7 @@ Namespace Controllers.Form.Collection.Interim.Sell
             End Get
         End Property
 
-        Sub New(ByVal DB As Platform.Database.Context)
+        Sub New(ByVal DB As Ralvaro.Platform.Database.Context)
             MyBase.New(DB)
         End Sub
 
@@ -16,7 +16,7 @@ Namespace Controllers.Form.Collection.Interim.Sell
         ''' Returns the order's own mail collection, so changes to that collection show up in this
         ''' list.
         ''' </summary>
-        Protected Overrides Function GetModel() As ICollection(Of Platform.Database.Mail)
+        Protected Overrides Function GetModel() As ICollection(Of Ralvaro.Platform.Database.Mail)
             Return Source.MailCollection
         End Function
     End Class

@@ -4,11 +4,11 @@ Namespace Controllers.Form.Collection.Interim.Sell
     ''' list when to reload and which row to select.
     ''' </summary>
     Friend Class ParcelCollectionFormController
-        Inherits Ralvaro.App.Desktop.Controllers.Form.Collection.Interim.ParcelCollectionFormController(Of Platform.Database.Sell)
+        Inherits Ralvaro.App.Desktop.Controllers.Form.Collection.Interim.ParcelCollectionFormController(Of Ralvaro.Platform.Database.Sell)
 
         Private ReadOnly CreateController As Controllers.Collection.Entity.Sell.ParcelCreateHandler
         Private ReadOnly ModifyController As Controllers.Collection.Entity.ParcelModifyHandler
-        Private ReadOnly RemoveController As Controllers.Collection.EntityRemoveHandler(Of Platform.Database.Parcel)
+        Private ReadOnly RemoveController As Controllers.Collection.EntityRemoveHandler(Of Ralvaro.Platform.Database.Parcel)
 
         Protected Overrides ReadOnly Property Text As String
             Get
@@ -16,12 +16,12 @@ Namespace Controllers.Form.Collection.Interim.Sell
             End Get
         End Property
 
-        Public Sub New(ByVal DB As Platform.Database.Context)
+        Public Sub New(ByVal DB As Ralvaro.Platform.Database.Context)
             MyBase.New(DB)
 
             CreateController = New Controllers.Collection.Entity.Sell.ParcelCreateHandler(DB)
             ModifyController = New Controllers.Collection.Entity.ParcelModifyHandler(DB)
-            RemoveController = New Controllers.Collection.EntityRemoveHandler(Of Platform.Database.Parcel)(DB)
+            RemoveController = New Controllers.Collection.EntityRemoveHandler(Of Ralvaro.Platform.Database.Parcel)(DB)
 
             'Button Create
             AddHandler CreateController.RefreshRequest, AddressOf RefreshView
@@ -39,7 +39,7 @@ Namespace Controllers.Form.Collection.Interim.Sell
             AddHandler EntityDoubleClicked, AddressOf ModifyController.Modify
         End Sub
 
-        Protected Overrides Function GetModel() As ICollection(Of Platform.Database.Parcel)
+        Protected Overrides Function GetModel() As ICollection(Of Ralvaro.Platform.Database.Parcel)
             ' Returns the order's parcel collection itself, not a filtered list.
             Return Source.ParcelCollection
         End Function
@@ -51,7 +51,7 @@ Namespace Controllers.Form.Collection.Interim.Sell
         End Sub
 
         Private Sub ToolBar_EditRequest(ByVal sender As Object, ByVal e As EventArgs) Handles ToolBar.EditRequest
-            Dim Model As Platform.Database.Parcel = GetSelectedEntity()
+            Dim Model As Ralvaro.Platform.Database.Parcel = GetSelectedEntity()
 
             If Model IsNot Nothing Then
                 ModifyController.Modify(Model)

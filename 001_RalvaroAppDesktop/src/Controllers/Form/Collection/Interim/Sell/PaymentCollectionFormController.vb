@@ -1,10 +1,10 @@
 Namespace Controllers.Form.Collection.Interim.Sell
     Friend Class PaymentCollectionFormController
-        Inherits Ralvaro.App.Desktop.Controllers.Form.Collection.Interim.PaymentCollectionFormController(Of Platform.Database.Sell)
+        Inherits Ralvaro.App.Desktop.Controllers.Form.Collection.Interim.PaymentCollectionFormController(Of Ralvaro.Platform.Database.Sell)
 
         Private ReadOnly CreateController As Controllers.Collection.Entity.Sell.PaymentCreateHandler
         Private ReadOnly ModifyController As Controllers.Collection.PaymentModifyHandler
-        Private ReadOnly RemoveController As Controllers.Collection.EntityRemoveHandler(Of Platform.Database.Payment)
+        Private ReadOnly RemoveController As Controllers.Collection.EntityRemoveHandler(Of Ralvaro.Platform.Database.Payment)
 
         Protected Overrides ReadOnly Property Text As String
             Get
@@ -16,7 +16,7 @@ Namespace Controllers.Form.Collection.Interim.Sell
         ''' Combines payments attached directly to the order with payments attached to its invoices.
         ''' Union keeps a payment found in both places only once.
         ''' </summary>
-        Protected Overrides Function GetModel() As ICollection(Of Platform.Database.Payment)
+        Protected Overrides Function GetModel() As ICollection(Of Ralvaro.Platform.Database.Payment)
             Return Source.PaymentCollection.
                 Union(Source.InvoiceCollection.SelectMany(Function(x) x.PaymentCollection)).
                     ToList()
@@ -25,16 +25,16 @@ Namespace Controllers.Form.Collection.Interim.Sell
 #Region "Event handlers for ToolBar"
         Private Sub ToolBar_AddBankRequest(ByVal sender As Object, ByVal e As EventArgs) Handles ToolBar.AddBankRequest
             ' New bank and cash payments go into the order's own collection, not onto an invoice.
-            CreateController.Create(Of Platform.Database.BankPayment)(Source.PaymentCollection, Source)
+            CreateController.Create(Of Ralvaro.Platform.Database.BankPayment)(Source.PaymentCollection, Source)
         End Sub
 
         Private Sub ToolBar_AddCashRequest(ByVal sender As Object, ByVal e As EventArgs) Handles ToolBar.AddCashRequest
-            CreateController.Create(Of Platform.Database.CashPayment)(Source.PaymentCollection, Source)
+            CreateController.Create(Of Ralvaro.Platform.Database.CashPayment)(Source.PaymentCollection, Source)
         End Sub
 
         Private Sub ToolBar_AddChooseRequest(ByVal sender As Object, ByVal e As EventArgs) Handles ToolBar.AddChooseRequest
             ' Nothing means no payment was picked, and the order is left unchanged.
-            Dim NewModel As Platform.Database.Payment = (New Ralvaro.App.Desktop.Forms.SelectForm("payment", DB, Nothing)).GetSelectedEntity(Of Platform.Database.Payment)()
+            Dim NewModel As Ralvaro.Platform.Database.Payment = (New Ralvaro.App.Desktop.Forms.SelectForm("payment", DB, Nothing)).GetSelectedEntity(Of Ralvaro.Platform.Database.Payment)()
 
             If NewModel IsNot Nothing Then
                 ' Reload replaces unsaved values on the picked payment with its database values
@@ -52,7 +52,7 @@ Namespace Controllers.Form.Collection.Interim.Sell
         End Sub
 
         Private Sub EditButton_Click(sender As Object, e As EventArgs) Handles ToolBar.EditRequest
-            Dim Model As Platform.Database.Payment = GetSelectedEntity()
+            Dim Model As Ralvaro.Platform.Database.Payment = GetSelectedEntity()
             If Model IsNot Nothing Then
                 ModifyController.Modify(Model)
             End If
@@ -67,7 +67,7 @@ Namespace Controllers.Form.Collection.Interim.Sell
         ''' Moves a payment onto this order. The invoice keys and navigation are cleared, then the
         ''' order key and navigation are set, so the payment hangs off the order alone.
         ''' </summary>
-        Private Sub MapPayment(ByVal Result As Platform.Database.Payment)
+        Private Sub MapPayment(ByVal Result As Ralvaro.Platform.Database.Payment)
             With Result
                 .IdInvoice = Nothing
                 .IdInvoicePrefix = Nothing

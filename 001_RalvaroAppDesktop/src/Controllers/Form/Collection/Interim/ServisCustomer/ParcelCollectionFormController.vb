@@ -5,11 +5,11 @@ Namespace Controllers.Form.Collection.Interim.ServisCustomer
     ''' removal use the shared parcel handlers.
     ''' </summary>
     Friend Class ParcelCollectionFormController
-        Inherits Form.Collection.Interim.ParcelCollectionFormController(Of Platform.Database.CustomerServis)
+        Inherits Form.Collection.Interim.ParcelCollectionFormController(Of Ralvaro.Platform.Database.CustomerServis)
 
         Private ReadOnly CreateController As Controllers.Collection.Entity.ServisCustomer.ParcelCreateHandler
         Private ReadOnly ModifyController As Controllers.Collection.Entity.ParcelModifyHandler
-        Private ReadOnly RemoveController As Controllers.Collection.EntityRemoveHandler(Of Platform.Database.Parcel)
+        Private ReadOnly RemoveController As Controllers.Collection.EntityRemoveHandler(Of Ralvaro.Platform.Database.Parcel)
 
         Protected Overrides ReadOnly Property Text As String
             Get
@@ -17,11 +17,11 @@ Namespace Controllers.Form.Collection.Interim.ServisCustomer
             End Get
         End Property
 
-        Public Sub New(DB As Platform.Database.Context)
+        Public Sub New(DB As Ralvaro.Platform.Database.Context)
             MyBase.New(DB)
             CreateController = New Controllers.Collection.Entity.ServisCustomer.ParcelCreateHandler(DB)
             ModifyController = New Controllers.Collection.Entity.ParcelModifyHandler(DB)
-            RemoveController = New Controllers.Collection.EntityRemoveHandler(Of Platform.Database.Parcel)(DB)
+            RemoveController = New Controllers.Collection.EntityRemoveHandler(Of Ralvaro.Platform.Database.Parcel)(DB)
 
             ' Create and modify refresh the list and then select the affected parcel. Removal only
             ' asks for a refresh.
@@ -35,7 +35,7 @@ Namespace Controllers.Form.Collection.Interim.ServisCustomer
             AddHandler EntityDoubleClicked, AddressOf ModifyController.Modify
         End Sub
 
-        Protected Overrides Function GetModel() As ICollection(Of Platform.Database.Parcel)
+        Protected Overrides Function GetModel() As ICollection(Of Ralvaro.Platform.Database.Parcel)
             Return Source.ParcelCollection
         End Function
 

@@ -2,7 +2,7 @@ Namespace Tasks.Export.Parcel.CzechPost.ContentBuilders
     Class Above30kgContentBuilder
         Inherits ContentBuilder(Of Entries.Above30kg)
 
-        Sub New(ByVal DB As Platform.Database.Context)
+        Sub New(ByVal DB As Ralvaro.Platform.Database.Context)
             ' The populator arguments are parcel first, then unit, and each is specific to the
             ' over-30 kg type.
             MyBase.New(New Populators.Above30kgParcelPopulator, New Populators.Above30kgUnitPopulator, DB)

@@ -2,7 +2,7 @@ Namespace Tasks.Export.Parcel.CzechPost.ContentBuilders
     Class Above50kgContentBuilder
         Inherits ContentBuilder(Of Entries.Above50kg)
 
-        Sub New(ByVal DB As Platform.Database.Context)
+        Sub New(ByVal DB As Ralvaro.Platform.Database.Context)
             ' The populator arguments are parcel first, then unit, and each is specific to the
             ' over-50 kg type.
             MyBase.New(New Populators.Above50kgParcelPopulator, New Populators.Above50kgUnitPopulator, DB)

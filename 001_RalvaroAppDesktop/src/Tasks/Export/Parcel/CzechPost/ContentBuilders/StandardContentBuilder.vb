@@ -2,7 +2,7 @@ Namespace Tasks.Export.Parcel.CzechPost.ContentBuilders
     Class StandardContentBuilder
         Inherits ContentBuilder(Of Entries.Standard)
 
-        Sub New(ByVal DB As Platform.Database.Context)
+        Sub New(ByVal DB As Ralvaro.Platform.Database.Context)
             ' The same populator type is passed for both populator arguments, so one class fills
             ' both roles.
             MyBase.New(New Populators.StandardParcelPopulator, New Populators.StandardParcelPopulator, DB)
