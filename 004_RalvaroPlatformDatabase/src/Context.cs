@@ -158,6 +158,17 @@ namespace Ralvaro.Platform.Database
             }
         }
 
+        /// <summary>
+        /// Connector/NET 6.9 knows MariaDB's utf8mb3 (the charset of SHOW WARNINGS, which it runs
+        /// after any statement with a warning or note, such as a time cut off a DATE) only as utf8.
+        /// </summary>
+        static Context()
+        {
+            var mapping = (System.Collections.IDictionary)typeof(MySql.Data.MySqlClient.MySqlConnection).Assembly
+                .GetType("MySql.Data.MySqlClient.CharSetMap").GetField("mapping", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Static).GetValue(null);
+            if (!mapping.Contains("utf8mb3")) mapping["utf8mb3"] = mapping["utf8"];
+        }
+
         public Context(string connectionString) : base(connectionString)
         {
             // A null initializer keeps Entity Framework from creating, checking or migrating the
