@@ -7,6 +7,7 @@ namespace Ralvaro.Platform
     using System;
     using System.Collections.Generic;
     using System.Linq;
+    using Context = Ralvaro.Platform.Database.Context;
 
     /// <summary>
     /// Caches settings and lookup lists, each loaded from the database the first time it is read.

@@ -5,6 +5,7 @@ using Ralvaro.Platform.Messaging;
 using System;
 using System.Collections.Generic;
 using System.Linq;
+using Context = Ralvaro.Platform.Database.Context;
 
 namespace Ralvaro.Platform
 {
@@ -81,7 +82,7 @@ namespace Ralvaro.Platform
                 // One log entry per rule lists the rule id and every order id it was given, for
                 // example "7:12,15,19", including orders skipped because another handler claimed
                 // them.
-                var logId = Logger.Log(LogType.Info, string.Format
+                var logId = Logger.Log(LogType.SellAction, string.Format
                     (
                         "{0}:{1}",
                         items.Key.Id,
@@ -120,7 +121,7 @@ namespace Ralvaro.Platform
                     {
                         if (action.CreateInvoicePrefix is not null)
                         {
-                            if (action.CreateInvoicePrefix.Type != InvoiceType.TaxInvoice)
+                            if (action.CreateInvoicePrefix.Type != InvoiceType.Tax)
                             {
                                 CreateInvoice(action, sell, result);
                             }

@@ -30,13 +30,13 @@ namespace Ralvaro.Platform
             return string.Empty;
         }
 
-        public static IEnumerable<Payment> GetPaymentsWithoutTaxInvoice(Sell model)
+        public static IEnumerable<Payment> GetPaymentsWithoutTaxInvoice(this Sell model)
         {
             // Union merges payments attached to the sell with those reached through tax-document
             // invoices, so a payment linked both ways is listed once.
             return model.PaymentCollection.Union(
                     model.InvoiceCollection
-                        .Where(x => x.Prefix.Type == Model.InvoiceType.TaxDocument)
+                        .Where(x => x.Prefix.Type == Model.InvoiceType.Tax)
                         .SelectMany(x => x.PaymentCollection)
                 )
                 .Where(x => x.Amount > 0 && x.TaxInvoice == null);

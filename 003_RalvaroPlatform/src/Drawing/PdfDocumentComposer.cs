@@ -3,9 +3,11 @@ using Ralvaro.Platform.Database;
 using Ralvaro.Platform.Text;
 using Ralvaro.Platform.Text.Resolve;
 using PdfSharp.Drawing;
+using PdfSharp.Fonts;
 using PdfSharp.Pdf;
 using System.Drawing;
 using System.IO;
+using Context = Ralvaro.Platform.Database.Context;
 
 namespace Ralvaro.Platform.Drawing
 {
@@ -18,6 +20,15 @@ namespace Ralvaro.Platform.Drawing
 
         private readonly Context _context;
         private readonly DocumentComposer _documentComposer;
+
+        static PdfDocumentComposer()
+        {
+            // Fonts come through the resolver; a resolver set by the program itself is kept.
+            if (GlobalFontSettings.FontResolver == null)
+            {
+                GlobalFontSettings.FontResolver = new PdfFontResolver();
+            }
+        }
 
         public PdfDocumentComposer(Context context, ICollectionResolver collectionResolver, ITextResolver textResolver)
         {
@@ -88,14 +99,14 @@ namespace Ralvaro.Platform.Drawing
         private void DrawText(Text source, XGraphics graphics)
         {
             var font = new XFont(
-                source.Font.FontFamily,
+                source.Font.FontFamily.Name,
                 source.Font.Size,
-                source.Font.Style,
+                (XFontStyleEx)source.Font.Style,
                 XPdfFontOptions.UnicodeDefault
             );
             var format = new XStringFormat()
             {
-                Alignment = source.Alignment
+                Alignment = (XStringAlignment)source.Alignment
             };
             var position = new XPoint(source.Position.X * Scale, source.Position.Y * Scale);
             // A positive width clips the text to that width; zero or less draws it unbounded from

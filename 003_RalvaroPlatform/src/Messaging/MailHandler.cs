@@ -12,6 +12,7 @@ using System.Globalization;
 using System.IO;
 using System.Linq;
 using System.Net.Mail;
+using Context = Ralvaro.Platform.Database.Context;
 
 namespace Ralvaro.Platform.Messaging
 {
@@ -35,8 +36,8 @@ namespace Ralvaro.Platform.Messaging
 		/// </summary>
 		private Dictionary<DocumentTemplateInvoiceType, InvoiceType> invoiceTypeMapping = new Dictionary<DocumentTemplateInvoiceType, InvoiceType>
 		{
-			{ DocumentTemplateInvoiceType.Proform,InvoiceType.Proform },
-			{ DocumentTemplateInvoiceType.TaxSimple,InvoiceType.TaxSimple },
+			{ DocumentTemplateInvoiceType.Proforma,InvoiceType.Proforma },
+			{ DocumentTemplateInvoiceType.Credit,InvoiceType.Credit },
 			{ DocumentTemplateInvoiceType.Tax,InvoiceType.Tax },
 		};
 

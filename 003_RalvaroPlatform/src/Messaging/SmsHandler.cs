@@ -27,7 +27,7 @@ namespace Ralvaro.Platform.Messaging
                 new Dictionary<string, string>(),
                 new Dictionary<string, string> { { "Authorization", context.Setting.First().IntegrationSmsGatewayApiKey } },
                 new Dictionary<string, string>(),
-                "https://smsgateway.me/api/v4"));
+                Properties.Settings.Default.IntegrationSmsGatewayUrl));
             _context = context;
             _textComposer = new TextComposer(_context);
         }

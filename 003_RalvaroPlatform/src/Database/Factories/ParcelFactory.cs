@@ -23,7 +23,7 @@ namespace Ralvaro.Platform.Database.Factories
             Parcel parcel = context.Parcel.Create();
 
             parcel.CountryCode = CountryCode.CzechRepublic;
-            parcel.IdStatus = ParcelStatusType.DraftMainOpen;
+            parcel.IdStatus = ParcelStatusType.Created;
             parcel.Country = context.Country.Find(parcel.CountryCode);
 
             // Single throws unless exactly one settings row exists.
@@ -214,9 +214,9 @@ namespace Ralvaro.Platform.Database.Factories
         {
             switch (context.Setting.First().ParcelVariabSource)
             {
-                case Setting.ParcelVariabSourceType.VariabOrder:
+                case Setting.ParcelVariabSourceType.Order:
                     return source.Variab;
-                case Setting.ParcelVariabSourceType.InvoiceNumber:
+                case Setting.ParcelVariabSourceType.Invoice:
                     // Only the most recently created invoice is used.
                     var invoice = source.InvoiceCollection.OrderByDescending(x => x.DateCreated).FirstOrDefault();
                     if (invoice != null)

@@ -32,7 +32,7 @@ namespace Ralvaro.Platform.Integration.Aukro
             var client = new HttpClient();
             client.DefaultRequestHeaders.Add("X-Aukro-Api-Key", "<aukro-api-key>");
             this.client = new AukroClient(client);
-            this.client.BaseUrl = "https://be.djp.aukro.cloud/backend-web/api/v2";
+            this.client.BaseUrl = Platform.Properties.Settings.Default.IntegrationAukroPublicApiUrl;
 
             var accessObject = this.client.AuthenticateAsync(new PublicLoginVM()
             {
@@ -103,8 +103,8 @@ namespace Ralvaro.Platform.Integration.Aukro
             item.Product = offer.Product;
             item.Title = AukroOfferHelper.GetTitle(offer, configuration, setting, context);
             item.DateStart = (startTime ?? DateTime.UtcNow).ToUniversalTime();
-            // Direct offers store the buy-now price, all other forms the starting price.
-            item.Price = offer.Form == IntegrationAukroOffer.FormType.Direct ? AukroOfferHelper.GetBuyNowPrice(offer, setting) : AukroOfferHelper.GetPrice(offer, setting);
+            // Buy-now offers store the buy-now price, all other forms the starting price.
+            item.Price = offer.Form == IntegrationAukroOffer.FormType.BUYNOW ? AukroOfferHelper.GetBuyNowPrice(offer, setting) : AukroOfferHelper.GetPrice(offer, setting);
             item.Quantity = AukroOfferHelper.GetQuantity(offer);
             item.IntegrationAukroCategory = offer.Category;
             item.CategoryId = offer.CategoryId;

@@ -78,7 +78,7 @@ namespace Ralvaro.Platform.Integration.Aukro
             model.CategoryId = source.CategoryId;
             model.Category = source.IntegrationAukroCategory;
 
-            model.Form = IntegrationAukroOffer.FormType.Direct;
+            model.Form = IntegrationAukroOffer.FormType.BUYNOW;
 
             //Obrazky
             foreach (var itemImage in source.ImageCollection)

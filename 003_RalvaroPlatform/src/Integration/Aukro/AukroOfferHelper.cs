@@ -348,7 +348,7 @@ namespace Ralvaro.Platform.Integration.Aukro
             {
                 using (var stream = new MemoryStream(entity.Image.Value))
                 {
-                    var image = Image.FromStream(stream);
+                    var image = System.Drawing.Image.FromStream(stream);
 
                     if (Math.Max(image.Width, image.Height) > 1024)
                     {
@@ -397,7 +397,7 @@ namespace Ralvaro.Platform.Integration.Aukro
 
                 using (var stream = new MemoryStream(entity.Value))
                 {
-                    var image = Image.FromStream(stream);
+                    var image = System.Drawing.Image.FromStream(stream);
 
                     if (Math.Max(image.Width, image.Height) > 1024)
                     {

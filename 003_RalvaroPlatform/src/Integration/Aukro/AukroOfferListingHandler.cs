@@ -51,9 +51,9 @@ namespace Ralvaro.Platform.Integration.Aukro
 
             // After the close-and-reopen listing is created, later listings of this offer are
             // plain new ones.
-            if(offer.ListingType == IntegrationAukroOfferListingType.ClosePreviousAndThenOpenNew)
+            if(offer.ListingType == IntegrationAukroOfferListingType.OneTime)
             {
-                offer.ListingType = IntegrationAukroOfferListingType.CreateNew;
+                offer.ListingType = IntegrationAukroOfferListingType.None;
             }
 
             Save(itemId, startTime, offer);
@@ -118,7 +118,7 @@ namespace Ralvaro.Platform.Integration.Aukro
             // Without a start time the item is recorded as started now, in UTC.
             item.DateStart = startTime.HasValue ? startTime.Value.ToUniversalTime() : DateTime.UtcNow;
 
-            if (offer.Form == IntegrationAukroOffer.FormType.BuyNow)
+            if (offer.Form == IntegrationAukroOffer.FormType.BUYNOW)
             {
                 item.Price = AukroOfferHelper.GetBuyNowPrice(offer, setting);
             }

@@ -199,7 +199,7 @@ namespace Ralvaro.Platform.Integration.Aukro
                 IntegrationAukroOfferParameter offerParameter = offer.ParameterCollection.FirstOrDefault(x => x.CategoryParameter == categoryParameter);
                 switch (categoryParameter.Parameter.Type)
                 {
-                    case IntegrationAukroParameterType.Decimal:
+                    case IntegrationAukroParameterType.FLOAT_TYPE:
                         {
                             if (offerParameter != null && !string.IsNullOrEmpty(offerParameter.Value))
                             {
@@ -213,7 +213,7 @@ namespace Ralvaro.Platform.Integration.Aukro
 
                             break;
                         }
-                    case IntegrationAukroParameterType.Integer:
+                    case IntegrationAukroParameterType.INTEGER_TYPE:
                         {
                             if (offerParameter != null && !string.IsNullOrEmpty(offerParameter.Value))
                             {
@@ -245,7 +245,7 @@ namespace Ralvaro.Platform.Integration.Aukro
 
                             break;
                         }
-                    case IntegrationAukroParameterType.Select:
+                    case IntegrationAukroParameterType.SELECT_ONE:
                         {
                             var value = this.GetSelectedParameterOption(offer, categoryParameter, configuration);
                             if (value != null)
@@ -260,7 +260,7 @@ namespace Ralvaro.Platform.Integration.Aukro
 
                             break;
                         }
-                    case IntegrationAukroParameterType.SelectMultiple:
+                    case IntegrationAukroParameterType.SELECT_MANY:
                         {
                             var valueCollection = this.GetSelectedParameterOptionCollection(offer, categoryParameter, configuration);
                             if (valueCollection != null && valueCollection.Any())

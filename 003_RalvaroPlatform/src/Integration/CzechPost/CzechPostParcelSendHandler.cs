@@ -144,7 +144,7 @@ namespace Ralvaro.Platform.Integration.CzechPost
             CzechPostConfiguration configuration = JsonConvert.DeserializeObject<CzechPostConfiguration>((await this.context.Setting.FirstAsync()).IntegrationCzechPostConfiguration);
 
             X509Certificate2 certificate = new X509Certificate2(configuration.Certificate, configuration.CertificatePassword);
-            using (CzechPostClient client = new CzechPostClient(certificate))
+            using (CzechPostClient client = new CzechPostClient(certificate, configuration.ServiceUrl))
             {
                 // All units of all parcels go out as one flat array, in the order of the parcels
                 // and their units.
@@ -182,7 +182,7 @@ namespace Ralvaro.Platform.Integration.CzechPost
             CzechPostConfiguration configuration = JsonConvert.DeserializeObject<CzechPostConfiguration>((await this.context.Setting.FirstAsync()).IntegrationCzechPostConfiguration);
 
             X509Certificate2 certificate = new X509Certificate2(configuration.Certificate, configuration.CertificatePassword);
-            using (CzechPostClient client = new CzechPostClient(certificate))
+            using (CzechPostClient client = new CzechPostClient(certificate, configuration.ServiceUrl))
             {
                 return await client.GetResultParcelsAsync(new b2bRequest
                 {

@@ -4,6 +4,7 @@ using System.Linq;
 using System.Text.RegularExpressions;
 using Ralvaro.Model;
 using Ralvaro.Platform.Database;
+using Context = Ralvaro.Platform.Database.Context;
 
 namespace Ralvaro.Platform.Integration.Money
 {
@@ -80,7 +81,7 @@ namespace Ralvaro.Platform.Integration.Money
                 GUID = ResolveInvoiceGuid(invoice),
                 Popis = ResolveInvoiceTitle(invoice),
                 Druh = ResolveInvoiceKind(invoice.Prefix),
-                Dobropis = Convert.ToByte(invoice.Prefix.Type == InvoiceType.CreditNote ? 1 : 0),
+                Dobropis = Convert.ToByte(invoice.Prefix.Type == InvoiceType.Credit ? 1 : 0),
                 Vystaveno = invoice.DateCreated,
                 PlnenoDPH = invoice.DateTaxed,
                 DatSkPoh = invoice.DateCreated,
@@ -198,7 +199,7 @@ namespace Ralvaro.Platform.Integration.Money
             // Uses the title of the first item that has no sell item or is
             // creditable/non-creditable. With no such item the title is an empty string.
             return invoice.ItemCollection
-                .Where(x => x.SellItem == null || x.SellItem.Type == SellItemType.Creditable || x.SellItem.Type == SellItemType.NonCreditable)
+                .Where(x => x.SellItem == null || x.SellItem.Type == SellItemType.Product || x.SellItem.Type == SellItemType.Trade)
                 .Select(x => x.Title)
                 .DefaultIfEmpty(string.Empty)
                 .FirstOrDefault();
@@ -208,11 +209,11 @@ namespace Ralvaro.Platform.Integration.Money
         {
             switch (prefix.Type)
             {
-                case InvoiceType.CreditNote:
+                case InvoiceType.Credit:
                     return "FV004";
                 case InvoiceType.Proforma:
                     return "FV003";
-                case InvoiceType.Receipt:
+                case InvoiceType.Tax:
                     return "FV_DD";
                 default:
                     return "FV001";

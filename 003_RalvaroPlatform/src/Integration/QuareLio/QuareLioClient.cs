@@ -43,8 +43,8 @@ namespace Ralvaro.Platform.Integration.QuareLio
 
         public async Task<IEnumerable<uint>> GetActiveProductIdCollectionAsync()
         {
-            // An absolute URL, so BaseAddress is ignored for this request.
-            var stream = await httpClient.GetStreamAsync("https://shop.example/aukroprodukty.xml");
+            // The address comes from a setting; an absolute one ignores BaseAddress.
+            var stream = await httpClient.GetStreamAsync(Properties.Settings.Default.IntegrationQuareLioProductIdUrl);
             var serializer = new XmlSerializer(typeof(ProductIDsRoot));
             var root = (ProductIDsRoot)serializer.Deserialize(stream);
             

@@ -1,14 +1,14 @@
 namespace Ralvaro.Platform.Text.Resolve
 {
     /// <summary>
-    /// Holds an attribute name with a lower and upper bound of any type.
+    /// Holds an attribute name with a lower and upper bound value.
     /// </summary>
     internal class BetweenConstraint
     {
         public string Attribute { get; set; }
 
-        public object FromValue { get; set; }
+        public IValue FromValue { get; set; }
 
-        public object ToValue { get; set; }
+        public IValue ToValue { get; set; }
     }
 }

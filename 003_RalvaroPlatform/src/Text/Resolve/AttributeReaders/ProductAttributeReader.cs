@@ -39,13 +39,13 @@ namespace Ralvaro.Platform.Text.Resolve.AttributeReaders
 								 {"plain_text_description", x => new Ralvaro.Platform.Text.Resolve.Values.StringValue(GetPlainTextDescription(x))},
 								 {"price", x => new Ralvaro.Platform.Text.Resolve.Values.DecimalValue(x.GetPrice())},
 								 {"shop_aukro_item_count", x => new Ralvaro.Platform.Text.Resolve.Values.IntegerValue(x.IntegrationAukroItemCollection.Count())},
-								 {"shop_aukro_item_count_planned", x => new Ralvaro.Platform.Text.Resolve.Values.IntegerValue(x.IntegrationAukroItemCollection.Where(i => i.IdStatus == Ralvaro.Platform.Database.IntegrationAukroItem.StatusType.Planned).Count())},
-								 {"shop_aukro_item_count_running", x => new Ralvaro.Platform.Text.Resolve.Values.IntegerValue(x.IntegrationAukroItemCollection.Where(i => i.IdStatus == Ralvaro.Platform.Database.IntegrationAukroItem.StatusType.Running).Count())},
-								 {"shop_aukro_item_count_ended", x => new Ralvaro.Platform.Text.Resolve.Values.IntegerValue(x.IntegrationAukroItemCollection.Where(i => i.IdStatus == Ralvaro.Platform.Database.IntegrationAukroItem.StatusType.Ended).Count())},
-								 {"shop_aukro_sell", x => new Ralvaro.Platform.Text.Resolve.Values.IntegerValue(x.IntegrationAukroItemCollection.Where(i => i.IdStatus == Ralvaro.Platform.Database.IntegrationAukroItem.StatusType.Running).Sum(i => i.Quantity))},
+								 {"shop_aukro_item_count_planned", x => new Ralvaro.Platform.Text.Resolve.Values.IntegerValue(x.IntegrationAukroItemCollection.Where(i => i.IdStatus == Ralvaro.Platform.Database.IntegrationAukroItem.StatusType.PLANNED).Count())},
+								 {"shop_aukro_item_count_running", x => new Ralvaro.Platform.Text.Resolve.Values.IntegerValue(x.IntegrationAukroItemCollection.Where(i => i.IdStatus == Ralvaro.Platform.Database.IntegrationAukroItem.StatusType.RUNNING).Count())},
+								 {"shop_aukro_item_count_ended", x => new Ralvaro.Platform.Text.Resolve.Values.IntegerValue(x.IntegrationAukroItemCollection.Where(i => i.IdStatus == Ralvaro.Platform.Database.IntegrationAukroItem.StatusType.ENDED).Count())},
+								 {"shop_aukro_sell", x => new Ralvaro.Platform.Text.Resolve.Values.IntegerValue(x.IntegrationAukroItemCollection.Where(i => i.IdStatus == Ralvaro.Platform.Database.IntegrationAukroItem.StatusType.RUNNING).Sum(i => i.Quantity))},
 								 {"short_description", x => new Ralvaro.Platform.Text.Resolve.Values.StringValue(x.ShortDescription)},
 								 {"sku", x => new Ralvaro.Platform.Text.Resolve.Values.StringValue(x.SKU)},
-								 {"stock_quantity", x => new Ralvaro.Platform.Text.Resolve.Values.IntegerValue(x.QuantityStock)},
+								 {"stock_quantity", x => new Ralvaro.Platform.Text.Resolve.Values.IntegerValue((long)x.QuantityStock)},
 								 {"title", x => new Ralvaro.Platform.Text.Resolve.Values.StringValue(string.IsNullOrEmpty(x.GetTitle()) && x.ParentProduct != null ? x.ParentProduct.GetTitle() : x.GetTitle())},
 								 {"uuid", x => new Ralvaro.Platform.Text.Resolve.Values.StringValue(x.UUID.ToString())}
 							 };

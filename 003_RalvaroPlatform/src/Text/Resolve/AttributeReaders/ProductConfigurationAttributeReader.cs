@@ -3,6 +3,7 @@ using Ralvaro.Platform.Database;
 using Ralvaro.Platform.Text.Resolve.Values;
 using System;
 using System.Collections.Generic;
+using Context = Ralvaro.Platform.Database.Context;
 
 namespace Ralvaro.Platform.Text.Resolve.AttributeReaders
 {
@@ -40,6 +41,15 @@ namespace Ralvaro.Platform.Text.Resolve.AttributeReaders
 
             // An unknown name with no base product yields null rather than an exception.
             return null;
+        }
+
+        /// <summary>
+        /// Functions are the base product's.
+        /// </summary>
+        public IValue GetValue(object entity, string name, params object[] parameters)
+        {
+            var product = ((ProductConfiguration)entity).Product;
+            return product != null ? productAttributeReader.GetValue(product, name, parameters) : null;
         }
     }
 }

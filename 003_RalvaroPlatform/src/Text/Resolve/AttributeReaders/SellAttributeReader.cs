@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
+using Ralvaro.Model;
 using Ralvaro.Platform.Database;
 using System.Text.RegularExpressions;
 
@@ -98,7 +99,7 @@ namespace Ralvaro.Platform.Text.Resolve.AttributeReaders
 				{ "postage_base", x => new Values.DecimalValue(x.ItemCollection.Where(i => i.Type == SellItemType.Postage).Sum(i => (i.SellItemVat?.Base ?? decimal.Zero) * i.QuantityWithoutConfiguration)) },
 				{ "postage_vat", x => new Values.DecimalValue(x.ItemCollection.Where(i => i.Type == SellItemType.Postage).Sum(i => (i.SellItemVat?.Vat ?? decimal.Zero) * i.QuantityWithoutConfiguration)) },
 				{ "price", GetTotalValue },
-				{ "product_count", x => new Values.IntegerValue(x.ItemCollection.Count(i => i.Type == SellItemType.Default || i.Type == SellItemType.Product)) },
+				{ "product_count", x => new Values.IntegerValue(x.ItemCollection.Count(i => i.Type == SellItemType.Trade || i.Type == SellItemType.Product)) },
 				{ "product_delivery_date_range", GetProductDeliveryDateRangeValue },
 				{ "product_delivery_time_range", GetProductDeliveryTimeRangeValue },
 				{ "source_code", GetSourceCodeValue },

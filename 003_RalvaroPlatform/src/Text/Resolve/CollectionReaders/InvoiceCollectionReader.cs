@@ -21,7 +21,7 @@ namespace Ralvaro.Platform.Text.Resolve.CollectionReaders
             {
                 { "items", x => x.ItemCollection.OrderBy(i => i.Sequence).OfType<IExportable>().ToList() },
                 { "payments", x => x.PaymentCollection.OfType<IExportable>().ToList() },
-                { "product_items", x => x.ItemCollection.Where(i => (i.SellItem == null || i.SellItem.Type != SellItemType.Service) && i.Title != "Poštovné").OrderBy(i => i.Sequence).OfType<IExportable>().ToList() }
+                { "product_items", x => x.ItemCollection.Where(i => (i.SellItem == null || i.SellItem.Type != SellItemType.Postage) && i.Title != "Poštovné").OrderBy(i => i.Sequence).OfType<IExportable>().ToList() }
             };
         }
 

@@ -3,6 +3,7 @@ using Ralvaro.Platform.Database;
 using System;
 using System.Collections.Generic;
 using System.Linq;
+using Context = Ralvaro.Platform.Database.Context;
 
 namespace Ralvaro.Platform.Text.Resolve.CollectionReaders
 {
@@ -41,7 +42,7 @@ namespace Ralvaro.Platform.Text.Resolve.CollectionReaders
         {
             // Flattens the shop images of every image attached to this configuration; an empty
             // result means the configuration has no images of its own.
-            var configurationImages = entity.ProductConfigurationImageCollection.Select(x => x.Image).SelectMany(x => x.IntegrationShopProductImageCollection);
+            var configurationImages = entity.ProductConfigurationImageCollection.Select(x => x.Image.Image).SelectMany(x => x.IntegrationShopImageCollection);
             if (configurationImages.Any())
             {
                 return configurationImages.OfType<IExportable>().ToList();

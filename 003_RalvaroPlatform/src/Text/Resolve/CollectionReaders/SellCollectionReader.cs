@@ -27,7 +27,7 @@ namespace Ralvaro.Platform.Text.Resolve.CollectionReaders
                 { "items", (x) => { return x.ItemCollection.OrderBy(i => i.Sequence).OfType<IExportable>().ToList(); } },
                 { "items_ordered_by_title", (x) => { return x.ItemCollection.OrderBy(i => i.Title).OfType<IExportable>().ToList(); } },
                 { "payments", (x) => { return x.PaymentCollection.Union(x.InvoiceCollection.SelectMany((y) => y.PaymentCollection)).OfType<IExportable>().ToList(); } },
-                { "product_items" , (x) => { return x.ItemCollection.Where((i) => i.Type != SellItemType.Privilege && i.Type != SellItemType.Shipping).OrderBy(i => i.Sequence).OfType<IExportable>().ToList(); } }
+                { "product_items" , (x) => { return x.ItemCollection.Where((i) => i.Type != SellItemType.Discount && i.Type != SellItemType.Postage).OrderBy(i => i.Sequence).OfType<IExportable>().ToList(); } }
             };
         }
 

@@ -1,0 +1,9 @@
+namespace Ralvaro.Platform.Drawing.Template
+{
+    /// <summary>
+    /// Node šablony; společný základ IChildNode a IParentNode.
+    /// </summary>
+    internal interface INode
+    {
+    }
+}

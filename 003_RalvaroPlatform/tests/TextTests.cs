@@ -1,0 +1,37 @@
+using System;
+using System.Linq;
+using Ralvaro.Platform.Text;
+using Ralvaro.Platform.Text.Resolve.Values;
+using Xunit;
+
+namespace Ralvaro.Platform.Tests
+{
+    public class TextTests
+    {
+        [Fact]
+        public void ComposerFillsAttributesAndRepeatsACollection()
+        {
+            using (var db = new TestContext())
+            {
+                var text = new TextComposer(db).Compose(TestContext.NewSell(), "Objednávka [id] ([email]): <ralvaro_repeat source=\"items\" separator=\";\">[quantity]x [title]</ralvaro_repeat>.", false);
+
+                Assert.Equal("Objednávka 7 (jan@example.cz): 2x Kolo;1x Zvonek.", text);
+            }
+        }
+
+        [Fact]
+        public void ResolverSelectsArithmeticAndParameters()
+        {
+            using (var db = new TestContext())
+            {
+                var sell = TestContext.NewSell();
+                var resolver = new TextResolver(db);
+                resolver.ParameterCollection["page"] = new IntegerValue(3);
+
+                Assert.Equal("Kolo", resolver.Resolve("SELECT(FIRST(items), title)", sell));
+                Assert.Equal("750 / 3", resolver.Resolve("[DIV(sum, 4)] / [@page]", sell.ItemCollection.First()));
+                Assert.Throws<ArgumentException>(() => resolver.Resolve("[@missing]", sell));
+            }
+        }
+    }
+}
