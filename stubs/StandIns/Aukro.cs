@@ -2,9 +2,14 @@
 // Ralvaro_Platform_Integration_Aukro_cz_aukro_webapi_serviceService = http://127.0.0.1:<Port>/aukro/service.php):
 // the operations the program calls, doQuerySysStatus, doLoginEnc, doCheckNewAuctionExt, doNewAuctionExt,
 // doChangePriceItem, doChangeQuantityItem and doFinishItem (ending an item), document/literal over SOAP 1.1.
+// Also the Aukro public REST API (003 AukroClient; the platform's IntegrationAukroPublicApiUrl setting =
+// http://127.0.0.1:<Port>/aukro/api/v2): POST authenticate, GET categories/{id}/attribute-requirements (the
+// required parameters of the category and their options, from the definition tables of the stand-in's
+// database) and POST offers.
 // aukro.json of the data folder keeps the seller accounts ("Accounts": [{"Login", "Password"}], checked against
-// the Base64 SHA-256 hash doLoginEnc sends) and the listed items; an unknown session or item, a wrong login and
-// an invalid listing answer soap:Fault.
+// the Base64 SHA-256 hash doLoginEnc sends; the AukroAccounts setting's login:password pairs are added when
+// missing) and the listed items; an unknown session or item, a wrong login and an invalid listing answer
+// soap:Fault (REST: 401 or 400).
 using System;
 using System.Collections.Generic;
 using System.Globalization;
@@ -16,6 +21,8 @@ using System.Text;
 using System.Text.RegularExpressions;
 using System.Xml;
 using Newtonsoft.Json;
+using Ralvaro.Platform.Database;
+using Ralvaro.Platform.Integration.Aukro;
 
 namespace Ralvaro.StandIns
 {
@@ -58,7 +65,91 @@ namespace Ralvaro.StandIns
 
         static string StateFile => Path.Combine(Program.DataFolder, "aukro.json");
 
-        public static void Register() => Program.Route("POST", "aukro/service.php", Handle);
+        public static void Register()
+        {
+            Program.Route("POST", "aukro/service.php", Handle);
+            Program.Route("POST", "aukro/api/v2/authenticate", Authenticate);
+            Program.Route("GET", "aukro/api/v2/categories/(\\d+)/attribute-requirements", (request, match) =>
+            {
+                if (Token(request) == null) return Reply.Json(401, new { message = "Unauthorized" });
+                var requirements = Requirements(int.Parse(match.Groups[1].Value));
+                return requirements == null
+                    ? Reply.Json(404, new { message = $"Kategorie {match.Groups[1].Value} neexistuje." })
+                    : Reply.Json(200, new { CategoryAttributeRequirementRoot = new { RequirementCollection = requirements.Select(x => new { Id = x.Key, OptionCollection = x.Value }) } });
+            });
+            Program.Route("POST", "aukro/api/v2/offers", CreateOffer);
+        }
+
+        /// <summary>The state with the accounts of the AukroAccounts setting (login:password;...) it lacks.</summary>
+        static State Load()
+        {
+            State state = File.Exists(StateFile) ? JsonConvert.DeserializeObject<State>(File.ReadAllText(StateFile)) : new State();
+            foreach (string account in Program.Setting("AukroAccounts").Split(new[] { ';' }, StringSplitOptions.RemoveEmptyEntries))
+            {
+                string[] parts = account.Split(new[] { ':' }, 2);
+                if (!state.Accounts.Any(x => x.Login == parts[0]))
+                    state.Accounts.Add(new Account { Login = parts[0], Password = parts[1] });
+            }
+            return state;
+        }
+
+        static void Save(State state) => File.WriteAllText(StateFile, JsonConvert.SerializeObject(state, Newtonsoft.Json.Formatting.Indented));
+
+        /// <summary>The login of the Bearer token, which is a session handle.</summary>
+        static string Token(HttpListenerRequest request)
+        {
+            string header = request.Headers["Authorization"] ?? "";
+            return header.StartsWith("Bearer ") && sessions.TryGetValue(header.Substring(7), out string login) ? login : null;
+        }
+
+        static Reply Authenticate(HttpListenerRequest request, Match match)
+        {
+            var login = JsonConvert.DeserializeObject<PublicLoginVM>(Program.ReadBody(request));
+            if (!Load().Accounts.Any(x => x.Login == login?.Username && x.Password == login.Password))
+                return Reply.Json(401, new { message = "Neplatné přihlašovací jméno nebo heslo." });
+            string token = Guid.NewGuid().ToString("N");
+            sessions[token] = login.Username;
+            return Reply.Json(200, new PublicApiAccessDto { Token = token });
+        }
+
+        /// <summary>The required parameters of a category with their options; null for an unknown category.</summary>
+        static Dictionary<int, AukroAttributeOption[]> Requirements(int categoryId)
+        {
+            using (var context = new Context(ServiceApi.Database))
+            {
+                if (!context.IntegrationAukroCategory.Any(x => x.Id == categoryId)) return null;
+                return context.IntegrationAukroCategoryParameter.Where(x => x.CategoryId == categoryId && x.Required).Select(x => x.ParameterId).ToList()
+                    .ToDictionary(x => x, x => context.IntegrationAukroParameterOption.Where(o => o.ParameterId == x).ToList()
+                        .Select(o => new AukroAttributeOption { OptionId = o.Id, Name = o.Name }).ToArray());
+            }
+        }
+
+        /// <summary>Lists a buy-now offer with every required attribute set (an option of it or a value); answers its item id.</summary>
+        static Reply CreateOffer(HttpListenerRequest request, Match match)
+        {
+            string login = Token(request);
+            if (login == null) return Reply.Json(401, new { message = "Unauthorized" });
+            var offer = JsonConvert.DeserializeObject<PublicApiRequestOfferDto>(Program.ReadBody(request));
+            var requirements = Requirements(offer.CategoryId);
+            string error =
+                string.IsNullOrWhiteSpace(offer.Name) || offer.Name.Length > 50 ? "Název nabídky musí mít 1 až 50 znaků." :
+                requirements == null ? $"Kategorie {offer.CategoryId} neexistuje." :
+                offer.BuyNowQuantity < 1 ? "Počet kusů musí být alespoň 1." :
+                offer.BuyNowPrice <= 0 ? "Cena musí být větší než nula." :
+                !new[] { 3, 5, 7, 10, 30 }.Contains(offer.Duration) ? "Neplatná délka trvání." :
+                requirements.Where(x => !(offer.Attributes ?? new PublicApiItemAttributeDto[0]).Any(a => a.AttributeId == x.Key &&
+                    (a.AttributeOptionIds?.Count > 0 && a.AttributeOptionIds.All(o => x.Value.Any(v => v.OptionId == o)) || !string.IsNullOrEmpty(a.AttributeValues))))
+                    .Select(x => $"Parametr {x.Key} není vyplněn.").FirstOrDefault();
+            if (error != null) return Reply.Json(400, new { message = error });
+            State state = Load();
+            state.Items[++state.LastItemId] = new Item
+            {
+                Login = login, Title = offer.Name, Description = offer.Description, Category = offer.CategoryId,
+                Quantity = offer.BuyNowQuantity, BuyNowPrice = offer.BuyNowPrice, Started = DateTime.Now,
+            };
+            Save(state);
+            return Reply.Json(200, new PublicApiOfferDto { ItemId = state.LastItemId });
+        }
 
         static Reply Handle(HttpListenerRequest request, Match match)
         {
@@ -69,11 +160,11 @@ namespace Ralvaro.StandIns
             var body = (XmlElement)document.SelectSingleNode("/soap:Envelope/soap:Body/*", names);
             // The request element is Do<Op>Request; the answer is do<Op>Response.
             string operation = "d" + body.LocalName.Substring(1, body.LocalName.Length - "Request".Length - 1);
-            State state = File.Exists(StateFile) ? JsonConvert.DeserializeObject<State>(File.ReadAllText(StateFile)) : new State();
+            State state = Load();
             try
             {
                 var values = Execute(operation, body, state);
-                File.WriteAllText(StateFile, JsonConvert.SerializeObject(state, Newtonsoft.Json.Formatting.Indented));
+                Save(state);
                 return Envelope(200, writer =>
                 {
                     writer.WriteStartElement(operation + "Response", Ns);

@@ -1,7 +1,8 @@
 // Stand-in host for the outside HTTP servers the program calls: the Ralvaro service API (ServiceApi.cs),
 // the management/update API (ManagementApi.cs), the Loggify event sink (EventSink.cs), the Czech Post
-// B2B service (CzechPost.cs) and the Aukro WebAPI SOAP service (Aukro.cs). One HttpListener on 127.0.0.1
-// serves them all, as their paths don't collide.
+// B2B service (CzechPost.cs), the Aukro WebAPI SOAP and REST services (Aukro.cs), the SMS gateway
+// (SmsGateway.cs), the e-shop (PrestaShop.cs) and the supplier feeds (Feeds.cs). One HttpListener on
+// 127.0.0.1 serves them all, as their paths don't collide.
 // Settings: App.config appSettings, each overridable on the command line as key=value.
 using System;
 using System.Collections.Generic;
@@ -65,6 +66,9 @@ namespace Ralvaro.StandIns
             EventSink.Register();
             CzechPost.Register();
             Aukro.Register();
+            SmsGateway.Register();
+            PrestaShop.Register();
+            Feeds.Register();
 
             var listener = new HttpListener();
             listener.Prefixes.Add($"http://127.0.0.1:{Setting("Port")}/");
