@@ -16,7 +16,7 @@ namespace Ralvaro.Platform.Tests
             DbConfiguration.SetConfiguration(new Configuration());
         }
 
-        public TestContext() : base("server=127.0.0.1;uid=root;database=ralvaro_platform;CharacterSet=utf8mb4")
+        public TestContext() : base("server=127.0.0.1;uid=root;database=" + (System.Environment.GetEnvironmentVariable("RALVARO_DB_NAME") ?? "ralvaro_platform") + ";CharacterSet=utf8mb4")
         {
         }
 

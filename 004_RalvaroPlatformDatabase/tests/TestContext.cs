@@ -17,7 +17,7 @@ namespace Ralvaro.Platform.Database.Tests
     /// </summary>
     class TestContext : Context
     {
-        public const string ConnectionString = "server=127.0.0.1;uid=root;database=ralvaro_platform;CharacterSet=utf8mb4";
+        public static readonly string ConnectionString = "server=127.0.0.1;uid=root;database=" + (Environment.GetEnvironmentVariable("RALVARO_DB_NAME") ?? "ralvaro_platform") + ";CharacterSet=utf8mb4";
 
         static TestContext()
         {

@@ -21,7 +21,7 @@ namespace Ralvaro.Platform.Database.Tests
         [Fact]
         public void DatabaseVersionIsTheHighestRowOfTheVersionTable()
         {
-            var connectionString = new Ralvaro.Database.Setting("127.0.0.1", "root", "", "ralvaro_platform").GetConnectionString(30);
+            var connectionString = new Ralvaro.Database.Setting("127.0.0.1", "root", "", System.Environment.GetEnvironmentVariable("RALVARO_DB_NAME") ?? "ralvaro_platform").GetConnectionString(30);
             using (var connection = new MySqlConnection(connectionString))
             {
                 connection.Open();

@@ -17,7 +17,7 @@ Friend Class TestContext
     End Sub
 
     Public Sub New()
-        MyBase.New("server=127.0.0.1;uid=root;database=ralvaro_platform;CharacterSet=utf8mb4")
+        MyBase.New("server=127.0.0.1;uid=root;database=" & If(Environment.GetEnvironmentVariable("RALVARO_DB_NAME"), "ralvaro_platform") & ";CharacterSet=utf8mb4")
     End Sub
 
     Public Columns As DbSet(Of ViewColumn)
