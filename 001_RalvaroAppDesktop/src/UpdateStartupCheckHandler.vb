@@ -17,7 +17,7 @@ Class UpdateStartupCheckHandler
         ' program start.
         If (DatabaseVersion > ProgramVersion) Then
             If (MessageBox.Show("Je vyžadována aktualizace aplikace Ralvaro. Přejete si nyní Ralvaro aktualizovat?", "Nutná aktualizace", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = DialogResult.Yes) Then
-                Common.StartUpdater(True)
+                Ralvaro.Version.Desktop.Common.StartUpdater(True)
             End If
             ' Startup is refused whether the user answers Yes or No.
             Return New StartupCheckResult(False)

@@ -32,7 +32,7 @@ BEGIN
     WHERE NOT EXISTS (SELECT * FROM integration_shop_product i WHERE i.ShopId = a.CreateIntegrationShopProductByShopId AND i.ProductId = p.Id)
       AND a.CreateIntegrationShopProductByShopId IS NOT NULL;
   END IF;
-  SELECT CAST(UUID() AS CHAR(36) CHARACTER SET ascii) AS UUID;
+  SELECT UUID() AS UUID;
 END//
 
 CREATE PROCEDURE p_lazy_set_entity_uuid(IN entity VARCHAR(64), IN entityKey VARCHAR(128), IN fingerprint BIGINT)

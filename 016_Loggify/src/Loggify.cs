@@ -57,7 +57,9 @@ namespace Loggify
                     // Signals flushers that the queue was seen empty; it stays set until the next
                     // pass resets it.
                     resetEvent2.Set();
-                    resetEvent1.Wait();
+                    // Waits on a pool thread: under Mono the thread that resumes after the post is a
+                    // foreground one, and blocking it keeps the program from ending.
+                    await Task.Run(() => resetEvent1.Wait());
                 }
             });
         }

@@ -12,7 +12,7 @@ Friend MustInherit Class FormController(Of TViewModel)
         Me.DB = DB
     End Sub
 
-    Protected MustOverride Function CreateForm() As IForm(Of TViewModel)
+    Protected MustOverride Function CreateForm() As Forms.IForm(Of TViewModel)
 
     Protected MustOverride Function GetViewModel() As TViewModel
 
@@ -53,11 +53,11 @@ Friend MustInherit Class FormController(Of TModel, TViewModel)
 
     Protected ReadOnly DB As Context
 
-    Protected Form As IForm(Of TViewModel)
+    Protected Form As Forms.IForm(Of TViewModel)
 
     Protected Model As TModel
 
-    Protected MustOverride Function CreateForm() As IForm(Of TViewModel)
+    Protected MustOverride Function CreateForm() As Forms.IForm(Of TViewModel)
 
     Protected MustOverride Function GetViewModel(model As TModel) As TViewModel
 

@@ -25,7 +25,7 @@ Namespace Controllers
 
         End Sub
 
-        Public Sub Modify(Form As IForm(Of TViewModel), Model As TModel, Row As TRelatedRowViewModel)
+        Public Sub Modify(Form As Forms.IForm(Of TViewModel), Model As TModel, Row As TRelatedRowViewModel)
 
             ' Form values are written to the model first, so the related dialog sees current edits
             ' and they survive the view model being rebuilt.

@@ -21,7 +21,7 @@ Partial Class CashPaymentForm
     Public Event PrintRequest(Sender As CashPaymentForm, Template As DocumentTemplate, e As EventArgs)
     Public Event PdfRequest(Sender As CashPaymentForm, e As EventArgs)
 
-    Property DB As Ralvaro.Platform.Database.Context Implements IForm(Of CashPaymentViewModel).DB
+    Property DB As Ralvaro.Platform.Database.Context
     Property ViewModel As CashPaymentViewModel Implements IForm(Of CashPaymentViewModel).ViewModel
 
     ''' <summary>

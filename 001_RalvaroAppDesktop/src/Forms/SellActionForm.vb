@@ -8,7 +8,7 @@ Friend Class SellActionForm
 
     Public Property ViewModel As SellActionCollectionViewModel Implements IForm(Of SellActionCollectionViewModel).ViewModel
 
-    Public Sub LoadViewModel(ViewModel As SellActionCollectionViewModel) Implements IForm(Of SellActionCollectionViewModel).LoadViewModel
+    Public Sub LoadViewModel(ViewModel As SellActionCollectionViewModel)
 
         ActionListView.Groups.Clear()
         ActionListView.Groups.AddRange(ViewModel.GroupCollection.ToArray())

@@ -43,7 +43,7 @@ Namespace Controllers.Form
         Private Sub Form_SignInButtonClicked(Sender As SignInForm)
             Using Client = New ServiceClient(My.Settings.ServiceUrl)
                 Try
-                    Dim Account = TaskRunner.Execute(Client.RegisterAccount(New Service.Api.Model.AccountRegisterRequest(CustomerName, My.Settings.DBOnlineEmail, My.Settings.DBOnlinePassword, PhoneNumber)))
+                    Dim Account = TaskRunner.Execute(Client.RegisterAccount(New Ralvaro.Service.Api.Model.AccountRegisterRequest(CustomerName, My.Settings.DBOnlineEmail, My.Settings.DBOnlinePassword, PhoneNumber)))
                     ' When the service returns Nothing, the dialog stays open and no message is
                     ' shown.
                     If Not Account Is Nothing Then

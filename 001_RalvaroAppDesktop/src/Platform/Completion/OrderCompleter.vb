@@ -29,7 +29,7 @@ Namespace Platform.Completion
 
             ' Payment types other than 1 and 2 keep their current status, but the parcel, email
             ' and history steps still run.
-            Select Case CType(Model, SellBase).IdPayment
+            Select Case Model.IdPayment
                 Case 1
                     Model.ChangeStatus(Setting.OrderStatusCompletePrePay, DB)
                 Case 2

@@ -1,0 +1,8 @@
+Namespace ViewModels
+    Public Class DateRangeViewModel
+
+        Public Property FromDate As Date
+        Public Property ToDate As Date
+
+    End Class
+End Namespace

@@ -1,0 +1,48 @@
+Imports System.Data.Entity
+Imports Ralvaro.App.Desktop
+
+''' <summary>
+''' Points the program's settings at the test database (RALVARO_DB_NAME, else ralvaro_platform on
+''' this machine) and registers its EF configuration once, as the program's Main does.
+''' </summary>
+Module TestDatabase
+
+    Private Configured As Boolean
+
+    Public Sub Use()
+        If Not Configured Then
+            DbConfiguration.SetConfiguration(New ContextConfiguration)
+            Configured = True
+        End If
+        Settings.DBServer = "127.0.0.1"
+        Settings.DBDatabase = If(Environment.GetEnvironmentVariable("RALVARO_DB_NAME"), "ralvaro_platform")
+        Settings.DBOnlineEmail = String.Empty
+    End Sub
+
+    Public ReadOnly Property Settings As Global.Ralvaro.App.Desktop.My.MySettings
+        Get
+            Return Global.Ralvaro.App.Desktop.My.MySettings.Default
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Runs Action, which shows a modal window; each window that opens is noted by its type name
+    ''' and closed, after Inspect has looked at it.
+    ''' </summary>
+    Public Function CloseWindows(Action As Action, Optional Inspect As Action(Of Form) = Nothing) As List(Of String)
+        Dim Seen As New List(Of String)
+        Using Timer As New Timer With {.Interval = 300}
+            AddHandler Timer.Tick, Sub()
+                                       For Each Window As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                           Seen.Add(Window.GetType().Name)
+                                           Inspect?.Invoke(Window)
+                                           Window.Close()
+                                       Next
+                                   End Sub
+            Timer.Start()
+            Action.Invoke()
+        End Using
+        Return Seen
+    End Function
+
+End Module
