@@ -220,6 +220,11 @@ Namespace Controllers.Form
             ViewModel.IntegrationAukroOfferPlayEnabled = IsIntegrationAukroOfferPlayEnabled(Offer)
             ViewModel.IntegrationAukroOfferStopEnabled = IsIntegrationAukroOfferStopEnabled(Offer)
         End Sub
+        Private Sub ShowRelatedEntities(ByVal Specification As Forms.Entity.Specification)
+            Using Form As New Forms.EntityForm(Specification)
+                Form.ShowDialog()
+            End Using
+        End Sub
         Private Function GetIntegrationAukroOfferRowViewModel(ByVal Offer As IntegrationAukroOffer) As OfferRowViewModel
             Dim vm As New OfferRowViewModel
             MapIntegrationAukroOfferRowViewModel(Offer, vm)

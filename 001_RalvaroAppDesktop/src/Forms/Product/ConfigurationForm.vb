@@ -30,7 +30,7 @@ Namespace Forms.Product
 
         '=============================================================================='
         Private Sub Me_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-            With New Model.Context
+            With New RalvaroContext
                 ViewModel = ViewModel
 
                 With ViewModel
