@@ -48,7 +48,7 @@ Friend Class ItemForm
     End Sub
 
     Private Sub lblName_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lblName.LinkClicked
-        System.Diagnostics.Process.Start("https://aukro.cz/item-" & DirectCast(DataSource, Ralvaro.Platform.Database.IntegrationAukroItem).Id)
+        Process.Start("https://aukro.cz/item-" & DirectCast(DataSource, Ralvaro.Platform.Database.IntegrationAukroItem).Id)
     End Sub
 
     ''' <summary>
