@@ -1,0 +1,37 @@
+Namespace Controls
+Public Class AddressPanel
+
+    ''' <summary>
+    ''' Shows the address; the country list is filled from .Countries and the country picked in it.
+    ''' </summary>
+    Public Sub LoadViewModel(ByVal ViewModel As ViewModels.AddressViewModel)
+        With ViewModel
+            Me.CompanyTextBox.Text = .Company
+            Me.NameTextBox.Text = .Name
+            Me.SurnameTextBox.Text = .Surname
+            Me.StreetTextBox.Text = .Street
+            Me.ZipTextBox.Text = .Zip
+            Me.CityTextBox.Text = .City
+            Me.CountryComboBox.Items.Clear()
+            If .Countries IsNot Nothing Then Me.CountryComboBox.Items.AddRange(.Countries.ToArray())
+            Me.CountryComboBox.SelectedItem = .Country
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Returns a new view model each time, so two panels never share one.
+    ''' </summary>
+    Public Function SaveViewModel() As ViewModels.AddressViewModel
+        Return New ViewModels.AddressViewModel With {
+            .Company = Me.CompanyTextBox.Text,
+            .Name = Me.NameTextBox.Text,
+            .Surname = Me.SurnameTextBox.Text,
+            .Street = Me.StreetTextBox.Text,
+            .Zip = Me.ZipTextBox.Text,
+            .City = Me.CityTextBox.Text,
+            .Country = CType(Me.CountryComboBox.SelectedItem, Ralvaro.Platform.Database.Country),
+            .Countries = Me.CountryComboBox.Items.Cast(Of Ralvaro.Platform.Database.Country).ToList()
+        }
+    End Function
+End Class
+End Namespace
