@@ -165,8 +165,6 @@ Partial Class AddressPanel
         '
         'AddressPanel
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.Controls.Add(Me.CompanyLabel)
         Me.Controls.Add(Me.CompanyTextBox)
         Me.Controls.Add(Me.NameLabel)
