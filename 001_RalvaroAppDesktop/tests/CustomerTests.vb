@@ -1,0 +1,163 @@
+Imports Ralvaro.App.Desktop
+Imports Ralvaro.App.Desktop.Controllers.Entity
+Imports Ralvaro.App.Desktop.Controls
+Imports Ralvaro.App.Desktop.Forms
+Imports Ralvaro.Platform.Database
+
+''' <summary>
+''' Customers (J13): the card with its two addresses through the create and modify controllers,
+''' removal, and the address adapter round trip through the shared AddressPanel.
+''' </summary>
+Public Class CustomerTests
+
+    Public Sub New()
+        TestDatabase.Use()
+    End Sub
+
+    <Fact>
+    Public Sub CreatesACustomerWithInvoiceAndPostageAddresses()
+        Dim Controller As New CustomerCreateController
+        Dim Key As Object() = Nothing
+        AddHandler Controller.SelectRequest, Sub(PrimaryKey) Key = PrimaryKey
+
+        Answer(Of CustomerForm)(AddressOf Controller.Create, Sub(Form)
+                                                                 Fill(Form.InvAddressPanel, "Firma s.r.o.", "Jan", "Novák", "Dlouhá 1", "11000", "Praha", "CZ")
+                                                                 Fill(Form.PostAddressPanel, "", "Eva", "Nováková", "Krátká 2", "60200", "Brno", "DE")
+                                                                 Form.txtEmail.Text = "jan@firma.cz"
+                                                                 Form.ValidateChildren()
+                                                                 Form.tsbOK.PerformClick()
+                                                             End Sub)
+
+        Using DB As New RalvaroContext
+            Dim Customer = DB.Customer.Find(Key)
+            Try
+                Assert.Equal({"Firma s.r.o.", "Novák", "Praha", "CZ"}, {Customer.InvCompany, Customer.InvSurname, Customer.InvCity, Customer.InvCountryCode})
+                Assert.Equal({"Eva", "Krátká 2", "60200", "DE"}, {Customer.PostName, Customer.PostStreet, Customer.PostZip, Customer.PostCountryCode})
+                Assert.Equal("jan@firma.cz", Customer.Email)
+            Finally
+                DB.Customer.Remove(Customer)
+                DB.SaveChanges()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EditsAddressAndScore()
+        Dim Id = NewCustomer()
+        Dim Shown As String = Nothing
+        Try
+            Answer(Of CustomerForm)(AddressOf New CustomerModifyController(New Key(Id)).Modify, Sub(Form)
+                                                                                                    Shown = Form.InvAddressPanel.Controls("CityTextBox").Text
+                                                                                                    Form.PostAddressPanel.Controls("CityTextBox").Text = "Ostrava"
+                                                                                                    Form.NegativeScoreMenuItem.PerformClick()
+                                                                                                    Form.tsbOK.PerformClick()
+                                                                                                End Sub)
+
+            Using DB As New RalvaroContext
+                Dim Customer = DB.Customer.Find(Id)
+                Assert.Equal("Plzeň", Shown)
+                Assert.Equal({"Plzeň", "Ostrava"}, {Customer.InvCity, Customer.PostCity})
+                Assert.Equal(Model.CustomerBase.ScoreType.Negative, Customer.Score)
+            End Using
+        Finally
+            Delete(Id)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RemovesTheSelectedCustomer()
+        Dim Id = NewCustomer()
+        Try
+            Dim Handler As New Controllers.EntityRemoveHandler(Of Model.CustomerBase)(New Key(Id))
+            Answer(Of Form)(AddressOf Handler.Execute, Sub(Question) Question.DialogResult = DialogResult.Yes)
+
+            Using DB As New RalvaroContext
+                Assert.Null(DB.Customer.Find(Id))
+            End Using
+        Finally
+            Delete(Id)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A customer without countries shows the Czech Republic; what the panel gives back lands
+    ''' field for field in the other address.
+    ''' </summary>
+    <Fact>
+    Public Sub AddressRoundTripsThroughThePanel()
+        Dim Adapter As New Adapters.CustomerAddressViewModelAdapter
+        Using DB As New RalvaroContext, Panel As New AddressPanel
+            Dim Customer As New Customer With {.InvCompany = "Firma", .InvName = "Jan", .InvSurname = "Novák", .InvStreet = "Dlouhá 1", .InvZip = "30100", .InvCity = "Plzeň"}
+
+            Panel.LoadViewModel(Adapter.GetViewModel(Customer, Adapters.CustomerAddressViewModelAdapter.AddressType.Invoice, DB))
+            Adapter.SaveViewModel(Customer, Adapters.CustomerAddressViewModelAdapter.AddressType.Postage, Panel.SaveViewModel())
+
+            Assert.Equal({"Firma", "Jan", "Novák", "Dlouhá 1", "30100", "Plzeň"}, {Customer.PostCompany, Customer.PostName, Customer.PostSurname, Customer.PostStreet, Customer.PostZip, Customer.PostCity})
+            Assert.Equal("CZ", Customer.PostCountry.Code)
+            Assert.Null(Customer.InvCountry)
+        End Using
+    End Sub
+
+    Private Shared Function NewCustomer() As Integer
+        Using DB As New RalvaroContext
+            Dim Customer = New Factories.CustomerFactory().Create(DB)
+            Customer.InvCity = "Plzeň"
+            Customer.PostCity = "Plzeň"
+            DB.Customer.Add(Customer)
+            DB.SaveChanges()
+            Return Customer.Id
+        End Using
+    End Function
+
+    Private Shared Sub Delete(Id As Integer)
+        Using DB As New RalvaroContext
+            DB.Database.ExecuteSqlCommand("DELETE FROM customer WHERE Id = @p0", Id)
+        End Using
+    End Sub
+
+    Private Shared Sub Fill(Panel As AddressPanel, ParamArray Values As String())
+        For Each Field In {"Company", "Name", "Surname", "Street", "Zip", "City"}.Select(Function(Name, i) New With {Name, .Value = Values(i)})
+            Panel.Controls(Field.Name & "TextBox").Text = Field.Value
+        Next
+        Dim Combo = DirectCast(Panel.Controls("CountryComboBox"), ComboBox)
+        Combo.SelectedItem = Combo.Items.Cast(Of Country).First(Function(x) x.Code = Values(6))
+    End Sub
+
+    ''' <summary>
+    ''' Runs Action, which opens a modal window; the first window of type T is handed to Reply,
+    ''' which closes it.
+    ''' </summary>
+    Private Shared Sub Answer(Of T As Form)(Action As Action, Reply As Action(Of T))
+        Dim Replied = False
+        Using Timer As New Timer With {.Interval = 300}
+            AddHandler Timer.Tick, Sub()
+                                       Dim Window = Application.OpenForms.OfType(Of T).FirstOrDefault()
+                                       If Window IsNot Nothing AndAlso Not Replied Then
+                                           Replied = True
+                                           Reply(Window)
+                                       End If
+                                   End Sub
+            Timer.Start()
+            Action.Invoke()
+        End Using
+    End Sub
+
+    Private Class Key
+        Implements Controllers.DataGridView.IPrimaryKeyResolver
+
+        Private ReadOnly Id As Integer
+
+        Public Sub New(Id As Integer)
+            Me.Id = Id
+        End Sub
+
+        Public Function GetPrimaryKey() As Object() Implements Controllers.DataGridView.IPrimaryKeyResolver.GetPrimaryKey
+            Return {Id}
+        End Function
+
+        Public Function GetPrimaryKeyList() As IEnumerable(Of Object()) Implements Controllers.DataGridView.IPrimaryKeyResolver.GetPrimaryKeyList
+            Return {GetPrimaryKey()}
+        End Function
+    End Class
+
+End Class
