@@ -4,7 +4,7 @@ Namespace Controllers.Form.Collection.Interim
     ''' name.
     ''' </summary>
     Friend MustInherit Class SellCollectionFormController(Of TSource)
-        Inherits Ralvaro.App.Desktop.Controllers.Form.Collection.Interim.InterimCollectionFormController(Of TSource, Ralvaro.Platform.Database.Sell, ViewModels.SellRowViewModel)
+        Inherits Ralvaro.App.Desktop.Controllers.Form.Collection.InterimCollectionFormController(Of TSource, Ralvaro.Platform.Database.Sell, ViewModels.SellRowViewModel)
 
         Protected Overrides ReadOnly Property ViewName As String
             Get
