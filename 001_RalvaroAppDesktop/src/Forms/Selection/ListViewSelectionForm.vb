@@ -12,6 +12,33 @@ Partial Class ListViewSelectionForm
 
     Public Property ViewModel As ListViewSelectionViewModel Implements IForm(Of ListViewSelectionViewModel).ViewModel
 
+    Private ReadOnly ViewProvider As New RalvaroViewProvider
+    Private View As GridViewSetting
+
+    ''' <summary>
+    ''' The columns are the view's (header and width), the rows the view model's, in that order.
+    ''' </summary>
+    Private Sub Me_Load(sender As Object, e As EventArgs)
+        Text = ViewModel.Text
+        View = ViewProvider.Load(ViewModel.ViewName)
+        For Each Column In View.Columns
+            ListView.Columns.Add(Column.HeaderText, Column.Width)
+        Next
+        ListView.Items.AddRange(ViewModel.ItemCollection.ToArray())
+        tsbOK.Enabled = False
+    End Sub
+
+    ''' <summary>
+    ''' The column widths and order the user set go back to the view.
+    ''' </summary>
+    Private Sub Me_FormClosing(sender As Object, e As FormClosingEventArgs)
+        For Each Column As ColumnHeader In ListView.Columns
+            View.Columns(Column.Index).Width = Column.Width
+            View.Columns(Column.Index).DisplayIndex = Column.DisplayIndex
+        Next
+        ViewProvider.Save(ViewModel.ViewName, View)
+    End Sub
+
     ''' <summary>
     ''' KeyPreview is set in the designer, so Enter and Escape reach the form before the list view
     ''' handles them.
