@@ -503,7 +503,7 @@ Namespace Platform.Drawing.Legacy
 
                     If Collection IsNot Nothing Then
 
-                        For Each Item In Collection
+                        For Each Item As IExportable In Collection
 
                             NewRow = New Row
 
@@ -1252,7 +1252,7 @@ Namespace Platform.Drawing.Legacy
 
                 Dim Collection = LegacyPrintController.CollectionResolver.Resolve(LegacyPrintController.PrintingItem, Me.Source)
 
-                For Each Item In Collection
+                For Each Item As IExportable In Collection
 
                     For Each El In Me.Body.Elements
 

@@ -12,7 +12,7 @@ Namespace Platform.Drawing.Legacy
     ''' Uživatelský tisk.
     ''' </summary>
     ''' <remarks></remarks>
-    Friend Class LegacyPrintController
+    Partial Friend Class LegacyPrintController
 
 #Region "Shared"
         ''' <summary>
@@ -478,7 +478,7 @@ Namespace Platform.Drawing.Legacy
 
 
             'Tiskni vse vzdy
-            For Each Item In PatternSingle
+            For Each Item As String In PatternSingle
 
                 ' PrintPattern adds GeneralTop and GeneralLeft itself, and passing their negatives
                 ' cancels them. Single blocks are therefore placed by their own top and left only.
@@ -489,7 +489,7 @@ Namespace Platform.Drawing.Legacy
 
             For PrintItemsCount = 0 To Data.Count - 1
 
-                For Each Item In PatternMulti
+                For Each Item As String In PatternMulti
 
                     ' The slot on the sheet is the item index plus PrintFrom, filled row by row:
                     ' row = slot \ ItemsX, column = slot Mod ItemsX. With ItemsX 3, NextX 200,
@@ -1123,7 +1123,7 @@ Namespace Platform.Drawing.Legacy
                 InvoiceDocument.DefaultPageSettings = PrintDialog.PrinterSettings.DefaultPageSettings
                 InvoiceDocument.DocumentName = GetDocumentName(Items, Template)
 
-                For Each Item In Items
+                For Each Item As IExportable In Items
 
                     ' Waits until InvoiceDocument_PrintPage has cleared PrintingItem after the
                     ' previous item.
