@@ -55,7 +55,7 @@ Friend Class ShopPanel : Inherits UserControl
             DB.IntegrationShop.Local.Add(Me.Model)
             ' This must follow the Add to Local, because the entity only appears in the grid once
             ' it is in the set.
-            BasicGridViewHelper.SelectEntity(Of IntegrationShop)(ShopBGV, Me.Model)
+            BasicGridViewHelper.SelectEntity(ShopBGV, Me.Model)
         End If
     End Sub
 
@@ -92,7 +92,7 @@ Friend Class ShopPanel : Inherits UserControl
             Me.SaveViewModel(OpenCartForm.ViewModel, Me.Model)
             DB.CancelChanges()
             ShopBGV.RefreshView()
-            BasicGridViewHelper.SelectEntity(Of IntegrationShop)(ShopBGV, Me.Model)
+            BasicGridViewHelper.SelectEntity(ShopBGV, Me.Model)
         Else
             DB.RevertChanges()
         End If

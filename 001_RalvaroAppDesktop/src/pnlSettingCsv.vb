@@ -1,0 +1,26 @@
+Imports Ralvaro.Model
+
+''' <summary>
+''' CSV export templates, edited in place: the fields show the template picked in the list. The scope
+''' offers the views that allow CSV export.
+''' </summary>
+Friend Class pnlSettingCsv
+
+    Public Sub LoadData(ByVal DB As RalvaroContext)
+        cbScope.DataSource = DB.View.Local.Where(Function(x) x.IsExportAllowed("template_csv")).OrderBy(Function(x) x.Name).ToList
+        TemplateBS.DataSource = DB.TemplateCsv.Local.ToBindingList
+    End Sub
+
+    Private Sub tsbAdd_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsbAdd.Click
+        ' A template needs a scope, so the new one takes the first view offered.
+        Dim Template = DirectCast(TemplateBS.AddNew(), TemplateCsv)
+        Template.Scope = DirectCast(cbScope.Items(0), View).Id
+        TemplateBS.ResetCurrentItem()
+        txtTitle.Focus()
+    End Sub
+
+    Private Sub tsbRemove_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsbRemove.Click
+        If TemplateBS.Current IsNot Nothing Then TemplateBS.RemoveCurrent()
+    End Sub
+
+End Class

@@ -1,0 +1,26 @@
+Imports Ralvaro.Model
+
+''' <summary>
+''' XML export templates (XSLT), edited in place: the fields show the template picked in the list. The scope
+''' offers the views that allow XML export.
+''' </summary>
+Friend Class pnlSettingXml
+
+    Public Sub LoadData(ByVal DB As RalvaroContext)
+        cbScope.DataSource = DB.View.Local.Where(Function(x) x.IsExportAllowed("template_xml")).OrderBy(Function(x) x.Name).ToList
+        TemplateBS.DataSource = DB.TemplateXslt.Local.ToBindingList
+    End Sub
+
+    Private Sub tsbAdd_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsbAdd.Click
+        ' A template needs a scope, so the new one takes the first view offered.
+        Dim Template = DirectCast(TemplateBS.AddNew(), TemplateXslt)
+        Template.Scope = DirectCast(cbScope.Items(0), View).Id
+        TemplateBS.ResetCurrentItem()
+        txtTitle.Focus()
+    End Sub
+
+    Private Sub tsbRemove_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsbRemove.Click
+        If TemplateBS.Current IsNot Nothing Then TemplateBS.RemoveCurrent()
+    End Sub
+
+End Class
