@@ -1370,7 +1370,7 @@ ALTER TABLE `product_delivery_and_payment_type` ADD CONSTRAINT `fk_149_product_d
 ALTER TABLE `product_delivery_type` ADD CONSTRAINT `fk_150_product_delivery_type` FOREIGN KEY (`DeliveryTypeId`) REFERENCES `delivery_type` (`Id`) ON DELETE CASCADE;
 ALTER TABLE `product_delivery_type` ADD CONSTRAINT `fk_151_product_delivery_type` FOREIGN KEY (`ProductId`) REFERENCES `product` (`Id`) ON DELETE CASCADE;
 ALTER TABLE `product_image` ADD CONSTRAINT `fk_152_product_image` FOREIGN KEY (`ImageId`) REFERENCES `image` (`Id`);
-ALTER TABLE `product_image` ADD CONSTRAINT `fk_153_product_image` FOREIGN KEY (`ProductId`) REFERENCES `product` (`Id`);
+ALTER TABLE `product_image` ADD CONSTRAINT `fk_153_product_image` FOREIGN KEY (`ProductId`) REFERENCES `product` (`Id`) ON DELETE CASCADE;
 ALTER TABLE `integration_aukro_item` ADD CONSTRAINT `fk_154_integration_aukro_item` FOREIGN KEY (`ProductId`) REFERENCES `product` (`Id`);
 ALTER TABLE `integration_aukro_offer` ADD CONSTRAINT `fk_155_integration_aukro_offer` FOREIGN KEY (`IdProduct`) REFERENCES `product` (`Id`) ON DELETE CASCADE;
 ALTER TABLE `product` ADD CONSTRAINT `fk_156_product` FOREIGN KEY (`IntegrationAukroOfferShipmentTemplateId`) REFERENCES `integration_aukro_shipment_template` (`Id`);

@@ -1,0 +1,239 @@
+Imports Ralvaro.App.Desktop
+Imports Ralvaro.App.Desktop.Controllers
+Imports Ralvaro.App.Desktop.Controllers.Entity
+Imports Ralvaro.App.Desktop.Forms
+Imports Ralvaro.Platform.Database
+
+''' <summary>
+''' Products (J10): the product card through its create and modify controllers, copy and merge
+''' through the product toolbar on a loaded grid, removal, and the CSV lines of the export.
+''' </summary>
+Public Class ProductTests
+
+    Public Sub New()
+        TestDatabase.Use()
+    End Sub
+
+    <Fact>
+    Public Sub CreatesAProductWithTitleAndPrice()
+        Dim Controller As New ProductCreateController
+        Dim Key As Object() = Nothing
+        AddHandler Controller.SelectRequest, Sub(PrimaryKey) Key = PrimaryKey
+
+        Answer(Of ProductForm)(AddressOf Controller.Create, Sub(Form) Fill(Form, "Hrnek modrý", 249.5D))
+
+        Try
+            Using DB As New RalvaroContext
+                Dim Product = DB.Product.Find(Key)
+                Assert.Equal({"Hrnek modrý", "249.50"}, {Product.GetTitle(), Product.GetPrice().ToString("0.00", Globalization.CultureInfo.InvariantCulture)})
+            End Using
+        Finally
+            Delete(CInt(Key(0)))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EditsTitleAndPrice()
+        Dim Id = NewProduct("ZP-E", "Hrnek", 100D)
+        Try
+            Answer(Of ProductForm)(Sub() Call New ProductModifyController().ShowDialog({Id}), Sub(Form) Fill(Form, "Hrnek velký", 120D))
+
+            Using DB As New RalvaroContext
+                Dim Product = DB.Product.Find(Id)
+                Assert.Equal("Hrnek velký", Product.GetTitle())
+                Assert.Equal(120D, Product.GetPrice())
+            End Using
+        Finally
+            Delete(Id)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CopiesTheSelectedProduct()
+        Dim Id = NewProduct("ZP-C", "Konvice", 459D)
+        Try
+            WithGrid("ZP-C", Sub(ToolBar, Grid)
+                                 Answer(Of ProductForm)(Sub() Click(ToolBar, "tsbCopy"), Sub(Form) Form.tsbOK.PerformClick())
+                             End Sub)
+
+            Using DB As New RalvaroContext
+                Dim Copies = DB.Product.Where(Function(x) x.Code = "ZP-C").ToList()
+                Assert.Equal(2, Copies.Count)
+                Assert.All(Copies, Sub(x) Assert.Equal({"Konvice", "459"}, {x.GetTitle(), x.GetPrice().ToString("0")}))
+            End Using
+        Finally
+            Delete("ZP-C")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' proc_merge_product moves the merged product's buy items and images to the product named in
+    ''' the input window and deletes the merged one.
+    ''' </summary>
+    <Fact>
+    Public Sub MergeMovesTheRelationsIntoTheTarget()
+        Dim Target = NewProduct("ZP-M", "Cíl", 10D)
+        Dim Source = NewProduct("ZP-M", "Zdroj", 20D)
+        Using DB As New RalvaroContext
+            DB.Database.ExecuteSqlCommand("INSERT INTO buy_item (IdProduct, Title, Price, Quantity, Date, Sequence) VALUES (@p0, 'Nákup', 5, 1, NOW(), 0)", Source)
+            DB.Database.ExecuteSqlCommand("INSERT INTO product_image (ProductId, Name, Sequence) VALUES (@p0, 'a.png', 0)", Source)
+        End Using
+        Try
+            WithGrid("ZP-M", Sub(ToolBar, Grid)
+                                 For Each Row As DataGridViewRow In Grid.Rows
+                                     Row.Selected = True
+                                 Next
+                                 Answer(Of InputForm)(Sub() Click(ToolBar, "tsbMerge"), Sub(Form)
+                                                                                           Form.InputTextBox.Text = Target.ToString()
+                                                                                           Form.OKButton.PerformClick()
+                                                                                       End Sub)
+                             End Sub)
+
+            Using DB As New RalvaroContext
+                Assert.Null(DB.Product.Find(Source))
+                Dim Merged = DB.Product.Find(Target)
+                Assert.Equal({"Nákup"}, Merged.BuyItemCollection.Select(Function(x) x.Title))
+                Assert.Equal({"a.png"}, Merged.ImageCollection.Select(Function(x) x.Name))
+            End Using
+        Finally
+            Using DB As New RalvaroContext
+                DB.Database.ExecuteSqlCommand("DELETE FROM buy_item WHERE IdProduct IN (@p0, @p1)", Target, Source)
+            End Using
+            Delete("ZP-M")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A product with a sell item stays: the database refuses to delete it. One without stays
+    ''' no longer.
+    ''' </summary>
+    <Fact>
+    Public Sub RemovesOnlyAProductNotInUse()
+        Dim Used = NewProduct("ZP-R", "Prodané", 1D)
+        Dim Unused = NewProduct("ZP-R", "Neprodané", 1D)
+        Using DB As New RalvaroContext
+            DB.Database.ExecuteSqlCommand("INSERT INTO sell_item (IdProduct, Type, Title, Price, Quantity, Date, Sequence) VALUES (@p0, 1, 'Prodej', 1, 1, NOW(), 0)", Used)
+        End Using
+        Try
+            For Each Id In {Used, Unused}
+                Dim Handler As New EntityRemoveHandler(Of Product)(New Key(Id))
+                TestDatabase.CloseWindows(AddressOf Handler.Execute, Sub(Window) Window.DialogResult = DialogResult.Yes)
+            Next
+
+            Using DB As New RalvaroContext
+                Assert.NotNull(DB.Product.Find(Used))
+                Assert.Null(DB.Product.Find(Unused))
+            End Using
+        Finally
+            Using DB As New RalvaroContext
+                DB.Database.ExecuteSqlCommand("DELETE FROM sell_item WHERE IdProduct = @p0", Used)
+            End Using
+            Delete("ZP-R")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ExportsOneCsvLinePerProduct()
+        Dim Id = NewProduct("ZP-X", "Talíř", 89.9D)
+        Try
+            Using DB As New RalvaroContext
+                Dim Content = Helpers.AdvancedGridViewHelper.ComposeCsvContent({DB.Product.Find(Id)}, New Model.TemplateCsv With {.Content = "[id];[title];[model];[price]"}, DB)
+                Assert.Equal(String.Format("{0};Talíř;ZP-X;89.90{1}", Id, vbNewLine), Content)
+            End Using
+        Finally
+            Delete(Id)
+        End Try
+    End Sub
+
+    Private Shared Sub Fill(Form As ProductForm, Title As String, Price As Decimal)
+        Form.TitleTextBox.Text = Title
+        DirectCast(Form.DetailPanel.Controls.Find("PriceTextBox", True).Single(), Controls.DecimalTextBox).Value = Price
+        Form.ValidateChildren()
+        Form.tsbOK.PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Loads the products whose code is Code into a grid in a shown window and hands the product
+    ''' toolbar and the grid to Action.
+    ''' </summary>
+    Private Shared Sub WithGrid(Code As String, Action As Action(Of ToolStrip, System.Windows.Forms.DataGridView))
+        Using Window As New System.Windows.Forms.Form, Grid As New DataGridControl With {.Dock = DockStyle.Fill}
+            Window.Controls.Add(Grid)
+            Window.Show()
+            TestDatabase.Settings.SearchEnabled = False
+            Dim Controller As New ViewController(Grid, False)
+            Controller.Load("product")
+            Controller.AddConstraint(New Constraint(String.Format("Code = '{0}'", Code)))
+            Controller.NavigateFirst()
+            Action(New Controllers.View.ProductViewController(Grid.GridView).GetToolBar(), Grid.GridView)
+        End Using
+    End Sub
+
+    Private Shared Sub Click(ToolBar As ToolStrip, Name As String)
+        Dim Items = ToolBar.Items.Cast(Of ToolStripItem)().ToList()
+        Items.AddRange(Items.OfType(Of ToolStripDropDownItem)().SelectMany(Function(x) x.DropDownItems.Cast(Of ToolStripItem)()).ToList())
+        Items.Single(Function(x) x.Name = Name).PerformClick()
+    End Sub
+
+    Private Shared Function NewProduct(Code As String, Title As String, Price As Decimal) As Integer
+        Using DB As New RalvaroContext
+            Dim Product = New Factories.ProductFactory().Create(DB)
+            Product.Code = Code
+            DB.Product.Add(Product)
+            Product.SetTitle(Title, DB)
+            Product.SetPrice(Price, DB)
+            DB.SaveChanges()
+            Return Product.Id
+        End Using
+    End Function
+
+    Private Shared Sub Delete(Id As Integer)
+        Using DB As New RalvaroContext
+            DB.Database.ExecuteSqlCommand("DELETE FROM product WHERE Id = @p0", Id)
+        End Using
+    End Sub
+
+    Private Shared Sub Delete(Code As String)
+        Using DB As New RalvaroContext
+            DB.Database.ExecuteSqlCommand("DELETE FROM product WHERE Code = @p0", Code)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Runs Action, which opens a modal window; the first window of type T is handed to Reply,
+    ''' which closes it.
+    ''' </summary>
+    Private Shared Sub Answer(Of T As System.Windows.Forms.Form)(Action As Action, Reply As Action(Of T))
+        Dim Replied = False
+        Using Timer As New Timer With {.Interval = 300}
+            AddHandler Timer.Tick, Sub()
+                                       Dim Window = Application.OpenForms.OfType(Of T).FirstOrDefault()
+                                       If Window IsNot Nothing AndAlso Not Replied Then
+                                           Replied = True
+                                           Reply(Window)
+                                       End If
+                                   End Sub
+            Timer.Start()
+            Action.Invoke()
+        End Using
+    End Sub
+
+    Private Class Key
+        Implements Controllers.DataGridView.IPrimaryKeyResolver
+
+        Private ReadOnly Id As Integer
+
+        Public Sub New(Id As Integer)
+            Me.Id = Id
+        End Sub
+
+        Public Function GetPrimaryKey() As Object() Implements Controllers.DataGridView.IPrimaryKeyResolver.GetPrimaryKey
+            Return {Id}
+        End Function
+
+        Public Function GetPrimaryKeyList() As IEnumerable(Of Object()) Implements Controllers.DataGridView.IPrimaryKeyResolver.GetPrimaryKeyList
+            Return {GetPrimaryKey()}
+        End Function
+    End Class
+
+End Class
