@@ -29,9 +29,13 @@ Module Common
         {"sell_item|order_item_configuration", "ConfigurationCollection"},
         {"sell_item|shop_aukro_deal", "IntegrationAukroDealCollection"},
         {"servis_customer|parcel", "ParcelCollection"},
+        {"servis_customer|product_serial_usage_item_in", "ProductSerialUsageIn"},
+        {"servis_customer|product_serial_usage_item_out", "ProductSerialUsageOut"},
         {"servis_customer_bulk|parcel", "ParcelCollection"},
         {"servis_customer_bulk|servis_customer", "CustomerServisCollection"},
         {"servis_dealer|parcel", "ParcelCollection"},
+        {"servis_dealer|product_serial_usage_item_in", "ProductSerialUsageIn"},
+        {"servis_dealer|product_serial_usage_item_out", "ProductSerialUsageOut"},
         {"servis_dealer_bulk|parcel", "ParcelCollection"},
         {"servis_dealer_bulk|servis_dealer", "DealerServisCollection"},
         {"shop_aukro_item|shop_aukro_item_description", "IntegrationAukroItemDescription"},
@@ -129,7 +133,9 @@ Module Common
             Case "shop_aukro_item_description" : Return New Forms.Shop.Aukro.ItemDescriptionForm
             Case "shop_aukro_shipment_template_shipment" : Return New Forms.Shop.Aukro.ShipmentUsageForm
             Case "shop_aukro_template" : Return New Forms.Shop.Aukro.TemplateForm
+            Case "servis_customer" : Return New Forms.Servis.CustomerForm
             Case "servis_customer_status" : Return New Forms.Servis.CustomerStatusForm
+            Case "servis_dealer" : Return New Forms.Servis.DealerForm
             Case "servis_dealer_status" : Return New Forms.Servis.DealerStatusForm
         End Select
 

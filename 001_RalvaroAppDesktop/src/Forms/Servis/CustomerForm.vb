@@ -40,6 +40,8 @@ Public Class CustomerForm
         StatusBS.DataSource = DirectCast(Database, Model.Context).ServisCustomerStatus.Local.ToBindingList()
         StatusBS.Sort = "Sequence ASC"
         cbState.DataSource = StatusBS
+        ' Mono's combo drops the item it shows when bound to a case without a status (.NET keeps it).
+        If DirectCast(DataSource, Model.ServisCustomerBase).Status Is Nothing Then DirectCast(DataSource, Model.ServisCustomerBase).Status = cbState.SelectedItem
         cbState.DataBindings.Add(New Binding("SelectedItem", BindingSource, "Status", True))
         ' Pushes the item the combo shows straight back into Status, so Status matches the visible
         ' choice before the user touches the combo.

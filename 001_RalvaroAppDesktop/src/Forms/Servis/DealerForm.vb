@@ -59,6 +59,8 @@ Namespace Forms.Servis
       StatusBS.Sort = "Sequence ASC"
 
       cbState.DataSource = StatusBS
+      ' Mono's combo drops the item it shows when bound to a case without a status (.NET keeps it).
+      If DirectCast(DataSource, Ralvaro.Model.ServisDealerBase).Status Is Nothing Then DirectCast(DataSource, Ralvaro.Model.ServisDealerBase).Status = cbState.SelectedItem
       cbState.DataBindings.Add(New Binding("SelectedItem", BindingSource, "Status", True))
       ' Writes the combo's current selection straight back to Status, so the record and the list
       ' agree from the moment the form opens.

@@ -20,16 +20,16 @@ Namespace Helpers.Form
       Dim ToolStrip = CType(Form.Controls.Find("tsMain", True).First(), ToolStrip)
       Form.Controls.Find("tpInvAddress", True).First().Enabled = (Customer Is Nothing)
       Form.Controls.Find("tpPostAddress", True).First().Enabled = (Customer Is Nothing)
-      ToolStrip.Items.Find("tsbChangeAddress", True).First().Enabled = (Customer IsNot Nothing)
+      FindItem(ToolStrip.Items, "tsbChangeAddress").Enabled = (Customer IsNot Nothing)
       ' Copy writes into both addresses, so it is off whenever the tabs are locked by a linked
       ' customer.
-      ToolStrip.Items.Find("tsbCopyAddress", True).First().Enabled = (Customer Is Nothing)
+      FindItem(ToolStrip.Items, "tsbCopyAddress").Enabled = (Customer Is Nothing)
       If Customer Is Nothing Then
-        ToolStrip.Items.Find("tsbSelectCustomer", True).First().Visible = True
-        ToolStrip.Items.Find("tsbRemoveCustomer", True).First().Visible = False
+        FindItem(ToolStrip.Items, "tsbSelectCustomer").Visible = True
+        FindItem(ToolStrip.Items, "tsbRemoveCustomer").Visible = False
       Else
-        ToolStrip.Items.Find("tsbSelectCustomer", True).First().Visible = False
-        ToolStrip.Items.Find("tsbRemoveCustomer", True).First().Visible = True
+        FindItem(ToolStrip.Items, "tsbSelectCustomer").Visible = False
+        FindItem(ToolStrip.Items, "tsbRemoveCustomer").Visible = True
       End If
 
     End Sub
@@ -63,8 +63,8 @@ Namespace Helpers.Form
       Form.Controls.Find("tpInvAddress", True).First().Enabled = True
       Form.Controls.Find("tpPostAddress", True).First().Enabled = True
       ' Copy is re-enabled along with the tabs, because the addresses are now editable.
-      ToolStrip.Items.Find("tsbCopyAddress", True).First().Enabled = True
-      ToolStrip.Items.Find("tsbChangeAddress", True).First().Enabled = False
+      FindItem(ToolStrip.Items, "tsbCopyAddress").Enabled = True
+      FindItem(ToolStrip.Items, "tsbChangeAddress").Enabled = False
       Form.Controls.Find("tpInvAddress", True).First().Focus()
 
     End Sub
@@ -92,6 +92,13 @@ Namespace Helpers.Form
 #End Region
 
 #Region "Private"
+
+    ''' <summary>
+    ''' Items.Find(Name, True) on .NET also searches the drop-down items; Mono's searches the top row only.
+    ''' </summary>
+    Private Shared Function FindItem(Items As ToolStripItemCollection, Name As String) As ToolStripItem
+      Return Items.Cast(Of ToolStripItem)().Select(Function(x) If(x.Name = Name, x, If(TypeOf x Is ToolStripDropDownItem, FindItem(DirectCast(x, ToolStripDropDownItem).DropDownItems, Name), Nothing))).FirstOrDefault(Function(x) x IsNot Nothing)
+    End Function
 
     Private Shared Sub ClearCustomer(Form As BindingForm)
 
