@@ -88,6 +88,9 @@ Namespace Controllers.View
             AddHandler NewToolBar.MergeButtonClicked, AddressOf ToolBar_MergeButtonClicked
 
             AddHandler NewToolBar.PrintButtonClicked, AddressOf ToolBar_PrintButtonClicked
+            AddHandler NewToolBar.PrintDataGridButtonClicked, AddressOf ToolBar_PrintDataGridButtonClicked
+            AddHandler NewToolBar.BuyCreateButtonClicked, AddressOf ToolBar_CreateBuyButtonClicked
+            AddHandler NewToolBar.BuyDisplayButtonClicked, AddressOf ToolBar_DisplayBuyButtonClicked
             AddHandler NewToolBar.StatusChangeButtonClicked, AddressOf ToolBar_StatusChangeButtonClicked
 
             AddHandler NewToolBar.MailSendButtonClicked, AddressOf ToolBar_MailSendButtonClicked
@@ -533,7 +536,7 @@ Namespace Controllers.View
         End Sub
 
         Private Sub ToolBar_ParcelAddCodeButtonClicked(e As EventArgs)
-            ParcelHelper.AddBarcode("sell", Grid)
+            Helpers.ParcelHelper.AddBarcode("sell", Grid)
         End Sub
 
         Private Sub ToolBar_ParcelDisplayButtonClicked(e As EventArgs)

@@ -41,13 +41,13 @@ Namespace Controllers.Form.Sell
             Form = CreateForm()
             Form.ViewModel = GetViewModel(Model)
 
-            Dim Result = Form.ShowDialog()
+            Dim Result = DirectCast(Form, System.Windows.Forms.Form).ShowDialog()
             HandleFormClosedEvent(Result)
 
             Return Result
         End Function
 
-        Protected Overrides Function CreateForm() As IForm(Of ItemViewModel)
+        Protected Overrides Function CreateForm() As Forms.IForm(Of ItemViewModel)
             Dim fm = New ItemForm()
             AddHandler fm.TitleChangeRequest, AddressOf Form_TitleChangeRequest
             AddHandler fm.PriceChangeRequest, AddressOf Form_PriceChangeRequest

@@ -34,7 +34,7 @@ Namespace Controllers.Form.Sell
             Return MyBase.ShowDialog(Model)
         End Function
 
-        Protected Overrides Function CreateForm() As IForm(Of ItemWithConfigurationViewModel)
+        Protected Overrides Function CreateForm() As Forms.IForm(Of ItemWithConfigurationViewModel)
             Dim Form As New ItemFormWithConfiguration
             AddHandler Form.TitleChanged, AddressOf Form_TitleChanged
             AddHandler Form.QuantityChanged, AddressOf Form_QuantityChanged

@@ -21,12 +21,17 @@ Namespace Controllers.Form.Collection.Distribution
 
         Public Sub New(DB As Context)
             MyBase.New(DB)
+            ToolBar = New BuyToolBar
+            ModifyController = New BuyModifyHandler(DB)
+            RemoveController = New Controllers.Collection.EntityRemoveHandler(Of Ralvaro.Platform.Database.Buy)(DB)
+            BuyFactory = New Factories.BuyFactory
+            BuyViewModelAdapter = New BuyRowViewModelAdapter
         End Sub
 
         Private WithEvents ToolBar As BuyToolBar
 
         Private ReadOnly ModifyController As BuyModifyHandler
-        Private ReadOnly RemoveController As EntityRemoveHandler(Of Ralvaro.Platform.Database.Buy)
+        Private ReadOnly RemoveController As Controllers.Collection.EntityRemoveHandler(Of Ralvaro.Platform.Database.Buy)
         Private ReadOnly BuyFactory As Factories.BuyFactory
         Private ReadOnly BuyViewModelAdapter As BuyRowViewModelAdapter
 

@@ -13,15 +13,16 @@ Friend MustInherit Class InvoiceCollectionFormController(Of TEntity)
 
     Protected WithEvents ToolBar As Forms.Collection.InvoiceToolBar
 
-    Private ReadOnly ModifyController As New InvoiceModifyHandler
-    Private ReadOnly RemoveController As New InvoiceRemoveHandler
+    Private ReadOnly ModifyController As New InvoiceModifyHandler(DB)
+    Private ReadOnly RemoveController As New InvoiceRemoveHandler(DB)
 
-    Private InvoiceRowAdapter As Adapters.InvoiceRowViewModelAdapter
-    Private PrintController As InvoicePrintController
-    Private PdfHandler As InvoicePdfHandler
+    Private InvoiceRowAdapter As New Adapters.InvoiceRowViewModelAdapter
+    Private PrintController As New InvoicePrintController(DB)
+    Private PdfHandler As New InvoicePdfHandler(DB)
 
     Sub New(DB As Ralvaro.Platform.Database.Context)
         MyBase.New(DB)
+        ToolBar = New Forms.Collection.InvoiceToolBar(DB)
     End Sub
 
     Protected Overrides ReadOnly Property ViewName() As String

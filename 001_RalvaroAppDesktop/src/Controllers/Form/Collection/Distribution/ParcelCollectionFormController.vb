@@ -18,6 +18,10 @@ Namespace Controllers.Form.Collection.Distribution
 
         Public Sub New(DB As Context)
             MyBase.New(DB)
+            ToolBar = New ParcelToolBar
+            ModifyController = New ParcelModifyHandler(DB)
+            RemoveController = New Controllers.Collection.EntityRemoveHandler(Of Parcel)(DB)
+            ParcelRowAdapter = New ParcelRowViewModelAdapter
         End Sub
 
         Private WithEvents ToolBar As ParcelToolBar
@@ -29,7 +33,7 @@ Namespace Controllers.Form.Collection.Distribution
         Protected MustOverride Sub ToolBar_AddParcelRequest(sender As Object, e As EventArgs) Handles ToolBar.AddRequest
 
         Private ReadOnly ModifyController As ParcelModifyHandler
-        Private ReadOnly RemoveController As EntityRemoveHandler(Of Parcel)
+        Private ReadOnly RemoveController As Controllers.Collection.EntityRemoveHandler(Of Parcel)
         Private ReadOnly ParcelRowAdapter As ParcelRowViewModelAdapter
 
         Protected Overrides ReadOnly Property ViewName As String

@@ -16,13 +16,17 @@ Namespace Controllers.Form.Collection.Distribution
 
         Public Sub New(DB As Context)
             MyBase.New(DB)
+            ToolBar = New PaymentToolBar
+            ModifyController = New PaymentModifyHandler(DB)
+            RemoveController = New Controllers.Collection.EntityRemoveHandler(Of Payment)(DB)
+            PaymentRowAdapter = New PaymentRowViewModelAdapter
         End Sub
 
         Protected WithEvents ToolBar As PaymentToolBar
 
 
         Private ReadOnly ModifyController As PaymentModifyHandler
-        Private ReadOnly RemoveController As EntityRemoveHandler(Of Payment)
+        Private ReadOnly RemoveController As Controllers.Collection.EntityRemoveHandler(Of Payment)
         Private ReadOnly PaymentRowAdapter As PaymentRowViewModelAdapter
 
         Protected Overrides ReadOnly Property ViewName As String

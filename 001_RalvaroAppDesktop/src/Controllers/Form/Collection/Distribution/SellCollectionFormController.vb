@@ -12,12 +12,13 @@ Friend MustInherit Class SellCollectionFormController(Of TEntity)
     Private ReadOnly RemoveController As New Controllers.Collection.EntityRemoveHandler(Of Ralvaro.Platform.Database.Sell)(DB)
 
     Protected ReadOnly SellFactory As New Ralvaro.Platform.Database.Factories.SellFactory
-    Protected ReadOnly SellFormController As New SellFormController
+    Protected ReadOnly SellFormController As New SellFormController(DB)
 
     Private ReadOnly ViewModelAdapter As New Adapters.SellRowViewModelAdapter
 
     Sub New(DB As Ralvaro.Platform.Database.Context)
         MyBase.New(DB)
+        ToolBar = New Forms.Collection.SellToolBar
     End Sub
 
     Protected Overrides ReadOnly Property ViewName() As String

@@ -12,6 +12,18 @@ Namespace Controllers.Form.Collection.Interim.Sell
             End Get
         End Property
 
+        Public Sub New(DB As Ralvaro.Platform.Database.Context)
+            MyBase.New(DB)
+            CreateController = New Controllers.Collection.Entity.Sell.PaymentCreateHandler(DB)
+            ModifyController = New Controllers.Collection.PaymentModifyHandler(DB)
+            RemoveController = New Controllers.Collection.EntityRemoveHandler(Of Ralvaro.Platform.Database.Payment)(DB)
+            AddHandler CreateController.RefreshRequest, AddressOf RefreshView
+            AddHandler CreateController.SelectRequest, AddressOf SelectEntity
+            AddHandler ModifyController.RefreshRequest, AddressOf RefreshView
+            AddHandler ModifyController.SelectRequest, AddressOf SelectEntity
+            AddHandler RemoveController.RefreshRequest, AddressOf RefreshView
+        End Sub
+
         ''' <summary>
         ''' Combines payments attached directly to the order with payments attached to its invoices.
         ''' Union keeps a payment found in both places only once.
