@@ -37,6 +37,8 @@ Friend Class MainForm
         If ViewModel.AssemblyViewEnabled Then Views.Add("assembly")
         If ViewModel.ServisViewEnabled Then Views.AddRange({"servis_customer", "servis_customer_bulk", "servis_dealer", "servis_dealer_bulk"})
         If ViewModel.IntegrationAukroViewEnabled Then Views.AddRange({"shop_aukro_item", "integration_aukro_offer", "shop_aukro_deal"})
+        ' The waiting sell actions (SellActionForm) go with the order module.
+        If ViewModel.SellViewEnabled Then ToolsMenuItem.DropDownItems.Add("Akce objednávek...", My.Resources.flag, AddressOf SellActionMenuItem_Click)
 
         ' The list shows each view's own name from the database.
         Using DB As New RalvaroContext
@@ -174,6 +176,13 @@ Friend Class MainForm
         If Controller.CurrentViewName IsNot Nothing Then
             Controller.Refresh()
         End If
+    End Sub
+
+    Private Sub SellActionMenuItem_Click(sender As Object, e As EventArgs)
+        Using DB As New RalvaroContext
+            Call New SellActionFormController(DB).ShowDialog()
+        End Using
+        If Controller.CurrentViewName IsNot Nothing Then Controller.Refresh()
     End Sub
 
     Private Sub HelpMenuItem_Click(sender As Object, e As EventArgs) Handles HelpMenuItem.Click

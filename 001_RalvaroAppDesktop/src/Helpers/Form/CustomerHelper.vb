@@ -20,16 +20,16 @@ Namespace Helpers.Form
       Dim ToolStrip = CType(Form.Controls.Find("tsMain", True).First(), ToolStrip)
       Form.Controls.Find("tpInvAddress", True).First().Enabled = (Customer Is Nothing)
       Form.Controls.Find("tpPostAddress", True).First().Enabled = (Customer Is Nothing)
-      ToolStrip.Items.Find("tsbChangeAddress", True).First().Enabled = (Customer IsNot Nothing)
+      FindItems(ToolStrip.Items, "tsbChangeAddress", True).First().Enabled = (Customer IsNot Nothing)
       ' Copy writes into both addresses, so it is off whenever the tabs are locked by a linked
       ' customer.
-      ToolStrip.Items.Find("tsbCopyAddress", True).First().Enabled = (Customer Is Nothing)
+      FindItems(ToolStrip.Items, "tsbCopyAddress", True).First().Enabled = (Customer Is Nothing)
       If Customer Is Nothing Then
-        ToolStrip.Items.Find("tsbSelectCustomer", True).First().Visible = True
-        ToolStrip.Items.Find("tsbRemoveCustomer", True).First().Visible = False
+        FindItems(ToolStrip.Items, "tsbSelectCustomer", True).First().Visible = True
+        FindItems(ToolStrip.Items, "tsbRemoveCustomer", True).First().Visible = False
       Else
-        ToolStrip.Items.Find("tsbSelectCustomer", True).First().Visible = False
-        ToolStrip.Items.Find("tsbRemoveCustomer", True).First().Visible = True
+        FindItems(ToolStrip.Items, "tsbSelectCustomer", True).First().Visible = False
+        FindItems(ToolStrip.Items, "tsbRemoveCustomer", True).First().Visible = True
       End If
 
     End Sub
@@ -63,8 +63,8 @@ Namespace Helpers.Form
       Form.Controls.Find("tpInvAddress", True).First().Enabled = True
       Form.Controls.Find("tpPostAddress", True).First().Enabled = True
       ' Copy is re-enabled along with the tabs, because the addresses are now editable.
-      ToolStrip.Items.Find("tsbCopyAddress", True).First().Enabled = True
-      ToolStrip.Items.Find("tsbChangeAddress", True).First().Enabled = False
+      FindItems(ToolStrip.Items, "tsbCopyAddress", True).First().Enabled = True
+      FindItems(ToolStrip.Items, "tsbChangeAddress", True).First().Enabled = False
       Form.Controls.Find("tpInvAddress", True).First().Focus()
 
     End Sub
@@ -92,6 +92,13 @@ Namespace Helpers.Form
 #End Region
 
 #Region "Private"
+
+    ''' <summary>
+    ''' Items.Find(Key, True), which under Mono does not look into the drop-down items.
+    ''' </summary>
+    Private Shared Function FindItems(Items As ToolStripItemCollection, Key As String, SearchAllChildren As Boolean) As ToolStripItem()
+      Return Items.Find(Key, False).Concat(Items.OfType(Of ToolStripDropDownItem).SelectMany(Function(x) FindItems(x.DropDownItems, Key, True))).ToArray()
+    End Function
 
     Private Shared Sub ClearCustomer(Form As BindingForm)
 
