@@ -2,7 +2,6 @@ Imports Ralvaro.App.Desktop.Forms
 Imports Ralvaro.App.Desktop.ViewModels
 Imports Ralvaro.Model
 Imports Ralvaro.Platform.Database
-Imports GenericParsing
 Imports WinFormToolkit
 
 Namespace Controllers.Form
@@ -78,7 +77,7 @@ Friend Class SellFormController
         AddHandler Form.ParcelAddRequest, AddressOf Form_ParcelAddRequest
         AddHandler Form.ParcelBarcodeRequest, Sub(Sender) Helpers.Form.ParcelHelper.AddBarcode(Model, "sell", DB)
         AddHandler Form.ParcelRequest, Sub(Sender) Call New Collection.Interim.Sell.ParcelCollectionFormController(DB).ShowDialog(Model)
-        AddHandler Form.ItemRowSelected, Sub(Row) Form.IntegrationAukroItemPaymentEnabled = Row IsNot Nothing AndAlso ItemViewModelMapper.GetModel(Row).IntegrationAukroDealCollection.Any
+        AddHandler Form.ItemRowSelected, Sub(Row) Form.IntegrationAukroItemPaymentEnabled = If(If(Row Is Nothing, Nothing, ItemViewModelMapper.GetModel(Row))?.IntegrationAukroDealCollection.Any, False)
         AddHandler Form.IntegrationAukroItemPaymentButtonClicked, Sub(Row) Common.ShowRelatedForm("sell_item", "shop_aukro_deal", ItemViewModelMapper.GetModel(Row), DB)
         Return Form
     End Function
@@ -99,12 +98,20 @@ Friend Class SellFormController
             If Model.Status.WorkflowSourceCollection.Any Or Model.Status.WorkflowDestinationCollection.Any Then
                 ViewModel.Workflow = New ViewModels.Sell.WorkflowViewModel With {
                     .Status = ViewModel.Status,
-                    .ForwardCollection = Model.Status.WorkflowSourceCollection.Select(Function(x) x.DestinationStatus).OrderBy(Function(x) x.Sequence).Select(Function(x) Map(StatusMapper, x, x.Value)).ToList,
-                    .BackwardCollection = Model.Status.WorkflowDestinationCollection.Select(Function(x) x.SourceStatus).OrderBy(Function(x) x.Sequence).Select(Function(x) Map(StatusMapper, x, x.Value)).ToList
+                    .ForwardCollection = GetWorkflowViewModel(Model.Status.WorkflowSourceCollection.Select(Function(x) x.DestinationStatus)),
+                    .BackwardCollection = GetWorkflowViewModel(Model.Status.WorkflowDestinationCollection.Select(Function(x) x.SourceStatus))
                 }
             End If
         End If
         Return ViewModel
+    End Function
+
+    ''' <summary>
+    ''' An empty direction is Nothing, so the form's status menu gets no separator for it.
+    ''' </summary>
+    Private Function GetWorkflowViewModel(Statuses As IEnumerable(Of SellStatus)) As IEnumerable(Of ComboBoxItemViewModel)
+        If Not Statuses.Any Then Return Nothing
+        Return Statuses.OrderBy(Function(x) x.Sequence).Select(Function(x) Map(StatusMapper, x, x.Value)).ToList
     End Function
 
     Private Shared Function Map(Of T As Class)(Mapper As ViewModelMapper(Of T, ComboBoxItemViewModel), Model As T, Value As String) As ComboBoxItemViewModel
@@ -260,39 +267,31 @@ Friend Class SellFormController
     End Sub
 
     ''' <summary>
-    ''' Imports items from a CSV file with the columns title, quantity and price (code optional,
-    ''' matched to a product's code).
+    ''' Imports items from the first sheet of an Excel file whose first row names the columns
+    ''' title, quantity and price (code optional, matched to a product's code).
     ''' </summary>
     Private Sub Form_ItemImportRequest(Sender As SellForm)
-        Dim FilePath As String = Helper.OpenFile(New FileDialogQuery With {.Directory = My.Settings.FileDialogPath, .Type = FileType.Csv})
+        Dim FilePath As String = Helper.OpenFile(New FileDialogQuery With {.Directory = My.Settings.FileDialogPath, .Type = FileType.XLSX})
         If FilePath = Nothing Then Return
         My.Settings.FileDialogPath = New System.IO.FileInfo(FilePath).DirectoryName
-        Dim Table As DataTable
-        Using Parser As New GenericParserAdapter(FilePath)
-            Parser.ColumnDelimiter = ";"
-            Parser.FirstRowHasHeader = True
-            Try
-                Table = Parser.GetDataTable
-            Catch ex As Exception
-                MessageBox.Show("Nelze otevřít vstupní soubor.", "Chyba", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                Return
-            End Try
-        End Using
-        For Each Column As DataColumn In Table.Columns
-            Column.ColumnName = Column.ColumnName.ToLower
-        Next
-        If Not Table.Columns.Contains("title") Then
-            MessageBox.Show("Soubor neobsahuje sloupec TITLE. Import není možný.", "Chybný vstupní soubor", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Dim Rows As List(Of Dictionary(Of String, String))
+        Try
+            Using Workbook As New ClosedXML.Excel.XLWorkbook(FilePath)
+                Dim Used = Workbook.Worksheet(1).RangeUsed()
+                Dim Header = Used.FirstRow().Cells().Select(Function(x) x.GetString().Trim().ToLower()).ToList()
+                Rows = Used.RowsUsed().Skip(1).Select(Function(Row) Header.Select(Function(Name, i) New KeyValuePair(Of String, String)(Name, Row.Cell(i + 1).GetString())).ToDictionary(Function(x) x.Key, Function(x) x.Value)).ToList()
+            End Using
+        Catch ex As Exception
+            MessageBox.Show("Nelze otevřít vstupní soubor.", "Chyba", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return
-        End If
-        For Each Row As DataRow In Table.Rows
-            Dim Item = CreateItem(SellItemType.Trade, Row("title").ToString)
-            Dim Code = If(Table.Columns.Contains("code"), Row("code").ToString, String.Empty)
+        End Try
+        For Each Row In Rows.Where(Function(x) x.ContainsKey("title") AndAlso x("title") <> String.Empty)
+            Dim Item = CreateItem(SellItemType.Trade, Row("title"))
+            Dim Code = If(Row.ContainsKey("code"), Row("code"), String.Empty)
             Dim Product = If(Code <> String.Empty, DB.Product.FirstOrDefault(Function(x) x.Code = Code), Nothing)
             If Product IsNot Nothing Then Item.Load("product", Product, DB)
-            If Table.Columns.Contains("quantity") Then Short.TryParse(Row("quantity").ToString, Item.QuantityWithoutUnit)
-            If Table.Columns.Contains("price") Then Decimal.TryParse(Row("price").ToString, Item.Price)
-            If Item.Title = String.Empty Then Continue For
+            If Row.ContainsKey("quantity") Then Short.TryParse(Row("quantity"), Item.QuantityWithoutUnit)
+            If Row.ContainsKey("price") Then Decimal.TryParse(Row("price"), Item.Price)
             Item.Sell = Model
             Common.AddSequenceNumber("sell", "sell_item", Model, Item)
             If Not Model.ItemCollection.Contains(Item) Then Model.ItemCollection.Add(Item)
