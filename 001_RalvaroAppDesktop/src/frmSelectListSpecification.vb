@@ -65,7 +65,7 @@ Class frmSelectListSpecification
         Else
             ' A cancelled dialog gives Nothing, which converts to Nothing or a value type's
             ' default.
-            Return CType(GetSelectedEntity, TEntity)
+            Return CType(GetSelectedEntity(), TEntity)
         End If
     End Function
 

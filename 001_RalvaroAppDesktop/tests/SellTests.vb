@@ -37,6 +37,40 @@ Public Class SellTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ChangesTheStatusAlongTheWorkflow()
+        Dim Id = NewSell()
+        Try
+            Dim Offered As List(Of String) = Nothing
+            WithGrid({Id}, Sub(Bar) Answer(Of frmSelectListSpecification)(Sub() Click(Bar, "Stav"), Sub(Form)
+                                                                                                         Dim List = DirectCast(Form.Controls.Find("lbItems", True).First(), ListBox)
+                                                                                                         Offered = List.Items.Cast(Of SellStatus).Select(Function(x) x.Value).ToList()
+                                                                                                         List.SelectedIndex = Offered.IndexOf("Potvrzená")
+                                                                                                         Form.DialogResult = DialogResult.OK
+                                                                                                     End Sub))
+            Using DB As New RalvaroContext
+                Assert.Equal({"Potvrzená", "Zaplacená", "Stornovaná"}, Offered)
+                Assert.Equal(2S, DB.Sell.Find(Id).IdStatus)
+            End Using
+        Finally
+            Delete(Id)
+        End Try
+    End Sub
+
+    Private Shared Function NewSell(Optional Title As String = "Kolo") As Integer
+        Using DB As New RalvaroContext
+            Dim Sell = New Factories.SellFactory().Create(DB)
+            Sell.Email = "jan@novak.cz"
+            Dim Item = DB.SellItem.Create()
+            Item.Title = Title
+            Item.Price = 1210
+            Sell.ItemCollection.Add(Item)
+            DB.Sell.Add(Sell)
+            DB.SaveChanges()
+            Return Sell.Id
+        End Using
+    End Function
+
     ''' <summary>
     ''' Clicks the form's add button and fills the item dialog that opens.
     ''' </summary>
@@ -48,6 +82,33 @@ Public Class SellTests
                                                                           ItemForm.ValidateChildren()
                                                                           ItemForm.tsbOK.PerformClick()
                                                                       End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Runs Act with the order module's toolbar over a grid showing the orders Ids, all selected.
+    ''' </summary>
+    Private Shared Sub WithGrid(Ids As IEnumerable(Of Integer), Act As Action(Of ToolStrip))
+        Using Window As New Form, Grid As New DataGridControl With {.Dock = DockStyle.Fill}
+            Window.Controls.Add(Grid)
+            Window.Show()
+            TestDatabase.Settings.SearchEnabled = False
+            Dim Controller As New Controllers.ViewController(Grid, False)
+            Dim Bar As ToolStrip = Nothing
+            AddHandler Controller.Loaded, Sub(e) Bar = e.ToolBar
+            Controller.Load("sell")
+            Controller.AddConstraint(New Constraint($"Id IN ({String.Join(",", Ids)})"))
+            Controller.NavigateFirst()
+            Grid.GridView.SelectAll()
+            Act(Bar)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Clicks the toolbar item (or drop-down item) with that text.
+    ''' </summary>
+    Private Shared Sub Click(Bar As ToolStrip, Text As String)
+        Dim Find As Func(Of ToolStripItemCollection, ToolStripItem) = Function(Items) Items.Cast(Of ToolStripItem).Select(Function(x) If(x.Text = Text, x, If(TypeOf x Is ToolStripDropDownItem, Find(DirectCast(x, ToolStripDropDownItem).DropDownItems), Nothing))).FirstOrDefault(Function(x) x IsNot Nothing)
+        Find(Bar.Items).PerformClick()
     End Sub
 
     Private Shared Sub Delete(Id As Integer)

@@ -146,6 +146,8 @@ namespace Ralvaro.Platform.Database
                 case "parcel": return Parcel;
                 case "product": return Product;
                 case "product_serial": return ParcelUnit;
+                case "sell": return Sell;
+                case "sell_item": return SellItem;
                 case "product_serial_usage":
                 case "product_serial_usage_in":
                 case "product_serial_usage_out": return ProductUnitUsage;

@@ -166,8 +166,10 @@ Friend Class SellFormController
     End Sub
 
     Private Sub Form_StatusChanged(Sender As SellForm, ViewModel As ComboBoxItemViewModel)
+        ' Only the user's own pick counts: the combo box also reports the items it is loaded with,
+        ' and with a workflow it is hidden.
+        If Sender.ViewModel.Workflow IsNot Nothing OrElse Not Sender.StatusComboBox.Focused Then Return
         Dim Status = StatusMapper.GetModel(ViewModel)
-        ' The combo box also reports the status it was loaded with.
         If Status IsNot Model.Status Then Model.ChangeStatus(Status, DB)
     End Sub
 
