@@ -57,6 +57,231 @@ Public Class SellTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub CompletesTheOrderToTheStatusTheSettingsName()
+        Dim Id = NewSell()
+        Try
+            WithGrid({Id}, Sub(Bar) Respond(Sub() Click(Bar, "Vyřídit"), Sub(Question) Question.DialogResult = DialogResult.Yes))
+            Using DB As New RalvaroContext
+                Dim Sell = DB.Sell.Find(Id)
+                Assert.Equal(DB.Setting.First().OrderCompletePrepay, Sell.IdStatus)
+                Assert.Contains(DB.SellHistory.Where(Function(x) x.IdOrder = Id), Function(x) x.Message = "Objednávka vyřízena")
+            End Using
+        Finally
+            Delete(Id)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The target defaults to the lowest selected Id; the other order's items move there.
+    ''' </summary>
+    <Fact>
+    Public Sub MergesTheSelectedOrdersIntoTheFirst()
+        Dim Ids = {NewSell("Kolo"), NewSell("Zvonek")}
+        Try
+            WithGrid(Ids, Sub(Bar) Respond(Sub() Click(Bar, "Sloučit"), Sub(Input) Input.DialogResult = DialogResult.OK))
+            Using DB As New RalvaroContext
+                Assert.Null(DB.Sell.Find(Ids(1)))
+                Assert.Equal({"Kolo", "Zvonek"}, DB.Sell.Find(Ids(0)).ItemCollection.Select(Function(x) x.Title).OrderBy(Function(x) x))
+            End Using
+        Finally
+            Delete(Ids(0))
+            Delete(Ids(1))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CopiesAnOrderWithItsItems()
+        Dim Id = NewSell()
+        Dim Copy As Integer
+        Try
+            WithGrid({Id}, Sub(Bar) Respond(Sub() Click(Bar, "Kopírovat"), Sub(Form) DirectCast(Form, SellForm).tsbOK.PerformClick()))
+            Using DB As New RalvaroContext
+                Copy = DB.Sell.Max(Function(x) x.Id)
+                Assert.NotEqual(Id, Copy)
+                Assert.Equal({"Kolo"}, DB.Sell.Find(Copy).ItemCollection.Select(Function(x) x.Title))
+                Assert.Equal("jan@novak.cz", DB.Sell.Find(Copy).Email)
+            End Using
+        Finally
+            Delete(Id)
+            Delete(Copy)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub InvoicesAnOrder()
+        Dim Id = NewSell()
+        Try
+            WithGrid({Id}, Sub(Bar) Respond(Sub() Click(Bar, "Faktura"), AddressOf Confirm))
+            Using DB As New RalvaroContext
+                Dim Invoice = DB.Invoice.Single(Function(x) x.IdOrder = Id)
+                Assert.Equal("FV", Invoice.IdPrefix)
+                Assert.Equal({"Kolo"}, Invoice.ItemCollection.Select(Function(x) x.Title))
+                Assert.Equal(1210D, Invoice.Value)
+            End Using
+        Finally
+            Delete(Id)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The e-mail template attaches the order rendered by a document template; the message goes
+    ''' through the SMTP sink and is recorded with its attachment.
+    ''' </summary>
+    <Fact>
+    Public Sub MailsTheOrderWithItsAttachment()
+        Dim Id = NewSell()
+        Dim MailTemplate = NewMailTemplate()
+        Try
+            WithGrid({Id}, Sub(Bar) Respond(Sub() Click(Bar, "Odeslat..."), Sub(Form) If TypeOf Form Is frmSelectListSpecification Then Pick(Form, "Potvrzení") Else Confirm(Form)))
+            Using DB As New RalvaroContext
+                Dim Mail = DB.Mail.Single(Function(x) x.SellId = Id)
+                Assert.Equal({"jan@novak.cz", "Potvrzení objednávky"}, {Mail.Recipient, Mail.Subject})
+                Assert.Equal({"objednavka.pdf"}, DB.MailAttachment.Where(Function(x) x.MailId = Mail.Id).Select(Function(x) x.Name))
+            End Using
+        Finally
+            Delete(Id)
+            DeleteTemplate(MailTemplate)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' An Excel template lists the sheet's columns; the XML export goes through the chosen XSLT.
+    ''' </summary>
+    <Fact>
+    Public Sub ExportsXlsAndXml()
+        Dim Id = NewSell()
+        Dim Xls = IO.Path.GetTempFileName() & ".xlsx", Xml = IO.Path.GetTempFileName() & ".xml"
+        Dim Templates As New List(Of Integer)
+        Try
+            Using DB As New RalvaroContext
+                Templates.Add(Insert(DB, "INSERT INTO template (Scope, Title, Content, HasDateRange) VALUES ('sell', @p0, @p1, 0)", "Excel", "[{""Name"":""Číslo"",""Source"":""id"",""Width"":70},{""Name"":""Cena"",""Source"":""price"",""Width"":90}]"))
+                Templates.Add(Insert(DB, "INSERT INTO template (Scope, Title, Content, HasDateRange) VALUES ('sell', @p0, @p1, 0)", "Seznam", "<xsl:stylesheet version=""1.0"" xmlns:xsl=""http://www.w3.org/1999/XSL/Transform""><xsl:template match=""/""><orders><xsl:for-each select=""ralvaro/sell""><order id=""{id}""><xsl:value-of select=""items/item/title"" /></order></xsl:for-each></orders></xsl:template></xsl:stylesheet>"))
+                DB.Database.ExecuteSqlCommand("INSERT INTO template_xslt (Id) VALUES (@p0)", Templates(1))
+            End Using
+            WithGrid({Id}, Sub(Bar)
+                               Respond(Sub() Click(Bar, "XLS..."), Sub(Form) If TypeOf Form Is frmSelectListSpecification Then Pick(Form, "Excel") Else SaveAs(Form, Xls))
+                               Respond(Sub() Click(Bar, "XML..."), Sub(Form)
+                                                                      If TypeOf Form Is frmSelectXml Then
+                                                                          DirectCast(Form.Controls.Find("ckbTransform", True).First(), CheckBox).Checked = True
+                                                                          Form.DialogResult = DialogResult.OK
+                                                                      Else
+                                                                          SaveAs(Form, Xml)
+                                                                      End If
+                                                                  End Sub)
+                           End Sub)
+            Using Workbook As New ClosedXML.Excel.XLWorkbook(Xls)
+                Dim Sheet = Workbook.Worksheet(1)
+                Assert.Equal({"Číslo", "Cena", Id.ToString(), "1210"}, {Sheet.Cell(1, 1).GetString(), Sheet.Cell(1, 2).GetString(), Sheet.Cell(2, 1).GetString(), Sheet.Cell(2, 2).GetString()})
+            End Using
+            Assert.Contains($"<orders><order id=""{Id}"">Kolo</order></orders>", IO.File.ReadAllText(Xml))
+        Finally
+            Delete(Id)
+            For Each Row In Templates
+                DeleteTemplate(Row)
+            Next
+            IO.File.Delete(Xls)
+            IO.File.Delete(Xml)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A sell action that mails: the order gets the mail, sent through the SMTP sink.
+    ''' </summary>
+    <Fact>
+    Public Sub RunsAnActionThatSendsAMail()
+        Dim Id = NewSell()
+        Dim MailTemplate = NewMailTemplate()
+        Dim Action As Integer
+        Try
+            Using DB As New RalvaroContext
+                Action = Insert(DB, "INSERT INTO sell_action_rule (HasInvoiceWithPrefixId) VALUES (NULL)")
+                DB.Database.ExecuteSqlCommand("INSERT INTO sell_action (Id, Automatic, CreateInvoiceCashPayment, ChangeStatusId, CreateParcel, SendMailTemplateId) VALUES (@p0, 0, 0, 2, 0, @p1)", Action, MailTemplate)
+                DB.Database.ExecuteSqlCommand("INSERT INTO cache_sell_action (ActionRuleId, SellId) VALUES (@p0, @p1)", Action, Id)
+                Respond(Sub() Call New Platform.Automation.SellActionCommandHandler(DB).Execute(New Dictionary(Of SellAction, IEnumerable(Of Sell)) From {{DB.SellAction.Find(Action), {DB.Sell.Find(Id)}}}), Sub(Form) If Form.Text = "Varování" Then Form.Close())
+            End Using
+            Using DB As New RalvaroContext
+                Assert.Equal("Potvrzení objednávky", DB.Mail.Single(Function(x) x.SellId = Id).Subject)
+                Assert.Equal(2S, DB.Sell.Find(Id).IdStatus)
+            End Using
+        Finally
+            Using DB As New RalvaroContext
+                DB.Database.ExecuteSqlCommand("DELETE FROM sell_action WHERE Id = @p0; DELETE FROM sell_action_rule WHERE ActionId = @p0", Action)
+            End Using
+            Delete(Id)
+            DeleteTemplate(MailTemplate)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Orders without a common next status cannot change status together; the grid says so and
+    ''' leaves both as they are.
+    ''' </summary>
+    <Fact>
+    Public Sub RefusesAStatusChangeWithoutACommonStatus()
+        Dim Ids = {NewSell(), NewSell()}
+        Try
+            Using DB As New RalvaroContext
+                DB.Database.ExecuteSqlCommand("UPDATE sell SET IdStatus = 5 WHERE Id = @p0", Ids(1))
+            End Using
+            Dim Shown As New List(Of String)
+            WithGrid(Ids, Sub(Bar) Respond(Sub() Click(Bar, "Stav"), Sub(Form)
+                                                                         Shown.Add(Form.Text)
+                                                                         Form.Close()
+                                                                     End Sub))
+            Using DB As New RalvaroContext
+                Assert.Equal({"Stav nenalezen"}, Shown)
+                Assert.Equal({1S, 5S}, Ids.Select(Function(x) DB.Sell.Find(x).IdStatus))
+            End Using
+        Finally
+            Delete(Ids(0))
+            Delete(Ids(1))
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Per item: the stock covers it, the stock with the ongoing buys covers it, or neither.
+    ''' </summary>
+    <Fact>
+    Public Sub ShowsTheAvailabilityOfEachItem()
+        Dim Id, Product As Integer
+        Using DB As New RalvaroContext
+            Dim NewProduct = New Factories.ProductFactory().Create(DB)
+            DB.Product.Add(NewProduct)
+            DB.SaveChanges()
+            Product = NewProduct.Id
+            For Each Status In {2, 1}
+                Dim Buy = Insert(DB, "INSERT INTO buy (IdStatus, DateCreated) VALUES (@p0, NOW())", Status)
+                DB.Database.ExecuteSqlCommand("INSERT INTO buy_item (IdBuy, IdProduct, Title, Price, Quantity, Date, Sequence) VALUES (@p0, @p1, 'Kolo', 100, 2, NOW(), 1)", Buy, Product)
+            Next
+            Dim Sell = New Factories.SellFactory().Create(DB)
+            For Each Quantity As Short In {2, 4, 5}
+                Dim Item = DB.SellItem.Create()
+                Item.Load("product", DB.Product.Find(Product), DB)
+                Item.QuantityWithoutUnit = Quantity
+                Sell.ItemCollection.Add(Item)
+            Next
+            DB.Sell.Add(Sell)
+            DB.SaveChanges()
+            Id = Sell.Id
+        End Using
+        Try
+            Dim Shown As List(Of String) = Nothing
+            Using DB As New RalvaroContext
+                Respond(Sub() Call New SellFormController(DB).ShowDialog(DB.Sell.Find(Id)), Sub(Form)
+                                                                                             Shown = DirectCast(Form, SellForm).ViewModel.ItemCollection.Select(Function(x) x.Availability).ToList()
+                                                                                             Form.Close()
+                                                                                         End Sub)
+            End Using
+            Assert.Equal({"Skladem", "Objednáno", "Objednat"}, Shown)
+        Finally
+            Delete(Id)
+            Using DB As New RalvaroContext
+                DB.Database.ExecuteSqlCommand("DELETE FROM buy WHERE Id IN (SELECT IdBuy FROM buy_item WHERE IdProduct = @p0); DELETE FROM product WHERE Id = @p0", Product)
+            End Using
+        End Try
+    End Sub
+
     Private Shared Function NewSell(Optional Title As String = "Kolo") As Integer
         Using DB As New RalvaroContext
             Dim Sell = New Factories.SellFactory().Create(DB)
@@ -111,9 +336,77 @@ Public Class SellTests
         Find(Bar.Items).PerformClick()
     End Sub
 
+    ''' <summary>
+    ''' Runs Action; each window that opens is handed to Reply once.
+    ''' </summary>
+    Private Shared Sub Respond(Action As Action, Reply As Action(Of Form))
+        Dim Seen As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+        Using Timer As New Timer With {.Interval = 300}
+            AddHandler Timer.Tick, Sub()
+                                       For Each Window In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso Seen.Add(x)).ToList()
+                                           Reply(Window)
+                                       Next
+                                   End Sub
+            Timer.Start()
+            Action.Invoke()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Confirms a list of new rows (invoices, mails) with its OK button.
+    ''' </summary>
+    Private Shared Sub Confirm(Form As Form)
+        All(Form).OfType(Of ToolStrip).SelectMany(Function(x) x.Items.Cast(Of ToolStripItem)).First(Function(x) x.Text = "OK").PerformClick()
+    End Sub
+
+    Private Shared Sub Pick(Form As Form, Title As String)
+        Dim List = DirectCast(Form.Controls.Find("lbItems", True).First(), ListBox)
+        List.SelectedItem = List.Items.Cast(Of Object).First(Function(x) CallByName(x, "Title", CallType.Get) = Title)
+        Form.DialogResult = DialogResult.OK
+    End Sub
+
+    ''' <summary>
+    ''' Answers Mono's save dialog: the file name box takes the path, then Save.
+    ''' </summary>
+    Private Shared Sub SaveAs(Dialog As Form, Path As String)
+        Dim Controls = All(Dialog).ToList()
+        Controls.OfType(Of ComboBox).First(Function(x) x.DropDownStyle = ComboBoxStyle.DropDown AndAlso x.Text.Contains(".")).Text = Path
+        Controls.OfType(Of Button).First(Function(x) x.Text.Replace("&", "") = "Save").PerformClick()
+    End Sub
+
+    Private Shared Function All(Parent As Control) As IEnumerable(Of Control)
+        Return Parent.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(All(x)))
+    End Function
+
+    Private Shared Function Insert(DB As RalvaroContext, Sql As String, ParamArray Values As Object()) As Integer
+        DB.Database.Connection.Open()
+        DB.Database.ExecuteSqlCommand(Sql, Values)
+        Insert = DB.Database.SqlQuery(Of Long)("SELECT CAST(LAST_INSERT_ID() AS SIGNED)").Single()
+        DB.Database.Connection.Close()
+    End Function
+
+    ''' <summary>
+    ''' An e-mail template whose attachment is the order rendered by a document template.
+    ''' </summary>
+    Private Shared Function NewMailTemplate() As Integer
+        Using DB As New RalvaroContext
+            Dim Document = Insert(DB, "INSERT INTO document_template (Scope, Title, OutputTitle, Content, Collated, Sequence, Copies, Version, IsCollection, HasDateRange, Enabled) VALUES ('sell', 'Objednávka', 'objednavka', @p0, 0, 0, 1, 2, 0, 0, 1)",
+                                  "<page size=""2100,2970"" fontsize=""10""><text position=""100,100"" value=""Objednávka [id]"" /></page>")
+            Dim Id = Insert(DB, "INSERT INTO template (Scope, Title, Content, HasDateRange) VALUES ('sell', 'Potvrzení', 'Dobrý den, posíláme objednávku [id].', 0)")
+            DB.Database.ExecuteSqlCommand("INSERT INTO template_email (Id, Subject, HTML, Sequence, AttachmentTemplate) VALUES (@p0, 'Potvrzení objednávky', 0, 0, @p1)", Id, Document)
+            Return Id
+        End Using
+    End Function
+
+    Private Shared Sub DeleteTemplate(Id As Integer)
+        Using DB As New RalvaroContext
+            DB.Database.ExecuteSqlCommand("DELETE FROM document_template WHERE Id IN (SELECT AttachmentTemplate FROM template_email WHERE Id = @p0); DELETE FROM template_email WHERE Id = @p0; DELETE FROM template_xslt WHERE Id = @p0; DELETE FROM template WHERE Id = @p0", Id)
+        End Using
+    End Sub
+
     Private Shared Sub Delete(Id As Integer)
         Using DB As New RalvaroContext
-            DB.Database.ExecuteSqlCommand("DELETE FROM sell_item_vat WHERE Id IN (SELECT Id FROM sell_item WHERE IdSell = @p0); DELETE FROM sell WHERE Id = @p0", Id)
+            DB.Database.ExecuteSqlCommand("DELETE FROM mail WHERE SellId = @p0; DELETE FROM invoice WHERE IdOrder = @p0; DELETE FROM sell_item_vat WHERE Id IN (SELECT Id FROM sell_item WHERE IdSell = @p0); DELETE FROM sell WHERE Id = @p0", Id)
         End Using
     End Sub
 
