@@ -31,6 +31,9 @@ Public Class SellTests
             Try
                 Assert.Equal({"Kolo", "Zvonek"}, Sell.ItemCollection.OrderBy(Function(x) x.Sequence).Select(Function(x) x.Title))
                 Assert.Equal(1331D, Sell.Price)
+                ' The price includes VAT at the default 21 %: base and VAT split from it.
+                Dim Vat = Sell.ItemCollection.First(Function(x) x.Title = "Kolo").SellItemVat
+                Assert.Equal({1000D, 210D}, {Vat.Base, Vat.Vat})
             Finally
                 Delete(Sell.Id)
             End Try
