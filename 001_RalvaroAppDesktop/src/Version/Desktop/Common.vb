@@ -11,6 +11,11 @@ Namespace Global.Ralvaro.Version.Desktop
     Public Module Common
 
         ''' <summary>
+        ''' The program's folder: its version file, and the updater in its "installer" subfolder.
+        ''' </summary>
+        Friend Property Folder As String = Application.StartupPath
+
+        ''' <summary>
         ''' Fetches the release that follows the program's version, downloads its archive and starts
         ''' the application updater on the archive and the program's folder. The updater stays in the
         ''' folder's "installer" subfolder, which it keeps, and replaces the rest once the program has
@@ -19,7 +24,7 @@ Namespace Global.Ralvaro.Version.Desktop
         Public Sub StartUpdater(Shutdown As Boolean)
             Dim Current As New Ralvaro.Management.Api.Model.Version(1, 0)
             Try
-                Dim Version As Version = New Reader().Read(Path.Combine(Application.StartupPath, "version"))
+                Dim Version As Version = New Reader().Read(Path.Combine(Folder, "version"))
                 Current = New Ralvaro.Management.Api.Model.Version(CShort(Version.Major), CByte(Version.Minor))
             Catch e As Exception
             End Try
@@ -40,7 +45,7 @@ Namespace Global.Ralvaro.Version.Desktop
                                                                  End Using
                                                              End Sub)
 
-                Process.Start(Path.Combine(Application.StartupPath, "installer", "RalvaroAppUpdate.exe"), String.Format("""{0}"" ""{1}""", Archive, Application.StartupPath))
+                Process.Start(Path.Combine(Folder, "installer", "RalvaroAppUpdate.exe"), String.Format("""{0}"" ""{1}""", Archive, Folder))
             End Using
 
             If Shutdown Then
