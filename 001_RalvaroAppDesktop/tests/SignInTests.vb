@@ -18,7 +18,7 @@ Public Class StandInFixture
     ''' <summary>The tests' database, which the stand-ins hand out as every account's.</summary>
     Public Shared ReadOnly Database As String = If(Environment.GetEnvironmentVariable("RALVARO_DB_NAME"), "ralvaro_platform")
     Public ReadOnly Data As String = Path.Combine(Path.GetTempPath(), "ralvaro-signin-tests-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly Host As Process
+    Private ReadOnly Host As Diagnostics.Process
 
     Public Sub New()
         Dim Listener As New TcpListener(IPAddress.Loopback, 0)
@@ -26,7 +26,7 @@ Public Class StandInFixture
         Dim Port = CType(Listener.LocalEndpoint, IPEndPoint).Port
         Listener.Stop()
         Dim Exe = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/StandIns/bin/Debug/StandIns.exe"))
-        Host = Process.Start(New ProcessStartInfo(Exe, $"Port={Port} ""DataFolder={Data}"" DbDatabase={Database}") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Host = Diagnostics.Process.Start(New ProcessStartInfo(Exe, $"Port={Port} ""DataFolder={Data}"" DbDatabase={Database}") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         Host.BeginOutputReadLine()
         TestDatabase.Settings("ServiceUrl") = $"http://127.0.0.1:{Port}/"
         TestDatabase.Settings("ManagementUrl") = $"http://127.0.0.1:{Port}/"

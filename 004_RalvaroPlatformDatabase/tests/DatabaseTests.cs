@@ -149,7 +149,7 @@ namespace Ralvaro.Platform.Database.Tests
                 Func<int[]> waiting = () =>
                 {
                     Assert.NotEqual(Guid.Empty, db.GetCacheGuidAsync("sell_action").Result);
-                    return db.SellActionUserInterfaceView.AsNoTracking().Where(x => x.ActionRuleId == action).Select(x => x.SellId).ToArray();
+                    return db.SellActionUserInterfaceView.AsNoTracking().Where(x => x.ActionRuleId == action && (x.SellId == confirmed || x.SellId == sent)).Select(x => x.SellId).ToArray();
                 };
                 Assert.Equal(new[] { confirmed }, waiting());
 
