@@ -60,6 +60,7 @@ Friend Class BuyFormController
         AddHandler Form.ItemAddProductRequest, AddressOf Form_ItemAddProductRequest
         AddHandler Form.ItemEditRequest, AddressOf Form_ItemEditRequest
         AddHandler Form.ItemRemoveRequest, AddressOf Form_ItemRemoveRequest
+        AddHandler Form.ItemImportRequest, AddressOf Form_ItemImportRequest
         Return Form
     End Function
 
@@ -217,7 +218,7 @@ Friend Class BuyFormController
                             End If
 
                             If (BuyItem.Product Is Nothing) And BuyItem.Title <> "" Then
-                                Dim Product = (From I In DB.Product Where I.GetTitle = BuyItem.Title).FirstOrDefault
+                                Dim Product = (From I In DB.Product Where I.ProductTitleCollection.Any(Function(x) x.IdLanguage = LanguageType.Czech And x.Title = BuyItem.Title)).FirstOrDefault
 
                                 If Product IsNot Nothing Then
                                     BuyItem.Product = Product
