@@ -97,7 +97,8 @@ Public Class SingleTaskPerformer
         If e.Error IsNot Nothing AndAlso Not TypeOf e.Error Is CancelException Then
             MessageBox.Show(e.Error.Message, "Chyba", MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         End If
-        Form.Hide()
+        ' Mono re-enables the windows a modal dialog disabled only when DialogResult ends it, not Hide.
+        Form.DialogResult = DialogResult.OK
     End Sub
 
     Private Function ShowMessageBox(Request As MessageBoxRequest) As MessageBoxResponse
