@@ -57,7 +57,7 @@ Public Class StartTests
             DB.Database.ExecuteSqlCommand("UPDATE setting SET BuyEnabled = 0, ServisEnabled = 0")
             Try
                 TestDatabase.CloseWindows(Function() New MainFormController().ShowDialog(),
-                                          Sub(Window) Modules.AddRange(DirectCast(Window.Controls.Find("ModuleListBox", True).Single(), ListBox).Items.Cast(Of ViewModels.KeyValueViewModel(Of String, String)).Select(Function(x) x.Key)))
+                                          Sub(Window) Modules.AddRange(Window.Controls.Find("ModuleListBox", True).Cast(Of ListBox).SelectMany(Function(x) x.Items.Cast(Of ViewModels.KeyValueViewModel(Of String, String))).Select(Function(x) x.Key)))
             Finally
                 DB.Database.ExecuteSqlCommand("UPDATE setting SET BuyEnabled = 1, ServisEnabled = 1")
             End Try

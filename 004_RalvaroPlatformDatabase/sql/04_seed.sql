@@ -28,6 +28,8 @@ INSERT INTO delivery_type (Id, Name, ParcelCarrierId, ParcelTypeId, Cost, Enable
  (3, 'PPL', 2, 11, 129, 1, 3, 0), (4, 'Osobní odběr', NULL, NULL, 0, 1, 4, 0);
 INSERT INTO invoice_prefix (Id, Type, Enabled, Length) VALUES ('FV', 0, 1, 6), ('ZF', 1, 1, 6), ('DD', 2, 1, 6), ('DB', 3, 1, 6);
 INSERT INTO bank_account (Id, Name, Account, Bank, ImportSchema, Balance) VALUES (1, 'Hlavní účet', '123456789', '0800', 0, 0);
+-- The account the e-shop XML import (Tasks/Shop/Xml/ImportTask) files its customers and orders under.
+INSERT INTO integration_xml (Id, Title) VALUES (1, 'XML import');
 INSERT INTO product_availability (Id, Title, MinimalDaysCount, MaximalDaysCount) VALUES (1, 'Skladem', 0, 1), (2, 'Do týdne', 2, 7), (3, 'Na objednávku', 7, 30);
 -- Aukro: the seller account of the stand-in (stubs/StandIns, aukro.json) and a few definitions.
 INSERT INTO integration_aukro_account (Id, Login, Pass, LastFeedback, LastEventId, LastDealEventId, ListingEnabled, CategoryImportEnabled,
@@ -76,7 +78,7 @@ INSERT INTO seed_view VALUES ('assembly', 'Sestavy', 1), ('buy', 'Nákupy', 1), 
  ('bank_account', 'Bankovní účty', 0), ('order_parcel', 'Zásilky', 0), ('order_payment', 'Platby', 0),
  ('integration_aukro_shipment', 'Aukro způsoby dopravy', 0), ('parcel_unit', 'Balíky zásilky', 0), ('collection_sell', 'Objednávky', 0),
  ('collection_buy', 'Nákupy', 0), ('email', 'E-maily', 0), ('order_invoice', 'Faktury', 0), ('product_configuration_history', 'Historie konfigurace', 0),
- ('action', 'Akce', 0);
+ ('action', 'Akce', 0), ('notification', 'Upozornění', 0);
 INSERT INTO view (Id, Name, AllowPrint, AllowEmail, AllowCsvExport, AllowXmlExport, FirstRow, FirstColumn, CurrentRow, `Offset`, SortOrder)
  SELECT Id, Name, Main, Main, Main, Main, 0, 0, 0, 0, 0 FROM seed_view;
 
@@ -235,7 +237,8 @@ INSERT INTO seed_column (IdView, Header, Title, Type, Width) VALUES
  ('product_configuration_history', 'Id', 'Číslo', 1, 60), ('product_configuration_history', 'Date', 'Datum', 5, 80),
  ('product_configuration_history', 'Source', 'Doklad', 4, 120), ('product_configuration_history', 'Title', 'Název', 4, 250),
  ('product_configuration_history', 'Quantity', 'Kusů', 1, 50),
- ('action', 'Id', 'Číslo', 1, 60), ('action', 'Title', 'Akce', 4, 350);
+ ('action', 'Id', 'Číslo', 1, 60), ('action', 'Title', 'Akce', 4, 350),
+ ('notification', 'Date', 'Datum', 5, 120), ('notification', 'Title', 'Upozornění', 4, 180), ('notification', 'Description', 'Popis', 4, 420);
 INSERT INTO view_column (IdView, Header, Title, Type) SELECT IdView, Header, Title, Type FROM seed_column ORDER BY Seq;
 INSERT INTO view_column_user (Id, `Index`, Width)
  SELECT c.Id, ROW_NUMBER() OVER (PARTITION BY c.IdView ORDER BY c.Id) - 1, s.Width

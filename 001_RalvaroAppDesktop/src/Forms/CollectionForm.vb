@@ -18,6 +18,7 @@ Namespace Forms
         Protected ReadOnly MainToolBar As New ToolStrip With {.Dock = DockStyle.None}
         Private ReadOnly ToolStripContainer As New ToolStripContainer With {.Dock = DockStyle.Fill}
         Private WithEvents Grid As New BasicGridView With {
+            .Name = "Grid",
             .Dock = DockStyle.Fill,
             .ReadOnly = True,
             .AllowUserToAddRows = False,

@@ -28,6 +28,7 @@ Partial Class MainForm
         Me.ExitMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.XmlImportMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.NotificationMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpRootMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.StatusStrip = New System.Windows.Forms.StatusStrip()
@@ -74,7 +75,7 @@ Partial Class MainForm
         '
         'ToolsMenuItem
         '
-        Me.ToolsMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.XmlImportMenuItem})
+        Me.ToolsMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.XmlImportMenuItem, Me.NotificationMenuItem})
         Me.ToolsMenuItem.Name = "ToolsMenuItem"
         Me.ToolsMenuItem.Size = New System.Drawing.Size(68, 20)
         Me.ToolsMenuItem.Text = "&Nástroje"
@@ -85,6 +86,12 @@ Partial Class MainForm
         Me.XmlImportMenuItem.Name = "XmlImportMenuItem"
         Me.XmlImportMenuItem.Size = New System.Drawing.Size(220, 22)
         Me.XmlImportMenuItem.Text = "Import objednávek z XML..."
+        '
+        'NotificationMenuItem
+        '
+        Me.NotificationMenuItem.Name = "NotificationMenuItem"
+        Me.NotificationMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.NotificationMenuItem.Text = "Upozornění..."
         '
         'HelpRootMenuItem
         '
@@ -251,6 +258,7 @@ Partial Class MainForm
     Private WithEvents ExitMenuItem As ToolStripMenuItem
     Private WithEvents ToolsMenuItem As ToolStripMenuItem
     Private WithEvents XmlImportMenuItem As ToolStripMenuItem
+    Private WithEvents NotificationMenuItem As ToolStripMenuItem
     Private WithEvents HelpRootMenuItem As ToolStripMenuItem
     Private WithEvents HelpMenuItem As ToolStripMenuItem
     Private WithEvents StatusStrip As StatusStrip

@@ -57,6 +57,20 @@ Friend Class MainForm
         AddHandler ModuleListBox.SelectedIndexChanged, AddressOf ModuleListBox_SelectedIndexChanged
     End Sub
 
+    ''' <summary>
+    ''' On the first start the welcome window offers the example data, which the grid then shows.
+    ''' </summary>
+    Private Sub Me_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        Using DB As New RalvaroContext
+            If Not Global.Ralvaro.Platform.Database.Setting.GetFirstStartup(DB) Then Return
+        End Using
+        Using Welcome As New frmWelcome
+            If Welcome.ShowDialog(Me) = DialogResult.Yes AndAlso Controller.CurrentViewName IsNot Nothing Then
+                Controller.Refresh()
+            End If
+        End Using
+    End Sub
+
     Private Sub Me_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' The grid's columns, scroll and sort go to the view rows, the form grids' layouts too.
         Controller.Save()
@@ -174,6 +188,15 @@ Friend Class MainForm
         If Controller.CurrentViewName IsNot Nothing Then
             Controller.Refresh()
         End If
+    End Sub
+
+    ''' <summary>
+    ''' The notifications since the last look.
+    ''' </summary>
+    Private Sub NotificationMenuItem_Click(sender As Object, e As EventArgs) Handles NotificationMenuItem.Click
+        Using DB As New RalvaroContext
+            Call New NotificationCollectionFormController(DB).ShowDialog()
+        End Using
     End Sub
 
     Private Sub HelpMenuItem_Click(sender As Object, e As EventArgs) Handles HelpMenuItem.Click

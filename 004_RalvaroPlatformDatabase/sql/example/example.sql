@@ -1,8 +1,10 @@
 -- Example data the welcome window offers on the first start (001 Tasks.Database.LoadExampleTask):
 -- a few products, a supplier's stocked buy, two customers and their orders. Rows refer to each
 -- other through their codes and identifiers, so the data loads into a database that holds rows.
-INSERT INTO product (Code, Vat, Enabled, ExportEnabled, Date, ProductAvailabilityId, QuantityOptimal, UUID) VALUES
- ('VZ-001', 21, 1, 1, CURDATE(), 1, 5, UUID()), ('VZ-002', 21, 1, 1, CURDATE(), 1, 5, UUID()), ('VZ-003', 21, 1, 1, CURDATE(), 2, 2, UUID());
+INSERT INTO product (Code, Vat, Enabled, ExportEnabled, Date, ProductAvailabilityId, QuantityOptimal, AllowCompose, AllowUnit, DepositRequired,
+ IntegrationAukroOfferPropagationBold, IntegrationAukroOfferPropagationHighlight, IntegrationAukroOfferPropagationPrior, Weight, WeightUnit, UUID) VALUES
+ ('VZ-001', 21, 1, 1, CURDATE(), 1, 5, 0, 0, 0, 0, 0, 0, 0.4, 1, UUID()), ('VZ-002', 21, 1, 1, CURDATE(), 1, 5, 0, 0, 0, 0, 0, 0, 1.2, 1, UUID()),
+ ('VZ-003', 21, 1, 1, CURDATE(), 2, 2, 0, 0, 0, 0, 0, 0, 3.5, 1, UUID());
 INSERT INTO product_title (IdProduct, IdLanguage, Title)
  SELECT Id, 1, CASE Code WHEN 'VZ-001' THEN 'Hrnek keramický 0,3 l' WHEN 'VZ-002' THEN 'Čajová konvice 1 l' ELSE 'Sada talířů (6 ks)' END
  FROM product WHERE Code IN ('VZ-001', 'VZ-002', 'VZ-003');
@@ -22,9 +24,9 @@ INSERT INTO buy_item (IdBuy, IdProduct, Title, Code, Quantity, Date, Price, Sequ
  FROM buy b JOIN product p ON p.Code IN ('VZ-001', 'VZ-002', 'VZ-003') JOIN product_title t ON t.IdProduct = p.Id AND t.IdLanguage = 1
  WHERE b.Identifier = 'VZOR-N1';
 
-INSERT INTO sell (DateCreated, IdStatus, IdPayment, DeliveryTypeId, IdCustomer, CurrencyCode, InvName, InvSurname, InvStreet, InvCity, InvZip,
+INSERT INTO sell (DateCreated, DateChanged, IdStatus, IdPayment, DeliveryTypeId, IdCustomer, CurrencyCode, InvName, InvSurname, InvStreet, InvCity, InvZip,
  InvCountryCode, PostCountryCode, Phone, Email, Identifier)
- SELECT CURDATE(), 1, CASE Email WHEN 'jana.vzorova@example.cz' THEN 1 ELSE 2 END, CASE Email WHEN 'jana.vzorova@example.cz' THEN 1 ELSE 2 END,
+ SELECT CURDATE(), NOW(), 1, CASE Email WHEN 'jana.vzorova@example.cz' THEN 1 ELSE 2 END, CASE Email WHEN 'jana.vzorova@example.cz' THEN 1 ELSE 2 END,
   Id, 'CZK', InvName, InvSurname, InvStreet, InvCity, InvZip, 'CZ', 'CZ', Phone1, Email,
   CASE Email WHEN 'jana.vzorova@example.cz' THEN 'VZOR-O1' ELSE 'VZOR-O2' END
  FROM customer WHERE Email IN ('jana.vzorova@example.cz', 'petr.ukazka@example.cz');

@@ -1,0 +1,197 @@
+Imports System.Drawing.Printing
+Imports Ralvaro.App.Desktop
+Imports Ralvaro.App.Desktop.Controllers.Form
+Imports Ralvaro.Platform.Database
+
+''' <summary>
+''' Related lists (J28), notifications (J29), the welcome's example data (J7), the e-shop XML import
+''' (J30), printing (J35) and mail (J36).
+''' </summary>
+Public Class ListsTests
+
+    Public Sub New()
+        TestDatabase.Use()
+    End Sub
+
+    Private Shared Function GridRows(Window As Form, Column As String) As List(Of String)
+        Dim Grid = DirectCast(Window.Controls.Find("Grid", True).Single(), DataGridView)
+        Return Grid.Rows.Cast(Of DataGridViewRow).Select(Function(x) CStr(x.Cells(Column).FormattedValue)).ToList()
+    End Function
+
+    ''' <summary>
+    ''' A sell of the test's own with an e-mail address; RemoveSells removes it with its mails.
+    ''' </summary>
+    Private Shared Function NewSell(DB As RalvaroContext, Identifier As String) As Sell
+        DB.Database.ExecuteSqlCommand("INSERT INTO sell (DateCreated, DateChanged, IdStatus, IdPayment, DeliveryTypeId, Email, Identifier) VALUES (CURDATE(), NOW(), 1, 1, 1, @p0, @p0)", Identifier & "@example.cz")
+        Return DB.Sell.Single(Function(x) x.Identifier = Identifier & "@example.cz")
+    End Function
+
+    Private Shared Sub RemoveSells(DB As RalvaroContext)
+        DB.Database.ExecuteSqlCommand("DELETE m FROM mail m JOIN sell s ON s.Id = m.SellId WHERE s.Identifier LIKE 'test-%'")
+        DB.Database.ExecuteSqlCommand("DELETE FROM sell WHERE Identifier LIKE 'test-%'")
+    End Sub
+
+    ''' <summary>
+    ''' The mails the SMTP sink (stubs/start) received whose text holds Text.
+    ''' </summary>
+    Private Shared Function ReceivedMails(Text As String) As IEnumerable(Of String)
+        Dim Folder = IO.Path.Combine(If(Environment.GetEnvironmentVariable("RALVARO_STUBS_STATE"), IO.Path.Combine(IO.Path.GetTempPath(), "ralvaro-stubs")), "mail", "new")
+        Return IO.Directory.GetFiles(Folder).Select(Function(x) IO.File.ReadAllText(x)).Where(Function(x) x.Contains(Text)).ToList()
+    End Function
+
+    ''' <summary>
+    ''' Only the notifications from LastNotificationDate on are listed; the date then moves on, so
+    ''' the next look lists none of them.
+    ''' </summary>
+    <Fact>
+    Public Sub NotificationsSinceTheLastLookAreShown()
+        Using DB As New RalvaroContext
+            TestDatabase.Settings.LastNotificationDate = New Date(2020, 1, 1)
+            DB.Database.ExecuteSqlCommand("INSERT INTO notification (Date, Type, Message) VALUES (@p0, 'Synchronization', ''), (@p1, 'Sell.Action', 'x')", New Date(2019, 6, 1), New Date(2021, 6, 1))
+            Try
+                Dim Shown As New List(Of String)
+                TestDatabase.CloseWindows(Function() New NotificationCollectionFormController(DB).ShowDialog(), Sub(Window) Shown.AddRange(GridRows(Window, "Date")))
+                Assert.Contains("1.6.2021", Shown)
+                Assert.DoesNotContain("1.6.2019", Shown)
+
+                Shown.Clear()
+                TestDatabase.CloseWindows(Function() New NotificationCollectionFormController(DB).ShowDialog(), Sub(Window) Shown.AddRange(GridRows(Window, "Date")))
+                Assert.DoesNotContain("1.6.2021", Shown)
+            Finally
+                DB.Database.ExecuteSqlCommand("DELETE FROM notification WHERE Message IN ('', 'x')")
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MailGoesThroughSmtpAndIsRecorded()
+        Using DB As New RalvaroContext
+            Try
+                Dim Sell = NewSell(DB, "test-mail")
+                Dim Subject = "Potvrzeni " & Guid.NewGuid().ToString()
+                Platform.Messaging.EmailHelper.SendByTemplate(Sell.Email, Sell, New Ralvaro.Model.TemplateEmail With {.Subject = Subject, .Content = "Objednavka prijata."}, DB)
+                DB.SaveChanges()
+
+                Assert.Single(ReceivedMails(Subject))
+                Assert.Equal(Subject, DB.Mail.Single(Function(x) x.SellId = Sell.Id).Subject)
+            Finally
+                RemoveSells(DB)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Sending to several sells lists one mail a sell for review (a related list); OK sends them
+    ''' and records each under its sell.
+    ''' </summary>
+    <Fact>
+    Public Sub ReviewedMailListIsSentAndSaved()
+        Using DB As New RalvaroContext
+            Try
+                Dim Sells = {NewSell(DB, "test-list1"), NewSell(DB, "test-list2")}
+                Dim Subject = "Seznam " & Guid.NewGuid().ToString()
+                Dim Listed As New List(Of String)
+                TestDatabase.CloseWindows(Sub()
+                                              Using Handler As New Platform.Messaging.SellMailHandler(DB)
+                                                  Handler.Execute(Sells, New Ralvaro.Model.TemplateEmail With {.Subject = Subject, .Content = "Text"})
+                                              End Using
+                                          End Sub,
+                                          Sub(Window)
+                                              Listed.AddRange(GridRows(Window, "Recipient"))
+                                              Window.Controls.OfType(Of ToolStripContainer).Single().TopToolStripPanel.Controls.OfType(Of ToolStrip).SelectMany(Function(x) x.Items.OfType(Of ToolStripButton)).Single(Function(x) x.Text = "OK").PerformClick()
+                                          End Sub)
+                DB.SaveChanges()
+
+                Assert.Equal(Sells.Select(Function(x) x.Email).OrderBy(Function(x) x), Listed.OrderBy(Function(x) x))
+                Assert.Equal(2, ReceivedMails(Subject).Count())
+                Assert.Equal(2, DB.Mail.Count(Function(x) x.Subject = Subject))
+            Finally
+                RemoveSells(DB)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WelcomeExampleDataLoads()
+        Using DB As New RalvaroContext
+            Try
+                WinFormToolkit.TaskRunner.Execute(New Tasks.Database.LoadExampleTask(Database.SettingProvider.GetSetting()))
+
+                Dim Sell = DB.Sell.Single(Function(x) x.Identifier = "VZOR-O1")
+                Assert.Equal("Vzorová", Sell.Customer.InvSurname)
+                Assert.Equal({"Čajová konvice 1 l", "Hrnek keramický 0,3 l"}, Sell.ItemCollection.Where(Function(x) x.Product IsNot Nothing).Select(Function(x) x.Product.GetTitle()).OrderBy(Function(x) x))
+                Assert.Equal(44, DB.Buy.Single(Function(x) x.Identifier = "VZOR-N1").ItemCollection.Sum(Function(x) x.Quantity))
+            Finally
+                DB.Database.ExecuteSqlCommand("DELETE i FROM sell_item i JOIN sell s ON s.Id = i.IdSell WHERE s.Identifier LIKE 'VZOR-%'; DELETE FROM sell WHERE Identifier LIKE 'VZOR-%';" &
+                    " DELETE i FROM buy_item i JOIN buy b ON b.Id = i.IdBuy WHERE b.Identifier = 'VZOR-N1'; DELETE FROM buy WHERE Identifier = 'VZOR-N1';" &
+                    " DELETE t FROM product_title t JOIN product p ON p.Id = t.IdProduct WHERE p.Code LIKE 'VZ-%'; DELETE c FROM product_price c JOIN product p ON p.Id = c.IdProduct WHERE p.Code LIKE 'VZ-%';" &
+                    " DELETE FROM product WHERE Code LIKE 'VZ-%'; DELETE FROM customer WHERE Email IN ('keramika@example.cz', 'jana.vzorova@example.cz', 'petr.ukazka@example.cz')")
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub XmlImportCreatesTwoOrdersOfTheCustomer()
+        Dim Path = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(Path, "<winstrom><adresar><id>1</id><kod>TESTXML</kod><faJmenoFirmy>Firma XML</faJmenoFirmy><faUlice>Ulice 1</faUlice><faMesto>Praha</faMesto><faPsc>110 00</faPsc>" &
+            "<nazev>Firma XML</nazev><ulice>Ulice 1</ulice><mesto>Praha</mesto><psc>11000</psc><tel>123</tel><email>xml@example.cz</email></adresar>" &
+            "<faktura-vydana><cisObj>TESTXML-1</cisObj><firma>code:TESTXML</firma><faktura-vydana-polozka><nazev>Kolo</nazev><mnozMj>2</mnozMj><cenaMj>1500</cenaMj></faktura-vydana-polozka></faktura-vydana>" &
+            "<faktura-vydana><cisObj>TESTXML-2</cisObj><firma>code:TESTXML</firma><faktura-vydana-polozka><nazev>Zvonek</nazev><mnozMj>1</mnozMj><cenaMj>89</cenaMj></faktura-vydana-polozka></faktura-vydana></winstrom>")
+        Dim Task As New Tasks.Shop.Xml.ImportTask
+        Dim Summary As String = Nothing
+        AddHandler Task.FileDialogRequest, Sub(Sender, Dialog)
+                                               Dialog.FileName = Path
+                                               Sender.SetResponse(DialogResult.OK)
+                                           End Sub
+        AddHandler Task.MessageBoxRequest, Sub(Sender, Request) Summary = Request.Message
+        Using DB As New RalvaroContext
+            Try
+                Task.Run()
+
+                Assert.Contains("Nové objednávky: 2", Summary)
+                Dim Orders = DB.IntegrationXmlOrder.Where(Function(x) x.Id.StartsWith("TESTXML-")).Select(Function(x) x.Sell).ToList().Cast(Of Sell).ToList()
+                Assert.Equal({"Kolo", "Zvonek"}, Orders.SelectMany(Function(x) x.ItemCollection).Select(Function(x) x.Title).OrderBy(Function(x) x))
+                Assert.All(Orders, Sub(x) Assert.Equal("Firma XML", x.Customer.InvCompany))
+            Finally
+                DB.Database.ExecuteSqlCommand("DELETE i FROM sell_item i JOIN integration_xml_order o ON o.IdOrder = i.IdSell WHERE o.Id LIKE 'TESTXML-%';" &
+                    " UPDATE sell s JOIN integration_xml_order o ON o.IdOrder = s.Id SET s.Identifier = 'test-xml' WHERE o.Id LIKE 'TESTXML-%'; DELETE FROM integration_xml_order WHERE Id LIKE 'TESTXML-%'")
+                RemoveSells(DB)
+                DB.Database.ExecuteSqlCommand("DELETE FROM integration_xml_customer WHERE Id = 'TESTXML'; DELETE FROM customer WHERE Email = 'xml@example.cz'")
+                IO.File.Delete(Path)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A template printed to the PDF printer of CUPS (printer-driver-cups-pdf: queue "PDF", its
+    ''' files in RALVARO_PDF_DIR, else ~/PDF): the PDF's page holds the template's resolved text.
+    ''' </summary>
+    <Fact>
+    Public Sub TemplatePrintsToThePdfPrinter()
+        Dim Folder = If(Environment.GetEnvironmentVariable("RALVARO_PDF_DIR"), IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF"))
+        Dim Before = If(IO.Directory.Exists(Folder), IO.Directory.GetFiles(Folder, "*.pdf"), {})
+        Using DB As New RalvaroContext
+            Try
+                Dim Sell = NewSell(DB, "test-print")
+                Dim Template As New DocumentTemplate With {.Version = 2, .Title = "Tisk", .Content = "<page size=""2100,2970"" fontsize=""12""><text position=""100,100"" value=""Tisk objednavky [id]"" /></page>"}
+                Dim Document As New PrintDocument With {.DocumentName = "ralvaro-test"}
+                Document.PrinterSettings.PrinterName = "PDF"
+                Call New Platform.Drawing.PrintingHandler(DB).Execute(Document, {Sell}, Template)
+
+                Dim Pdf As String = Nothing
+                For Attempt = 1 To 100
+                    Pdf = If(IO.Directory.Exists(Folder), IO.Directory.GetFiles(Folder, "*.pdf").Except(Before).FirstOrDefault(), Nothing)
+                    If Pdf IsNot Nothing Then Exit For
+                    Threading.Thread.Sleep(200)
+                Next
+                Threading.Thread.Sleep(500)
+                Using Process = Diagnostics.Process.Start(New ProcessStartInfo("pdftotext", """" & Pdf & """ -") With {.RedirectStandardOutput = True, .UseShellExecute = False})
+                    Assert.Contains("Tisk objednavky " & Sell.Id, Process.StandardOutput.ReadToEnd())
+                End Using
+            Finally
+                RemoveSells(DB)
+            End Try
+        End Using
+    End Sub
+
+End Class
