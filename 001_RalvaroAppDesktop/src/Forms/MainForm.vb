@@ -37,6 +37,8 @@ Friend Class MainForm
         If ViewModel.AssemblyViewEnabled Then Views.Add("assembly")
         If ViewModel.ServisViewEnabled Then Views.AddRange({"servis_customer", "servis_customer_bulk", "servis_dealer", "servis_dealer_bulk"})
         If ViewModel.IntegrationAukroViewEnabled Then Views.AddRange({"shop_aukro_item", "integration_aukro_offer", "shop_aukro_deal"})
+        ' The waiting sell actions (SellActionForm) go with the order module.
+        If ViewModel.SellViewEnabled Then ToolsMenuItem.DropDownItems.Add("Akce objednávek...", My.Resources.flag, AddressOf SellActionMenuItem_Click)
 
         ' The list shows each view's own name from the database.
         Using DB As New RalvaroContext
@@ -55,6 +57,20 @@ Friend Class MainForm
         ' Loads the first module before the splash form is hidden.
         LoadSelectedModule()
         AddHandler ModuleListBox.SelectedIndexChanged, AddressOf ModuleListBox_SelectedIndexChanged
+    End Sub
+
+    ''' <summary>
+    ''' On the first start the welcome window offers the example data, which the grid then shows.
+    ''' </summary>
+    Private Sub Me_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        Using DB As New RalvaroContext
+            If Not Global.Ralvaro.Platform.Database.Setting.GetFirstStartup(DB) Then Return
+        End Using
+        Using Welcome As New frmWelcome
+            If Welcome.ShowDialog(Me) = DialogResult.Yes AndAlso Controller.CurrentViewName IsNot Nothing Then
+                Controller.Refresh()
+            End If
+        End Using
     End Sub
 
     Private Sub Me_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
@@ -174,6 +190,22 @@ Friend Class MainForm
         If Controller.CurrentViewName IsNot Nothing Then
             Controller.Refresh()
         End If
+    End Sub
+
+    Private Sub SellActionMenuItem_Click(sender As Object, e As EventArgs)
+        Using DB As New RalvaroContext
+            Call New SellActionFormController(DB).ShowDialog()
+        End Using
+        If Controller.CurrentViewName IsNot Nothing Then Controller.Refresh()
+    End Sub
+
+    ''' <summary>
+    ''' The notifications since the last look.
+    ''' </summary>
+    Private Sub NotificationMenuItem_Click(sender As Object, e As EventArgs) Handles NotificationMenuItem.Click
+        Using DB As New RalvaroContext
+            Call New NotificationCollectionFormController(DB).ShowDialog()
+        End Using
     End Sub
 
     Private Sub HelpMenuItem_Click(sender As Object, e As EventArgs) Handles HelpMenuItem.Click

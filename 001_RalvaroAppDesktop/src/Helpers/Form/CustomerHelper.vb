@@ -20,16 +20,16 @@ Namespace Helpers.Form
       Dim ToolStrip = CType(Form.Controls.Find("tsMain", True).First(), ToolStrip)
       Form.Controls.Find("tpInvAddress", True).First().Enabled = (Customer Is Nothing)
       Form.Controls.Find("tpPostAddress", True).First().Enabled = (Customer Is Nothing)
-      FindItem(ToolStrip.Items, "tsbChangeAddress").Enabled = (Customer IsNot Nothing)
+      FindItems(ToolStrip.Items, "tsbChangeAddress", True).First().Enabled = (Customer IsNot Nothing)
       ' Copy writes into both addresses, so it is off whenever the tabs are locked by a linked
       ' customer.
-      FindItem(ToolStrip.Items, "tsbCopyAddress").Enabled = (Customer Is Nothing)
+      FindItems(ToolStrip.Items, "tsbCopyAddress", True).First().Enabled = (Customer Is Nothing)
       If Customer Is Nothing Then
-        FindItem(ToolStrip.Items, "tsbSelectCustomer").Visible = True
-        FindItem(ToolStrip.Items, "tsbRemoveCustomer").Visible = False
+        FindItems(ToolStrip.Items, "tsbSelectCustomer", True).First().Visible = True
+        FindItems(ToolStrip.Items, "tsbRemoveCustomer", True).First().Visible = False
       Else
-        FindItem(ToolStrip.Items, "tsbSelectCustomer").Visible = False
-        FindItem(ToolStrip.Items, "tsbRemoveCustomer").Visible = True
+        FindItems(ToolStrip.Items, "tsbSelectCustomer", True).First().Visible = False
+        FindItems(ToolStrip.Items, "tsbRemoveCustomer", True).First().Visible = True
       End If
 
     End Sub
@@ -63,8 +63,8 @@ Namespace Helpers.Form
       Form.Controls.Find("tpInvAddress", True).First().Enabled = True
       Form.Controls.Find("tpPostAddress", True).First().Enabled = True
       ' Copy is re-enabled along with the tabs, because the addresses are now editable.
-      FindItem(ToolStrip.Items, "tsbCopyAddress").Enabled = True
-      FindItem(ToolStrip.Items, "tsbChangeAddress").Enabled = False
+      FindItems(ToolStrip.Items, "tsbCopyAddress", True).First().Enabled = True
+      FindItems(ToolStrip.Items, "tsbChangeAddress", True).First().Enabled = False
       Form.Controls.Find("tpInvAddress", True).First().Focus()
 
     End Sub
@@ -94,10 +94,10 @@ Namespace Helpers.Form
 #Region "Private"
 
     ''' <summary>
-    ''' Items.Find(Name, True) on .NET also searches the drop-down items; Mono's searches the top row only.
+    ''' Items.Find(Key, True), which under Mono does not look into the drop-down items.
     ''' </summary>
-    Private Shared Function FindItem(Items As ToolStripItemCollection, Name As String) As ToolStripItem
-      Return Items.Cast(Of ToolStripItem)().Select(Function(x) If(x.Name = Name, x, If(TypeOf x Is ToolStripDropDownItem, FindItem(DirectCast(x, ToolStripDropDownItem).DropDownItems, Name), Nothing))).FirstOrDefault(Function(x) x IsNot Nothing)
+    Private Shared Function FindItems(Items As ToolStripItemCollection, Key As String, SearchAllChildren As Boolean) As ToolStripItem()
+      Return Items.Find(Key, False).Concat(Items.OfType(Of ToolStripDropDownItem).SelectMany(Function(x) FindItems(x.DropDownItems, Key, True))).ToArray()
     End Function
 
     Private Shared Sub ClearCustomer(Form As BindingForm)

@@ -1,14 +1,16 @@
-' Temporary: stands in for Controllers/Form/ParcelFormController.vb (issue 15, parcels), so the parcel
-' pieces the service cases use build: ParcelController, the parcel helpers, the parcel create/modify
-' handlers and the distribution parcel lists. A parcel's card answers Cancel, so no parcel is created
-' or changed until then. Delete this file when the real one comes back.
+' Temporary: stands in for Controllers/Form/ParcelFormController.vb (parcels, issue 15), which stays
+' out of the build until ParcelForm exists. Parcels made from an order open no form and are not
+' added until then. Delete this file when the real one comes back.
 Namespace Controllers.Form
-    Friend Class ParcelFormController
-        Public Sub New(ByVal DB As Ralvaro.Platform.Database.Context)
-        End Sub
+Friend Class ParcelFormController
+    Implements WinFormToolkit.IFormController(Of DialogResult, Ralvaro.Platform.Database.Parcel)
 
-        Public Function ShowDialog(ByVal Model As Ralvaro.Platform.Database.Parcel) As DialogResult
-            Return DialogResult.Cancel
-        End Function
-    End Class
+    Public Sub New(DB As Ralvaro.Platform.Database.Context)
+    End Sub
+
+    Public Function ShowDialog(Model As Ralvaro.Platform.Database.Parcel) As DialogResult Implements WinFormToolkit.IFormController(Of DialogResult, Ralvaro.Platform.Database.Parcel).ShowDialog
+        Return DialogResult.Cancel
+    End Function
+
+End Class
 End Namespace
