@@ -131,6 +131,10 @@ Module Common
             Case "shop_aukro_template" : Return New Forms.Shop.Aukro.TemplateForm
             Case "servis_customer_status" : Return New Forms.Servis.CustomerStatusForm
             Case "servis_dealer_status" : Return New Forms.Servis.DealerStatusForm
+            Case "category" : Return New Forms.CategoryForm
+            Case "order_payment" : Return New Forms.Sell.DeliveryForm
+            Case "shop_aukro_shipment_template" : Return New Forms.Shop.Aukro.ShipmentTemplateForm
+            Case "template_print" : Return New Forms.Template.DocumentTemplateForm
         End Select
 
         Return Nothing

@@ -6,16 +6,19 @@ Imports Ralvaro.Model
 ''' </summary>
 Friend Class pnlSettingCsv
 
+    Private DB As RalvaroContext
+
     Public Sub LoadData(ByVal DB As RalvaroContext)
+        Me.DB = DB
         cbScope.DataSource = DB.View.Local.Where(Function(x) x.IsExportAllowed("template_csv")).OrderBy(Function(x) x.Name).ToList
         TemplateBS.DataSource = DB.TemplateCsv.Local.ToBindingList
     End Sub
 
     Private Sub tsbAdd_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsbAdd.Click
         ' A template needs a scope, so the new one takes the first view offered.
-        Dim Template = DirectCast(TemplateBS.AddNew(), TemplateCsv)
-        Template.Scope = DirectCast(cbScope.Items(0), View).Id
-        TemplateBS.ResetCurrentItem()
+        Dim Template As New TemplateCsv With {.Scope = DirectCast(cbScope.Items(0), View).Id}
+        DB.TemplateCsv.Local.Add(Template)
+        TemplateBS.Position = TemplateBS.IndexOf(Template)
         txtTitle.Focus()
     End Sub
 

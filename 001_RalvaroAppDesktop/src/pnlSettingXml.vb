@@ -1,21 +1,24 @@
 Imports Ralvaro.Model
 
 ''' <summary>
-''' XML export templates (XSLT), edited in place: the fields show the template picked in the list. The scope
-''' offers the views that allow XML export.
+''' XML export templates (XSLT), edited in place: the fields show the template picked in the list.
+''' The scope offers the views that allow XML export.
 ''' </summary>
 Friend Class pnlSettingXml
 
+    Private DB As RalvaroContext
+
     Public Sub LoadData(ByVal DB As RalvaroContext)
+        Me.DB = DB
         cbScope.DataSource = DB.View.Local.Where(Function(x) x.IsExportAllowed("template_xml")).OrderBy(Function(x) x.Name).ToList
         TemplateBS.DataSource = DB.TemplateXslt.Local.ToBindingList
     End Sub
 
     Private Sub tsbAdd_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsbAdd.Click
         ' A template needs a scope, so the new one takes the first view offered.
-        Dim Template = DirectCast(TemplateBS.AddNew(), TemplateXslt)
-        Template.Scope = DirectCast(cbScope.Items(0), View).Id
-        TemplateBS.ResetCurrentItem()
+        Dim Template As New TemplateXslt With {.Scope = DirectCast(cbScope.Items(0), View).Id}
+        DB.TemplateXslt.Local.Add(Template)
+        TemplateBS.Position = TemplateBS.IndexOf(Template)
         txtTitle.Focus()
     End Sub
 

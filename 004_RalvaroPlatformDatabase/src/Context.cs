@@ -140,6 +140,11 @@ namespace Ralvaro.Platform.Database
         {
             switch (ViewName)
             {
+                case "buy_status": return BuyStatus;
+                case "category": return Category;
+                case "order_payment": return PaymentType;
+                case "sell_status": return SellStatus;
+                case "template_print": return DocumentTemplate;
                 case "buy": return Buy;
                 case "buy_item": return BuyItem;
                 case "customer": return Customer;

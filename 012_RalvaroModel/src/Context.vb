@@ -484,6 +484,8 @@ Public Class Context
     Public Overridable Function GetDBSet(ViewName As String) As DbSet
         Select Case ViewName
             Case "bank_account" : Return Me.BankAccount
+            Case "servis_customer_status" : Return Me.ServisCustomerStatus
+            Case "servis_dealer_status" : Return Me.ServisDealerStatus
         End Select
         Return Nothing
     End Function

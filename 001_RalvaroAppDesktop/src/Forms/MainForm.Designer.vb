@@ -28,6 +28,7 @@ Partial Class MainForm
         Me.ExitMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.XmlImportMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SettingMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpRootMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.StatusStrip = New System.Windows.Forms.StatusStrip()
@@ -74,7 +75,7 @@ Partial Class MainForm
         '
         'ToolsMenuItem
         '
-        Me.ToolsMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.XmlImportMenuItem})
+        Me.ToolsMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.XmlImportMenuItem, Me.SettingMenuItem})
         Me.ToolsMenuItem.Name = "ToolsMenuItem"
         Me.ToolsMenuItem.Size = New System.Drawing.Size(68, 20)
         Me.ToolsMenuItem.Text = "&Nástroje"
@@ -85,6 +86,13 @@ Partial Class MainForm
         Me.XmlImportMenuItem.Name = "XmlImportMenuItem"
         Me.XmlImportMenuItem.Size = New System.Drawing.Size(220, 22)
         Me.XmlImportMenuItem.Text = "Import objednávek z XML..."
+        '
+        'SettingMenuItem
+        '
+        Me.SettingMenuItem.Image = My.Resources.Resources.wrench_screwdriver_16
+        Me.SettingMenuItem.Name = "SettingMenuItem"
+        Me.SettingMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.SettingMenuItem.Text = "Nastavení..."
         '
         'HelpRootMenuItem
         '
@@ -251,6 +259,7 @@ Partial Class MainForm
     Private WithEvents ExitMenuItem As ToolStripMenuItem
     Private WithEvents ToolsMenuItem As ToolStripMenuItem
     Private WithEvents XmlImportMenuItem As ToolStripMenuItem
+    Private WithEvents SettingMenuItem As ToolStripMenuItem
     Private WithEvents HelpRootMenuItem As ToolStripMenuItem
     Private WithEvents HelpMenuItem As ToolStripMenuItem
     Private WithEvents StatusStrip As StatusStrip

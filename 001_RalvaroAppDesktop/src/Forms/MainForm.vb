@@ -176,6 +176,19 @@ Friend Class MainForm
         End If
     End Sub
 
+    ''' <summary>
+    ''' The grid's layout is saved first, so the view settings start from it; after OK the module
+    ''' is read again from a new context, so page size, columns and lookups changed there apply.
+    ''' </summary>
+    Private Sub SettingMenuItem_Click(sender As Object, e As EventArgs) Handles SettingMenuItem.Click
+        Controller.Save()
+        Using Form As New SettingForm
+            If Form.ShowDialog(Me) = DialogResult.OK AndAlso Controller.CurrentViewName IsNot Nothing Then
+                Controller.RefreshContext()
+            End If
+        End Using
+    End Sub
+
     Private Sub HelpMenuItem_Click(sender As Object, e As EventArgs) Handles HelpMenuItem.Click
         Help.Show(Controller.CurrentViewName)
     End Sub

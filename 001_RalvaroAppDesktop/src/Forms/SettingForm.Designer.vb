@@ -29,7 +29,8 @@ Partial Class SettingForm
         Dim TreeNode10 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("CSV export")
         Dim TreeNode11 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("XML export")
         Dim TreeNode12 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("Vlastník")
-        Dim TreeNode1 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("Obecné", New System.Windows.Forms.TreeNode() {TreeNode8, TreeNode9, TreeNode10, TreeNode11, TreeNode12})
+        Dim TreeNode13 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("Tiskové formuláře")
+        Dim TreeNode1 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("Obecné", New System.Windows.Forms.TreeNode() {TreeNode8, TreeNode9, TreeNode10, TreeNode11, TreeNode13, TreeNode12})
         Dim TreeNode2 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("Faktury")
         Dim TreeNode3 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("Nákupy")
         Dim TreeNode4 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("Objednávky")
@@ -123,6 +124,8 @@ Partial Class SettingForm
         TreeNode11.Name = "xml"
         TreeNode11.Text = "XML export"
         TreeNode12.Name = "owner"
+        TreeNode13.Name = "print"
+        TreeNode13.Text = "Tiskové formuláře"
         TreeNode12.Text = "Vlastník"
         TreeNode1.Name = "main"
         TreeNode1.Text = "Obecné"

@@ -28,29 +28,22 @@ Friend Class SellPanel
         PostPayBS.Sort = "Sequence ASC"
         cbOrderCompletePostpay.DataSource = PostPayBS
 
-        TemplateEmailBS.DataSource = DB.TemplateEmail.ToList
+        TemplateEmailBS.DataSource = DB.TemplateEmail.Local.ToBindingList
         TemplateEmailBS.Sort = "Sequence ASC"
         cbOrderCompleteTemplateEmail.DataSource = TemplateEmailBS
 
-        ' Checking the box enables the template combo, which SaveData reads.
         ckbCompleteSendMail.Checked = DB.Setting.First.EmailTemplateOrderComplete IsNot Nothing
 
+        ' Bound, so a value holds also when the panel is never shown (its combos fill only then).
         cbOrderCompletePrePay.DataBindings.Add(New Binding("SelectedItem", SettingBS, "OrderStatusCompletePrePay", True))
         cbOrderCompletePostpay.DataBindings.Add(New Binding("SelectedItem", SettingBS, "OrderStatusCompletePostPay", True))
+        cbOrderCompleteTemplateEmail.DataBindings.Add(New Binding("SelectedItem", SettingBS, "EmailTemplateOrderComplete", True))
         ckbCompleteParcel.DataBindings.Add(New Binding("Checked", SettingBS, "OrderCompleteParcel", True))
-
-        If DB.Setting.First.EmailTemplateOrderComplete IsNot Nothing Then
-            cbOrderCompleteTemplateEmail.SelectedItem = DB.Setting.First.EmailTemplateOrderComplete
-        End If
     End Sub
 
     Public Sub SaveData()
         ' An unchecked box clears the stored template.
-        If cbOrderCompleteTemplateEmail.Enabled Then
-            DB.Setting.First.EmailTemplateOrderComplete = cbOrderCompleteTemplateEmail.SelectedItem
-        Else
-            DB.Setting.First.EmailTemplateOrderComplete = Nothing
-        End If
+        If Not ckbCompleteSendMail.Checked Then DB.Setting.First.EmailTemplateOrderComplete = Nothing
     End Sub
 
     Private Sub ckbCompleteSendMail_CheckedChanged(sender As Object, e As EventArgs) Handles ckbCompleteSendMail.CheckedChanged

@@ -23,11 +23,11 @@ Class ServisCustomerPanel
         StatusBS.Sort = "Value ASC"
         cbServisCustomerCompleteStatus.DataSource = StatusBS
 
-        TemplateEmailBS.DataSource = DB.TemplateEmail.ToList
+        TemplateEmailBS.DataSource = DB.TemplateEmail.Local.ToBindingList
         TemplateEmailBS.Sort = "Sequence ASC"
         cbServisCustomerCompleteTemplateEmail.DataSource = TemplateEmailBS
 
-        BulkTemplateEmailBS.DataSource = DB.TemplateEmail.ToList
+        BulkTemplateEmailBS.DataSource = DB.TemplateEmail.Local.ToBindingList
         BulkTemplateEmailBS.Sort = "Sequence ASC"
         cbServisCustomerBulkCompleteTemplateEmail.DataSource = BulkTemplateEmailBS
 

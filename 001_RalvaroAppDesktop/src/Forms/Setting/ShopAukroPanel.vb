@@ -7,6 +7,7 @@ Friend Class ShopAukroPanel
     Private DB As RalvaroContext
     Private Setting As Ralvaro.Platform.Database.IntegrationAukroSetting
     Private OrderStatusBS As New BindingSource
+    Private AukroSettingBS As New BindingSource
 
     Public Sub LoadData(DB As RalvaroContext)
         Me.DB = DB
@@ -22,19 +23,20 @@ Friend Class ShopAukroPanel
         ' Without a settings row there is nothing to store the status in, so the combo stays off.
         Setting = DB.IntegrationAukroSetting.FirstOrDefault
         cbOrderStateNewItem.Enabled = Setting IsNot Nothing
-        If Setting IsNot Nothing Then cbOrderStateNewItem.SelectedItem = Setting.OrderStatusNewItem
+        If Setting IsNot Nothing Then
+            AukroSettingBS.DataSource = Setting
+            cbOrderStateNewItem.DataBindings.Add(New Binding("SelectedItem", AukroSettingBS, "OrderStatusNewItem", True))
+        End If
     End Sub
 
     ''' <summary>
-    ''' False, after a message, when the status is missing; nothing is written then.
+    ''' False, after a message, when the status of new orders is missing.
     ''' </summary>
     Public Function SaveData() As Boolean
-        If Setting Is Nothing Then Return True
-        If cbOrderStateNewItem.SelectedItem Is Nothing Then
+        If Setting IsNot Nothing AndAlso Setting.OrderStatusNewItem Is Nothing Then
             MessageBox.Show("Vyberte stav nových objednávek z Aukro.cz.", "Chyba", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End If
-        Setting.OrderStatusNewItem = cbOrderStateNewItem.SelectedItem
         Return True
     End Function
 End Class

@@ -24,12 +24,12 @@ Public Class DocumentTemplateForm
         End With
 
         Const BE As DataSourceUpdateMode = DataSourceUpdateMode.OnValidation
-        Me.cbScope.DataBindings.Add(New Binding("SelectedItem", Me.BindingSource, "view", False, BE))
+        Me.cbScope.DataBindings.Add(New Binding("SelectedValue", Me.BindingSource, "Scope", False, BE))
         ' Version holds the list position, not the year: picking "2018" stores 2.
         Me.VersionComboBox.DataBindings.Add(New Binding("SelectedIndex", BindingSource, "Version", False, BE))
 
         ' Lze nastavit z časového rozsahu vytvořit sestu. Pouze pro produkty.
-        Me.DateRangeCheckBox.Visible = DirectCast(Me.DataSource, Global.Ralvaro.Model.Template).Scope = "product"
+        Me.DateRangeCheckBox.Visible = DirectCast(Me.DataSource, Global.Ralvaro.Platform.Database.DocumentTemplate).Scope = "product"
         Me.DateRangeCheckBox.Checked = DirectCast(Me.DataSource, Global.Ralvaro.Platform.Database.DocumentTemplate).HasDateRange
     End Sub
     Private Sub tsbOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbOK.Click

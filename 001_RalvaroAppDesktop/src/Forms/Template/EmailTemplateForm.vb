@@ -36,6 +36,8 @@ Friend Class EmailTemplateForm
     End Sub
 
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles Me.Load
+        ' A combo fills from its DataSource only once shown, so the selection is made again.
+        LoadViewModel(ViewModel)
         Loading = True
         ' Only views that allow e-mails are offered as the scope.
         ScopeComboBox.DataSource = (From V In Database.View Where V.AllowEmail Order By V.Name).ToList

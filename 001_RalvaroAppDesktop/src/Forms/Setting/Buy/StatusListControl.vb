@@ -36,7 +36,7 @@ Namespace Forms.Setting.Buy
 
     Protected Overrides Sub AddButton_Click(sender As Object, e As EventArgs)
       Dim Model = DB.BuyStatus.Create
-      Common.SetSequenceNumber("sell_status", Model, DB)
+      Common.SetSequenceNumber("buy_status", Model, DB)
       Add(Model, ListBox)
     End Sub
 
