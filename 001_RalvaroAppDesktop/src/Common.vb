@@ -17,6 +17,7 @@ Module Common
         {"buy|buy_item", "ItemCollection"},
         {"buy_item|buy_item_configuration", "ConfigurationCollection"},
         {"buy_item|shop_aukro_deal", "IntegrationAukroDealCollection"},
+        {"category|category_param", "ParameterCollection"},
         {"parcel|parcel_unit", "Units"},
         {"product|buy_item", "BuyItemCollection"},
         {"product|product_parcel", "ParcelCollection"},

@@ -22,6 +22,13 @@ Friend Class pnlSettingCsv
         txtTitle.Focus()
     End Sub
 
+    ''' <summary>
+    ''' The list shows a changed title once the current item is read again.
+    ''' </summary>
+    Private Sub txtTitle_Validated(ByVal sender As Object, ByVal e As EventArgs) Handles txtTitle.Validated
+        TemplateBS.ResetCurrentItem()
+    End Sub
+
     Private Sub tsbRemove_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsbRemove.Click
         If TemplateBS.Current IsNot Nothing Then TemplateBS.RemoveCurrent()
     End Sub

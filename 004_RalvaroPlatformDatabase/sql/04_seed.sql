@@ -75,7 +75,8 @@ INSERT INTO seed_view VALUES ('assembly', 'Sestavy', 1), ('buy', 'Nákupy', 1), 
  ('product_shop_aukro_deal', 'Aukro prodeje zboží', 0), ('product_shop_aukro_item', 'Aukro položky zboží', 0), ('product_compose', 'Složení', 0),
  ('bank_account', 'Bankovní účty', 0), ('order_parcel', 'Zásilky', 0), ('order_payment', 'Platby', 0),
  ('integration_aukro_shipment', 'Aukro způsoby dopravy', 0), ('parcel_unit', 'Balíky zásilky', 0), ('collection_sell', 'Objednávky', 0),
- ('collection_buy', 'Nákupy', 0), ('email', 'E-maily', 0), ('order_invoice', 'Faktury', 0), ('product_configuration_history', 'Historie konfigurace', 0);
+ ('collection_buy', 'Nákupy', 0), ('email', 'E-maily', 0), ('order_invoice', 'Faktury', 0), ('product_configuration_history', 'Historie konfigurace', 0),
+ ('category_param', 'Parametry kategorie', 0);
 INSERT INTO view (Id, Name, AllowPrint, AllowEmail, AllowCsvExport, AllowXmlExport, FirstRow, FirstColumn, CurrentRow, `Offset`, SortOrder)
  SELECT Id, Name, Main, Main, Main, Main, 0, 0, 0, 0, 0 FROM seed_view;
 
@@ -233,7 +234,7 @@ INSERT INTO seed_column (IdView, Header, Title, Type, Width) VALUES
  ('order_invoice', 'DateTaxed', 'DUZP', 5, 80), ('order_invoice', 'Price', 'Částka', 2, 80), ('order_invoice', 'Status', 'Stav', 4, 100),
  ('product_configuration_history', 'Id', 'Číslo', 1, 60), ('product_configuration_history', 'Date', 'Datum', 5, 80),
  ('product_configuration_history', 'Source', 'Doklad', 4, 120), ('product_configuration_history', 'Title', 'Název', 4, 250),
- ('product_configuration_history', 'Quantity', 'Kusů', 1, 50);
+ ('product_configuration_history', 'Quantity', 'Kusů', 1, 50), ('category_param', 'Name', 'Název', 4, 250);
 INSERT INTO view_column (IdView, Header, Title, Type) SELECT IdView, Header, Title, Type FROM seed_column ORDER BY Seq;
 INSERT INTO view_column_user (Id, `Index`, Width)
  SELECT c.Id, ROW_NUMBER() OVER (PARTITION BY c.IdView ORDER BY c.Id) - 1, s.Width

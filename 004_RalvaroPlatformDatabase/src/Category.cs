@@ -14,6 +14,7 @@ namespace Ralvaro.Platform.Database
         {
             this.ChildCollection = new HashSet<Category>();
             this.IntegrationShopCategoryCollection = new HashSet<IntegrationShopCategory>();
+            this.ParameterCollection = new HashSet<ProductParameter>();
         }
 
         public int Id { get; set; }
@@ -56,5 +57,10 @@ namespace Ralvaro.Platform.Database
         public virtual HashSet<Category> ChildCollection { get; set; }
 
         public virtual HashSet<IntegrationShopCategory> IntegrationShopCategoryCollection { get; set; }
+
+        /// <summary>
+        /// The parameters the category gives its products (ProductParameter.CategoryId).
+        /// </summary>
+        public virtual HashSet<ProductParameter> ParameterCollection { get; set; }
     }
 }

@@ -42,8 +42,9 @@ namespace WinFormToolkit
                 form.WindowState = stateGetter();
 
                 // Size is restored only for sizable borders; fixed-size forms keep their designed
-                // size.
-                if (form.FormBorderStyle == FormBorderStyle.Sizable)
+                // size. A size never saved (empty) keeps it too: Windows would raise it to the
+                // minimum size, Mono lays the controls out at 0 x 0 and fails to paint them.
+                if (form.FormBorderStyle == FormBorderStyle.Sizable && !sizeGetter().IsEmpty)
                 {
                     form.Size = sizeGetter();
                 }

@@ -14,6 +14,8 @@ Public Class CategoryForm
     End Sub
 
     Private Sub frmItemTemplate_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' The columns come from the stored view, which FormClosing saves back.
+        ParamBGV.LoadView()
         Common.SetSequenceNumbers("category", "category_param", DataSource)
     End Sub
     Private Sub Me_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing

@@ -8,9 +8,9 @@ Friend Class ParcelTypeForm
 
     Public Property ViewModel As ComboBoxItemViewModel Implements IForm(Of ComboBoxItemViewModel).ViewModel
     Private Sub tsbOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsbOK.Click
-        ' Moving focus off the text box fires its Validated event, so TitleChanged reports the
-        ' last edit before the dialog closes.
-        Me.ProcessTabKey(False)
+        ' Validating the text box fires its Validated event, so TitleChanged reports the last
+        ' edit before the dialog closes (the text box is the only stop, so Tab would not leave it).
+        Me.ValidateChildren()
         Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 

@@ -37,7 +37,7 @@ Partial Class DeliveryForm
         '
         'BindingSource
         '
-        Me.BindingSource.DataSource = GetType(Ralvaro.Platform.Database.DeliveryType)
+        Me.BindingSource.DataSource = GetType(Ralvaro.Platform.Database.PaymentType)
         '
         'ToolStrip1
         '
@@ -68,7 +68,7 @@ Partial Class DeliveryForm
         '
         Me.ValueTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.BindingSource, "Value", True))
         Me.ValueTextBox.Location = New System.Drawing.Point(59, 28)
-        Me.ValueTextBox.MaxLength = 50
+        Me.ValueTextBox.MaxLength = 10
         Me.ValueTextBox.Name = "ValueTextBox"
         Me.ValueTextBox.Size = New System.Drawing.Size(198, 20)
         Me.ValueTextBox.TabIndex = 10
@@ -95,11 +95,11 @@ Partial Class DeliveryForm
         Me.Controls.Add(Me.ToolStrip1)
         Me.Controls.Add(Me.ValueTextBox)
         Me.Controls.Add(Me.Label1)
-        Me.DataSource = GetType(Ralvaro.Platform.Database.DeliveryType)
+        Me.DataSource = GetType(Ralvaro.Platform.Database.PaymentType)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.Name = "DeliveryForm"
-        Me.Text = "Způsob dopravy"
+        Me.Text = "Způsob platby"
         CType(Me.BindingSource, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ToolStrip1.ResumeLayout(False)
         Me.ToolStrip1.PerformLayout()

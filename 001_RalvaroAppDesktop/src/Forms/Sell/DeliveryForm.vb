@@ -17,9 +17,9 @@ Public Class DeliveryForm
     End Sub
 
     Private Sub tsbOK_Click(sender As Object, e As EventArgs) Handles tsbOK.Click
-        ' Moving focus off the name box validates it, so the typed text reaches the binding source
-        ' before the dialog closes.
-        Me.ProcessTabKey(False)
+        ' Validating the name box makes the typed text reach the binding source before the
+        ' dialog closes (it is the only stop, so Tab would not leave it).
+        Me.ValidateChildren()
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub
 

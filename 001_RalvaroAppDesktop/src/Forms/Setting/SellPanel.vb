@@ -7,8 +7,8 @@ Friend Class SellPanel
     Private DB As RalvaroContext
 
     ' Each combo has its own BindingSource, so picking a status in one does not move the other.
-    Private PrePayBS As New BindingSource
-    Private PostPayBS As New BindingSource
+    Private WithEvents PrePayBS As New BindingSource
+    Private WithEvents PostPayBS As New BindingSource
     Private TemplateEmailBS As New BindingSource
 
     ''' <summary>
@@ -44,6 +44,15 @@ Friend Class SellPanel
     Public Sub SaveData()
         ' An unchecked box clears the stored template.
         If Not ckbCompleteSendMail.Checked Then DB.Setting.First.EmailTemplateOrderComplete = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' A status added or moved in the list resets the combos, so they show the stored status again.
+    ''' </summary>
+    Private Sub StatusBS_ListChanged(sender As Object, e As ComponentModel.ListChangedEventArgs) Handles PrePayBS.ListChanged, PostPayBS.ListChanged
+        For Each Combo In {cbOrderCompletePrePay, cbOrderCompletePostpay}
+            If Combo.DataBindings.Count > 0 Then Combo.DataBindings(0).ReadValue()
+        Next
     End Sub
 
     Private Sub ckbCompleteSendMail_CheckedChanged(sender As Object, e As EventArgs) Handles ckbCompleteSendMail.CheckedChanged

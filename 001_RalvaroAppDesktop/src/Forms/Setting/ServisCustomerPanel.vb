@@ -41,27 +41,18 @@ Class ServisCustomerPanel
         cbServisCustomerCompleteStatus.DataBindings.Add(New Binding("SelectedItem", SettingBS, "ServisCustomerStatusComplete", True))
         cbkServisCustomerCompleteRemovePrints.DataBindings.Add(New Binding("Checked", SettingBS, "ServisCustomerCompleteRemovePrints", True))
 
-        If DB.Setting.First.EmailTemplateServisCustomerComplete IsNot Nothing Then
-            ' Only an item of the bound list can be selected, so the stored template must be an
-            ' entity from this same context.
-            cbServisCustomerCompleteTemplateEmail.SelectedItem = DB.Setting.First.EmailTemplateServisCustomerComplete
-        End If
-        If DB.Setting.First.EmailTemplateServisCustomerBulkComplete IsNot Nothing Then
-            cbServisCustomerBulkCompleteTemplateEmail.SelectedItem = DB.Setting.First.EmailTemplateServisCustomerBulkComplete
-        End If
+        ' Bound: a combo fills from its list only once the panel is shown, so a selection set here
+        ' would be lost, and SaveData would store the first template or none.
+        cbServisCustomerCompleteTemplateEmail.DataBindings.Add(New Binding("SelectedItem", SettingBS, "EmailTemplateServisCustomerComplete", True))
+        cbServisCustomerBulkCompleteTemplateEmail.DataBindings.Add(New Binding("SelectedItem", SettingBS, "EmailTemplateServisCustomerBulkComplete", True))
     End Sub
 
     Public Sub SaveData()
-        ' Enabled follows the checkbox, so an unchecked box clears the stored template. With no
-        ' selection, Nothing is stored.
-        If cbServisCustomerCompleteTemplateEmail.Enabled Then
-            DB.Setting.First.EmailTemplateServisCustomerComplete = cbServisCustomerCompleteTemplateEmail.SelectedItem
-        Else
+        ' Enabled follows the checkbox, so an unchecked box clears the stored template.
+        If Not cbServisCustomerCompleteTemplateEmail.Enabled Then
             DB.Setting.First.EmailTemplateServisCustomerComplete = Nothing
         End If
-        If cbServisCustomerBulkCompleteTemplateEmail.Enabled Then
-            DB.Setting.First.EmailTemplateServisCustomerBulkComplete = cbServisCustomerBulkCompleteTemplateEmail.SelectedItem
-        Else
+        If Not cbServisCustomerBulkCompleteTemplateEmail.Enabled Then
             DB.Setting.First.EmailTemplateServisCustomerBulkComplete = Nothing
         End If
     End Sub
