@@ -23,8 +23,8 @@ Public Class CustomerTests
         Answer(Of CustomerForm)(AddressOf Controller.Create, Sub(Form)
                                                                  Fill(Form.InvAddressPanel, "Firma s.r.o.", "Jan", "Novák", "Dlouhá 1", "11000", "Praha", "CZ")
                                                                  Fill(Form.PostAddressPanel, "", "Eva", "Nováková", "Krátká 2", "60200", "Brno", "DE")
+                                                                 Form.txtEmail.Focus()
                                                                  Form.txtEmail.Text = "jan@firma.cz"
-                                                                 Form.ValidateChildren()
                                                                  Form.tsbOK.PerformClick()
                                                              End Sub)
 

@@ -94,10 +94,6 @@ Friend Class CustomerForm
 
     Private Sub tsbCancel_Click(sender As Object, e As EventArgs) Handles tsbCancel.Click
 
-        ' Moving focus first lets the focused text box raise Validated, so its change event fires
-        ' before the dialog closes.
-        ProcessTabKey(False)
-
         DialogResult = DialogResult.Cancel
 
     End Sub
@@ -113,6 +109,10 @@ Friend Class CustomerForm
     ''' through their change events.
     ''' </summary>
     Private Sub tsbOK_Click(sender As Object, e As EventArgs) Handles tsbOK.Click
+
+        ' Moving focus first lets the focused text box raise Validated, so its change event fires
+        ' before the dialog closes.
+        ProcessTabKey(False)
 
         SaveView()
 
