@@ -6,7 +6,8 @@ Imports Ralvaro.Platform.Database
 
 ''' <summary>
 ''' Customers (J13): the card with its two addresses through the create and modify controllers,
-''' removal, and the address adapter round trip through the shared AddressPanel.
+''' removal, the CSV lines of the export, and the address adapter round trip through the shared
+''' AddressPanel.
 ''' </summary>
 Public Class CustomerTests
 
@@ -65,11 +66,21 @@ Public Class CustomerTests
     End Sub
 
     <Fact>
-    Public Sub RemovesTheSelectedCustomer()
+    Public Sub RemovesTheSelectedCustomerFromTheGrid()
         Dim Id = NewCustomer()
         Try
-            Dim Handler As New Controllers.EntityRemoveHandler(Of Model.CustomerBase)(New Key(Id))
-            Answer(Of Form)(AddressOf Handler.Execute, Sub(Question) Question.DialogResult = DialogResult.Yes)
+            Using Window As New Form, Grid As New DataGridControl With {.Dock = DockStyle.Fill}
+                Window.Controls.Add(Grid)
+                Window.Show()
+                TestDatabase.Settings.SearchEnabled = False
+                Dim Controller As New Controllers.ViewController(Grid, False)
+                Controller.Load("customer")
+                Controller.AddConstraint(New Constraint("Id = " & Id))
+                Controller.NavigateFirst()
+                Dim ToolBar = New Controllers.View.CustomerViewController(Grid.GridView).GetToolBar()
+
+                Answer(Of Form)(Sub() ToolBar.Items("tsbRemove").PerformClick(), Sub(Question) Question.DialogResult = DialogResult.Yes)
+            End Using
 
             Using DB As New RalvaroContext
                 Assert.Null(DB.Customer.Find(Id))
@@ -77,6 +88,22 @@ Public Class CustomerTests
         Finally
             Delete(Id)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub ExportsOneCsvLinePerCustomerWithBothAddresses()
+        Using DB As New RalvaroContext
+            Dim Customer = New Factories.CustomerFactory().Create(DB)
+            Customer.InvCompany = "Firma s.r.o."
+            Customer.InvCity = "Brno"
+            Customer.PostName = "Eva"
+            Customer.PostSurname = "Nováková"
+            Customer.PostCountry = DB.Country.Find("DE")
+
+            Dim Content = Helpers.AdvancedGridViewHelper.ComposeCsvContent({Customer}, New Model.TemplateCsv With {.Content = "[inv_full_name];[inv_city];[post_full_name];[post_country]"}, DB)
+
+            Assert.Equal("Firma s.r.o.;Brno;Eva Nováková;Německo" & vbNewLine, Content)
+        End Using
     End Sub
 
     ''' <summary>
@@ -124,14 +151,14 @@ Public Class CustomerTests
     End Sub
 
     ''' <summary>
-    ''' Runs Action, which opens a modal window; the first window of type T is handed to Reply,
-    ''' which closes it.
+    ''' Runs Action, which opens a modal window; the last opened window of type T is handed to
+    ''' Reply, which closes it.
     ''' </summary>
     Private Shared Sub Answer(Of T As Form)(Action As Action, Reply As Action(Of T))
         Dim Replied = False
         Using Timer As New Timer With {.Interval = 300}
             AddHandler Timer.Tick, Sub()
-                                       Dim Window = Application.OpenForms.OfType(Of T).FirstOrDefault()
+                                       Dim Window = Application.OpenForms.OfType(Of T).LastOrDefault()
                                        If Window IsNot Nothing AndAlso Not Replied Then
                                            Replied = True
                                            Reply(Window)

@@ -4,11 +4,15 @@ Namespace Controllers.Form
 
 	''' <summary>
 	''' Customer card. E-mail, phones and IDs are written to the customer straight from the form's
-	''' change events; the two addresses and the score are saved from the view model on OK.
+	''' change events; the two addresses and the score are saved from the view model on OK. The
+	''' customer's sells and parcels open in their lists, in the card's context.
 	''' </summary>
 	Friend Class CustomerFormController : Inherits FormController(Of Ralvaro.Platform.Database.Customer, ViewModels.CustomerViewModel)
 
 		Private ReadOnly AddressAdapter As New Adapters.CustomerAddressViewModelAdapter
+		Private ReadOnly SellCollectionFormController As Collection.Interim.Customer.SellCollectionFormController
+		Private ReadOnly ParcelCollectionFormController As Collection.Interim.Customer.ParcelCollectionFormController
+		Private ReadOnly ParcelCreateController As Controllers.Collection.Entity.Customer.ParcelCreateHandler
 
 		Protected Overrides Property FormLocation As Point
 			Get
@@ -21,6 +25,9 @@ Namespace Controllers.Form
 
 		Public Sub New(DB As Context)
 			MyBase.New(DB)
+			SellCollectionFormController = New Collection.Interim.Customer.SellCollectionFormController(DB)
+			ParcelCollectionFormController = New Collection.Interim.Customer.ParcelCollectionFormController(DB)
+			ParcelCreateController = New Controllers.Collection.Entity.Customer.ParcelCreateHandler(DB)
 		End Sub
 
 		Protected Overrides Function CreateForm() As Forms.IForm(Of ViewModels.CustomerViewModel)
@@ -30,6 +37,9 @@ Namespace Controllers.Form
 			AddHandler Form.Phone2Changed, AddressOf Me.Form_Phone2Changed
 			AddHandler Form.IcoChanged, AddressOf Me.Form_IcoChanged
 			AddHandler Form.DicChanged, AddressOf Me.Form_DicChanged
+			AddHandler Form.SellRequest, AddressOf Me.Form_SellRequest
+			AddHandler Form.ParcelCreateRequest, AddressOf Me.Form_ParcelCreateRequest
+			AddHandler Form.ParcelModifyRequest, AddressOf Me.Form_ParcelModifyRequest
 			Return Form
 		End Function
 
@@ -68,6 +78,15 @@ Namespace Controllers.Form
 		End Sub
 		Private Sub Form_DicChanged(Sender As Forms.CustomerForm, Value As String)
 			Model.Dic = Value
+		End Sub
+		Private Sub Form_SellRequest(Sender As Forms.CustomerForm, e As EventArgs)
+			SellCollectionFormController.ShowDialog(Model)
+		End Sub
+		Private Sub Form_ParcelCreateRequest(Sender As Forms.CustomerForm, e As EventArgs)
+			ParcelCreateController.Create(Model)
+		End Sub
+		Private Sub Form_ParcelModifyRequest(Sender As Forms.CustomerForm, e As EventArgs)
+			ParcelCollectionFormController.ShowDialog(Model)
 		End Sub
 
 	End Class
