@@ -33,5 +33,17 @@ Public Class AddressPanel
             .Countries = Me.CountryComboBox.Items.Cast(Of Ralvaro.Platform.Database.Country).ToList()
         }
     End Function
+
+    ''' <summary>
+    ''' A font-scaled host scales the size limits its designer gives, as .NET does; Mono scales
+    ''' only the bounds (location and size in two calls), so the limit would cut off the last row.
+    ''' </summary>
+    Protected Overrides Sub ScaleControl(ByVal factor As SizeF, ByVal specified As BoundsSpecified)
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso (specified And BoundsSpecified.Size) <> 0 Then
+            Me.MaximumSize = New Size(CInt(Me.MaximumSize.Width * factor.Width), CInt(Me.MaximumSize.Height * factor.Height))
+            Me.MinimumSize = New Size(CInt(Me.MinimumSize.Width * factor.Width), CInt(Me.MinimumSize.Height * factor.Height))
+        End If
+        MyBase.ScaleControl(factor, specified)
+    End Sub
 End Class
 End Namespace
