@@ -54,6 +54,8 @@ Namespace Forms
                     ToolStripContainer.TopToolStripPanel.Controls.Add(Value.ToolBar)
                 End If
                 ToolStripContainer.TopToolStripPanel.Controls.Add(MainToolBar)
+                ' Mono's panel lays the strips one over the other; beside, the window's own buttons show.
+                If Value.ToolBar IsNot Nothing Then MainToolBar.Location = New Point(Value.ToolBar.PreferredSize.Width, 0)
             End Set
         End Property
 
