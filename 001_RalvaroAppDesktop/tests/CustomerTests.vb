@@ -80,6 +80,7 @@ Public Class CustomerTests
                 Dim ToolBar = New Controllers.View.CustomerViewController(Grid.GridView).GetToolBar()
 
                 Answer(Of Form)(Sub() ToolBar.Items("tsbRemove").PerformClick(), Sub(Question) Question.DialogResult = DialogResult.Yes)
+                Assert.True(Window.Enabled)
             End Using
 
             Using DB As New RalvaroContext

@@ -97,7 +97,7 @@ Public Class SingleTaskPerformer
         If e.Error IsNot Nothing AndAlso Not TypeOf e.Error Is CancelException Then
             MessageBox.Show(e.Error.Message, "Chyba", MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         End If
-        Form.Hide()
+        Form.DialogResult = DialogResult.OK
     End Sub
 
     Private Function ShowMessageBox(Request As MessageBoxRequest) As MessageBoxResponse
