@@ -29,6 +29,7 @@ Partial Class MainForm
         Me.ToolsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.XmlImportMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SettingMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.NotificationMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpRootMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.StatusStrip = New System.Windows.Forms.StatusStrip()
@@ -75,7 +76,7 @@ Partial Class MainForm
         '
         'ToolsMenuItem
         '
-        Me.ToolsMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.XmlImportMenuItem, Me.SettingMenuItem})
+        Me.ToolsMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.XmlImportMenuItem, Me.NotificationMenuItem, Me.SettingMenuItem})
         Me.ToolsMenuItem.Name = "ToolsMenuItem"
         Me.ToolsMenuItem.Size = New System.Drawing.Size(68, 20)
         Me.ToolsMenuItem.Text = "&Nástroje"
@@ -86,6 +87,12 @@ Partial Class MainForm
         Me.XmlImportMenuItem.Name = "XmlImportMenuItem"
         Me.XmlImportMenuItem.Size = New System.Drawing.Size(220, 22)
         Me.XmlImportMenuItem.Text = "Import objednávek z XML..."
+        '
+        'NotificationMenuItem
+        '
+        Me.NotificationMenuItem.Name = "NotificationMenuItem"
+        Me.NotificationMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.NotificationMenuItem.Text = "Upozornění..."
         '
         'SettingMenuItem
         '
@@ -260,6 +267,7 @@ Partial Class MainForm
     Private WithEvents ToolsMenuItem As ToolStripMenuItem
     Private WithEvents XmlImportMenuItem As ToolStripMenuItem
     Private WithEvents SettingMenuItem As ToolStripMenuItem
+    Private WithEvents NotificationMenuItem As ToolStripMenuItem
     Private WithEvents HelpRootMenuItem As ToolStripMenuItem
     Private WithEvents HelpMenuItem As ToolStripMenuItem
     Private WithEvents StatusStrip As StatusStrip
