@@ -66,6 +66,7 @@ Class PrintingHandler
     ''' </summary>
     Private Sub PrintDocument_PrintPage(sender As Object, e As PrintPageEventArgs) Handles PrintDocument.PrintPage
         Dim Page = PageQueue.Dequeue()
+        PrintGraphics.Prepare(e.Graphics)
 
         For Each Item In Page.Image
             PrintImage(e, Item)

@@ -440,6 +440,7 @@ Namespace Platform.Drawing.Legacy
         ''' <param name="e"></param>
         ''' <remarks></remarks>
         Private Shared Sub Document_PrintPage(sender As Object, e As Printing.PrintPageEventArgs) Handles FormDocument.PrintPage
+            PrintGraphics.Prepare(e.Graphics)
 
             ' Translate, then rotate. With the default prepend order, a point (x, y) is drawn at
             ' (PaperWidth - y, x), so the layout is turned a quarter turn and shifted back onto
@@ -709,7 +710,7 @@ Namespace Platform.Drawing.Legacy
             ' The height available below this block: paper height minus the block top minus the
             ' row offset, with the row computed as in Document_PrintPage. PaperHeight 1100, Top
             ' 50, slot 4, ItemsX 3 and NextY 100 give 950.
-            Dim LineHeight As Integer = PaperHeight - Top - ((ItemCount + PrintFrom) \ ItemsX * NextY)
+            Dim LineHeight As Integer = PaperHeight - Top - (((ItemCount + PrintFrom) \ ItemsX) * NextY)
 
             m = Regex.Match(Item, "dispersion=[0-9]+(\.[0-9]+)?")
             If m.Success Then
@@ -1196,6 +1197,7 @@ Namespace Platform.Drawing.Legacy
         ''' <param name="e"></param>
         ''' <remarks></remarks>
         Private Shared Sub InvoiceDocument_PrintPage(sender As Object, e As Printing.PrintPageEventArgs) Handles InvoiceDocument.PrintPage
+            PrintGraphics.Prepare(e.Graphics)
             ' The page tree is built here, after PrintingItem is set, so text elements that
             ' resolve in their constructors pick up the current item. Building a fresh tree for
             ' each page also keeps Expand offsets from piling up.
@@ -1314,6 +1316,7 @@ Namespace Platform.Drawing.Legacy
 
 #Region "printDocument1_PrintPage"
         Private Shared Sub printDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles GridDocument.PrintPage
+            PrintGraphics.Prepare(e.Graphics)
             Try
                 ' Set the left margin and the top margin of the printout.
                 ' In this procedure, you determine whether more pages are 
@@ -1333,8 +1336,9 @@ Namespace Platform.Drawing.Legacy
                         ' at the right.
                         iTempColWidth = CInt(Math.Floor(CDbl(GridColumn.Width) * (CDbl(e.MarginBounds.Width) / CDbl(iTotalWidth))))
                         ' Overwritten for each column, so the header height in use is the last
-                        ' column's measured height plus 11.
-                        iHeaderHeight = CInt(Fix(e.Graphics.MeasureString(GridColumn.HeaderText, GridColumn.InheritedStyle.Font, iTempColWidth).Height)) + 11
+                        ' column's measured height plus 11. The header cell's style: Mono leaves
+                        ' the font and colour of a column's own InheritedStyle empty.
+                        iHeaderHeight = CInt(Fix(e.Graphics.MeasureString(GridColumn.HeaderText, GridColumn.HeaderCell.InheritedStyle.Font, iTempColWidth).Height)) + 11
 
                         ' Save width and height of headers
                         arrColumnLefts.Add(Left)
@@ -1377,7 +1381,7 @@ Namespace Platform.Drawing.Legacy
                             For Each GridColumn As DataGridViewColumn In MyDataGridView.Columns
                                 e.Graphics.FillRectangle(New SolidBrush(System.Drawing.Color.LightGray), New Rectangle(CInt(arrColumnLefts(iCount)), Top, CInt(arrColumnWidths(iCount)), iHeaderHeight))
                                 e.Graphics.DrawRectangle(Pens.Black, New Rectangle(CInt(arrColumnLefts(iCount)), Top, CInt(arrColumnWidths(iCount)), iHeaderHeight))
-                                e.Graphics.DrawString(GridColumn.HeaderText, GridColumn.InheritedStyle.Font, New SolidBrush(GridColumn.InheritedStyle.ForeColor), New RectangleF(CInt(arrColumnLefts(iCount)), Top, CInt(arrColumnWidths(iCount)), iHeaderHeight), strFormat)
+                                e.Graphics.DrawString(GridColumn.HeaderText, GridColumn.HeaderCell.InheritedStyle.Font, New SolidBrush(GridColumn.HeaderCell.InheritedStyle.ForeColor), New RectangleF(CInt(arrColumnLefts(iCount)), Top, CInt(arrColumnWidths(iCount)), iHeaderHeight), strFormat)
                                 iCount += 1
                             Next
                             ' The header is drawn once per page, with the first row that fits.
