@@ -163,35 +163,78 @@ Public Class ListsTests
     End Sub
 
     ''' <summary>
-    ''' A template printed to the PDF printer of CUPS (printer-driver-cups-pdf: queue "PDF", its
-    ''' files in RALVARO_PDF_DIR, else ~/PDF): the PDF's page holds the template's resolved text.
+    ''' Runs Print, accepting any print dialog it opens, and gives the text of the PDF that the PDF
+    ''' printer of CUPS (printer-driver-cups-pdf: queue "PDF", the default, its files in
+    ''' RALVARO_PDF_DIR, else ~/PDF) wrote for it.
+    ''' </summary>
+    Private Shared Function PrintedText(Print As Action) As String
+        Dim Folder = If(Environment.GetEnvironmentVariable("RALVARO_PDF_DIR"), IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF"))
+        Dim Before = If(IO.Directory.Exists(Folder), IO.Directory.GetFiles(Folder, "*.pdf"), {})
+        TestDatabase.CloseWindows(Print, Sub(Window) Window.DialogResult = DialogResult.OK)
+
+        Dim Pdf As String = Nothing
+        For Attempt = 1 To 100
+            Pdf = If(IO.Directory.Exists(Folder), IO.Directory.GetFiles(Folder, "*.pdf").Except(Before).FirstOrDefault(), Nothing)
+            If Pdf IsNot Nothing Then Exit For
+            Threading.Thread.Sleep(200)
+        Next
+        Threading.Thread.Sleep(500)
+        Using Process = Diagnostics.Process.Start(New ProcessStartInfo("pdftotext", """" & Pdf & """ -") With {.RedirectStandardOutput = True, .UseShellExecute = False})
+            Return Process.StandardOutput.ReadToEnd()
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' The page holds the template's resolved text.
     ''' </summary>
     <Fact>
     Public Sub TemplatePrintsToThePdfPrinter()
-        Dim Folder = If(Environment.GetEnvironmentVariable("RALVARO_PDF_DIR"), IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF"))
-        Dim Before = If(IO.Directory.Exists(Folder), IO.Directory.GetFiles(Folder, "*.pdf"), {})
         Using DB As New RalvaroContext
             Try
                 Dim Sell = NewSell(DB, "test-print")
-                Dim Template As New DocumentTemplate With {.Version = 2, .Title = "Tisk", .Content = "<page size=""2100,2970"" fontsize=""12""><text position=""100,100"" value=""Tisk objednavky [id]"" /></page>"}
+                Dim Template As New DocumentTemplate With {.Version = 2, .Title = "Tisk", .Content = "<page size=""827,1169"" fontsize=""12""><text position=""100,100"" value=""Tisk objednavky [id]"" /></page>"}
                 Dim Document As New PrintDocument With {.DocumentName = "ralvaro-test"}
                 Document.PrinterSettings.PrinterName = "PDF"
-                Call New Platform.Drawing.PrintingHandler(DB).Execute(Document, {Sell}, Template)
 
-                Dim Pdf As String = Nothing
-                For Attempt = 1 To 100
-                    Pdf = If(IO.Directory.Exists(Folder), IO.Directory.GetFiles(Folder, "*.pdf").Except(Before).FirstOrDefault(), Nothing)
-                    If Pdf IsNot Nothing Then Exit For
-                    Threading.Thread.Sleep(200)
-                Next
-                Threading.Thread.Sleep(500)
-                Using Process = Diagnostics.Process.Start(New ProcessStartInfo("pdftotext", """" & Pdf & """ -") With {.RedirectStandardOutput = True, .UseShellExecute = False})
-                    Assert.Contains("Tisk objednavky " & Sell.Id, Process.StandardOutput.ReadToEnd())
-                End Using
+                Assert.Contains("Tisk objednavky " & Sell.Id, PrintedText(Sub() Call New Platform.Drawing.PrintingHandler(DB).Execute(Document, {Sell}, Template)))
             Finally
                 RemoveSells(DB)
             End Try
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' Templates before version 2 (0: text blocks, 1: the older XML) go to the legacy printer and
+    ''' its print dialog.
+    ''' </summary>
+    <Theory>
+    <InlineData(0, "[general]" & vbCrLf & "size=12" & vbCrLf & vbCrLf & "[id]" & vbCrLf & "sufix= objednavky" & vbCrLf & "left=100" & vbCrLf & "top=100" & vbCrLf & vbCrLf)>
+    <InlineData(1, "<page scope=""sell"" size=""827,1169""><text position=""100,100"" size=""400,30"" value=""[id] objednavky"" /></page>")>
+    Public Sub LegacyTemplatePrintsToThePdfPrinter(Version As Short, Content As String)
+        Using DB As New RalvaroContext
+            Try
+                Dim Sell = NewSell(DB, "test-legacy")
+                Dim Template As New DocumentTemplate With {.Version = Version, .Scope = "sell", .Title = "Tisk", .OutputTitle = "", .Copies = 1, .Content = Content}
+
+                Assert.Contains(Sell.Id & " objednavky", PrintedText(Sub() Call New Platform.Drawing.PrintingController(DB).Execute(Sell, Template)))
+            Finally
+                RemoveSells(DB)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A grid's list print (Tisk seznamu): the header and the rows as they stand.
+    ''' </summary>
+    <Fact>
+    Public Sub GridListPrintsToThePdfPrinter()
+        Dim Grid As New DataGridView
+        Grid.Columns.Add("Id", "Cislo")
+        Grid.Rows.Add("Radek seznamu")
+
+        Dim Text = PrintedText(Sub() Platform.Drawing.Legacy.LegacyPrintController.DataGrid(Grid, "Vypis objednavek"))
+        Assert.Contains("Cislo", Text)
+        Assert.Contains("Radek seznamu", Text)
     End Sub
 
 End Class
