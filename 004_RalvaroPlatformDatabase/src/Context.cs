@@ -153,6 +153,12 @@ namespace Ralvaro.Platform.Database
                 case "servis_customer_bulk": return CustomerServisBulk;
                 case "servis_dealer": return DealerServis;
                 case "servis_dealer_bulk": return DealerServisBulk;
+                case "shop_aukro_account": return IntegrationAukroAccount;
+                case "shop_aukro_deal": return IntegrationAukroDeal;
+                case "shop_aukro_item": return IntegrationAukroItem;
+                case "shop_aukro_offer": return IntegrationAukroOffer;
+                case "shop_aukro_shipment_template": return IntegrationAukroShipmentTemplate;
+                case "shop_aukro_template": return IntegrationAukroTemplate;
 
                 default: return base.GetDBSet(ViewName);
             }

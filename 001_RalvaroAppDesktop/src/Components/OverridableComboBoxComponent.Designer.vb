@@ -23,7 +23,7 @@ Partial Class OverridableComboBoxComponent
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.ComboBox = New ExtendedComboBox()
+        Me.ComboBox = New Controls.ExtendedComboBox()
         Me.OverrideButton = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
@@ -65,7 +65,7 @@ Partial Class OverridableComboBoxComponent
 
     End Sub
 
-    Private WithEvents ComboBox As ExtendedComboBox
+    Private WithEvents ComboBox As Controls.ExtendedComboBox
     Private WithEvents OverrideButton As System.Windows.Forms.Button
 
 End Class

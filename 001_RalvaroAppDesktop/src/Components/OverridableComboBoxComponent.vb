@@ -32,7 +32,7 @@ Friend Class OverridableComboBoxComponent
     Private Sub ComboBox_Validated(sender As Object, e As EventArgs) Handles ComboBox.Validated
         ' Raised on Validated rather than on selection change, so listeners get the value only
         ' once focus leaves the combo box.
-        RaiseEvent ValueChanged(Me, DirectCast(DirectCast(sender, ExtendedComboBox).SelectedItem, ViewModels.ComboBoxItemViewModel))
+        RaiseEvent ValueChanged(Me, DirectCast(DirectCast(sender, Controls.ExtendedComboBox).SelectedItem, ViewModels.ComboBoxItemViewModel))
     End Sub
 
     Private Sub OverrideButton_Click(sender As Object, e As EventArgs) Handles OverrideButton.Click

@@ -28,6 +28,7 @@ Partial Class MainForm
         Me.ExitMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.XmlImportMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AukroCategoryMappingMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpRootMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.StatusStrip = New System.Windows.Forms.StatusStrip()
@@ -74,7 +75,7 @@ Partial Class MainForm
         '
         'ToolsMenuItem
         '
-        Me.ToolsMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.XmlImportMenuItem})
+        Me.ToolsMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.XmlImportMenuItem, Me.AukroCategoryMappingMenuItem})
         Me.ToolsMenuItem.Name = "ToolsMenuItem"
         Me.ToolsMenuItem.Size = New System.Drawing.Size(68, 20)
         Me.ToolsMenuItem.Text = "&Nástroje"
@@ -85,6 +86,12 @@ Partial Class MainForm
         Me.XmlImportMenuItem.Name = "XmlImportMenuItem"
         Me.XmlImportMenuItem.Size = New System.Drawing.Size(220, 22)
         Me.XmlImportMenuItem.Text = "Import objednávek z XML..."
+        '
+        'AukroCategoryMappingMenuItem
+        '
+        Me.AukroCategoryMappingMenuItem.Name = "AukroCategoryMappingMenuItem"
+        Me.AukroCategoryMappingMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.AukroCategoryMappingMenuItem.Text = "Mapování kategorií Aukro.cz..."
         '
         'HelpRootMenuItem
         '
@@ -247,6 +254,7 @@ Partial Class MainForm
 
     End Sub
     Private WithEvents MainMenu As MenuStrip
+    Private WithEvents AukroCategoryMappingMenuItem As ToolStripMenuItem
     Private WithEvents FileMenuItem As ToolStripMenuItem
     Private WithEvents ExitMenuItem As ToolStripMenuItem
     Private WithEvents ToolsMenuItem As ToolStripMenuItem

@@ -37,6 +37,7 @@ Friend Class MainForm
         If ViewModel.AssemblyViewEnabled Then Views.Add("assembly")
         If ViewModel.ServisViewEnabled Then Views.AddRange({"servis_customer", "servis_customer_bulk", "servis_dealer", "servis_dealer_bulk"})
         If ViewModel.IntegrationAukroViewEnabled Then Views.AddRange({"shop_aukro_item", "integration_aukro_offer", "shop_aukro_deal"})
+        AukroCategoryMappingMenuItem.Visible = ViewModel.IntegrationAukroViewEnabled
 
         ' The list shows each view's own name from the database.
         Using DB As New RalvaroContext
@@ -174,6 +175,15 @@ Friend Class MainForm
         If Controller.CurrentViewName IsNot Nothing Then
             Controller.Refresh()
         End If
+    End Sub
+
+    ''' <summary>
+    ''' The mapping of the shop's categories to Aukro categories; kept only on OK.
+    ''' </summary>
+    Private Sub AukroCategoryMappingMenuItem_Click(sender As Object, e As EventArgs) Handles AukroCategoryMappingMenuItem.Click
+        Using DB As New RalvaroContext, MappingController As New IntegrationAukroCategoryMappingFormController(DB)
+            If MappingController.ShowDialog() = DialogResult.OK Then DB.SaveChanges()
+        End Using
     End Sub
 
     Private Sub HelpMenuItem_Click(sender As Object, e As EventArgs) Handles HelpMenuItem.Click

@@ -76,7 +76,7 @@ Namespace Controllers.Form
             Setting = DB.Setting.First
             Configuration = JsonConvert.DeserializeObject(Of AukroConfiguration)(Setting.IntegrationAukroConfiguration)
         End Sub
-        Protected Overrides Function CreateForm() As IForm(Of OfferViewModel)
+        Protected Overrides Function CreateForm() As Forms.IForm(Of OfferViewModel)
             ' An Id of 0 marks an offer that has not been saved yet.
             Dim OfferForm As New IntegrationAukroOfferForm() With {
                 .Database = DB,

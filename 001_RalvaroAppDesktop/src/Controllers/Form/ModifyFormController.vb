@@ -10,7 +10,7 @@ Namespace Controllers.Form
     Public Class ModifyFormController
         Implements WinFormToolkit.IFormController(Of IntegrationAukroOfferModificationInstruction), IDisposable
 
-        Public ReadOnly Property Model As IntegrationAukroOfferModificationInstruction = New IntegrationAukroOfferModificationInstruction Implements WinFormToolkit.IFormController(Of IntegrationAukroOfferModificationInstruction).Model
+        Public ReadOnly Property Model As IntegrationAukroOfferModificationInstruction = New IntegrationAukroOfferModificationInstruction
         Public ReadOnly Property DB As Context
 
         Public Sub New(DB As Context)
@@ -20,7 +20,7 @@ Namespace Controllers.Form
         ''' <summary>
         ''' Returns Model only on OK. Any other result returns Nothing.
         ''' </summary>
-        Public Overloads Function ShowDialog() As IntegrationAukroOfferModificationInstruction
+        Public Overloads Function ShowDialog() As IntegrationAukroOfferModificationInstruction Implements WinFormToolkit.IFormController(Of IntegrationAukroOfferModificationInstruction).ShowDialog
             Using Session As New ModifyForm
                 Session.AccountCollection = DB.IntegrationAukroAccount.ToList
                 AddHandler Session.CategoryClicked, AddressOf Form_CategoryClicked

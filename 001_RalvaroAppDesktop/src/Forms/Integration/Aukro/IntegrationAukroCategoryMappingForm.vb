@@ -2,12 +2,12 @@ Imports WinFormToolkit
 
 Namespace Forms.Integration.Aukro
 Public Class IntegrationAukroCategoryMappingForm
-    Implements IForm(Of IEnumerable(Of ListViewItem))
+    Implements WinFormToolkit.IForm(Of IEnumerable(Of ListViewItem))
 
     Public Event ItemSelected(Sender As IntegrationAukroCategoryMappingForm, ViewModel As ListViewItem)
     Public Event RemoveClicked(Sender As IntegrationAukroCategoryMappingForm, ViewModel As ListViewItem)
 
-    Public Overloads Function ShowDialog(ViewModel As IEnumerable(Of Windows.Forms.ListViewItem)) As System.Windows.Forms.DialogResult Implements IForm(Of IEnumerable(Of ListViewItem)).ShowDialog
+    Public Overloads Function ShowDialog(ViewModel As IEnumerable(Of Windows.Forms.ListViewItem)) As System.Windows.Forms.DialogResult Implements WinFormToolkit.IForm(Of IEnumerable(Of ListViewItem)).ShowDialog
 
         ' Items are appended to any already in the list.
         Me.CategoryListView.Items.AddRange(ViewModel.ToArray)

@@ -55,7 +55,7 @@ Friend Class ItemForm
     ''' Double-clicking a row opens the same deal as the button.
     ''' </summary>
     Private Sub tsbEdit_Click(sender As Object, e As EventArgs) Handles tsbEdit.Click, BGV.CellMouseDoubleClick
-        EditRelatedForm("shop_aukro_deal", Me.Database, BGV)
+        BasicGridViewHelper.EditRelatedForm("shop_aukro_deal", Me.Database, BGV)
     End Sub
 
     Private Sub tsbDescription_Click(sender As Object, e As EventArgs) Handles tsbDescription.Click
