@@ -128,6 +128,7 @@ Module Common
             Case "category_param_value" : Return New frmParameterValue
             Case "shop_aukro_account" : Return New Forms.Shop.Aukro.AccountForm
             Case "shop_aukro_deal" : Return New Forms.Shop.Aukro.DealForm
+            Case "shop_aukro_item" : Return New Forms.Shop.Aukro.ItemForm
             Case "shop_aukro_item_description" : Return New Forms.Shop.Aukro.ItemDescriptionForm
             Case "shop_aukro_shipment_template_shipment" : Return New Forms.Shop.Aukro.ShipmentUsageForm
             Case "shop_aukro_template" : Return New Forms.Shop.Aukro.TemplateForm

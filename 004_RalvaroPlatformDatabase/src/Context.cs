@@ -158,6 +158,7 @@ namespace Ralvaro.Platform.Database
                 case "shop_aukro_item": return IntegrationAukroItem;
                 case "shop_aukro_offer": return IntegrationAukroOffer;
                 case "shop_aukro_shipment_template": return IntegrationAukroShipmentTemplate;
+                case "shop_aukro_shipment_template_shipment": return IntegrationAukroShipmentTemplateShipment;
                 case "shop_aukro_template": return IntegrationAukroTemplate;
 
                 default: return base.GetDBSet(ViewName);

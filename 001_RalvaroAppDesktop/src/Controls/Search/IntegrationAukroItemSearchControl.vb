@@ -48,7 +48,7 @@ Friend Class IntegrationAukroItemSearchControl
             ' The selection is set only after DataSource, because assigning DataSource replaces
             ' the items and the selection.
             Me.AccountComboBox.SelectedItem = .SelectedAccount
-            Me.StatusComboBox.DataSource = .StatusCollection
+            Me.StatusComboBox.DataSource = .StatusCollection.ToList
             Me.StatusComboBox.SelectedItem = .SelectedStatus
             ' With no ID the box is left empty, which saves back as Nothing.
             Me.IdTextBox.Text = If(.Id Is Nothing, String.Empty, .Id.Value.ToString)
