@@ -97,7 +97,8 @@ Public Class SingleTaskPerformer
         If e.Error IsNot Nothing AndAlso Not TypeOf e.Error Is CancelException Then
             MessageBox.Show(e.Error.Message, "Chyba", MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         End If
-        Form.Hide()
+        ' Ends the modal wait window; under Mono, hiding it left the window below it disabled.
+        Form.DialogResult = DialogResult.OK
     End Sub
 
     Private Function ShowMessageBox(Request As MessageBoxRequest) As MessageBoxResponse

@@ -18,7 +18,7 @@ Friend Class OverridableComboBoxComponent
     ''' newly bound list.
     ''' </summary>
     Public Sub SetViewModel(ViewModel As ViewModels.OverridableComboBoxComponentViewModel) Implements IComponent(Of ViewModels.OverridableComboBoxComponentViewModel).SetViewModel
-        Me.ComboBox.DataSource = ViewModel.ItemCollection
+        Me.ComboBox.DataSource = ViewModel.ItemCollection.ToList
         Me.ComboBox.Enabled = ViewModel.Enabled
         ' The button is shown only when the view model supplies one. Its Enabled flag picks the
         ' icon and does not disable the button.

@@ -72,14 +72,14 @@ Partial Class IntegrationAukroOfferPropertyComponent
         '
         Me.QuantityNumericUpDown.Location = New System.Drawing.Point(150, 54)
         Me.QuantityNumericUpDown.Maximum = New Decimal(New Integer() {999, 0, 0, 0})
-        Me.QuantityNumericUpDown.Size = New System.Drawing.Size(80, 20)
+        Me.QuantityNumericUpDown.Size = New System.Drawing.Size(64, 20)
         Me.QuantityNumericUpDown.Name = "QuantityNumericUpDown"
         Me.QuantityNumericUpDown.TabIndex = 4
         '
         'StockQuantityCheckBox
         '
         Me.StockQuantityCheckBox.AutoSize = True
-        Me.StockQuantityCheckBox.Location = New System.Drawing.Point(236, 55)
+        Me.StockQuantityCheckBox.Location = New System.Drawing.Point(220, 55)
         Me.StockQuantityCheckBox.Text = "Podle skladu"
         Me.StockQuantityCheckBox.Name = "StockQuantityCheckBox"
         Me.StockQuantityCheckBox.TabIndex = 5
