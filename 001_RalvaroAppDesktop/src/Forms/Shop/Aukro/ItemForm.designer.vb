@@ -105,6 +105,7 @@ Partial Class ItemForm
         '
         Me.lblName.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.lblName.AutoSize = True
         Me.lblName.Location = New System.Drawing.Point(124, 8)
         Me.lblName.Name = "lblName"
         Me.lblName.Size = New System.Drawing.Size(377, 13)
