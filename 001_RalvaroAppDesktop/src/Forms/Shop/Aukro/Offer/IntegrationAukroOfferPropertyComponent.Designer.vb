@@ -57,7 +57,7 @@ Partial Class IntegrationAukroOfferPropertyComponent
         Me.IterationTypeComboBox.Enabled = False
         Me.IterationTypeComboBox.Items.AddRange(New Object() {"Počáteční množství", "Zbývající množství"})
         Me.IterationTypeComboBox.Location = New System.Drawing.Point(150, 27)
-        Me.IterationTypeComboBox.Size = New System.Drawing.Size(170, 21)
+        Me.IterationTypeComboBox.Size = New System.Drawing.Size(160, 21)
         Me.IterationTypeComboBox.Name = "IterationTypeComboBox"
         Me.IterationTypeComboBox.TabIndex = 2
         '
@@ -72,14 +72,14 @@ Partial Class IntegrationAukroOfferPropertyComponent
         '
         Me.QuantityNumericUpDown.Location = New System.Drawing.Point(150, 54)
         Me.QuantityNumericUpDown.Maximum = New Decimal(New Integer() {999, 0, 0, 0})
-        Me.QuantityNumericUpDown.Size = New System.Drawing.Size(64, 20)
+        Me.QuantityNumericUpDown.Size = New System.Drawing.Size(50, 20)
         Me.QuantityNumericUpDown.Name = "QuantityNumericUpDown"
         Me.QuantityNumericUpDown.TabIndex = 4
         '
         'StockQuantityCheckBox
         '
         Me.StockQuantityCheckBox.AutoSize = True
-        Me.StockQuantityCheckBox.Location = New System.Drawing.Point(220, 55)
+        Me.StockQuantityCheckBox.Location = New System.Drawing.Point(206, 55)
         Me.StockQuantityCheckBox.Text = "Podle skladu"
         Me.StockQuantityCheckBox.Name = "StockQuantityCheckBox"
         Me.StockQuantityCheckBox.TabIndex = 5
