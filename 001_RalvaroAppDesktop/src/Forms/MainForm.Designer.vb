@@ -29,6 +29,7 @@ Partial Class MainForm
         Me.ToolsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.XmlImportMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AukroCategoryMappingMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.NotificationMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpRootMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.StatusStrip = New System.Windows.Forms.StatusStrip()
@@ -75,7 +76,7 @@ Partial Class MainForm
         '
         'ToolsMenuItem
         '
-        Me.ToolsMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.XmlImportMenuItem, Me.AukroCategoryMappingMenuItem})
+        Me.ToolsMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.XmlImportMenuItem, Me.AukroCategoryMappingMenuItem, Me.NotificationMenuItem})
         Me.ToolsMenuItem.Name = "ToolsMenuItem"
         Me.ToolsMenuItem.Size = New System.Drawing.Size(68, 20)
         Me.ToolsMenuItem.Text = "&Nástroje"
@@ -92,6 +93,11 @@ Partial Class MainForm
         Me.AukroCategoryMappingMenuItem.Name = "AukroCategoryMappingMenuItem"
         Me.AukroCategoryMappingMenuItem.Size = New System.Drawing.Size(220, 22)
         Me.AukroCategoryMappingMenuItem.Text = "Mapování kategorií Aukro.cz..."
+        'NotificationMenuItem
+        '
+        Me.NotificationMenuItem.Name = "NotificationMenuItem"
+        Me.NotificationMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.NotificationMenuItem.Text = "Upozornění..."
         '
         'HelpRootMenuItem
         '
@@ -259,6 +265,7 @@ Partial Class MainForm
     Private WithEvents ExitMenuItem As ToolStripMenuItem
     Private WithEvents ToolsMenuItem As ToolStripMenuItem
     Private WithEvents XmlImportMenuItem As ToolStripMenuItem
+    Private WithEvents NotificationMenuItem As ToolStripMenuItem
     Private WithEvents HelpRootMenuItem As ToolStripMenuItem
     Private WithEvents HelpMenuItem As ToolStripMenuItem
     Private WithEvents StatusStrip As StatusStrip
