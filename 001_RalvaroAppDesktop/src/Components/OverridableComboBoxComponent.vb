@@ -18,7 +18,7 @@ Friend Class OverridableComboBoxComponent
     ''' newly bound list.
     ''' </summary>
     Public Sub SetViewModel(ViewModel As ViewModels.OverridableComboBoxComponentViewModel) Implements IComponent(Of ViewModels.OverridableComboBoxComponentViewModel).SetViewModel
-        Me.ComboBox.DataSource = ViewModel.ItemCollection
+        Me.ComboBox.DataSource = ViewModel.ItemCollection.ToList
         Me.ComboBox.Enabled = ViewModel.Enabled
         ' The button is shown only when the view model supplies one. Its Enabled flag picks the
         ' icon and does not disable the button.
@@ -32,7 +32,7 @@ Friend Class OverridableComboBoxComponent
     Private Sub ComboBox_Validated(sender As Object, e As EventArgs) Handles ComboBox.Validated
         ' Raised on Validated rather than on selection change, so listeners get the value only
         ' once focus leaves the combo box.
-        RaiseEvent ValueChanged(Me, DirectCast(DirectCast(sender, ExtendedComboBox).SelectedItem, ViewModels.ComboBoxItemViewModel))
+        RaiseEvent ValueChanged(Me, DirectCast(DirectCast(sender, Controls.ExtendedComboBox).SelectedItem, ViewModels.ComboBoxItemViewModel))
     End Sub
 
     Private Sub OverrideButton_Click(sender As Object, e As EventArgs) Handles OverrideButton.Click

@@ -29,6 +29,7 @@ Partial Class MainForm
         Me.ToolsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.XmlImportMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SettingMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AukroCategoryMappingMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.NotificationMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpRootMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -76,7 +77,7 @@ Partial Class MainForm
         '
         'ToolsMenuItem
         '
-        Me.ToolsMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.XmlImportMenuItem, Me.NotificationMenuItem, Me.SettingMenuItem})
+        Me.ToolsMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.XmlImportMenuItem, Me.AukroCategoryMappingMenuItem, Me.NotificationMenuItem, Me.SettingMenuItem})
         Me.ToolsMenuItem.Name = "ToolsMenuItem"
         Me.ToolsMenuItem.Size = New System.Drawing.Size(68, 20)
         Me.ToolsMenuItem.Text = "&Nástroje"
@@ -88,6 +89,11 @@ Partial Class MainForm
         Me.XmlImportMenuItem.Size = New System.Drawing.Size(220, 22)
         Me.XmlImportMenuItem.Text = "Import objednávek z XML..."
         '
+        'AukroCategoryMappingMenuItem
+        '
+        Me.AukroCategoryMappingMenuItem.Name = "AukroCategoryMappingMenuItem"
+        Me.AukroCategoryMappingMenuItem.Size = New System.Drawing.Size(220, 22)
+        Me.AukroCategoryMappingMenuItem.Text = "Mapování kategorií Aukro.cz..."
         'NotificationMenuItem
         '
         Me.NotificationMenuItem.Name = "NotificationMenuItem"
@@ -262,6 +268,7 @@ Partial Class MainForm
 
     End Sub
     Private WithEvents MainMenu As MenuStrip
+    Private WithEvents AukroCategoryMappingMenuItem As ToolStripMenuItem
     Private WithEvents FileMenuItem As ToolStripMenuItem
     Private WithEvents ExitMenuItem As ToolStripMenuItem
     Private WithEvents ToolsMenuItem As ToolStripMenuItem
