@@ -17,6 +17,7 @@ Module Common
         {"buy|buy_item", "ItemCollection"},
         {"buy_item|buy_item_configuration", "ConfigurationCollection"},
         {"buy_item|shop_aukro_deal", "IntegrationAukroDealCollection"},
+        {"category|category_param", "ParameterCollection"},
         {"parcel|parcel_unit", "Units"},
         {"product|buy_item", "BuyItemCollection"},
         {"product|product_parcel", "ParcelCollection"},
@@ -130,6 +131,9 @@ Module Common
         Select Case EntityType
             Case "bank_account" : Return New Forms.BankAccountForm
             Case "category_param_value" : Return New frmParameterValue
+            Case "shop_aukro_account" : Return New Forms.Shop.Aukro.AccountForm
+            Case "shop_aukro_deal" : Return New Forms.Shop.Aukro.DealForm
+            Case "shop_aukro_item" : Return New Forms.Shop.Aukro.ItemForm
             Case "shop_aukro_item_description" : Return New Forms.Shop.Aukro.ItemDescriptionForm
             Case "shop_aukro_shipment_template_shipment" : Return New Forms.Shop.Aukro.ShipmentUsageForm
             Case "shop_aukro_template" : Return New Forms.Shop.Aukro.TemplateForm
@@ -137,6 +141,10 @@ Module Common
             Case "servis_customer_status" : Return New Forms.Servis.CustomerStatusForm
             Case "servis_dealer" : Return New Forms.Servis.DealerForm
             Case "servis_dealer_status" : Return New Forms.Servis.DealerStatusForm
+            Case "category" : Return New Forms.CategoryForm
+            Case "order_payment" : Return New Forms.Sell.DeliveryForm
+            Case "shop_aukro_shipment_template" : Return New Forms.Shop.Aukro.ShipmentTemplateForm
+            Case "template_print" : Return New Forms.Template.DocumentTemplateForm
         End Select
 
         Return Nothing

@@ -140,6 +140,11 @@ namespace Ralvaro.Platform.Database
         {
             switch (ViewName)
             {
+                case "buy_status": return BuyStatus;
+                case "category": return Category;
+                case "order_payment": return PaymentType;
+                case "sell_status": return SellStatus;
+                case "template_print": return DocumentTemplate;
                 case "buy": return Buy;
                 case "buy_item": return BuyItem;
                 case "customer": return Customer;
@@ -155,6 +160,13 @@ namespace Ralvaro.Platform.Database
                 case "servis_customer_bulk": return CustomerServisBulk;
                 case "servis_dealer": return DealerServis;
                 case "servis_dealer_bulk": return DealerServisBulk;
+                case "shop_aukro_account": return IntegrationAukroAccount;
+                case "shop_aukro_deal": return IntegrationAukroDeal;
+                case "shop_aukro_item": return IntegrationAukroItem;
+                case "shop_aukro_offer": return IntegrationAukroOffer;
+                case "shop_aukro_shipment_template": return IntegrationAukroShipmentTemplate;
+                case "shop_aukro_shipment_template_shipment": return IntegrationAukroShipmentTemplateShipment;
+                case "shop_aukro_template": return IntegrationAukroTemplate;
 
                 default: return base.GetDBSet(ViewName);
             }

@@ -7,8 +7,8 @@ Friend Class SellPanel
     Private DB As RalvaroContext
 
     ' Each combo has its own BindingSource, so picking a status in one does not move the other.
-    Private PrePayBS As New BindingSource
-    Private PostPayBS As New BindingSource
+    Private WithEvents PrePayBS As New BindingSource
+    Private WithEvents PostPayBS As New BindingSource
     Private TemplateEmailBS As New BindingSource
 
     ''' <summary>
@@ -28,29 +28,31 @@ Friend Class SellPanel
         PostPayBS.Sort = "Sequence ASC"
         cbOrderCompletePostpay.DataSource = PostPayBS
 
-        TemplateEmailBS.DataSource = DB.TemplateEmail.ToList
+        TemplateEmailBS.DataSource = DB.TemplateEmail.Local.ToBindingList
         TemplateEmailBS.Sort = "Sequence ASC"
         cbOrderCompleteTemplateEmail.DataSource = TemplateEmailBS
 
-        ' Checking the box enables the template combo, which SaveData reads.
         ckbCompleteSendMail.Checked = DB.Setting.First.EmailTemplateOrderComplete IsNot Nothing
 
+        ' Bound, so a value holds also when the panel is never shown (its combos fill only then).
         cbOrderCompletePrePay.DataBindings.Add(New Binding("SelectedItem", SettingBS, "OrderStatusCompletePrePay", True))
         cbOrderCompletePostpay.DataBindings.Add(New Binding("SelectedItem", SettingBS, "OrderStatusCompletePostPay", True))
+        cbOrderCompleteTemplateEmail.DataBindings.Add(New Binding("SelectedItem", SettingBS, "EmailTemplateOrderComplete", True))
         ckbCompleteParcel.DataBindings.Add(New Binding("Checked", SettingBS, "OrderCompleteParcel", True))
-
-        If DB.Setting.First.EmailTemplateOrderComplete IsNot Nothing Then
-            cbOrderCompleteTemplateEmail.SelectedItem = DB.Setting.First.EmailTemplateOrderComplete
-        End If
     End Sub
 
     Public Sub SaveData()
         ' An unchecked box clears the stored template.
-        If cbOrderCompleteTemplateEmail.Enabled Then
-            DB.Setting.First.EmailTemplateOrderComplete = cbOrderCompleteTemplateEmail.SelectedItem
-        Else
-            DB.Setting.First.EmailTemplateOrderComplete = Nothing
-        End If
+        If Not ckbCompleteSendMail.Checked Then DB.Setting.First.EmailTemplateOrderComplete = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' A status added or moved in the list resets the combos, so they show the stored status again.
+    ''' </summary>
+    Private Sub StatusBS_ListChanged(sender As Object, e As ComponentModel.ListChangedEventArgs) Handles PrePayBS.ListChanged, PostPayBS.ListChanged
+        For Each Combo In {cbOrderCompletePrePay, cbOrderCompletePostpay}
+            If Combo.DataBindings.Count > 0 Then Combo.DataBindings(0).ReadValue()
+        Next
     End Sub
 
     Private Sub ckbCompleteSendMail_CheckedChanged(sender As Object, e As EventArgs) Handles ckbCompleteSendMail.CheckedChanged
