@@ -9,7 +9,7 @@ Namespace Adapters
       Return New ViewModels.Parcel.UnitViewModel With {
         .Code = Model.Code,
         .ProductParcelTitle = If(Model.ProductParcel IsNot Nothing, Model.ProductParcel.Title, String.Empty),
-        .ProductTitle = If(Model.ProductParcel IsNot Nothing, Model.ProductParcel.Product.GetTitle, String.Empty),
+        .ProductTitle = If(Model.ProductParcel IsNot Nothing, DirectCast(Model.ProductParcel.Product, Ralvaro.Platform.Database.Product).GetTitle, String.Empty),
         .Size = New ViewModels.SizeViewModel With {
           .Width = Model.SizeWidth,
           .Height = Model.SizeHeight,

@@ -40,7 +40,7 @@ Namespace Controllers.Form
             End Set
         End Property
 
-        Protected Overrides Function CreateForm() As IForm(Of ParcelViewModel)
+        Protected Overrides Function CreateForm() As Forms.IForm(Of ParcelViewModel)
             Dim Form = New ParcelForm With {
                 .DB = DB
             }
@@ -223,7 +223,7 @@ Namespace Controllers.Form
         ''' </summary>
         Private Function GetParcelCarrierViewModelCollection() As IEnumerable(Of ComboBoxItemViewModel)
             Dim Result = New List(Of ComboBoxItemViewModel)
-            For Each Model In DB.ParcelCarrier.ToList
+            For Each Model As ParcelCarrier In DB.ParcelCarrier.ToList
                 If Not CarrierViewModelMapper.HasViewModel(Model) Then
                     CarrierViewModelMapper.SetViewModel(Model, New ComboBoxItemViewModel With {
                         .Value = Model.Title
@@ -239,7 +239,7 @@ Namespace Controllers.Form
         ''' </summary>
         Private Function GetParcelTypeViewModelCollection() As IEnumerable(Of ComboBoxItemViewModel)
             Dim Result = New List(Of ComboBoxItemViewModel)
-            For Each Model In DB.ParcelType.ToList
+            For Each Model As ParcelType In DB.ParcelType.ToList
                 If Not TypeViewModelMapper.HasViewModel(Model) Then
                     TypeViewModelMapper.SetViewModel(Model, New ComboBoxItemViewModel With {
                         .Value = Model.Title
