@@ -18,6 +18,7 @@ Namespace Forms
         Protected ReadOnly MainToolBar As New ToolStrip With {.Dock = DockStyle.None}
         Private ReadOnly ToolStripContainer As New ToolStripContainer With {.Dock = DockStyle.Fill}
         Private WithEvents Grid As New BasicGridView With {
+            .Name = "Grid",
             .Dock = DockStyle.Fill,
             .ReadOnly = True,
             .AllowUserToAddRows = False,
@@ -54,6 +55,8 @@ Namespace Forms
                     ToolStripContainer.TopToolStripPanel.Controls.Add(Value.ToolBar)
                 End If
                 ToolStripContainer.TopToolStripPanel.Controls.Add(MainToolBar)
+                ' Mono's panel lays the strips one over the other; beside, the window's own buttons show.
+                If Value.ToolBar IsNot Nothing Then MainToolBar.Location = New Point(Value.ToolBar.PreferredSize.Width, 0)
             End Set
         End Property
 

@@ -41,11 +41,11 @@ Friend Class SellCollectionFormController
     ''' after a refresh.
     ''' </summary>
     Protected Overrides Function GetModel() As ICollection(Of Ralvaro.Platform.Database.Sell)
-        Return Me.Source().SellCollection
+        Return Me.Source.SellCollection
     End Function
 
     Private Sub ToolBar_AddRequest(Sender As Object, E As EventArgs) Handles ToolBar.AddRequest
-        CreateController.Create(Me.Source())
+        CreateController.Create(Me.Source)
     End Sub
 
     Private Sub ToolBar_EditRequest(Sender As Object, E As EventArgs) Handles ToolBar.EditRequest
