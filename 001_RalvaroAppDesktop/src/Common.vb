@@ -81,11 +81,13 @@ Module Common
     End Sub
 
     ''' <summary>
-    ''' Unlike unassigning, the related entity is also deleted in the context.
+    ''' Unlike unassigning, the related entity is also deleted in the context; one never saved
+    ''' (e.g. a new unit of a new parcel) is only dropped.
     ''' </summary>
     Public Sub RemoveRelatedEntity(EntityType As String, RelatedEntityType As String, Entity As Object, RelatedEntity As Object, DB As Ralvaro.Model.Context)
         GetRelatedEntities(EntityType, RelatedEntityType, Entity).Remove(RelatedEntity)
-        DB.Entry(RelatedEntity).State = EntityState.Deleted
+        Dim Entry = DB.Entry(RelatedEntity)
+        Entry.State = If(Entry.State = EntityState.Added OrElse Entry.State = EntityState.Detached, EntityState.Detached, EntityState.Deleted)
     End Sub
 
     ''' <summary>

@@ -43,6 +43,9 @@ Public Class ParcelTests
                                                                                                                UnitForm.ValidateChildren()
                                                                                                                UnitForm.tsbOK.PerformClick()
                                                                                                            End Sub)
+                                          ' A unit added and removed again before saving is only dropped.
+                                          Answer(Of ParcelUnitForm)(AddressOf Form.AddUnitButton.PerformClick, Sub(UnitForm) UnitForm.tsbOK.PerformClick())
+                                          Form.RemoveUnitButton.PerformClick()
                                           Assert.Equal(2, Form.UnitGridView.Rows.Count)
                                           Form.tsbOK.PerformClick()
                                       End Sub)
@@ -62,6 +65,41 @@ Public Class ParcelTests
     End Sub
 
     ''' <summary>
+    ''' The parcel card prints its label through a parcel template to the PDF printer of CUPS (its
+    ''' files in RALVARO_PDF_DIR, else ~/PDF).
+    ''' </summary>
+    <Fact>
+    Public Sub PrintsTheLabelFromTheParcelCard()
+        Dim Id = NewParcel()
+        Dim Folder = If(Environment.GetEnvironmentVariable("RALVARO_PDF_DIR"), Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF"))
+        Dim Before = If(Directory.Exists(Folder), Directory.GetFiles(Folder, "*.pdf"), {})
+        Using DB As New RalvaroContext
+            DB.Database.ExecuteSqlCommand("INSERT INTO document_template (Scope, Title, OutputTitle, Content, Collated, Sequence, Copies, Version, IsCollection, HasDateRange, Enabled) VALUES ('parcel', 'Štítek zásilky', '', @p0, 0, 0, 1, 2, 0, 0, 1)",
+                                          "<page size=""1000,600"" fontsize=""12""><text position=""50,50"" value=""Zasilka [id]"" /></page>")
+            Try
+                Respond(Sub() Call New Controllers.Form.ParcelFormController(DB).ShowDialog(DB.Parcel.Find(Id)), Sub(Form)
+                                                                                                                      Dim Card = DirectCast(Form, ParcelForm)
+                                                                                                                      Respond(AddressOf Card.tsbPrint.DropDownItems.Cast(Of ToolStripItem).Single(Function(x) x.Text = "Štítek zásilky").PerformClick, Sub(Dialog) Dialog.DialogResult = DialogResult.OK)
+                                                                                                                      Card.tsbCancel.PerformClick()
+                                                                                                                  End Sub)
+                Dim Pdf As String = Nothing
+                For Attempt = 1 To 100
+                    Pdf = If(Directory.Exists(Folder), Directory.GetFiles(Folder, "*.pdf").Except(Before).FirstOrDefault(), Nothing)
+                    If Pdf IsNot Nothing Then Exit For
+                    Threading.Thread.Sleep(200)
+                Next
+                Threading.Thread.Sleep(500)
+                Using Text = Diagnostics.Process.Start(New ProcessStartInfo("pdftotext", """" & Pdf & """ -") With {.RedirectStandardOutput = True, .UseShellExecute = False})
+                    Assert.Contains("Zasilka " & Id, Text.StandardOutput.ReadToEnd())
+                End Using
+            Finally
+                DB.Database.ExecuteSqlCommand("DELETE FROM document_template WHERE Scope = 'parcel' AND Title = 'Štítek zásilky'")
+                Delete(Id)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Each kind of the Czech Post file is a line per unit, PPL's a line per parcel ({0}: its number).
     ''' </summary>
     <Theory>
@@ -73,6 +111,7 @@ Public Class ParcelTests
     Public Sub ExportsTheCarrierFile(Menu As String, Kind As String, ParamArray Lines As String())
         Dim Id = NewParcel()
         ' A folder of its own: the save dialog lists the folder it opens in.
+        Dim Previous = TestDatabase.Settings.FileDialogPath
         TestDatabase.Settings.FileDialogPath = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "ralvaro-parcel-tests-" & Guid.NewGuid().ToString("N"))).FullName
         Dim File = Path.Combine(TestDatabase.Settings.FileDialogPath, "export.csv")
         Try
@@ -89,6 +128,7 @@ Public Class ParcelTests
         Finally
             Delete(Id)
             Directory.Delete(Path.GetDirectoryName(File), True)
+            TestDatabase.Settings.FileDialogPath = Previous
         End Try
     End Sub
 

@@ -407,7 +407,7 @@ Namespace Controllers.Form
 
         Private Sub Form_PrintRequest(ByVal Sender As ParcelForm, ByVal IdTemplate As Integer)
             ' Single throws if no document template has this Id.
-            Dim Template = DB.Template.OfType(Of DocumentTemplate).Single(Function(x) x.Id = IdTemplate)
+            Dim Template = DB.DocumentTemplate.Single(Function(x) x.Id = IdTemplate)
             ' Pending changes are stored before the view is copied into the model. The view's
             ' values then reach printing only through the in-memory model.
             DB.StoreChanges()
