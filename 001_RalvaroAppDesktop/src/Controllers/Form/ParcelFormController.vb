@@ -40,7 +40,7 @@ Namespace Controllers.Form
             End Set
         End Property
 
-        Protected Overrides Function CreateForm() As IForm(Of ParcelViewModel)
+        Protected Overrides Function CreateForm() As Forms.IForm(Of ParcelViewModel)
             Dim Form = New ParcelForm With {
                 .DB = DB
             }
@@ -223,7 +223,7 @@ Namespace Controllers.Form
         ''' </summary>
         Private Function GetParcelCarrierViewModelCollection() As IEnumerable(Of ComboBoxItemViewModel)
             Dim Result = New List(Of ComboBoxItemViewModel)
-            For Each Model In DB.ParcelCarrier.ToList
+            For Each Model As ParcelCarrier In DB.ParcelCarrier.ToList
                 If Not CarrierViewModelMapper.HasViewModel(Model) Then
                     CarrierViewModelMapper.SetViewModel(Model, New ComboBoxItemViewModel With {
                         .Value = Model.Title
@@ -239,7 +239,7 @@ Namespace Controllers.Form
         ''' </summary>
         Private Function GetParcelTypeViewModelCollection() As IEnumerable(Of ComboBoxItemViewModel)
             Dim Result = New List(Of ComboBoxItemViewModel)
-            For Each Model In DB.ParcelType.ToList
+            For Each Model As ParcelType In DB.ParcelType.ToList
                 If Not TypeViewModelMapper.HasViewModel(Model) Then
                     TypeViewModelMapper.SetViewModel(Model, New ComboBoxItemViewModel With {
                         .Value = Model.Title
@@ -407,7 +407,7 @@ Namespace Controllers.Form
 
         Private Sub Form_PrintRequest(ByVal Sender As ParcelForm, ByVal IdTemplate As Integer)
             ' Single throws if no document template has this Id.
-            Dim Template = DB.Template.OfType(Of DocumentTemplate).Single(Function(x) x.Id = IdTemplate)
+            Dim Template = DB.DocumentTemplate.Single(Function(x) x.Id = IdTemplate)
             ' Pending changes are stored before the view is copied into the model. The view's
             ' values then reach printing only through the in-memory model.
             DB.StoreChanges()
