@@ -52,7 +52,7 @@ Namespace Controllers.Form
                         My.Settings.DBPassword = Account.Password
                         My.Settings.DBDatabase = Account.Database
                         My.Settings.Save()
-                        ' OK is set only after Save, so a SignIn result means the database login
+                        ' OK is set only after Save, so a Success result means the database login
                         ' is already stored.
                         Sender.DialogResult = DialogResult.OK
                     End If
