@@ -150,11 +150,15 @@ Public Class SellTests
 
     ''' <summary>
     ''' An Excel template lists the sheet's columns; the XML export goes through the chosen XSLT.
+    ''' Both save dialogs open in a folder of the test's own: Mono's dialog fails to draw the list of a
+    ''' crowded folder such as the temp folder, and the failure, unhandled, closes every window.
     ''' </summary>
     <Fact>
     Public Sub ExportsXlsAndXml()
         Dim Id = NewSell()
-        Dim Xls = IO.Path.GetTempFileName() & ".xlsx", Xml = IO.Path.GetTempFileName() & ".xml"
+        Dim Folder = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "ralvaro-sell-tests-" & Guid.NewGuid().ToString("N"))).FullName
+        Dim Xls = IO.Path.Combine(Folder, "export.xlsx"), Xml = IO.Path.Combine(Folder, "export.xml")
+        Dim Previous = TestDatabase.Settings.FileDialogPath, PreviousDialogFolder As String = Nothing
         Dim Templates As New List(Of Integer)
         Try
             Using DB As New RalvaroContext
@@ -162,6 +166,8 @@ Public Class SellTests
                 Templates.Add(Insert(DB, "INSERT INTO template (Scope, Title, Content, HasDateRange) VALUES ('sell', @p0, @p1, 0)", "Seznam", "<xsl:stylesheet version=""1.0"" xmlns:xsl=""http://www.w3.org/1999/XSL/Transform""><xsl:template match=""/""><orders><xsl:for-each select=""ralvaro/sell""><order id=""{id}""><xsl:value-of select=""items/item/title"" /></order></xsl:for-each></orders></xsl:template></xsl:stylesheet>"))
                 DB.Database.ExecuteSqlCommand("INSERT INTO template_xslt (Id) VALUES (@p0)", Templates(1))
             End Using
+            PreviousDialogFolder = TestDatabase.OpenFileDialogsIn(Folder)
+            TestDatabase.Settings.FileDialogPath = Folder
             WithGrid({Id}, Sub(Bar)
                                Respond(Sub() Click(Bar, "XLS..."), Sub(Form) If TypeOf Form Is frmSelectListSpecification Then Pick(Form, "Excel") Else SaveAs(Form, Xls))
                                Respond(Sub() Click(Bar, "XML..."), Sub(Form)
@@ -183,8 +189,9 @@ Public Class SellTests
             For Each Row In Templates
                 DeleteTemplate(Row)
             Next
-            IO.File.Delete(Xls)
-            IO.File.Delete(Xml)
+            IO.Directory.Delete(Folder, True)
+            TestDatabase.Settings.FileDialogPath = Previous
+            If PreviousDialogFolder IsNot Nothing Then TestDatabase.OpenFileDialogsIn(PreviousDialogFolder)
         End Try
     End Sub
 
