@@ -146,11 +146,15 @@ Public Class BuyTests
     End Sub
 
     ''' <summary>
-    ''' Rows are paired with products by title; the file is picked in the open-file dialog.
+    ''' Rows are paired with products by title; the file is picked in the open-file dialog, which
+    ''' opens in a folder of the test's own (Mono's dialog fails to draw a crowded folder's list).
     ''' </summary>
     <Fact>
     Public Sub ImportsThreeItemsFromCsv()
-        Dim Path As String = System.IO.Path.GetTempFileName()
+        Dim Folder = Directory.CreateDirectory(System.IO.Path.Combine(System.IO.Path.GetTempPath(), "ralvaro-buy-tests-" & Guid.NewGuid().ToString("N"))).FullName
+        Dim Path As String = System.IO.Path.Combine(Folder, "items.csv")
+        Dim Previous = TestDatabase.Settings.FileDialogPath, PreviousDialogFolder = TestDatabase.OpenFileDialogsIn(Folder)
+        TestDatabase.Settings.FileDialogPath = Folder
         Try
             Dim Product = SeedBuy("Myš T4", 1).IdProduct
             File.WriteAllText(Path, "CODE;TITLE;QUANTITY;PRICE" & vbLf & "T4-1;Myš T4;3;450" & vbLf & "T4-2;Kabel T4;10;89" & vbLf & "T4-3;Adaptér T4;1;199" & vbLf)
@@ -169,7 +173,9 @@ Public Class BuyTests
                 Assert.Single(Items.Select(Function(x) x.IdBuy).Distinct())
             End Using
         Finally
-            File.Delete(Path)
+            Directory.Delete(Folder, True)
+            TestDatabase.Settings.FileDialogPath = Previous
+            TestDatabase.OpenFileDialogsIn(PreviousDialogFolder)
             Clean("Myš T4")
             Clean("Kabel T4")
             Clean("Adaptér T4")

@@ -111,7 +111,7 @@ Public Class ParcelTests
     Public Sub ExportsTheCarrierFile(Menu As String, Kind As String, ParamArray Lines As String())
         Dim Id = NewParcel()
         ' A folder of its own: the save dialog lists the folder it opens in.
-        Dim Previous = TestDatabase.Settings.FileDialogPath
+        Dim Previous = TestDatabase.Settings.FileDialogPath, PreviousDialogFolder = TestDatabase.OpenFileDialogsIn(Nothing)
         TestDatabase.Settings.FileDialogPath = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "ralvaro-parcel-tests-" & Guid.NewGuid().ToString("N"))).FullName
         Dim File = Path.Combine(TestDatabase.Settings.FileDialogPath, "export.csv")
         Try
@@ -129,6 +129,7 @@ Public Class ParcelTests
             Delete(Id)
             Directory.Delete(Path.GetDirectoryName(File), True)
             TestDatabase.Settings.FileDialogPath = Previous
+            TestDatabase.OpenFileDialogsIn(PreviousDialogFolder)
         End Try
     End Sub
 

@@ -191,7 +191,7 @@ Public Class SellTests
             Next
             IO.Directory.Delete(Folder, True)
             TestDatabase.Settings.FileDialogPath = Previous
-            If PreviousDialogFolder IsNot Nothing Then TestDatabase.OpenFileDialogsIn(PreviousDialogFolder)
+            TestDatabase.OpenFileDialogsIn(PreviousDialogFolder)
         End Try
     End Sub
 

@@ -49,12 +49,12 @@ Module TestDatabase
     ''' Mono's file dialogs without a folder of their own open in the folder the last one saved in,
     ''' which Mono keeps for all the user's processes (~/.mono/mwf_config); where that folder is gone
     ''' (a test's deleted temp folder) they open in a missing Desktop folder and refuse to save. The
-    ''' next such dialog opens in Folder; the result is the folder they opened in before.
+    ''' next such dialog opens in Folder (where given); the result is the folder they opened in before.
     ''' </summary>
     Public Function OpenFileDialogsIn(Folder As String) As String
         Dim Config = GetType(Form).Assembly.GetType("System.Windows.Forms.MWFConfig")
         OpenFileDialogsIn = Config.GetMethod("GetValue").Invoke(Nothing, {"FileDialog", "LastFolder"})
-        Config.GetMethod("SetValue").Invoke(Nothing, {"FileDialog", "LastFolder", Folder})
+        If Folder IsNot Nothing Then Config.GetMethod("SetValue").Invoke(Nothing, {"FileDialog", "LastFolder", Folder})
     End Function
 
 End Module
