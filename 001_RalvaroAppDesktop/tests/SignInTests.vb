@@ -74,9 +74,10 @@ Public Class SignInTests
     ''' <summary>
     ''' Runs Show while a timer hands each new window to Handle once; a message box is noted by its
     ''' caption and answered with Answer (closed without one), then the dialog it came over is closed.
+    ''' Windows open before (one a failed test left open) are not Show's.
     ''' </summary>
     Private Function Drive(Of T)(Show As Func(Of T), Optional Handle As Action(Of Form) = Nothing, Optional Answer As String = Nothing) As T
-        Dim Seen As New HashSet(Of Form)
+        Dim Seen As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
         Using Timer As New Timer With {.Interval = 200}
             AddHandler Timer.Tick, Sub()
                                        For Each Window In Application.OpenForms.Cast(Of Form)().Where(AddressOf Seen.Add).ToList()
