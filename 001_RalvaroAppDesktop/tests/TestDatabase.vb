@@ -27,13 +27,15 @@ Module TestDatabase
 
     ''' <summary>
     ''' Runs Action, which shows a modal window; each window that opens is noted by its type name
-    ''' and closed, after Inspect has looked at it.
+    ''' and closed, after Inspect has looked at it. Windows open before (one a failed test left open)
+    ''' are not the Action's.
     ''' </summary>
     Public Function CloseWindows(Action As Action, Optional Inspect As Action(Of Form) = Nothing) As List(Of String)
         Dim Seen As New List(Of String)
+        Dim Before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
         Using Timer As New Timer With {.Interval = 300}
             AddHandler Timer.Tick, Sub()
-                                       For Each Window As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       For Each Window As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) Not Before.Contains(x)).ToList()
                                            Seen.Add(Window.GetType().Name)
                                            Inspect?.Invoke(Window)
                                            Window.Close()
@@ -43,6 +45,18 @@ Module TestDatabase
             Action.Invoke()
         End Using
         Return Seen
+    End Function
+
+    ''' <summary>
+    ''' Mono's file dialogs without a folder of their own open in the folder the last one saved in,
+    ''' which Mono keeps for all the user's processes (~/.mono/mwf_config); where that folder is gone
+    ''' (a test's deleted temp folder) they open in a missing Desktop folder and refuse to save. The
+    ''' next such dialog opens in Folder (where given); the result is the folder they opened in before.
+    ''' </summary>
+    Public Function OpenFileDialogsIn(Folder As String) As String
+        Dim Config = GetType(Form).Assembly.GetType("System.Windows.Forms.MWFConfig")
+        OpenFileDialogsIn = Config.GetMethod("GetValue").Invoke(Nothing, {"FileDialog", "LastFolder"})
+        If Folder IsNot Nothing Then Config.GetMethod("SetValue").Invoke(Nothing, {"FileDialog", "LastFolder", Folder})
     End Function
 
 End Module
