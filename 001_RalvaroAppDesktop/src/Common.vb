@@ -28,6 +28,7 @@ Module Common
         {"sell|payment", "PaymentCollection"},
         {"sell|sell_item", "ItemCollection"},
         {"sell_item|order_item_configuration", "ConfigurationCollection"},
+        {"sell_item|product_serial_usage", "UnitCollection"},
         {"sell_item|shop_aukro_deal", "IntegrationAukroDealCollection"},
         {"servis_customer|parcel", "ParcelCollection"},
         {"servis_customer|product_serial_usage_item_in", "ProductSerialUsageIn"},
@@ -80,8 +81,13 @@ Module Common
         Return CallByName(Entity, RelatedCollection(EntityType & "|" & RelatedEntityType), CallType.Get)
     End Function
 
+    ''' <summary>
+    ''' An entity the context already joined to Entity (e.g. when its dialog added a VAT row for it)
+    ''' is not added twice.
+    ''' </summary>
     Public Sub AddRelatedEntity(EntityType As String, RelatedEntityType As String, Entity As Object, RelatedEntity As Object)
-        GetRelatedEntities(EntityType, RelatedEntityType, Entity).Add(RelatedEntity)
+        Dim Related As Object = GetRelatedEntities(EntityType, RelatedEntityType, Entity)
+        If Not Related.Contains(RelatedEntity) Then Related.Add(RelatedEntity)
     End Sub
 
     ''' <summary>

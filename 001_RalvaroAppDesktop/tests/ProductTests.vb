@@ -145,6 +145,40 @@ Public Class ProductTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The card's buys and sells tab lists the product's sell items with their order and customer.
+    ''' </summary>
+    <Fact>
+    Public Sub ListsTheProductsSellsOnItsCard()
+        Dim Id = NewProduct("ZP-S", "Kolo", 1D)
+        Dim Sell As Integer
+        Using DB As New RalvaroContext
+            Dim NewSell = New Factories.SellFactory().Create(DB)
+            NewSell.InvName = "Jan"
+            NewSell.InvSurname = "Novák"
+            Dim Item = DB.SellItem.Create()
+            Item.Load("product", DB.Product.Find(Id), DB)
+            NewSell.ItemCollection.Add(Item)
+            DB.Sell.Add(NewSell)
+            DB.SaveChanges()
+            Sell = NewSell.Id
+        End Using
+        Try
+            Dim Listed As String() = Nothing
+            Answer(Of ProductForm)(Sub() Call New ProductModifyController().ShowDialog({Id}), Sub(Form)
+                                                                                             Form.TabControl.SelectedTab = Form.SalesTabPage
+                                                                                             Listed = Form.SalesPanel.SellDGV.Rows.Cast(Of DataGridViewRow)().Select(Function(x) $"{x.Cells("IdSell").Value} {x.Cells("Customer").Value}").ToArray()
+                                                                                             Form.tsbCancel.PerformClick()
+                                                                                         End Sub)
+            Assert.Equal({$"{Sell} Jan Novák"}, Listed)
+        Finally
+            Using DB As New RalvaroContext
+                DB.Database.ExecuteSqlCommand("DELETE FROM sell_item_vat WHERE Id IN (SELECT Id FROM sell_item WHERE IdSell = @p0); DELETE FROM sell WHERE Id = @p0", Sell)
+            End Using
+            Delete(Id)
+        End Try
+    End Sub
+
     Private Shared Sub Fill(Form As ProductForm, Title As String, Price As Decimal)
         Form.TitleTextBox.Text = Title
         DirectCast(Form.DetailPanel.Controls.Find("PriceTextBox", True).Single(), Controls.DecimalTextBox).Value = Price

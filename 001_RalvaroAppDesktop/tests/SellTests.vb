@@ -285,6 +285,56 @@ Public Class SellTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' An item of a product kept by serial numbers opens in the unit dialog; the unit picked there
+    ''' from the stock is saved with the item in place of a piece without a serial number.
+    ''' </summary>
+    <Fact>
+    Public Sub SavesAUnitItemWithItsUnits()
+        Dim Id = NewSell()
+        Dim Product As Integer
+        Using DB As New RalvaroContext
+            Dim NewProduct = New Factories.ProductFactory().Create(DB)
+            NewProduct.AllowUnit = True
+            DB.Product.Add(NewProduct)
+            DB.SaveChanges()
+            Product = NewProduct.Id
+            Dim Unit = Insert(DB, "INSERT INTO product_unit (Value, Grade, ProductId) VALUES ('SN-1', 0, @p0)", Product)
+            Dim BuyItem = Insert(DB, "INSERT INTO buy_item (IdProduct, Title, Price, Quantity, Date, Sequence) VALUES (@p0, 'Kolo', 100, 0, NOW(), 1)", Product)
+            DB.Database.ExecuteSqlCommand("INSERT INTO buy_item_unit (BuyItemId, ProductUnitId) VALUES (@p0, @p1)", BuyItem, Unit)
+        End Using
+        Try
+            Using DB As New RalvaroContext
+                Dim Item = New Factories.SellItemFactory().Create(DB.Product.Find(Product), DB)
+                Respond(Sub() Call New SellItemFormController(DB).Show(Item, SellItemFormController.SourceType.Sell), Sub(Form)
+                                                                                                                   If TypeOf Form Is Forms.Sell.ItemFormWithUnit Then
+                                                                                                                       ' After the tick: the pick of the unit is a window of its own.
+                                                                                                                       Form.BeginInvoke(Sub()
+                                                                                                                                            DirectCast(Form, Forms.Sell.ItemFormWithUnit).SerialPanel.AddButton.PerformClick()
+                                                                                                                                            DirectCast(Form, Forms.Sell.ItemFormWithUnit).tsbOK.PerformClick()
+                                                                                                                                        End Sub)
+                                                                                                                   ElseIf TypeOf Form Is SelectBasicForm Then
+                                                                                                                       DirectCast(Form, SelectBasicForm).tsbOK.PerformClick()
+                                                                                                                   Else
+                                                                                                                       Form.Close()
+                                                                                                                   End If
+                                                                                                               End Sub)
+                DB.Sell.Find(Id).ItemCollection.Add(Item)
+                DB.SaveChanges()
+            End Using
+            Using DB As New RalvaroContext
+                Dim Saved = DB.Sell.Find(Id).ItemCollection.Single(Function(x) x.IdProduct.GetValueOrDefault() = Product)
+                Assert.Equal({"SN-1"}, Saved.UnitCollection.Select(Function(x) x.ProductUnit.Value))
+                Assert.Equal(0S, Saved.QuantityWithoutUnit)
+            End Using
+        Finally
+            Delete(Id)
+            Using DB As New RalvaroContext
+                DB.Database.ExecuteSqlCommand("DELETE FROM buy_item WHERE IdProduct = @p0; DELETE FROM product_unit WHERE ProductId = @p0; DELETE FROM product WHERE Id = @p0", Product)
+            End Using
+        End Try
+    End Sub
+
     Private Shared Function NewSell(Optional Title As String = "Kolo") As Integer
         Using DB As New RalvaroContext
             Dim Sell = New Factories.SellFactory().Create(DB)

@@ -16,5 +16,10 @@ namespace Ralvaro.Platform.Database {
 		public virtual SellItem SellItem { get; set; }
 
         public virtual ProductUnit ProductUnit { get; set; }
+
+        // The unit's serial number and grade, for the grid of the item's units.
+        public string Value => ProductUnit.Value;
+
+        public string GradeName => ProductUnit.GradeName;
     }
 }

@@ -4,8 +4,9 @@ Imports Ralvaro.Platform.Database
 
 Namespace Controls
 ''' <summary>
-''' The serial numbers on one side of a record (the goods a service case receives or returns): the
-''' usages the record holds under ViewName, one per unit of the record's product. Each serial number
+''' The serial numbers on one side of a record (the goods a service case receives or returns, the
+''' units a sell item sells): the usages the record holds under ViewName, one per unit of the
+''' record's product. Each serial number
 ''' linked takes one piece off the record's count without a serial number (IQuantity by QuantityType),
 ''' and each one unlinked gives it back, so the total stays the same.
 ''' </summary>
@@ -38,8 +39,21 @@ Public Class SerialPanel
         SerialBGV.ViewProvider = New RalvaroViewProvider
         SerialBGV.ViewName = ViewName
         SerialBGV.AutoGenerateColumns = False
-        SerialBGV.DataSource = New BindingListView(Of ProductUnitUsage)(DirectCast(GetUsages(), IList))
+        LoadUsages()
         SerialBGV.LoadView()
+    End Sub
+
+    ''' <summary>
+    ''' A sell item keeps its units as SellItemUnit rows in a set, not a list: the grid gets a copy
+    ''' of them, made again after each change.
+    ''' </summary>
+    Private Sub LoadUsages()
+        Dim Usages As Object = GetUsages()
+        If TypeOf Usages Is IList Then
+            SerialBGV.DataSource = New BindingListView(Of ProductUnitUsage)(DirectCast(Usages, IList))
+        Else
+            SerialBGV.DataSource = New BindingListView(Of SellItemUnit)(DirectCast(Usages, IEnumerable(Of SellItemUnit)).ToList())
+        End If
     End Sub
 
     Public Sub SaveSerial()
@@ -64,17 +78,35 @@ Public Class SerialPanel
         If Unit Is Nothing Then Return
 
         ' One unit is linked once per side.
-        If DirectCast(GetUsages(), IEnumerable).OfType(Of ProductUnitUsage).Any(Function(x) x.ProductUnit Is Unit) Then
+        If DirectCast(GetUsages(), IEnumerable).Cast(Of Object).Any(Function(x) x.ProductUnit Is Unit) Then
             MessageBox.Show("Zvolené sériové číslo je již přiřazeno.", "Chyba", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return
         End If
 
-        Dim Usage As ProductUnitUsage = Form.Database.ProductUnitUsage.Create()
-        Usage.Load("product_serial", Unit, Form.Database)
+        Dim Usage As Object = NewUsage(Unit)
         Common.AddRelatedEntity(EntityType, SerialBGV.ViewName, Form.DataSource, Usage)
         If DirectCast(Form.DataSource, IQuantity).GetQuantity(QuantityType) > 0 Then ChangeQuantity(-1) Else Form.ResetBinding()
+        LoadUsages()
         Helpers.BasicGridViewHelper.SelectEntity(SerialBGV, Usage)
     End Sub
+
+    ''' <summary>
+    ''' The row linking Unit to the record: a usage of the unit, or for a sell item a SellItemUnit,
+    ''' added to the context as the order module adds them.
+    ''' </summary>
+    Private Function NewUsage(Unit As ProductUnit) As Object
+        If EntityType = "sell_item" Then
+            Dim ItemUnit As SellItemUnit = Form.Database.SellItemUnit.Create()
+            ItemUnit.SellItem = Form.DataSource
+            ItemUnit.ProductUnit = Unit
+            Form.Database.SellItemUnit.Add(ItemUnit)
+            Return ItemUnit
+        End If
+
+        Dim Usage As ProductUnitUsage = Form.Database.ProductUnitUsage.Create()
+        Usage.Load("product_serial", Unit, Form.Database)
+        Return Usage
+    End Function
 
     ''' <summary>
     ''' The unit of the typed serial number: the product's own, or a new one added to it.
@@ -102,7 +134,13 @@ Public Class SerialPanel
     Private Sub RemoveButton_Click(sender As Object, e As EventArgs) Handles RemoveButton.Click
         If SerialBGV.CurrentRow Is Nothing Then Return
 
-        Helpers.BasicGridViewHelper.RemoveRelated(EntityType, SerialBGV.ViewName, Form.DataSource, SerialBGV, Form.Database)
+        If EntityType = "sell_item" Then
+            ' A SellItemUnit is keyed by its item: removed from the context, it leaves the item too.
+            Form.Database.SellItemUnit.Remove(Helpers.BasicGridViewHelper.GetSelectedEntity(SerialBGV))
+        Else
+            Helpers.BasicGridViewHelper.RemoveRelated(EntityType, SerialBGV.ViewName, Form.DataSource, SerialBGV, Form.Database)
+        End If
+        LoadUsages()
         ChangeQuantity(1)
     End Sub
 

@@ -40,6 +40,8 @@ Partial Class ProductForm
         Me.DetailPanel = New Product.DetailPanel()
         Me.ImageTabPage = New System.Windows.Forms.TabPage()
         Me.ImagePanel = New Product.ImagePanel()
+        Me.SalesTabPage = New System.Windows.Forms.TabPage()
+        Me.SalesPanel = New Product.SalesPanel()
         Me.SerialTabPage = New System.Windows.Forms.TabPage()
         Me.SerialPanel = New Product.SerialPanel()
         Me.ServisTabPage = New System.Windows.Forms.TabPage()
@@ -55,6 +57,7 @@ Partial Class ProductForm
         Me.TabControl.SuspendLayout()
         Me.DetailTabPage.SuspendLayout()
         Me.ImageTabPage.SuspendLayout()
+        Me.SalesTabPage.SuspendLayout()
         Me.SerialTabPage.SuspendLayout()
         Me.ServisTabPage.SuspendLayout()
         Me.ConfigurationTabPage.SuspendLayout()
@@ -165,6 +168,7 @@ Partial Class ProductForm
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.TabControl.Controls.Add(Me.DetailTabPage)
         Me.TabControl.Controls.Add(Me.ImageTabPage)
+        Me.TabControl.Controls.Add(Me.SalesTabPage)
         Me.TabControl.Controls.Add(Me.SerialTabPage)
         Me.TabControl.Controls.Add(Me.ServisTabPage)
         Me.TabControl.Controls.Add(Me.ConfigurationTabPage)
@@ -213,6 +217,25 @@ Partial Class ProductForm
         Me.ImagePanel.Name = "ImagePanel"
         Me.ImagePanel.Size = New System.Drawing.Size(426, 568)
         Me.ImagePanel.TabIndex = 0
+        '
+        'SalesTabPage
+        '
+        Me.SalesTabPage.Controls.Add(Me.SalesPanel)
+        Me.SalesTabPage.Location = New System.Drawing.Point(4, 22)
+        Me.SalesTabPage.Name = "SalesTabPage"
+        Me.SalesTabPage.Padding = New System.Windows.Forms.Padding(3)
+        Me.SalesTabPage.Size = New System.Drawing.Size(432, 574)
+        Me.SalesTabPage.TabIndex = 7
+        Me.SalesTabPage.Text = "Nákupy a prodeje"
+        Me.SalesTabPage.UseVisualStyleBackColor = True
+        '
+        'SalesPanel
+        '
+        Me.SalesPanel.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SalesPanel.Location = New System.Drawing.Point(3, 3)
+        Me.SalesPanel.Name = "SalesPanel"
+        Me.SalesPanel.Size = New System.Drawing.Size(426, 568)
+        Me.SalesPanel.TabIndex = 0
         '
         'SerialTabPage
         '
@@ -328,6 +351,7 @@ Partial Class ProductForm
         Me.TabControl.ResumeLayout(False)
         Me.DetailTabPage.ResumeLayout(False)
         Me.ImageTabPage.ResumeLayout(False)
+        Me.SalesTabPage.ResumeLayout(False)
         Me.SerialTabPage.ResumeLayout(False)
         Me.ServisTabPage.ResumeLayout(False)
         Me.ConfigurationTabPage.ResumeLayout(False)
@@ -353,6 +377,8 @@ Partial Class ProductForm
     Friend WithEvents DetailPanel As Product.DetailPanel
     Friend WithEvents ImageTabPage As System.Windows.Forms.TabPage
     Friend WithEvents ImagePanel As Product.ImagePanel
+    Friend WithEvents SalesTabPage As System.Windows.Forms.TabPage
+    Friend WithEvents SalesPanel As Product.SalesPanel
     Friend WithEvents SerialTabPage As System.Windows.Forms.TabPage
     Friend WithEvents SerialPanel As Product.SerialPanel
     Friend WithEvents ServisTabPage As System.Windows.Forms.TabPage

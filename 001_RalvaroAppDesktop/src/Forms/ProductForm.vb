@@ -47,6 +47,7 @@ Friend Class ProductForm
         DetailPanel.LoadData(Entity, Database)
         DetailPanel.ReloadData()
         ImagePanel.LoadData(Entity, Database)
+        SalesPanel.LoadData(Entity, Database)
         SerialPanel.LoadData(Entity, Database)
         ServisPanel.LoadData(Entity, Database)
         ConfigurationPanel.LoadData(Entity, Database)
@@ -58,6 +59,7 @@ Friend Class ProductForm
     Private Sub Me_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         ' Only the grid layouts are kept here; the product is saved or reverted by the caller.
         ImagePanel.SaveData()
+        SalesPanel.SaveData()
         SerialPanel.SaveData()
         ServisPanel.SaveData()
         ConfigurationPanel.SaveData()
@@ -113,7 +115,7 @@ Friend Class ProductForm
         RaiseEvent DescriptionChanged(Me, e, DescriptionTextBox.Text)
     End Sub
 
-    Private Sub Panel_ReloadDetailRequest() Handles ServisPanel.ReloadDetailRequest
+    Private Sub Panel_ReloadDetailRequest() Handles ServisPanel.ReloadDetailRequest, SalesPanel.ReloadDetailRequest
         DetailPanel.ReloadData()
         SerialPanel.ReloadData()
     End Sub

@@ -1,8 +1,9 @@
 Namespace Controllers.Form
 
 	''' <summary>
-	''' Opens sell items in the dialog that fits their type: discounts in the discount dialog, all
-	''' others in the plain item dialog.
+	''' Opens sell items in the dialog that fits their type: discounts in the discount dialog, items
+	''' of a product kept by units (serial numbers) in the unit dialog, all others in the plain item
+	''' dialog.
 	''' </summary>
 	Friend Class SellItemFormController : Implements WinFormToolkit.IFormController(Of DialogResult, Ralvaro.Platform.Database.SellItem)
 
@@ -14,10 +15,12 @@ Namespace Controllers.Form
 
 		Private ReadOnly ItemFormController As Sell.ItemFormController
 		Private ReadOnly DiscountItemFormController As Sell.DiscountItemFormController
+		Private ReadOnly ItemWithUnitFormController As Sell.ItemWithUnitFormController
 
 		Public Sub New(ByVal DB As Ralvaro.Platform.Database.Context)
 			Me.ItemFormController = New Sell.ItemFormController(DB)
 			Me.DiscountItemFormController = New Sell.DiscountItemFormController(DB)
+			Me.ItemWithUnitFormController = New Sell.ItemWithUnitFormController(DB)
 		End Sub
 
 		Public Overloads Function ShowDialog(Model As Ralvaro.Platform.Database.SellItem) As DialogResult Implements WinFormToolkit.IFormController(Of DialogResult, Ralvaro.Platform.Database.SellItem).ShowDialog
@@ -26,6 +29,7 @@ Namespace Controllers.Form
 
 		Public Overloads Function Show(Model As Ralvaro.Platform.Database.SellItem, Source As SourceType) As DialogResult
 			If Model.Type = Ralvaro.Model.SellItemType.Discount Then Return DiscountItemFormController.Show(Model, Source)
+			If Model.Product IsNot Nothing AndAlso Model.Product.AllowUnit Then Return ItemWithUnitFormController.Show(Model, Source)
 			Return ItemFormController.ShowDialog(Model, Source)
 		End Function
 

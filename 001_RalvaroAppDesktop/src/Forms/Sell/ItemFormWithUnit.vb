@@ -26,6 +26,7 @@ Friend Class ItemFormWithUnit
         ' The Aukro button shows only when this item has at least one deal.
         tsbShopAukro.Visible = CType(Me.DataSource, SellItem).IntegrationAukroDealCollection.Any
         tsbParameter.Visible = False
+        PriceControl.LoadViewModel(ViewModel.Price)
         SerialPanel.LoadSerial(Me, False, "sell_item", "product_serial_usage", "product")
     End Sub
 

@@ -1,8 +1,10 @@
 Namespace ViewModels.Sell
 ''' <summary>
-''' Declares no members; instances carry no data beyond their type.
+''' The price the unit item form shows; the rest of the form is bound to the item itself.
 ''' </summary>
 Class ItemWithUnitViewModel
+
+    Property Price As PriceViewModel
 
 End Class
 End Namespace

@@ -74,7 +74,7 @@ Namespace Controllers.Form.Sell
             Return New ItemViewModel() With {
                 .Date = Model.Date,
                 .ParameterEnabled = False,
-                .Price = GetPriceViewModel(Model),
+                .Price = GetPriceViewModel(Model, DB),
                 .ProductEnabled = Setting.ProductEnabled AndAlso Model.Product IsNot Nothing AndAlso Source <> SellItemFormController.SourceType.Product,
                 .Quantity = Model.QuantityWithoutUnit,
                 .QuantityEnabled = Model.Type <> SellItemType.Postage,
@@ -85,7 +85,7 @@ Namespace Controllers.Form.Sell
             }
         End Function
 
-        Private Function GetPriceViewModel(Model As SellItem) As PriceViewModel
+        Friend Shared Function GetPriceViewModel(Model As SellItem, DB As Ralvaro.Platform.Database.Context) As PriceViewModel
             Dim Setting = My.Application.DefinitionRepository.Setting
 
             ' The editable value follows the stored VAT mode. With VAT excluded the form shows the

@@ -30,7 +30,7 @@ Friend Class ItemWithUnitFormController
     End Function
 
     Protected Overrides Function GetViewModel(Model As Ralvaro.Platform.Database.SellItem) As ViewModels.Sell.ItemWithUnitViewModel
-        Return New ViewModels.Sell.ItemWithUnitViewModel
+        Return New ViewModels.Sell.ItemWithUnitViewModel With {.Price = ItemFormController.GetPriceViewModel(Model, DB)}
     End Function
 
     Private Sub Form_ProductRequest(Sender As Forms.Sell.ItemFormWithUnit, e As EventArgs)
