@@ -76,7 +76,7 @@ Namespace Controllers.Form.Collection.Interim.Product
         End Function
 
         '=============================================================================='
-        Private Function GetViewModel(Model As BuyItemConfiguration) As HistoryRowViewModel
+        Private Overloads Function GetViewModel(Model As BuyItemConfiguration) As HistoryRowViewModel
             ' Date and Title come from the owning BuyItem, so it must be loaded.
             Dim ViewModel As New HistoryRowViewModel With {
                 .Id = Model.Id,
@@ -93,7 +93,7 @@ Namespace Controllers.Form.Collection.Interim.Product
         End Function
 
         '=============================================================================='
-        Private Function GetViewModel(Model As SellItemConfiguration) As HistoryRowViewModel
+        Private Overloads Function GetViewModel(Model As SellItemConfiguration) As HistoryRowViewModel
             Dim ViewModel As New HistoryRowViewModel With {
                 .Id = Model.Id,
                 .Date = Model.SellItem.Date,
