@@ -143,6 +143,8 @@ namespace Ralvaro.Platform.Database
                 case "buy": return Buy;
                 case "buy_item": return BuyItem;
                 case "customer": return Customer;
+                case "invoice": return Invoice;
+                case "payment": return Payment;
                 case "parcel": return Parcel;
                 case "product": return Product;
                 case "product_serial": return ParcelUnit;

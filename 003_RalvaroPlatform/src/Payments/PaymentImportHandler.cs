@@ -28,7 +28,8 @@ namespace Ralvaro.Platform
     /// <summary>
     /// Reads a bank statement in the Czech banks' GPC format (windows-1250, fixed columns) and
     /// builds a bank payment per incoming transaction (075 record, credit code 2). A transaction
-    /// whose document number is already stored is left out. Nothing is added to the context.
+    /// whose document number is already stored is left out. Nothing is added to the context; a
+    /// known account takes the new balance of the statement's header (074 record).
     /// </summary>
     public class PaymentImportHandler
     {
@@ -44,7 +45,20 @@ namespace Ralvaro.Platform
             var result = new PaymentImportResult();
             var accounts = context.Set<BankAccount>().ToList();
 
-            foreach (var line in File.ReadAllLines(command.Path, Encoding.GetEncoding(1250)).Where(x => x.StartsWith("075")).Select(x => x.PadRight(128)))
+            var lines = File.ReadAllLines(command.Path, Encoding.GetEncoding(1250)).Select(x => x.PadRight(128)).ToList();
+
+            // The statement header (074) gives the account's new balance, which the balance window
+            // shows; a known account takes it.
+            foreach (var line in lines.Where(x => x.StartsWith("074")))
+            {
+                var balanceAccount = accounts.FirstOrDefault(x => FormatAccount(x.Account) == FormatAccount(line.Substring(3, 16)));
+                if (balanceAccount != null)
+                {
+                    balanceAccount.Balance = decimal.Parse(line.Substring(60, 14), CultureInfo.InvariantCulture) / 100 * (line[74] == '-' ? -1 : 1);
+                }
+            }
+
+            foreach (var line in lines.Where(x => x.StartsWith("075")))
             {
                 var code = line.Substring(35, 13).Trim();
                 if (line[60] != '2' || (code.Length > 0 && context.BankPayment.Any(x => x.Code == code)))

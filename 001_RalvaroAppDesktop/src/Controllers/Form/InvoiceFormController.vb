@@ -111,9 +111,9 @@ Namespace Controllers.Form
 			Item.Invoice = Invoice
 			Return Item
 		End Function
-		Private Function GetViewModel(Items As IEnumerable(Of InvoiceItem)) As BindingList(Of App.Desktop.ViewModels.InvoiceItemRowViewModel)
+		Private Overloads Function GetViewModel(Items As IEnumerable(Of InvoiceItem)) As BindingList(Of App.Desktop.ViewModels.InvoiceItemRowViewModel)
 			Dim Output As New BindingList(Of App.Desktop.ViewModels.InvoiceItemRowViewModel)
-			For Each Model In Items
+			For Each Model As InvoiceItem In Items
 				Dim ViewModel As New App.Desktop.ViewModels.InvoiceItemRowViewModel() With {
 					.Price = Model.Price,
 					.Quantity = Model.Quantity,

@@ -163,7 +163,7 @@ Namespace Controllers.View
       CreateController.Create(Ralvaro.Model.InvoiceType.Credit)
     End Sub
 
-    Private ReadOnly ProductFactory As New ProductFactory()
+    Private ReadOnly InvoiceFactory As New InvoiceFactory()
 
     ''' <summary>
     ''' The copy is added and saved only when the form returns OK. A cancelled form leaves the
@@ -171,17 +171,17 @@ Namespace Controllers.View
     ''' </summary>
     Private Sub ToolBar_CopyButtonClicked(e As EventArgs)
       Using Db As New RalvaroContext
-        Dim Entity As Product = Helpers.AdvancedGridViewHelper.GetSelectedEntity(Of Product)("product", Db, Grid)
+        Dim Entity As Ralvaro.Platform.Database.Invoice = Helpers.AdvancedGridViewHelper.GetSelectedEntity(Of Ralvaro.Platform.Database.Invoice)("invoice", Db, Grid)
         If Entity IsNot Nothing Then
-          Dim FormController As New App.Desktop.Controllers.Form.ProductFormController(Db)
-          Dim CopyEntity As Product = ProductFactory.Create(Entity, Db)
+          Dim FormController As New App.Desktop.Controllers.Form.InvoiceFormController(Db)
+          Dim CopyEntity As Ralvaro.Platform.Database.Invoice = InvoiceFactory.CreateByInvoice(Ralvaro.Platform.InvoiceNumberHelper.ReserveIdentifier(Entity.IdPrefix, Db), Entity.Prefix, Entity, Db)
           If FormController.ShowDialog(CopyEntity) = DialogResult.OK Then
-            Db.Product.Add(CopyEntity)
-            Db.SaveChanges()
+            Db.Invoice.Add(CopyEntity)
+            Ralvaro.Platform.InvoiceNumberHelper.SaveChanges(Db)
             ' Refresh runs before selection so the saved copy's row is already in the grid when
             ' its Id is selected.
             RaiseEvent RefreshRequest(Me)
-            PrimaryKeySelector.SelectPrimaryKey(CopyEntity.Id)
+            PrimaryKeySelector.SelectPrimaryKey(New Object() {CopyEntity.Id, CopyEntity.IdPrefix})
           End If
         End If
       End Using

@@ -56,7 +56,7 @@ Friend Class PaymentViewController
         Dim Path As String = WinFormToolkit.Helper.OpenFile(New FileDialogQuery With
                                                            {
                                                                .Directory = My.Settings.FileDialogPath,
-                                                               .Type = FileType.All
+                                                               .Type = FileType.CBK
                                                            }
                                                            )
         If Path Is Nothing Then

@@ -8,11 +8,20 @@ Namespace Controllers.Form.Collection.Interim.Invoice
     Friend Class PaymentCollectionFormController
         Inherits Form.Collection.Interim.PaymentCollectionFormController(Of Ralvaro.Platform.Database.Invoice)
 
-        Private ReadOnly CreateController As New Controllers.Collection.Entity.Invoice.PaymentCreateHandler
+        Private ReadOnly CreateController As New Controllers.Collection.Entity.Invoice.PaymentCreateHandler(DB)
 
-        Private ReadOnly ModifyController As New Controllers.Collection.PaymentModifyHandler
+        Private ReadOnly ModifyController As New Controllers.Collection.PaymentModifyHandler(DB)
 
-        Private ReadOnly RemoveController As New Controllers.Collection.EntityRemoveHandler(Of Ralvaro.Platform.Database.Payment)
+        Private ReadOnly RemoveController As New Controllers.Collection.EntityRemoveHandler(Of Ralvaro.Platform.Database.Payment)(DB)
+
+        Public Sub New(DB As Ralvaro.Platform.Database.Context)
+            MyBase.New(DB)
+            AddHandler CreateController.RefreshRequest, AddressOf RefreshView
+            AddHandler CreateController.SelectRequest, AddressOf SelectEntity
+            AddHandler ModifyController.RefreshRequest, AddressOf RefreshView
+            AddHandler ModifyController.SelectRequest, AddressOf SelectEntity
+            AddHandler RemoveController.RefreshRequest, AddressOf RefreshView
+        End Sub
 
 #Region "Properties"
 
