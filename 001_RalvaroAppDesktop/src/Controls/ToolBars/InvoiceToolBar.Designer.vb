@@ -58,10 +58,8 @@ Partial Class InvoiceToolBar
         Me.ExportButton.Image = Global.Ralvaro.App.Desktop.My.Resources.Resources.export_16
         Me.ExportButton.Name = "ExportButton"
         Me.ExportButton.Text = "&Export"
-        Me.MoneyButton.Image = Global.Ralvaro.App.Desktop.My.Resources.Resources.money_s3.ToBitmap
         Me.MoneyButton.Name = "MoneyButton"
         Me.MoneyButton.Text = "Money S3 (XML)"
-        Me.FspButton.Image = Global.Ralvaro.App.Desktop.My.Resources.Resources.fsp2003.ToBitmap
         Me.FspButton.Name = "FspButton"
         Me.FspButton.Text = "FSP2003 (XML)"
         Me.XmlButton.Image = Global.Ralvaro.App.Desktop.My.Resources.Resources.export_xml_16
