@@ -1,0 +1,130 @@
+Imports Ralvaro.App.Desktop
+Imports Ralvaro.Platform.Database
+
+''' <summary>
+''' Payments (J15) through the payment list's toolbar: statement import, pairing by variable
+''' symbol and unpairing, the balance window.
+''' </summary>
+Public Class PaymentTests
+
+    Public Sub New()
+        TestDatabase.Use()
+    End Sub
+
+    ''' <summary>
+    ''' A GPC statement of the seeded account (123456789/0800): its header's new balance and one
+    ''' incoming transaction are taken, the outgoing one is left out.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportsTheIncomingPaymentsOfAStatement()
+        Dim Incoming = "1" & Date.Now.ToString("ddHHmmssfff") & "0", Outgoing = "2" & Incoming.Substring(1)
+        Dim Path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".gpc")
+        IO.File.WriteAllLines(Path, {
+            "074" & "0000000123456789" & "Hlavni ucet".PadRight(20) & "011224" & "00000000100000+" & "00000000350900+" & "00000000000000+" & "00000000250900+" & "001" & "151224" & Space(14),
+            Transaction(Incoming, "2", "000000250900", "0002024001"),
+            Transaction(Outgoing, "1", "000000010000", "0000000000")
+        }, Text.Encoding.GetEncoding(1250))
+        Try
+            Using Window As New Form, Grid As New DataGridControl With {.Dock = DockStyle.Fill}
+                Dim ToolBar = Dialogs.ListOf("payment", "Id = 0", Window, Grid)
+                Dialogs.Answer(AddressOf ToolBar.Items("ImportButton").PerformClick, Sub(Dialog) Dialogs.Choose(Dialog, Path))
+            End Using
+
+            Using DB As New RalvaroContext
+                Dim Payment = DB.BankPayment.Single(Function(x) x.Code = Incoming)
+                Assert.Equal({"2509.00", "2024001", "19-2000145399", "0800", "Kola s.r.o.", "1", "2024-12-15"},
+                             {Payment.Amount.ToString("f2", Globalization.CultureInfo.InvariantCulture), Payment.Variab, Payment.FromAccount, Payment.FromBank, Payment.FromName, CStr(Payment.IdAccount), Payment.Date.ToString("yyyy-MM-dd")})
+                Assert.False(DB.BankPayment.Any(Function(x) x.Code = Outgoing))
+                Assert.Equal(3509D, DB.BankAccount.Find(1S).Balance)
+            End Using
+        Finally
+            Using DB As New RalvaroContext
+                DeletePayments(DB, DB.BankPayment.Where(Function(x) x.Code = Incoming OrElse x.Code = Outgoing).Select(Function(x) x.Id).ToList())
+                DB.Database.ExecuteSqlCommand("UPDATE bank_account SET Balance = 0 WHERE Id = 1")
+            End Using
+            IO.File.Delete(Path)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Of two payments, the one whose variable symbol names an order goes to it, which then has
+    ''' the rest still to pay; the other stays unpaired. Unpairing takes the first back.
+    ''' </summary>
+    <Fact>
+    Public Sub PairsByVariableSymbolAndLeavesTheRestUnpaired()
+        Dim Variab = Date.Now.ToString("ddHHmmssf")
+        Using DB As New RalvaroContext
+            DB.Database.ExecuteSqlCommand("INSERT INTO sell (DateCreated, DateChanged, IdStatus, IdPayment, DeliveryTypeId, Identifier, Variab) VALUES (CURDATE(), NOW(), 1, 1, 1, 'test-pair', @p0)", Variab)
+            Dim SellId = DB.Sell.Single(Function(x) x.Variab = Variab).Id
+            DB.Database.ExecuteSqlCommand("INSERT INTO sell_item (IdSell, Type, Title, Price, Quantity, Date, Sequence) VALUES (@p0, 0, 'Kolo', 1000, 1, CURDATE(), 1)", SellId)
+            Dim Payments = {New BankPayment With {.Amount = 400, .Variab = Variab, .Date = Date.Today}, New BankPayment With {.Amount = 50, .Variab = "1" & Variab, .Date = Date.Today}}
+            DB.BankPayment.AddRange(Payments)
+            DB.SaveChanges()
+            Try
+                Using Window As New Form, Grid As New DataGridControl With {.Dock = DockStyle.Fill}
+                    Dim ToolBar = Dialogs.ListOf("payment", $"Id IN ({Payments(0).Id}, {Payments(1).Id})", Window, Grid)
+                    Dialogs.Answer(AddressOf ToolBar.Items("tsbPair").PerformClick, Sub(Message) Message.DialogResult = DialogResult.OK)
+                End Using
+                Using Check As New RalvaroContext
+                    Assert.Equal(Of Integer?)(SellId, Check.Payment.Find(Payments(0).Id).IdOrder)
+                    Assert.Null(Check.Payment.Find(Payments(1).Id).IdOrder)
+                    Assert.Equal(600D, Check.Sell.Find(SellId).AmountToPay)
+                End Using
+
+                Using Window As New Form, Grid As New DataGridControl With {.Dock = DockStyle.Fill}
+                    Dim ToolBar = Dialogs.ListOf("payment", $"Id = {Payments(0).Id}", Window, Grid)
+                    ToolBar.Items("tsbNotPair").PerformClick()
+                End Using
+                Using Check As New RalvaroContext
+                    Assert.Null(Check.Payment.Find(Payments(0).Id).IdOrder)
+                    Assert.Equal(1000D, Check.Sell.Find(SellId).AmountToPay)
+                End Using
+            Finally
+                DeletePayments(DB, Payments.Select(Function(x) x.Id))
+                DB.Database.ExecuteSqlCommand("DELETE FROM sell_history WHERE IdOrder = @p0", SellId)
+                DB.Database.ExecuteSqlCommand("DELETE FROM sell_item WHERE IdSell = @p0", SellId)
+                DB.Database.ExecuteSqlCommand("DELETE FROM sell WHERE Id = @p0", SellId)
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BalanceWindowTotalsTheAccounts()
+        Using DB As New RalvaroContext
+            DB.Database.ExecuteSqlCommand("UPDATE bank_account SET Balance = 1000 WHERE Id = 1")
+            DB.Database.ExecuteSqlCommand("INSERT INTO bank_account (Id, Name, Account, Bank, ImportSchema, Balance) VALUES (2, 'Spořicí účet', '2000145399', '0800', 0, 500.50)")
+            Try
+                Dim Total As String = Nothing, Names As List(Of String) = Nothing
+                Using Window As New Form, Grid As New DataGridControl With {.Dock = DockStyle.Fill}
+                    Dim ToolBar = Dialogs.ListOf("payment", "Id = 0", Window, Grid)
+                    Dialogs.Answer(AddressOf ToolBar.Items("tsbBalance").PerformClick, Sub(Balance)
+                                                                                         Total = DirectCast(Balance, frmPaymentBalance).lblPrice.Text
+                                                                                         Names = Balance.Controls.OfType(Of Label)().Select(Function(x) x.Text).ToList()
+                                                                                         Balance.Close()
+                                                                                     End Sub)
+                End Using
+                Assert.Equal(1500.5D.ToString("c"), Total)
+                Assert.Contains("Hlavní účet", Names)
+                Assert.Contains("Spořicí účet", Names)
+            Finally
+                DB.Database.ExecuteSqlCommand("DELETE FROM bank_account WHERE Id = 2")
+                DB.Database.ExecuteSqlCommand("UPDATE bank_account SET Balance = 0 WHERE Id = 1")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A 075 record to the seeded account from 19-2000145399/0800 (Kola s.r.o.), 15.12.2024.
+    ''' </summary>
+    Private Shared Function Transaction(Code As String, Direction As String, Amount As String, Variab As String) As String
+        Return "075" & "0000000123456789" & "0000192000145399" & Code & Amount & Direction & Variab & "0008000308" & "0000000000" & "151224" & "Kola s.r.o.".PadRight(20) & "0" & "0203" & "151224"
+    End Function
+
+    Private Shared Sub DeletePayments(DB As RalvaroContext, Ids As IEnumerable(Of Integer))
+        For Each Id In Ids
+            DB.Database.ExecuteSqlCommand("DELETE FROM bank_payment WHERE Id = @p0", Id)
+            DB.Database.ExecuteSqlCommand("DELETE FROM payment WHERE Id = @p0", Id)
+        Next
+    End Sub
+
+End Class
