@@ -35,6 +35,8 @@ INSERT INTO document_template (Scope, Title, OutputTitle, Content, Collated, Seq
  ('invoice', 'Daňový doklad', '', '<page size="827,1169" fontsize="10"><text position="60,60" fontsize="16" fontweight="bold" value="Daňový doklad [number]" /><text position="60,110" value="Dodavatel: [owner_company], [owner_street], [owner_zip] [owner_city], IČ [owner_ico], DIČ [owner_dic]" /><text position="60,135" value="Odběratel: [company] [name] [surname], [street], [zip] [city], IČ [ico], DIČ [dic]" /><text position="60,160" value="Vystaveno [date_created], DUZP [date_taxed], splatnost [date_due]" /><expander position="60,200" size="700,800"><table source="items" width="700"><columns><column width="400" /><column width="80" /><column width="110" /><column width="110" /></columns><header><cell value="Položka" /><cell value="Kusů" /><cell value="Cena" /><cell value="Celkem" /></header><body><template><cell value="[title]" /><cell value="[quantity]" /><cell value="[price]" /><cell value="[total]" /></template></body></table></expander><text position="60,1030" fontsize="12" fontweight="bold" value="Celkem: [total] Kč" /></page>', 0, 3, 1, 2, 0, 2, 0, 1),
  ('invoice', 'Dobropis', '', '<page size="827,1169" fontsize="10"><text position="60,60" fontsize="16" fontweight="bold" value="Dobropis [number]" /><text position="60,110" value="Dodavatel: [owner_company], [owner_street], [owner_zip] [owner_city], IČ [owner_ico], DIČ [owner_dic]" /><text position="60,135" value="Odběratel: [company] [name] [surname], [street], [zip] [city], IČ [ico], DIČ [dic]" /><text position="60,160" value="Vystaveno [date_created], DUZP [date_taxed], splatnost [date_due]" /><expander position="60,200" size="700,800"><table source="items" width="700"><columns><column width="400" /><column width="80" /><column width="110" /><column width="110" /></columns><header><cell value="Položka" /><cell value="Kusů" /><cell value="Cena" /><cell value="Celkem" /></header><body><template><cell value="[title]" /><cell value="[quantity]" /><cell value="[price]" /><cell value="[total]" /></template></body></table></expander><text position="60,1030" fontsize="12" fontweight="bold" value="Celkem: [total] Kč" /></page>', 0, 4, 1, 2, 0, 1, 0, 1),
  ('eet_payment', 'Příjmový doklad', 'Příjmový doklad', '<page size="827,1169" fontsize="10"><text position="60,60" fontsize="16" fontweight="bold" value="Příjmový pokladní doklad č. [id]" /><text position="60,110" value="Příjemce: [owner_company], [owner_street], [owner_zip] [owner_city], IČ [owner_ico]" /><text position="60,135" value="Přijato od: [sender_name]" /><text position="60,160" value="Datum: [date], způsob platby: [type]" /></page>', 0, 1, 1, 2, 0, NULL, 0, 1);
+-- The account the e-shop XML import (Tasks/Shop/Xml/ImportTask) files its customers and orders under.
+INSERT INTO integration_xml (Id, Title) VALUES (1, 'XML import');
 INSERT INTO product_availability (Id, Title, MinimalDaysCount, MaximalDaysCount) VALUES (1, 'Skladem', 0, 1), (2, 'Do týdne', 2, 7), (3, 'Na objednávku', 7, 30);
 -- Aukro: the seller account of the stand-in (stubs/StandIns, aukro.json) and a few definitions.
 INSERT INTO integration_aukro_account (Id, Login, Pass, LastFeedback, LastEventId, LastDealEventId, ListingEnabled, CategoryImportEnabled,
@@ -83,7 +85,7 @@ INSERT INTO seed_view VALUES ('assembly', 'Sestavy', 1), ('buy', 'Nákupy', 1), 
  ('bank_account', 'Bankovní účty', 0), ('order_parcel', 'Zásilky', 0), ('order_payment', 'Platby', 0),
  ('integration_aukro_shipment', 'Aukro způsoby dopravy', 0), ('parcel_unit', 'Balíky zásilky', 0), ('collection_sell', 'Objednávky', 0),
  ('collection_buy', 'Nákupy', 0), ('email', 'E-maily', 0), ('order_invoice', 'Faktury', 0), ('product_configuration_history', 'Historie konfigurace', 0),
- ('action', 'Akce', 0);
+ ('action', 'Akce', 0), ('notification', 'Upozornění', 0);
 INSERT INTO view (Id, Name, AllowPrint, AllowEmail, AllowCsvExport, AllowXmlExport, FirstRow, FirstColumn, CurrentRow, `Offset`, SortOrder)
  SELECT Id, Name, Main, Main, Main, Main, 0, 0, 0, 0, 0 FROM seed_view;
 
@@ -242,7 +244,8 @@ INSERT INTO seed_column (IdView, Header, Title, Type, Width) VALUES
  ('product_configuration_history', 'Id', 'Číslo', 1, 60), ('product_configuration_history', 'Date', 'Datum', 5, 80),
  ('product_configuration_history', 'Source', 'Doklad', 4, 120), ('product_configuration_history', 'Title', 'Název', 4, 250),
  ('product_configuration_history', 'Quantity', 'Kusů', 1, 50),
- ('action', 'Id', 'Číslo', 1, 60), ('action', 'Title', 'Akce', 4, 350);
+ ('action', 'Id', 'Číslo', 1, 60), ('action', 'Title', 'Akce', 4, 350),
+ ('notification', 'Date', 'Datum', 5, 120), ('notification', 'Title', 'Upozornění', 4, 180), ('notification', 'Description', 'Popis', 4, 420);
 INSERT INTO view_column (IdView, Header, Title, Type) SELECT IdView, Header, Title, Type FROM seed_column ORDER BY Seq;
 INSERT INTO view_column_user (Id, `Index`, Width)
  SELECT c.Id, ROW_NUMBER() OVER (PARTITION BY c.IdView ORDER BY c.Id) - 1, s.Width

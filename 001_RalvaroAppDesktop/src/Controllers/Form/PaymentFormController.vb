@@ -33,7 +33,7 @@ Namespace Controllers.Form
 		''' The payment moves to the chosen order and leaves its invoice. False when nothing is chosen.
 		''' </summary>
 		Protected Function SelectSell() As Boolean
-			Dim Sell = New Forms.SelectForm("sell", DB, Nothing).GetSelectedEntity(Of Sell)()
+			Dim Sell = New Forms.SelectForm("sell", DB, Nothing).GetSelectedEntity(Of Ralvaro.Platform.Database.Sell)()
 			If Sell Is Nothing Then Return False
 			RemoveRemuneration()
 			Model.Load("sell", Sell, DB)
@@ -51,10 +51,12 @@ Namespace Controllers.Form
 		End Function
 
 		''' <summary>
-		''' Opens the invoice the payment pays in its editor, in this context.
+		''' Opens the order or the invoice the payment pays in its editor, in this context.
 		''' </summary>
 		Protected Sub ShowRemuneration()
-			If Model.Invoice IsNot Nothing Then
+			If Model.Sell IsNot Nothing Then
+				Call New SellFormController(DB).ShowDialog(Model.Sell)
+			ElseIf Model.Invoice IsNot Nothing Then
 				Call New InvoiceFormController(DB).ShowDialog(Model.Invoice)
 			End If
 		End Sub
