@@ -71,7 +71,7 @@ Public Class InvoiceTests
     <Fact>
     Public Sub PdfShowsTheNumberAndTotal()
         Dim Key = NewInvoice()
-        Dim Path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".pdf")
+        Dim Path = IO.Path.Combine(Dialogs.Folder, Guid.NewGuid().ToString("N") & ".pdf")
         Try
             Using DB As New RalvaroContext
                 Dim Invoice = DB.Invoice.Find(Key)
@@ -94,7 +94,7 @@ Public Class InvoiceTests
     Public Sub MoneyS3AndFsp2003ExportsDescribeTheSelectedInvoice()
         Dim Key = NewInvoice()
         Dim Number = "FV" & CInt(Key(0)).ToString("D6")
-        Dim Paths = {"money", "fsp"}.Select(Function(x) IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & "." & x & ".xml")).ToList()
+        Dim Paths = {"money", "fsp"}.Select(Function(x) IO.Path.Combine(Dialogs.Folder, Guid.NewGuid().ToString("N") & "." & x & ".xml")).ToList()
         Try
             Using Window As New Form, Grid As New DataGridControl With {.Dock = DockStyle.Fill}
                 Dim Export = DirectCast(Dialogs.ListOf("invoice", $"IdPrefix = 'FV' AND Id = {Key(0)}", Window, Grid).Items("ExportButton"), ToolStripDropDownItem)
@@ -152,6 +152,18 @@ End Class
 ''' Answers the windows the jobs open: file dialogs, message boxes and the forms under test.
 ''' </summary>
 Friend Module Dialogs
+
+    ''' <summary>
+    ''' The tests' files; Mono's file dialogs open here, not in the shared last folder (a full /tmp
+    ''' is more than their list can draw).
+    ''' </summary>
+    Public ReadOnly Property Folder As String
+        Get
+            Dim Path = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "ralvaro-invoice-tests")).FullName
+            Type.GetType("System.Windows.Forms.MWFConfig, System.Windows.Forms")?.GetMethod("SetValue").Invoke(Nothing, {"FileDialog", "LastFolder", Path})
+            Return Path
+        End Get
+    End Property
 
     ''' <summary>
     ''' Runs Action, which opens modal windows; each window that opens is handed once to Reply.

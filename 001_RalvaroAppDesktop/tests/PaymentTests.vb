@@ -18,7 +18,7 @@ Public Class PaymentTests
     <Fact>
     Public Sub ImportsTheIncomingPaymentsOfAStatement()
         Dim Incoming = "1" & Date.Now.ToString("ddHHmmssfff") & "0", Outgoing = "2" & Incoming.Substring(1)
-        Dim Path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".gpc")
+        Dim Path = IO.Path.Combine(Dialogs.Folder, Guid.NewGuid().ToString("N") & ".gpc")
         IO.File.WriteAllLines(Path, {
             "074" & "0000000123456789" & "Hlavni ucet".PadRight(20) & "011224" & "00000000100000+" & "00000000350900+" & "00000000000000+" & "00000000250900+" & "001" & "151224" & Space(14),
             Transaction(Incoming, "2", "000000250900", "0002024001"),
