@@ -24,10 +24,10 @@ INSERT INTO buy_item (IdBuy, IdProduct, Title, Code, Quantity, Date, Price, Sequ
  FROM buy b JOIN product p ON p.Code IN ('VZ-001', 'VZ-002', 'VZ-003') JOIN product_title t ON t.IdProduct = p.Id AND t.IdLanguage = 1
  WHERE b.Identifier = 'VZOR-N1';
 
-INSERT INTO sell (DateCreated, DateChanged, IdStatus, IdPayment, DeliveryTypeId, IdCustomer, CurrencyCode, InvName, InvSurname, InvStreet, InvCity, InvZip,
- InvCountryCode, PostCountryCode, Phone, Email, Identifier)
+INSERT INTO sell (DateCreated, DateChanged, IdStatus, IdPayment, DeliveryTypeId, IdCustomer, CurrencyCode, InvCompany, InvName, InvSurname, InvStreet, InvCity, InvZip,
+ InvCountryCode, PostCountryCode, Phone, Email, Ico, Dic, Identifier)
  SELECT CURDATE(), NOW(), 1, CASE Email WHEN 'jana.vzorova@example.cz' THEN 1 ELSE 2 END, CASE Email WHEN 'jana.vzorova@example.cz' THEN 1 ELSE 2 END,
-  Id, 'CZK', InvName, InvSurname, InvStreet, InvCity, InvZip, 'CZ', 'CZ', Phone1, Email,
+  Id, 'CZK', IFNULL(InvCompany, ''), InvName, InvSurname, InvStreet, InvCity, InvZip, 'CZ', 'CZ', Phone1, Email, IFNULL(Ico, ''), IFNULL(Dic, ''),
   CASE Email WHEN 'jana.vzorova@example.cz' THEN 'VZOR-O1' ELSE 'VZOR-O2' END
  FROM customer WHERE Email IN ('jana.vzorova@example.cz', 'petr.ukazka@example.cz');
 INSERT INTO sell_item (IdProduct, IdSell, Type, Title, Price, Quantity, Date, Sequence)

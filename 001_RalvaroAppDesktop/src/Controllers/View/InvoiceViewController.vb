@@ -58,6 +58,10 @@ Namespace Controllers.View
       AddHandler RemoveController.RefreshRequest, Sub()
                                                     RaiseEvent RefreshRequest(Me)
                                                   End Sub
+      AddHandler CreditCreateController.RefreshRequest, Sub()
+                                                          RaiseEvent RefreshRequest(Me)
+                                                        End Sub
+      AddHandler CreditCreateController.SelectRequest, AddressOf PrimaryKeySelector.SelectPrimaryKey
     End Sub
 
     Function GetToolBar() As ToolStrip Implements IEntityViewController.GetToolBar
