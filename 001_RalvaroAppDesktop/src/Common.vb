@@ -17,6 +17,7 @@ Module Common
         {"buy|buy_item", "ItemCollection"},
         {"buy_item|buy_item_configuration", "ConfigurationCollection"},
         {"buy_item|shop_aukro_deal", "IntegrationAukroDealCollection"},
+        {"category|category_param", "ParameterCollection"},
         {"parcel|parcel_unit", "Units"},
         {"product|buy_item", "BuyItemCollection"},
         {"product|product_parcel", "ParcelCollection"},
@@ -29,9 +30,13 @@ Module Common
         {"sell_item|order_item_configuration", "ConfigurationCollection"},
         {"sell_item|shop_aukro_deal", "IntegrationAukroDealCollection"},
         {"servis_customer|parcel", "ParcelCollection"},
+        {"servis_customer|product_serial_usage_item_in", "ProductSerialUsageIn"},
+        {"servis_customer|product_serial_usage_item_out", "ProductSerialUsageOut"},
         {"servis_customer_bulk|parcel", "ParcelCollection"},
         {"servis_customer_bulk|servis_customer", "CustomerServisCollection"},
         {"servis_dealer|parcel", "ParcelCollection"},
+        {"servis_dealer|product_serial_usage_item_in", "ProductSerialUsageIn"},
+        {"servis_dealer|product_serial_usage_item_out", "ProductSerialUsageOut"},
         {"servis_dealer_bulk|parcel", "ParcelCollection"},
         {"servis_dealer_bulk|servis_dealer", "DealerServisCollection"},
         {"shop_aukro_item|shop_aukro_item_description", "IntegrationAukroItemDescription"},
@@ -126,11 +131,20 @@ Module Common
         Select Case EntityType
             Case "bank_account" : Return New Forms.BankAccountForm
             Case "category_param_value" : Return New frmParameterValue
+            Case "shop_aukro_account" : Return New Forms.Shop.Aukro.AccountForm
+            Case "shop_aukro_deal" : Return New Forms.Shop.Aukro.DealForm
+            Case "shop_aukro_item" : Return New Forms.Shop.Aukro.ItemForm
             Case "shop_aukro_item_description" : Return New Forms.Shop.Aukro.ItemDescriptionForm
             Case "shop_aukro_shipment_template_shipment" : Return New Forms.Shop.Aukro.ShipmentUsageForm
             Case "shop_aukro_template" : Return New Forms.Shop.Aukro.TemplateForm
+            Case "servis_customer" : Return New Forms.Servis.CustomerForm
             Case "servis_customer_status" : Return New Forms.Servis.CustomerStatusForm
+            Case "servis_dealer" : Return New Forms.Servis.DealerForm
             Case "servis_dealer_status" : Return New Forms.Servis.DealerStatusForm
+            Case "category" : Return New Forms.CategoryForm
+            Case "order_payment" : Return New Forms.Sell.DeliveryForm
+            Case "shop_aukro_shipment_template" : Return New Forms.Shop.Aukro.ShipmentTemplateForm
+            Case "template_print" : Return New Forms.Template.DocumentTemplateForm
         End Select
 
         Return Nothing

@@ -78,14 +78,16 @@ INSERT INTO seed_view VALUES ('assembly', 'Sestavy', 1), ('buy', 'Nákupy', 1), 
  ('sell_item', 'Položky objednávky', 0), ('invoice_item', 'Položky faktury', 0), ('buy_item', 'Položky nákupu', 0),
  ('order_item_configuration', 'Konfigurace položky', 0), ('parcel_type', 'Typy zásilek', 0), ('shop', 'E-shopy', 0),
  ('assembly_product', 'Zboží sestavy', 0), ('servis_customer_sum', 'Reklamace zboží', 0), ('servis_dealer_sum', 'Reklamace zboží u dodavatele', 0),
- ('product_serial', 'Sériová čísla', 0), ('product_shop_opencart_product', 'Zboží v e-shopech', 0), ('product_shop_aukro_offer', 'Aukro nabídky zboží', 0),
+ ('product_serial', 'Sériová čísla', 0), ('product_serial_usage_item_in', 'Sériová čísla', 0), ('product_serial_usage_item_out', 'Sériová čísla', 0),
+ ('product_shop_opencart_product', 'Zboží v e-shopech', 0), ('product_shop_aukro_offer', 'Aukro nabídky zboží', 0),
  ('product_configuration', 'Konfigurace zboží', 0), ('product_parcel', 'Balení zboží', 0), ('buy_item_collection', 'Nákupy zboží', 0),
  ('sell_item_collection', 'Prodeje zboží', 0), ('shop_aukro_product_shipment', 'Aukro doprava', 0), ('order_history', 'Historie objednávky', 0),
  ('product_shop_aukro_deal', 'Aukro prodeje zboží', 0), ('product_shop_aukro_item', 'Aukro položky zboží', 0), ('product_compose', 'Složení', 0),
  ('bank_account', 'Bankovní účty', 0), ('order_parcel', 'Zásilky', 0), ('order_payment', 'Platby', 0),
  ('integration_aukro_shipment', 'Aukro způsoby dopravy', 0), ('parcel_unit', 'Balíky zásilky', 0), ('collection_sell', 'Objednávky', 0),
  ('collection_buy', 'Nákupy', 0), ('email', 'E-maily', 0), ('order_invoice', 'Faktury', 0), ('product_configuration_history', 'Historie konfigurace', 0),
- ('action', 'Akce', 0), ('notification', 'Upozornění', 0);
+ ('action', 'Akce', 0), ('notification', 'Upozornění', 0),
+ ('category_param', 'Parametry kategorie', 0);
 INSERT INTO view (Id, Name, AllowPrint, AllowEmail, AllowCsvExport, AllowXmlExport, FirstRow, FirstColumn, CurrentRow, `Offset`, SortOrder)
  SELECT Id, Name, Main, Main, Main, Main, 0, 0, 0, 0, 0 FROM seed_view;
 
@@ -196,6 +198,10 @@ INSERT INTO seed_column (IdView, Header, Title, Type, Width) VALUES
  ('servis_dealer_sum', 'ProductInTitle', 'Vrácené zboží', 4, 150), ('servis_dealer_sum', 'Solution', 'Řešení', 4, 150),
  ('product_serial', 'Value', 'Sériové číslo', 4, 150), ('product_serial', 'GradeName', 'Stav', 4, 90), ('product_serial', 'Package', 'Balení', 4, 120),
  ('product_serial', 'Note', 'Poznámka', 4, 200),
+ ('product_serial_usage_item_in', 'Value', 'Sériové číslo', 4, 150), ('product_serial_usage_item_in', 'GradeName', 'Stav', 4, 60),
+ ('product_serial_usage_item_in', 'Package', 'Balení', 4, 100), ('product_serial_usage_item_in', 'Note', 'Poznámka', 4, 150),
+ ('product_serial_usage_item_out', 'Value', 'Sériové číslo', 4, 150), ('product_serial_usage_item_out', 'GradeName', 'Stav', 4, 60),
+ ('product_serial_usage_item_out', 'Package', 'Balení', 4, 100), ('product_serial_usage_item_out', 'Note', 'Poznámka', 4, 150),
  ('product_shop_opencart_product', 'ShopId', 'E-shop', 1, 60), ('product_shop_opencart_product', 'Id', 'Číslo v e-shopu', 4, 100),
  ('product_shop_opencart_product', 'Title', 'Název', 4, 250), ('product_shop_opencart_product', 'Quantity', 'Kusů', 1, 50),
  ('product_shop_opencart_product', 'Enabled', 'Aktivní', 0, 60),
@@ -245,7 +251,8 @@ INSERT INTO seed_column (IdView, Header, Title, Type, Width) VALUES
  ('product_configuration_history', 'Source', 'Doklad', 4, 120), ('product_configuration_history', 'Title', 'Název', 4, 250),
  ('product_configuration_history', 'Quantity', 'Kusů', 1, 50),
  ('action', 'Id', 'Číslo', 1, 60), ('action', 'Title', 'Akce', 4, 350),
- ('notification', 'Date', 'Datum', 5, 120), ('notification', 'Title', 'Upozornění', 4, 180), ('notification', 'Description', 'Popis', 4, 420);
+ ('notification', 'Date', 'Datum', 5, 120), ('notification', 'Title', 'Upozornění', 4, 180), ('notification', 'Description', 'Popis', 4, 420),
+ ('category_param', 'Name', 'Název', 4, 250);
 INSERT INTO view_column (IdView, Header, Title, Type) SELECT IdView, Header, Title, Type FROM seed_column ORDER BY Seq;
 INSERT INTO view_column_user (Id, `Index`, Width)
  SELECT c.Id, ROW_NUMBER() OVER (PARTITION BY c.IdView ORDER BY c.Id) - 1, s.Width

@@ -37,6 +37,7 @@ Friend Class MainForm
         If ViewModel.AssemblyViewEnabled Then Views.Add("assembly")
         If ViewModel.ServisViewEnabled Then Views.AddRange({"servis_customer", "servis_customer_bulk", "servis_dealer", "servis_dealer_bulk"})
         If ViewModel.IntegrationAukroViewEnabled Then Views.AddRange({"shop_aukro_item", "integration_aukro_offer", "shop_aukro_deal"})
+        AukroCategoryMappingMenuItem.Visible = ViewModel.IntegrationAukroViewEnabled
         ' The waiting sell actions (SellActionForm) go with the order module.
         If ViewModel.SellViewEnabled Then ToolsMenuItem.DropDownItems.Add("Akce objednávek...", My.Resources.flag, AddressOf SellActionMenuItem_Click)
 
@@ -192,6 +193,15 @@ Friend Class MainForm
         End If
     End Sub
 
+    ''' <summary>
+    ''' The mapping of the shop's categories to Aukro categories; kept only on OK.
+    ''' </summary>
+    Private Sub AukroCategoryMappingMenuItem_Click(sender As Object, e As EventArgs) Handles AukroCategoryMappingMenuItem.Click
+        Using DB As New RalvaroContext, MappingController As New IntegrationAukroCategoryMappingFormController(DB)
+            If MappingController.ShowDialog() = DialogResult.OK Then DB.SaveChanges()
+        End Using
+    End Sub
+
     Private Sub SellActionMenuItem_Click(sender As Object, e As EventArgs)
         Using DB As New RalvaroContext
             Call New SellActionFormController(DB).ShowDialog()
@@ -205,6 +215,19 @@ Friend Class MainForm
     Private Sub NotificationMenuItem_Click(sender As Object, e As EventArgs) Handles NotificationMenuItem.Click
         Using DB As New RalvaroContext
             Call New NotificationCollectionFormController(DB).ShowDialog()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The grid's layout is saved first, so the view settings start from it; after OK the module
+    ''' is read again from a new context, so page size, columns and lookups changed there apply.
+    ''' </summary>
+    Private Sub SettingMenuItem_Click(sender As Object, e As EventArgs) Handles SettingMenuItem.Click
+        Controller.Save()
+        Using Form As New SettingForm
+            If Form.ShowDialog(Me) = DialogResult.OK AndAlso Controller.CurrentViewName IsNot Nothing Then
+                Controller.RefreshContext()
+            End If
         End Using
     End Sub
 
