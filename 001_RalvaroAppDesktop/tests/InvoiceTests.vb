@@ -118,6 +118,40 @@ Public Class InvoiceTests
     End Sub
 
     ''' <summary>
+    ''' A cash payment added in the invoice window's payment list pays the invoice's total and is
+    ''' saved with the invoice.
+    ''' </summary>
+    <Fact>
+    Public Sub PaymentAddedInTheInvoiceWindowIsSavedWithIt()
+        Dim Key = NewInvoice()
+        Try
+            Dialogs.Answer(AddressOf New InvoiceModifyController(New Dialogs.Keys(Key)).Modify,
+                           Sub(Window)
+                               If TypeOf Window Is Forms.CashPaymentForm Then
+                                   Window.DialogResult = DialogResult.OK
+                               ElseIf TypeOf Window Is Forms.InvoiceForm OrElse Window.GetType().Name.StartsWith("CollectionModifyForm") Then
+                                   Window.BeginInvoke(Sub()
+                                                          Dialogs.Item(Window, If(TypeOf Window Is Forms.InvoiceForm, "PaymentButton", "Hotovostní platbu")).PerformClick()
+                                                          Window.DialogResult = DialogResult.OK
+                                                      End Sub)
+                               End If
+                           End Sub)
+
+            Using DB As New RalvaroContext
+                Dim Payment = DB.Invoice.Find(Key).PaymentCollection.Single()
+                Assert.True(TypeOf Payment Is CashPayment)
+                Assert.Equal(2509D, Payment.Amount)
+            End Using
+        Finally
+            Using DB As New RalvaroContext
+                DB.Database.ExecuteSqlCommand("DELETE c FROM cash_payment c JOIN payment p ON p.Id = c.Id WHERE p.IdInvoice = @p0 AND p.IdInvoicePrefix = @p1", Key)
+                DB.Database.ExecuteSqlCommand("DELETE FROM payment WHERE IdInvoice = @p0 AND IdInvoicePrefix = @p1", Key)
+            End Using
+            Delete(Key)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' An invoice of the FV series for Kola s.r.o.: 2 × 1210 (21 %) and 1 × 89; 2509 in all.
     ''' </summary>
     Friend Shared Function NewInvoice() As Object()
@@ -208,6 +242,15 @@ Friend Module Dialogs
         Controller.NavigateFirst()
         Grid.GridView.SelectAll()
         Return ToolBar
+    End Function
+
+    ''' <summary>
+    ''' A toolbar item of the window by its name or text, drop-down items included.
+    ''' </summary>
+    Public Function Item(Window As Control, Name As String) As ToolStripItem
+        Dim Items = Window.Controls.OfType(Of ToolStrip)().SelectMany(Function(x) x.Items.Cast(Of ToolStripItem)()).ToList()
+        Items.AddRange(Items.OfType(Of ToolStripDropDownItem)().SelectMany(Function(x) x.DropDownItems.Cast(Of ToolStripItem)()).ToList())
+        Return If(Items.FirstOrDefault(Function(x) x.Name = Name OrElse x.Text.Replace("&", "") = Name), Window.Controls.Cast(Of Control)().Select(Function(x) Item(x, Name)).FirstOrDefault(Function(x) x IsNot Nothing))
     End Function
 
     Public Function PdfText(Path As String) As String

@@ -88,7 +88,7 @@ Namespace Forms
         Public Sub SelectRow(Row As TViewModel)
             Dim GridRow = Grid.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(x) Object.Equals(GetRow(x), Row))
             If GridRow Is Nothing OrElse Grid.Columns.Count = 0 Then Return
-            Grid.CurrentCell = GridRow.Cells(Grid.Columns.GetFirstColumn(DataGridViewElementStates.Visible).Index)
+            Grid.CurrentCell = GridRow.Cells.Cast(Of DataGridViewCell)().First(Function(x) x.Visible)
             Grid.ClearSelection()
             GridRow.Selected = True
         End Sub
