@@ -132,6 +132,26 @@ Public Class ProductTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The removal's wait window gives the main window back: under Mono a modal window that is only
+    ''' hidden leaves the windows behind it disabled.
+    ''' </summary>
+    <Fact>
+    Public Sub RemovalLeavesTheMainWindowEnabled()
+        Dim Id = NewProduct("ZP-W", "Miska", 1D)
+        Try
+            Using Main As New System.Windows.Forms.Form, Timer As New Timer With {.Interval = 300}
+                AddHandler Timer.Tick, Sub() Application.OpenForms.Cast(Of System.Windows.Forms.Form)().Where(Function(x) x IsNot Main AndAlso x.GetType().Name <> "PerformerForm").ToList().ForEach(Sub(x) x.DialogResult = DialogResult.Yes)
+                Main.Show()
+                Timer.Start()
+                Call New EntityRemoveHandler(Of Product)(New Key(Id)).Execute()
+                Assert.True(Main.Enabled)
+            End Using
+        Finally
+            Delete(Id)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ExportsOneCsvLinePerProduct()
         Dim Id = NewProduct("ZP-X", "Talíř", 89.9D)
