@@ -17,6 +17,9 @@ Module TestDatabase
         Settings.DBServer = "127.0.0.1"
         Settings.DBDatabase = If(Environment.GetEnvironmentVariable("RALVARO_DB_NAME"), "ralvaro_platform")
         Settings.DBOnlineEmail = String.Empty
+        ' The last dialog folder is saved with the settings (shared by every run) and the XML import
+        ' leaves the temp folder there: a dialog in that crowded folder fails to draw (X BadAlloc).
+        Settings.FileDialogPath = String.Empty
     End Sub
 
     Public ReadOnly Property Settings As Global.Ralvaro.App.Desktop.My.MySettings
