@@ -207,7 +207,7 @@ Friend Module Dialogs
         Using Timer As New Timer With {.Interval = 300}
             AddHandler Timer.Tick, Sub()
                                        For Each Window In Application.OpenForms.Cast(Of Form)().ToList()
-                                           If Seen.Add(Window) AndAlso Window.GetType().Name <> "TaskForm" Then Reply(Window)
+                                           If Seen.Add(Window) AndAlso Window.GetType().Name <> "PerformerForm" Then Reply(Window)
                                        Next
                                    End Sub
             Timer.Start()

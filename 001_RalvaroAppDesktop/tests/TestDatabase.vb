@@ -31,14 +31,15 @@ Module TestDatabase
     ''' <summary>
     ''' Runs Action, which shows a modal window; each window that opens is noted by its type name
     ''' and closed, after Inspect has looked at it. Windows open before (one a failed test left open)
-    ''' are not the Action's.
+    ''' are not the Action's. A task's wait window closes itself when its work ends (closed earlier,
+    ''' the work's end, with its error message, came up in a later test).
     ''' </summary>
     Public Function CloseWindows(Action As Action, Optional Inspect As Action(Of Form) = Nothing) As List(Of String)
         Dim Seen As New List(Of String)
         Dim Before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
         Using Timer As New Timer With {.Interval = 300}
             AddHandler Timer.Tick, Sub()
-                                       For Each Window As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) Not Before.Contains(x)).ToList()
+                                       For Each Window As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) Not Before.Contains(x) AndAlso x.GetType().Name <> "PerformerForm").ToList()
                                            Seen.Add(Window.GetType().Name)
                                            Inspect?.Invoke(Window)
                                            Window.Close()
