@@ -17,6 +17,9 @@ Module TestDatabase
         Settings.DBServer = "127.0.0.1"
         Settings.DBDatabase = If(Environment.GetEnvironmentVariable("RALVARO_DB_NAME"), "ralvaro_platform")
         Settings.DBOnlineEmail = String.Empty
+        ' The last dialog folder is saved with the settings (shared by every run) and the XML import
+        ' leaves the temp folder there: a dialog in that crowded folder fails to draw (X BadAlloc).
+        Settings.FileDialogPath = String.Empty
     End Sub
 
     Public ReadOnly Property Settings As Global.Ralvaro.App.Desktop.My.MySettings
@@ -28,14 +31,15 @@ Module TestDatabase
     ''' <summary>
     ''' Runs Action, which shows a modal window; each window that opens is noted by its type name
     ''' and closed, after Inspect has looked at it. Windows open before (one a failed test left open)
-    ''' are not the Action's.
+    ''' are not the Action's. A task's wait window closes itself when its work ends (closed earlier,
+    ''' the work's end, with its error message, came up in a later test).
     ''' </summary>
     Public Function CloseWindows(Action As Action, Optional Inspect As Action(Of Form) = Nothing) As List(Of String)
         Dim Seen As New List(Of String)
         Dim Before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
         Using Timer As New Timer With {.Interval = 300}
             AddHandler Timer.Tick, Sub()
-                                       For Each Window As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) Not Before.Contains(x)).ToList()
+                                       For Each Window As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) Not Before.Contains(x) AndAlso x.GetType().Name <> "PerformerForm").ToList()
                                            Seen.Add(Window.GetType().Name)
                                            Inspect?.Invoke(Window)
                                            Window.Close()
