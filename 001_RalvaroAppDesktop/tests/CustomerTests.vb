@@ -47,7 +47,7 @@ Public Class CustomerTests
         Dim Id = NewCustomer()
         Dim Shown As String = Nothing
         Try
-            Answer(Of CustomerForm)(AddressOf New CustomerModifyController(New Key(Id)).Modify, Sub(Form)
+            Answer(Of CustomerForm)(AddressOf New CustomerModifyController(New Keys(Id)).Modify, Sub(Form)
                                                                                                     Shown = Form.InvAddressPanel.Controls("CityTextBox").Text
                                                                                                     Form.PostAddressPanel.Controls("CityTextBox").Text = "Ostrava"
                                                                                                     Form.NegativeScoreMenuItem.PerformClick()
@@ -170,22 +170,5 @@ Public Class CustomerTests
         End Using
     End Sub
 
-    Private Class Key
-        Implements Controllers.DataGridView.IPrimaryKeyResolver
-
-        Private ReadOnly Id As Integer
-
-        Public Sub New(Id As Integer)
-            Me.Id = Id
-        End Sub
-
-        Public Function GetPrimaryKey() As Object() Implements Controllers.DataGridView.IPrimaryKeyResolver.GetPrimaryKey
-            Return {Id}
-        End Function
-
-        Public Function GetPrimaryKeyList() As IEnumerable(Of Object()) Implements Controllers.DataGridView.IPrimaryKeyResolver.GetPrimaryKeyList
-            Return {GetPrimaryKey()}
-        End Function
-    End Class
 
 End Class

@@ -216,6 +216,62 @@ Friend Module Dialogs
     End Sub
 
     ''' <summary>
+    ''' Clicks the toolbar item (or drop-down item) with that text.
+    ''' </summary>
+    Public Sub Click(Bar As ToolStrip, Text As String)
+        Dim Find As Func(Of ToolStripItemCollection, ToolStripItem) = Function(Items) Items.Cast(Of ToolStripItem).Select(Function(x) If(x.Text = Text, x, If(TypeOf x Is ToolStripDropDownItem, Find(DirectCast(x, ToolStripDropDownItem).DropDownItems), Nothing))).FirstOrDefault(Function(x) x IsNot Nothing)
+        Find(Bar.Items).PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Runs Action; each window that opens is handed to Reply once.
+    ''' </summary>
+    Public Sub Respond(Action As Action, Reply As Action(Of Form))
+        Dim Seen As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+        Using Timer As New Timer With {.Interval = 300}
+            AddHandler Timer.Tick, Sub()
+                                       For Each Window In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso Seen.Add(x)).ToList()
+                                           Reply(Window)
+                                       Next
+                                   End Sub
+            Timer.Start()
+            Action.Invoke()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Answers Mono's save dialog: the file name box takes the path, then Save.
+    ''' </summary>
+    Public Sub SaveAs(Dialog As Form, Path As String)
+        Dim Controls = All(Dialog).ToList()
+        Controls.OfType(Of ComboBox).First(Function(x) x.DropDownStyle = ComboBoxStyle.DropDown AndAlso x.Text.Contains(".")).Text = Path
+        Controls.OfType(Of Button).First(Function(x) x.Text.Replace("&", "") = "Save").PerformClick()
+    End Sub
+
+    Public Function All(Parent As Control) As IEnumerable(Of Control)
+        Return Parent.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(All(x)))
+    End Function
+
+    ''' <summary>
+    ''' Runs Action, which opens a modal window; the first window of type T is handed to Reply,
+    ''' which closes it.
+    ''' </summary>
+    Public Sub Answer(Of T As Form)(Action As Action, Reply As Action(Of T))
+        Dim Replied = False
+        Using Timer As New Timer With {.Interval = 300}
+            AddHandler Timer.Tick, Sub()
+                                       Dim Window = Application.OpenForms.OfType(Of T).FirstOrDefault()
+                                       If Window IsNot Nothing AndAlso Not Replied Then
+                                           Replied = True
+                                           Reply(Window)
+                                       End If
+                                   End Sub
+            Timer.Start()
+            Action.Invoke()
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Mono's file dialog: the path goes into the file name box, then Save or Open.
     ''' </summary>
     Public Sub Choose(Dialog As Form, Path As String)
@@ -264,7 +320,7 @@ Friend Module Dialogs
 
         Private ReadOnly Key As Object()
 
-        Public Sub New(Key As Object())
+        Public Sub New(ParamArray Key As Object())
             Me.Key = Key
         End Sub
 

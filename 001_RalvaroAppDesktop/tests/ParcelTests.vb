@@ -281,40 +281,6 @@ Public Class ParcelTests
         End Using
     End Sub
 
-    Private Shared Sub Click(Bar As ToolStrip, Text As String)
-        Dim Find As Func(Of ToolStripItemCollection, ToolStripItem) = Function(Items) Items.Cast(Of ToolStripItem).Select(Function(x) If(x.Text = Text, x, If(TypeOf x Is ToolStripDropDownItem, Find(DirectCast(x, ToolStripDropDownItem).DropDownItems), Nothing))).FirstOrDefault(Function(x) x IsNot Nothing)
-        Find(Bar.Items).PerformClick()
-    End Sub
-
-    ''' <summary>
-    ''' Answers Mono's save dialog: the file name box takes the path, then Save.
-    ''' </summary>
-    Private Shared Sub SaveAs(Dialog As Form, File As String)
-        Dim Controls = All(Dialog).ToList()
-        Controls.OfType(Of ComboBox).First(Function(x) x.DropDownStyle = ComboBoxStyle.DropDown AndAlso x.Text.Contains(".")).Text = File
-        Controls.OfType(Of Button).First(Function(x) x.Text.Replace("&", "") = "Save").PerformClick()
-    End Sub
-
-    Private Shared Function All(Parent As Control) As IEnumerable(Of Control)
-        Return Parent.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(All(x)))
-    End Function
-
-    ''' <summary>
-    ''' Runs Action; each window that opens is handed to Reply once.
-    ''' </summary>
-    Private Shared Sub Respond(Action As Action, Reply As Action(Of Form))
-        Dim Seen As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
-        Using Timer As New Timer With {.Interval = 300}
-            AddHandler Timer.Tick, Sub()
-                                       For Each Window In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso Seen.Add(x)).ToList()
-                                           Reply(Window)
-                                       Next
-                                   End Sub
-            Timer.Start()
-            Action.Invoke()
-        End Using
-    End Sub
-
     Private Shared Sub Answer(Of T As Form)(Action As Action, Reply As Action(Of T))
         Respond(Action, Sub(Window) If TypeOf Window Is T Then Reply(DirectCast(Window, T)))
     End Sub

@@ -116,7 +116,7 @@ Public Class ProductTests
         End Using
         Try
             For Each Id In {Used, Unused}
-                Dim Handler As New EntityRemoveHandler(Of Product)(New Key(Id))
+                Dim Handler As New EntityRemoveHandler(Of Product)(New Keys(Id))
                 TestDatabase.CloseWindows(AddressOf Handler.Execute, Sub(Window) Window.DialogResult = DialogResult.Yes)
             Next
 
@@ -144,7 +144,7 @@ Public Class ProductTests
                 AddHandler Timer.Tick, Sub() Application.OpenForms.Cast(Of System.Windows.Forms.Form)().Where(Function(x) x IsNot Main AndAlso x.GetType().Name <> "PerformerForm").ToList().ForEach(Sub(x) x.DialogResult = DialogResult.Yes)
                 Main.Show()
                 Timer.Start()
-                Call New EntityRemoveHandler(Of Product)(New Key(Id)).Execute()
+                Call New EntityRemoveHandler(Of Product)(New Keys(Id)).Execute()
                 Assert.True(Main.Enabled)
             End Using
         Finally
@@ -253,41 +253,5 @@ Public Class ProductTests
         End Using
     End Sub
 
-    ''' <summary>
-    ''' Runs Action, which opens a modal window; the first window of type T is handed to Reply,
-    ''' which closes it.
-    ''' </summary>
-    Private Shared Sub Answer(Of T As System.Windows.Forms.Form)(Action As Action, Reply As Action(Of T))
-        Dim Replied = False
-        Using Timer As New Timer With {.Interval = 300}
-            AddHandler Timer.Tick, Sub()
-                                       Dim Window = Application.OpenForms.OfType(Of T).FirstOrDefault()
-                                       If Window IsNot Nothing AndAlso Not Replied Then
-                                           Replied = True
-                                           Reply(Window)
-                                       End If
-                                   End Sub
-            Timer.Start()
-            Action.Invoke()
-        End Using
-    End Sub
-
-    Private Class Key
-        Implements Controllers.DataGridView.IPrimaryKeyResolver
-
-        Private ReadOnly Id As Integer
-
-        Public Sub New(Id As Integer)
-            Me.Id = Id
-        End Sub
-
-        Public Function GetPrimaryKey() As Object() Implements Controllers.DataGridView.IPrimaryKeyResolver.GetPrimaryKey
-            Return {Id}
-        End Function
-
-        Public Function GetPrimaryKeyList() As IEnumerable(Of Object()) Implements Controllers.DataGridView.IPrimaryKeyResolver.GetPrimaryKeyList
-            Return {GetPrimaryKey()}
-        End Function
-    End Class
 
 End Class

@@ -389,30 +389,6 @@ Public Class SellTests
     End Sub
 
     ''' <summary>
-    ''' Clicks the toolbar item (or drop-down item) with that text.
-    ''' </summary>
-    Private Shared Sub Click(Bar As ToolStrip, Text As String)
-        Dim Find As Func(Of ToolStripItemCollection, ToolStripItem) = Function(Items) Items.Cast(Of ToolStripItem).Select(Function(x) If(x.Text = Text, x, If(TypeOf x Is ToolStripDropDownItem, Find(DirectCast(x, ToolStripDropDownItem).DropDownItems), Nothing))).FirstOrDefault(Function(x) x IsNot Nothing)
-        Find(Bar.Items).PerformClick()
-    End Sub
-
-    ''' <summary>
-    ''' Runs Action; each window that opens is handed to Reply once.
-    ''' </summary>
-    Private Shared Sub Respond(Action As Action, Reply As Action(Of Form))
-        Dim Seen As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
-        Using Timer As New Timer With {.Interval = 300}
-            AddHandler Timer.Tick, Sub()
-                                       For Each Window In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso Seen.Add(x)).ToList()
-                                           Reply(Window)
-                                       Next
-                                   End Sub
-            Timer.Start()
-            Action.Invoke()
-        End Using
-    End Sub
-
-    ''' <summary>
     ''' Confirms a list of new rows (invoices, mails) with its OK button.
     ''' </summary>
     Private Shared Sub Confirm(Form As Form)
@@ -424,19 +400,6 @@ Public Class SellTests
         List.SelectedItem = List.Items.Cast(Of Object).First(Function(x) CallByName(x, "Title", CallType.Get) = Title)
         Form.DialogResult = DialogResult.OK
     End Sub
-
-    ''' <summary>
-    ''' Answers Mono's save dialog: the file name box takes the path, then Save.
-    ''' </summary>
-    Private Shared Sub SaveAs(Dialog As Form, Path As String)
-        Dim Controls = All(Dialog).ToList()
-        Controls.OfType(Of ComboBox).First(Function(x) x.DropDownStyle = ComboBoxStyle.DropDown AndAlso x.Text.Contains(".")).Text = Path
-        Controls.OfType(Of Button).First(Function(x) x.Text.Replace("&", "") = "Save").PerformClick()
-    End Sub
-
-    Private Shared Function All(Parent As Control) As IEnumerable(Of Control)
-        Return Parent.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(All(x)))
-    End Function
 
     Private Shared Function Insert(DB As RalvaroContext, Sql As String, ParamArray Values As Object()) As Integer
         DB.Database.Connection.Open()
@@ -467,25 +430,6 @@ Public Class SellTests
     Private Shared Sub Delete(Id As Integer)
         Using DB As New RalvaroContext
             DB.Database.ExecuteSqlCommand("DELETE FROM mail WHERE SellId = @p0; DELETE FROM invoice WHERE IdOrder = @p0; DELETE FROM sell_item_vat WHERE Id IN (SELECT Id FROM sell_item WHERE IdSell = @p0); DELETE FROM sell WHERE Id = @p0", Id)
-        End Using
-    End Sub
-
-    ''' <summary>
-    ''' Runs Action, which opens a modal window; the first window of type T is handed to Reply,
-    ''' which closes it.
-    ''' </summary>
-    Private Shared Sub Answer(Of T As Form)(Action As Action, Reply As Action(Of T))
-        Dim Replied = False
-        Using Timer As New Timer With {.Interval = 300}
-            AddHandler Timer.Tick, Sub()
-                                       Dim Window = Application.OpenForms.OfType(Of T).FirstOrDefault()
-                                       If Window IsNot Nothing AndAlso Not Replied Then
-                                           Replied = True
-                                           Reply(Window)
-                                       End If
-                                   End Sub
-            Timer.Start()
-            Action.Invoke()
         End Using
     End Sub
 
