@@ -111,6 +111,77 @@ Public Class ListsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Zákazníci ▸ Přidat zásilku for two customers: the new parcel removed from the list is not saved.
+    ''' </summary>
+    <Fact>
+    Public Sub NewParcelRemovedFromTheListIsNotSaved()
+        Dim Ids = NewCustomers("TestVyjmuty", "TestPonechany")
+        Try
+            RemoveFromCustomersList(Ids, "&Přidat zásilku", "Surname", "TestVyjmuty", Nothing)
+            Using DB As New RalvaroContext
+                Assert.Equal({Ids(1)}, DB.Parcel.Where(Function(x) Ids.Contains(x.IdCustomer.Value)).Select(Function(x) x.IdCustomer.Value).ToList())
+            End Using
+        Finally
+            RemoveCustomers(Ids)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Zákazníci ▸ Vytvořit objednávky for two customers: the order removed leaves the list, the
+    ''' other is saved.
+    ''' </summary>
+    <Fact>
+    Public Sub SellRemovedFromTheListLeavesIt()
+        Dim Ids = NewCustomers("TestVyjmuty", "TestPonechany")
+        Dim Listed As New List(Of String)
+        Try
+            RemoveFromCustomersList(Ids, "&Vytvořit objednávky", "Customer", "TestVyjmuty", Sub(List) Listed.AddRange(GridRows(List, "Customer")))
+            Assert.Equal({"TestPonechany"}, Listed)
+            Using DB As New RalvaroContext
+                Assert.Equal({Ids(1)}, DB.Sell.Where(Function(x) Ids.Contains(x.IdCustomer.Value)).Select(Function(x) x.IdCustomer.Value).ToList())
+            End Using
+        Finally
+            RemoveCustomers(Ids)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Runs the customers' Menu over them; in the list it opens, the row whose Column shows Value is
+    ''' removed (Smazat, Ano), Inspect looks at the list, then OK.
+    ''' </summary>
+    Private Shared Sub RemoveFromCustomersList(Ids As Integer(), Menu As String, Column As String, Value As String, Inspect As Action(Of Form))
+        Using Window As New Form, Grid As New DataGridControl With {.Dock = DockStyle.Fill}
+            Dim ToolBar = Dialogs.ListOf("customer", $"Id IN ({String.Join(",", Ids)})", Window, Grid)
+            Dialogs.Respond(Sub() Dialogs.Click(ToolBar, Menu), Sub(List)
+                                                                      Dim Rows = DirectCast(List.Controls.Find("Grid", True).Single(), DataGridView)
+                                                                      Rows.CurrentCell = Rows.Rows.Cast(Of DataGridViewRow).Single(Function(x) CStr(x.Cells(Column).FormattedValue) = Value).Cells(Column)
+                                                                      Dialogs.Respond(AddressOf Dialogs.Item(List, "Smazat").PerformClick, Sub(Question) Question.DialogResult = DialogResult.Yes)
+                                                                      Inspect?.Invoke(List)
+                                                                      Dialogs.Item(List, "OK").PerformClick()
+                                                                  End Sub)
+        End Using
+    End Sub
+
+    Private Shared Function NewCustomers(ParamArray Surnames As String()) As Integer()
+        Using DB As New RalvaroContext
+            Dim Customers = Surnames.Select(Function(x) New Factories.CustomerFactory().Create(DB)).ToList()
+            For i = 0 To Surnames.Length - 1
+                Customers(i).InvSurname = Surnames(i)
+                Customers(i).PostSurname = Surnames(i)
+            Next
+            DB.Customer.AddRange(Customers)
+            DB.SaveChanges()
+            Return Customers.Select(Function(x) x.Id).ToArray()
+        End Using
+    End Function
+
+    Private Shared Sub RemoveCustomers(Ids As Integer())
+        Using DB As New RalvaroContext
+            DB.Database.ExecuteSqlCommand("DELETE FROM parcel WHERE IdCustomer IN (@p0, @p1); DELETE FROM sell WHERE IdCustomer IN (@p0, @p1); DELETE FROM customer WHERE Id IN (@p0, @p1)", Ids(0), Ids(1))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub WelcomeExampleDataLoads()
         Using DB As New RalvaroContext

@@ -20,6 +20,8 @@ Namespace Controllers.Form.Collection.Distribution
             MyBase.New(DB)
             ToolBar = New ParcelToolBar
             ModifyController = New ParcelModifyHandler(DB)
+            AddHandler ModifyController.RefreshRequest, AddressOf RefreshView
+            AddHandler ModifyController.SelectRequest, AddressOf SelectEntity
             RemoveController = New Controllers.Collection.EntityRemoveHandler(Of Parcel)(DB)
             ParcelRowAdapter = New ParcelRowViewModelAdapter
         End Sub
@@ -72,8 +74,8 @@ Namespace Controllers.Form.Collection.Distribution
 
         ''' <summary>
         ''' Nothing is removed unless the user confirms. Each selected parcel leaves the on-screen
-        ''' list. A parcel still in the Added state has never been saved, so it is only dropped from
-        ''' the list and not passed to DB.Parcel.Remove.
+        ''' list. One the context tracks is passed to DB.Parcel.Remove, which drops a parcel still in
+        ''' the Added state from the context, so it is not saved; one it never tracked is only dropped.
         ''' </summary>
         Private Sub ToolBar_RemoveRequest(sender As Object, e As EventArgs) Handles ToolBar.RemoveRequest
             Dim Confirmed As Boolean = (MessageBox.Show("Přejete si označené položky odstranit?", "Potvrzení", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes)
@@ -81,7 +83,7 @@ Namespace Controllers.Form.Collection.Distribution
 
             For Each Item As Parcel In Me.GetSelectedEntities
                 Me.Collection.Remove(Item)
-                If Not DB.Entry(Item).State = EntityState.Added Then
+                If DB.Entry(Item).State <> EntityState.Detached Then
                     DB.Parcel.Remove(Item)
                 End If
             Next

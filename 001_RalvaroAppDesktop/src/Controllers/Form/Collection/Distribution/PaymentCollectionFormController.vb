@@ -66,8 +66,9 @@ Namespace Controllers.Form.Collection.Distribution
 
         ''' <summary>
         ''' Nothing is removed unless the user confirms. Each selected payment is taken off the
-        ''' on-screen list. A payment still in the Added state has never been saved, so it is only
-        ''' dropped from the list and not passed to DB.Payment.Remove.
+        ''' on-screen list. One the context tracks is passed to DB.Payment.Remove, which drops a
+        ''' payment still in the Added state from the context, so it is not saved; one it never
+        ''' tracked is only dropped.
         ''' </summary>
         Private Sub ToolBar_RemoveRequest(sender As Object, e As EventArgs) Handles ToolBar.RemoveRequest
             Dim Confirmed As Boolean = (MessageBox.Show("Přejete si označené položky odstranit?", "Potvrzení", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes)
@@ -75,7 +76,7 @@ Namespace Controllers.Form.Collection.Distribution
 
             For Each item As Payment In Me.GetSelectedEntities
                 Me.Collection.Remove(item)
-                If Not DB.Entry(item).State = EntityState.Added Then
+                If DB.Entry(item).State <> EntityState.Detached Then
                     DB.Payment.Remove(item)
                 End If
             Next

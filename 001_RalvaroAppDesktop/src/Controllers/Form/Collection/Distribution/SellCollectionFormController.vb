@@ -19,6 +19,9 @@ Friend MustInherit Class SellCollectionFormController(Of TEntity)
     Sub New(DB As Ralvaro.Platform.Database.Context)
         MyBase.New(DB)
         ToolBar = New Forms.Collection.SellToolBar
+        AddHandler ModifyController.RefreshRequest, AddressOf RefreshView
+        AddHandler ModifyController.SelectRequest, AddressOf SelectEntity
+        AddHandler RemoveController.RefreshRequest, AddressOf RefreshView
     End Sub
 
     Protected Overrides ReadOnly Property ViewName() As String
