@@ -24,6 +24,9 @@ Namespace Controllers.Form.Collection.Distribution
             ToolBar = New BuyToolBar
             ModifyController = New BuyModifyHandler(DB)
             RemoveController = New Controllers.Collection.EntityRemoveHandler(Of Ralvaro.Platform.Database.Buy)(DB)
+            AddHandler ModifyController.RefreshRequest, AddressOf RefreshView
+            AddHandler ModifyController.SelectRequest, AddressOf SelectEntity
+            AddHandler RemoveController.RefreshRequest, AddressOf RefreshView
             BuyFactory = New Factories.BuyFactory
             BuyViewModelAdapter = New BuyRowViewModelAdapter
         End Sub

@@ -23,6 +23,9 @@ Friend MustInherit Class InvoiceCollectionFormController(Of TEntity)
     Sub New(DB As Ralvaro.Platform.Database.Context)
         MyBase.New(DB)
         ToolBar = New Forms.Collection.InvoiceToolBar(DB)
+        AddHandler ModifyController.RefreshRequest, AddressOf RefreshView
+        AddHandler ModifyController.SelectRequest, AddressOf SelectEntity
+        AddHandler RemoveController.RefreshRequest, AddressOf RefreshView
     End Sub
 
     Protected Overrides ReadOnly Property ViewName() As String

@@ -18,6 +18,8 @@ Namespace Controllers.Form.Collection.Distribution
             MyBase.New(DB)
             ToolBar = New PaymentToolBar
             ModifyController = New PaymentModifyHandler(DB)
+            AddHandler ModifyController.RefreshRequest, AddressOf RefreshView
+            AddHandler ModifyController.SelectRequest, AddressOf SelectEntity
             RemoveController = New Controllers.Collection.EntityRemoveHandler(Of Payment)(DB)
             PaymentRowAdapter = New PaymentRowViewModelAdapter
         End Sub
