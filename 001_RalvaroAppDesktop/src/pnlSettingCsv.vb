@@ -15,6 +15,8 @@ Friend Class pnlSettingCsv
     End Sub
 
     Private Sub tsbAdd_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsbAdd.Click
+        ' Moving focus off the field being typed in writes it to the template shown before the new one.
+        ProcessTabKey(False)
         ' A template needs a scope, so the new one takes the first view offered.
         Dim Template As New TemplateCsv With {.Scope = DirectCast(cbScope.Items(0), View).Id}
         DB.TemplateCsv.Local.Add(Template)

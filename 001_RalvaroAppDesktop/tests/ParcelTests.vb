@@ -65,6 +65,31 @@ Public Class ParcelTests
     End Sub
 
     ''' <summary>
+    ''' A weight typed into the parcel card and confirmed by OK at once, the focus still in its box,
+    ''' is the weight saved.
+    ''' </summary>
+    <Fact>
+    Public Sub SavesTheWeightTypedJustBeforeOK()
+        Dim Id = NewParcel()
+        Try
+            Using DB As New RalvaroContext
+                DB.Database.ExecuteSqlCommand("DELETE FROM parcel_unit WHERE IdParcel = @p0 AND Weight = 3.5", Id)
+            End Using
+            WithGrid(Id, Sub(Bar) Answer(Of ParcelForm)(Sub() Click(Bar, "&Opravit"), Sub(Form)
+                                                                                       Dim Box = Form.UnitPanel.Controls.Find("ValueTextBox", True).First()
+                                                                                       Box.Focus()
+                                                                                       Box.Text = "2500"
+                                                                                       Form.tsbOK.PerformClick()
+                                                                                   End Sub))
+            Using DB As New RalvaroContext
+                Assert.Equal(2500D, DB.Parcel.Find(Id).Units.Single().Weight)
+            End Using
+        Finally
+            Delete(Id)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The parcel card prints its label through a parcel template to the PDF printer of CUPS (its
     ''' files in RALVARO_PDF_DIR, else ~/PDF).
     ''' </summary>

@@ -161,6 +161,9 @@ Friend Class ParcelForm
     End Sub
 
     Private Sub tsbOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsbOK.Click
+        ' Moving focus off the weight box makes it validate, so the weight typed last reaches the
+        ' unit before the view is saved.
+        ProcessTabKey(False)
         SaveView()
         DialogResult = DialogResult.OK
     End Sub

@@ -45,7 +45,7 @@ Friend Class EmailTemplateForm
         Loading = False
     End Sub
 
-    Private Sub ScopeComboBox_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles ScopeComboBox.SelectionChangeCommitted
+    Private Sub ScopeComboBox_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ScopeComboBox.SelectedIndexChanged
         If Not Loading AndAlso ScopeComboBox.SelectedItem IsNot Nothing Then RaiseEvent ScopeChanged(DirectCast(ScopeComboBox.SelectedItem, Ralvaro.Model.View), Me)
     End Sub
 

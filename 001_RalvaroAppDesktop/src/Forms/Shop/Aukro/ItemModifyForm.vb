@@ -42,8 +42,12 @@ Friend Class ItemModifyForm
     End Sub
 
     Private Sub tsbOK_Click(sender As Object, e As EventArgs) Handles tsbOK.Click
-        ' Moving focus commits a number still being typed, so its change is reported first.
-        ProcessTabKey(False)
+        ' A number still being typed is committed, so its change is reported first. Its text is
+        ' read, as Mono's NumericUpDown takes the first key typed into it for no edit.
+        For Each Box In {PriceNumericUpDown, QuantityNumericUpDown}
+            Dim Typed As Decimal
+            If Decimal.TryParse(Box.Text, Typed) Then Box.Value = Math.Min(Math.Max(Typed, Box.Minimum), Box.Maximum)
+        Next
         DialogResult = DialogResult.OK
     End Sub
 
