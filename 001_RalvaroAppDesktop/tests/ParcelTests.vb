@@ -186,6 +186,29 @@ Public Class ParcelTests
     End Sub
 
     ''' <summary>
+    ''' A parcel sent to the Czech Post goes from the grid with its submission row.
+    ''' </summary>
+    <Fact>
+    Public Sub RemovesASentParcel()
+        Dim Id = NewParcel()
+        Try
+            WithStandIn(0, Sub(Data)
+                               Using DB As New RalvaroContext
+                                   Call New CzechPostParcelSendHandler(DB).ExecuteAsync({DB.Parcel.Find(Id)}, Date.Today, True).Wait()
+                                   Assert.NotNull(DB.IntegrationCzechPostParcel.Find(Id))
+                               End Using
+                           End Sub)
+            WithGrid(Id, Sub(Bar) TestDatabase.CloseWindows(Sub() Click(Bar, "&Smazat"), Sub(Window) Window.DialogResult = DialogResult.Yes))
+            Using DB As New RalvaroContext
+                Assert.Null(DB.Parcel.Find(Id))
+                Assert.Null(DB.IntegrationCzechPostParcel.Find(Id))
+            End Using
+        Finally
+            Delete(Id)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' A Czech Post parcel "Balík Na poštu" with cash on delivery and two units: 2000 g of
     ''' 30×20×10 cm and 3.5 kg of 0.5×0.4×0.3 m.
     ''' </summary>

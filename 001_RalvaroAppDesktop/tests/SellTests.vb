@@ -128,6 +128,55 @@ Public Class SellTests
     End Sub
 
     ''' <summary>
+    ''' The order goes; its invoice stays, without its order and item links.
+    ''' </summary>
+    <Fact>
+    Public Sub RemovesAnInvoicedOrderAndKeepsTheInvoice()
+        Dim Id = NewSell()
+        Dim Key As Object() = Nothing
+        Try
+            WithGrid({Id}, Sub(Bar) Respond(Sub() Click(Bar, "Faktura"), AddressOf Confirm))
+            Using DB As New RalvaroContext
+                Dim Invoice = DB.Invoice.Single(Function(x) x.IdOrder = Id)
+                Key = {Invoice.Id, Invoice.IdPrefix}
+                Assert.NotNull(Invoice.ItemCollection.Single().IdSellItem)
+            End Using
+            WithGrid({Id}, Sub(Bar) TestDatabase.CloseWindows(Sub() Click(Bar, "&Smazat"), Sub(Window) Window.DialogResult = DialogResult.Yes))
+            Using DB As New RalvaroContext
+                Assert.Null(DB.Sell.Find(Id))
+                Dim Invoice = DB.Invoice.Find(Key)
+                Assert.Null(Invoice.IdOrder)
+                Assert.Equal({"Kolo"}, Invoice.ItemCollection.Where(Function(x) x.IdSellItem Is Nothing).Select(Function(x) x.Title))
+            End Using
+        Finally
+            Delete(Id)
+            If Key IsNot Nothing Then InvoiceTests.Delete(Key)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Vytvořit nákup on example order 1 moves the pieces of its items into serial-number units;
+    ''' the grid's Cena counts them and stays.
+    ''' </summary>
+    <Fact>
+    Public Sub CreatingTheBuyOfAnOrderKeepsItsPrice()
+        WinFormToolkit.TaskRunner.Execute(New Tasks.Database.LoadExampleTask(Database.SettingProvider.GetSetting()))
+        Using DB As New RalvaroContext
+            Try
+                Dim Id = DB.Sell.Single(Function(x) x.Identifier = "VZOR-O1").Id
+                Dim Price = Function() DB.Database.SqlQuery(Of Decimal)("SELECT Price FROM view_sell WHERE Id = @p0", Id).Single()
+                Dim Before = Price()
+                WithGrid({Id}, Sub(Bar) Click(Bar, "Vytvořit nákup"))
+                Assert.Equal(3, DB.SellItemUnit.Count(Function(x) x.SellItem.IdSell = Id))
+                Assert.Equal({876D, 876D}, {Before, Price()})
+            Finally
+                DB.Database.ExecuteSqlCommand("DELETE FROM sell WHERE Identifier LIKE 'VZOR-%'; DELETE FROM buy WHERE Id IN (SELECT IdBuy FROM buy_item WHERE IdProduct IN (SELECT Id FROM product WHERE Code LIKE 'VZ-%'));" &
+                    " DELETE FROM product WHERE Code LIKE 'VZ-%'; DELETE FROM customer WHERE Email IN ('keramika@example.cz', 'jana.vzorova@example.cz', 'petr.ukazka@example.cz')")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' The e-mail template attaches the order rendered by a document template; the message goes
     ''' through the SMTP sink and is recorded with its attachment.
     ''' </summary>

@@ -1255,7 +1255,7 @@ ALTER TABLE `assembly_product` ADD CONSTRAINT `fk_1_assembly_product` FOREIGN KE
 ALTER TABLE `integration_aukro_customer` ADD CONSTRAINT `fk_3_integration_aukro_customer` FOREIGN KEY (`IdCustomer`) REFERENCES `customer` (`Id`);
 ALTER TABLE `integration_shop_customer` ADD CONSTRAINT `fk_4_integration_shop_customer` FOREIGN KEY (`CustomerId`) REFERENCES `customer` (`Id`) ON DELETE CASCADE;
 ALTER TABLE `parcel` ADD CONSTRAINT `fk_7_parcel` FOREIGN KEY (`IdCustomer`) REFERENCES `customer` (`Id`);
-ALTER TABLE `integration_czechpost_parcel` ADD CONSTRAINT `fk_8_integration_czechpost_parcel` FOREIGN KEY (`Id`) REFERENCES `parcel` (`Id`);
+ALTER TABLE `integration_czechpost_parcel` ADD CONSTRAINT `fk_8_integration_czechpost_parcel` FOREIGN KEY (`Id`) REFERENCES `parcel` (`Id`) ON DELETE CASCADE;
 ALTER TABLE `parcel_type` ADD CONSTRAINT `fk_9_parcel_type` FOREIGN KEY (`IdCarrier`) REFERENCES `parcel_carrier` (`Id`) ON DELETE CASCADE;
 ALTER TABLE `parcel` ADD CONSTRAINT `fk_10_parcel` FOREIGN KEY (`IdParcelCarrier`) REFERENCES `parcel_carrier` (`Id`);
 ALTER TABLE `parcel` ADD CONSTRAINT `fk_11_parcel` FOREIGN KEY (`IdParcelType`) REFERENCES `parcel_type` (`Id`);
@@ -1340,7 +1340,7 @@ ALTER TABLE `product_serial_compose` ADD CONSTRAINT `fk_117_product_serial_compo
 ALTER TABLE `product_serial_usage` ADD CONSTRAINT `fk_118_product_serial_usage` FOREIGN KEY (`IdProductSerial`) REFERENCES `product_unit` (`Id`) ON DELETE CASCADE;
 ALTER TABLE `sell_item_unit` ADD CONSTRAINT `fk_119_sell_item_unit` FOREIGN KEY (`ProductUnitId`) REFERENCES `product_unit` (`Id`);
 ALTER TABLE `sell_item_unit` ADD CONSTRAINT `fk_120_sell_item_unit` FOREIGN KEY (`SellItemId`) REFERENCES `sell_item` (`Id`) ON DELETE CASCADE;
-ALTER TABLE `invoice_item` ADD CONSTRAINT `fk_121_invoice_item` FOREIGN KEY (`IdSellItem`) REFERENCES `sell_item` (`Id`);
+ALTER TABLE `invoice_item` ADD CONSTRAINT `fk_121_invoice_item` FOREIGN KEY (`IdSellItem`) REFERENCES `sell_item` (`Id`) ON DELETE SET NULL;
 ALTER TABLE `invoice_item` ADD CONSTRAINT `fk_122_invoice_item` FOREIGN KEY (`IdInvoice`, `IdInvoicePrefix`) REFERENCES `invoice` (`Id`, `IdPrefix`) ON DELETE CASCADE;
 ALTER TABLE `invoice` ADD CONSTRAINT `fk_123_invoice` FOREIGN KEY (`TaxedPaymentId`) REFERENCES `payment` (`Id`);
 ALTER TABLE `payment` ADD CONSTRAINT `fk_124_v_entity_payment` FOREIGN KEY (`IdInvoice`, `IdInvoicePrefix`) REFERENCES `invoice` (`Id`, `IdPrefix`);

@@ -65,7 +65,7 @@ SELECT p.Id, p.QuantityOptimal,
   + (SELECT COALESCE(SUM(IF(d.IdProductIn = p.Id, d.ProductInQuantity, 0) - IF(d.IdProductOut = p.Id, d.ProductOutQuantity, 0)), 0)
      FROM servis_dealer d WHERE p.Id IN (d.IdProductIn, d.IdProductOut))
   + (SELECT COALESCE(SUM(sc.Quantity), 0) FROM product_serial_compose sc WHERE sc.IdProduct = p.Id) AS Stock,
-  (SELECT COALESCE(SUM(bi.Quantity), 0) FROM buy_item bi JOIN buy b ON b.Id = bi.IdBuy JOIN buy_status bs ON bs.Id = b.IdStatus
+  (SELECT COALESCE(SUM(bi.Quantity + (SELECT COUNT(*) FROM buy_item_unit u WHERE u.BuyItemId = bi.Id)), 0) FROM buy_item bi JOIN buy b ON b.Id = bi.IdBuy JOIN buy_status bs ON bs.Id = b.IdStatus
      WHERE bi.IdProduct = p.Id AND bs.Stock = 1) AS Incoming,
   (SELECT COALESCE(SUM(o.Quantity), 0) FROM view_product_sell_item_quantity_ongoing o WHERE o.IdProduct = p.Id AND o.Confirmed = 1) AS Outgoing,
   (SELECT COUNT(*) FROM integration_aukro_item i WHERE i.ProductId = p.Id AND i.BidCount > 0
@@ -85,7 +85,7 @@ SELECT c.ActionRuleId, c.SellId, ss.Value AS Status, pt.Value AS PaymentType, dt
   CAST(s.DateCreated AS DATETIME) AS DateCreated,
   (SELECT si.Title FROM sell_item si WHERE si.IdSell = s.Id AND si.Type NOT IN (3, 4) ORDER BY si.Sequence, si.Id LIMIT 1) AS Item,
   f_name(s.InvCompany, s.InvName, s.InvSurname) COLLATE utf8mb4_czech_ci AS Customer,
-  (SELECT COALESCE(SUM(si.Price * si.Quantity), 0) FROM sell_item si WHERE si.IdSell = s.Id) AS Value
+  (SELECT COALESCE(SUM(si.Price * (si.Quantity + (SELECT COUNT(*) FROM sell_item_unit u WHERE u.SellItemId = si.Id))), 0) FROM sell_item si WHERE si.IdSell = s.Id) AS Value
 FROM cache_sell_action c JOIN sell s ON s.Id = c.SellId JOIN sell_status ss ON ss.Id = s.IdStatus
   LEFT JOIN payment_type pt ON pt.Id = s.IdPayment LEFT JOIN delivery_type dt ON dt.Id = s.DeliveryTypeId;
 
@@ -99,8 +99,8 @@ CREATE VIEW view_buy AS
 SELECT b.Id, b.IdStatus, bs.Final AS IdFinal, bs.Value AS Status, b.DateCreated, b.Identifier,
   f_name(b.Company, b.Name, b.Surname) COLLATE utf8mb4_czech_ci AS Seller, b.City, b.Email, b.Phone, b.Ico, b.Note,
   (SELECT bi.Title FROM buy_item bi WHERE bi.IdBuy = b.Id ORDER BY bi.Sequence, bi.Id LIMIT 1) AS Item,
-  (SELECT COALESCE(SUM(bi.Quantity), 0) FROM buy_item bi WHERE bi.IdBuy = b.Id) AS Quantity,
-  (SELECT COALESCE(SUM(bi.Price * bi.Quantity), 0) FROM buy_item bi WHERE bi.IdBuy = b.Id) AS Price
+  (SELECT COALESCE(SUM(bi.Quantity + (SELECT COUNT(*) FROM buy_item_unit u WHERE u.BuyItemId = bi.Id)), 0) FROM buy_item bi WHERE bi.IdBuy = b.Id) AS Quantity,
+  (SELECT COALESCE(SUM(bi.Price * (bi.Quantity + (SELECT COUNT(*) FROM buy_item_unit u WHERE u.BuyItemId = bi.Id))), 0) FROM buy_item bi WHERE bi.IdBuy = b.Id) AS Price
 FROM buy b JOIN buy_status bs ON bs.Id = b.IdStatus;
 
 CREATE VIEW view_customer AS
@@ -156,7 +156,7 @@ SELECT s.Id, s.IdStatus, ss.Final AS IdFinal, ss.Value AS Status, s.DeliveryType
   s.IdPayment, pt.Value AS Payment, s.DateCreated, s.DateSent, f_name(s.InvCompany, s.InvName, s.InvSurname) COLLATE utf8mb4_czech_ci AS Customer,
   s.Email, s.Phone, s.InvCity AS City, s.Variab, s.Identifier, s.Note, c.Score AS CustomerScore,
   (SELECT si.Title FROM sell_item si WHERE si.IdSell = s.Id AND si.Type NOT IN (3, 4) ORDER BY si.Sequence, si.Id LIMIT 1) AS Item,
-  (SELECT COALESCE(SUM(si.Price * si.Quantity), 0) FROM sell_item si WHERE si.IdSell = s.Id) AS Price,
+  (SELECT COALESCE(SUM(si.Price * (si.Quantity + (SELECT COUNT(*) FROM sell_item_unit u WHERE u.SellItemId = si.Id))), 0) FROM sell_item si WHERE si.IdSell = s.Id) AS Price,
   (SELECT COALESCE(SUM(p.Amount), 0) FROM payment p WHERE p.IdOrder = s.Id) AS Paid,
   (SELECT COUNT(*) FROM mail m WHERE m.SellId = s.Id) AS MailCount,
   (SELECT COUNT(*) FROM cache_sell_action a WHERE a.SellId = s.Id) AS ActionCount,
