@@ -79,7 +79,7 @@ Partial Class frmPaymentBalance
         Me.lblPrice.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(238, Byte))
         Me.lblPrice.Location = New System.Drawing.Point(135, 32)
         Me.lblPrice.Name = "lblPrice"
-        Me.lblPrice.Size = New System.Drawing.Size(87, 13)
+        Me.lblPrice.Size = New System.Drawing.Size(87, 14)
         Me.lblPrice.TabIndex = 13
         Me.lblPrice.Text = "25 626,00 Kč"
         Me.lblPrice.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -87,7 +87,6 @@ Partial Class frmPaymentBalance
         'frmPaymentBalance
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoSize = True
         Me.ClientSize = New System.Drawing.Size(234, 60)
         Me.Controls.Add(Me.lblPrice)
         Me.Controls.Add(Me.Label7)

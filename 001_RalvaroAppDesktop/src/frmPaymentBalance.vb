@@ -56,24 +56,24 @@ Public Class frmPaymentBalance
         Y = Y + 20
     End Sub
     ''' <summary>
-    ''' Each account takes one 13 px row: the name is indented under the heading and the balance is
-    ''' right-aligned under the total column.
+    ''' Each account takes one 14 px row (Mono paints no text in a label lower than its line): the
+    ''' name is indented under the heading and the balance is right-aligned under the total column.
     ''' </summary>
     Private Sub ShowAccount(ByVal Name As String, ByVal Balance As Decimal, ByRef Y As Integer)
         Dim la As New Label
         la.Location = New Point(29, Y)
-        la.Size = New Size(100, 13)
+        la.Size = New Size(100, 14)
         la.Text = Name
         Controls.Add(la)
 
         la = New Label
         la.Anchor = AnchorStyles.Right Or AnchorStyles.Top
         la.Location = New Point(135, Y)
-        la.Size = New Size(87, 13)
+        la.Size = New Size(87, 14)
         la.TextAlign = ContentAlignment.TopRight
         la.Text = Balance.ToString("c")
         Controls.Add(la)
-        Size = New Size(Size.Width, Size.Height + 13)
-        Y = Y + 13
+        Size = New Size(Size.Width, Size.Height + 14)
+        Y = Y + 14
     End Sub
 End Class

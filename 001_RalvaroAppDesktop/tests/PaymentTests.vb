@@ -114,6 +114,56 @@ Public Class PaymentTests
     End Sub
 
     ''' <summary>
+    ''' After a statement import the balance window shows the account's row and the total: each
+    ''' label inside the window, clear of the others and painted (Mono paints no text in a label
+    ''' lower than its line).
+    ''' </summary>
+    <Fact>
+    Public Sub BalanceWindowShowsItsRowsAfterAStatementImport()
+        Dim Incoming = "3" & Date.Now.ToString("ddHHmmssfff") & "0"
+        Dim Path = IO.Path.Combine(Dialogs.Folder, Guid.NewGuid().ToString("N") & ".gpc")
+        IO.File.WriteAllLines(Path, {
+            "074" & "0000000123456789" & "Hlavni ucet".PadRight(20) & "011224" & "00000000100000+" & "00000000350900+" & "00000000000000+" & "00000000250900+" & "001" & "151224" & Space(14),
+            Transaction(Incoming, "2", "000000250900", "0002024001")
+        }, Text.Encoding.GetEncoding(1250))
+        Dim Total As String = Nothing, Hidden As List(Of String) = Nothing
+        Try
+            Using Window As New Form, Grid As New DataGridControl With {.Dock = DockStyle.Fill}
+                Dim ToolBar = Dialogs.ListOf("payment", "Id = 0", Window, Grid)
+                Dialogs.Answer(AddressOf ToolBar.Items("ImportButton").PerformClick, Sub(Dialog) Dialogs.Choose(Dialog, Path))
+                Dialogs.Answer(AddressOf ToolBar.Items("tsbBalance").PerformClick, Sub(Balance)
+                                                                                     Balance.Refresh()
+                                                                                     Application.DoEvents()
+                                                                                     Dim Labels = Balance.Controls.OfType(Of Label)().ToList()
+                                                                                     Hidden = Labels.Where(Function(x) Not Balance.ClientRectangle.Contains(x.Bounds) OrElse Labels.Any(Function(y) y IsNot x AndAlso y.Bounds.IntersectsWith(x.Bounds)) OrElse Not Painted(Balance, x)).Select(Function(x) x.Text).ToList()
+                                                                                     Total = DirectCast(Balance, frmPaymentBalance).lblPrice.Text
+                                                                                     Balance.Close()
+                                                                                 End Sub)
+            End Using
+
+            Assert.Equal(3509D.ToString("c"), Total)
+            Assert.Empty(Hidden)
+        Finally
+            Using DB As New RalvaroContext
+                DeletePayments(DB, DB.BankPayment.Where(Function(x) x.Code = Incoming).Select(Function(x) x.Id).ToList())
+                DB.Database.ExecuteSqlCommand("UPDATE bank_account SET Balance = 0 WHERE Id = 1")
+            End Using
+            IO.File.Delete(Path)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Whether some pixel of the label's area on screen is dark, that is, its text is painted.
+    ''' </summary>
+    Private Shared Function Painted(Window As Form, Label As Label) As Boolean
+        Dim Area = Window.RectangleToScreen(Label.Bounds)
+        Using Shot As New Drawing.Bitmap(Area.Width, Area.Height), Screen = Drawing.Graphics.FromImage(Shot)
+            Screen.CopyFromScreen(Area.Location, Drawing.Point.Empty, Area.Size)
+            Return Enumerable.Range(0, Area.Width * Area.Height).Any(Function(i) Shot.GetPixel(i Mod Area.Width, i \ Area.Width).GetBrightness() < 0.5)
+        End Using
+    End Function
+
+    ''' <summary>
     ''' A 075 record to the seeded account from 19-2000145399/0800 (Kola s.r.o.), 15.12.2024.
     ''' </summary>
     Private Shared Function Transaction(Code As String, Direction As String, Amount As String, Variab As String) As String

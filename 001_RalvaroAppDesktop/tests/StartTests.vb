@@ -70,4 +70,22 @@ Public Class StartTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The main window opens where it was left (Mono centred a CenterScreen window after Load).
+    ''' </summary>
+    <Fact>
+    Public Sub MainWindowOpensAtItsSavedLocation()
+        Dim Saved = (TestDatabase.Settings.frmMainLocation, TestDatabase.Settings.frmMainState), Location As Drawing.Point
+        TestDatabase.Settings.frmMainLocation = New Drawing.Point(37, 41)
+        TestDatabase.Settings.frmMainState = FormWindowState.Normal
+        Try
+            TestDatabase.CloseWindows(Function() New MainFormController().ShowDialog(), Sub(Window) If TypeOf Window Is Forms.MainForm Then Location = Window.Location)
+        Finally
+            TestDatabase.Settings.frmMainLocation = Saved.Item1
+            TestDatabase.Settings.frmMainState = Saved.Item2
+        End Try
+
+        Assert.Equal(New Drawing.Point(37, 41), Location)
+    End Sub
+
 End Class

@@ -50,10 +50,11 @@ namespace WinFormToolkit
                 }
 
                 // The location is applied only if its top-left point lies in some screen's working
-                // area. A position saved on a monitor that is no longer attached falls back to
-                // centring.
+                // area, with a manual start position (Mono centres a CenterScreen form after Load).
+                // A position saved on a monitor that is no longer attached falls back to centring.
                 if (Screen.AllScreens.Any(s => s.WorkingArea.Contains(locationGetter())))
                 {
+                    form.StartPosition = FormStartPosition.Manual;
                     form.Location = locationGetter();
                 }
                 else
