@@ -173,6 +173,7 @@ Friend Class ParcelForm
     End Sub
 
     Private Sub PrintItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+        ProcessTabKey(False)
         SaveView()
         RaiseEvent PrintRequest(Me, DirectCast(DirectCast(sender, ToolStripItem).Tag, Ralvaro.Platform.Database.DocumentTemplate).Id)
     End Sub
