@@ -193,7 +193,7 @@ Public Class ProductTests
             Assert.Equal({$"{Sell} Jan Novák"}, Listed)
         Finally
             Using DB As New RalvaroContext
-                DB.Database.ExecuteSqlCommand("DELETE FROM sell_item_vat WHERE Id IN (SELECT Id FROM sell_item WHERE IdSell = @p0); DELETE FROM sell WHERE Id = @p0", Sell)
+                DB.Database.ExecuteSqlCommand("DELETE FROM sell WHERE Id = @p0", Sell)
             End Using
             Delete(Id)
         End Try

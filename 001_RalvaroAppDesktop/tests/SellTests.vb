@@ -128,11 +128,17 @@ Public Class SellTests
     End Sub
 
     ''' <summary>
-    ''' The order goes; its invoice stays, without its order and item links.
+    ''' An order saved in the order window (its item with its VAT row) goes; its invoice stays,
+    ''' without its order and item links.
     ''' </summary>
     <Fact>
     Public Sub RemovesAnInvoicedOrderAndKeepsTheInvoice()
-        Dim Id = NewSell()
+        Dim Controller As New SellCreateController, Id As Integer
+        AddHandler Controller.SelectRequest, Sub(PrimaryKey) Id = PrimaryKey(0)
+        Answer(Of SellForm)(AddressOf Controller.Create, Sub(Form)
+                                                             AddItem(Form.AddBlankButton, "Kolo", 1210)
+                                                             Form.tsbOK.PerformClick()
+                                                         End Sub)
         Dim Key As Object() = Nothing
         Try
             WithGrid({Id}, Sub(Bar) Respond(Sub() Click(Bar, "Faktura"), AddressOf Confirm))
@@ -478,7 +484,7 @@ Public Class SellTests
 
     Private Shared Sub Delete(Id As Integer)
         Using DB As New RalvaroContext
-            DB.Database.ExecuteSqlCommand("DELETE FROM mail WHERE SellId = @p0; DELETE FROM invoice WHERE IdOrder = @p0; DELETE FROM sell_item_vat WHERE Id IN (SELECT Id FROM sell_item WHERE IdSell = @p0); DELETE FROM sell WHERE Id = @p0", Id)
+            DB.Database.ExecuteSqlCommand("DELETE FROM mail WHERE SellId = @p0; DELETE FROM invoice WHERE IdOrder = @p0; DELETE FROM sell WHERE Id = @p0", Id)
         End Using
     End Sub
 

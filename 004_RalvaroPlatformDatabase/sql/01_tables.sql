@@ -1312,7 +1312,7 @@ ALTER TABLE `integration_aukro_item_parameter` ADD CONSTRAINT `fk_81_integration
 ALTER TABLE `integration_aukro_item_shipment` ADD CONSTRAINT `fk_82_integration_aukro_item_shipment` FOREIGN KEY (`ItemId`) REFERENCES `integration_aukro_item` (`Id`) ON DELETE CASCADE;
 ALTER TABLE `integration_aukro_deal` ADD CONSTRAINT `fk_83_integration_aukro_deal` FOREIGN KEY (`IntegrationAukroOrderId`) REFERENCES `integration_aukro_order` (`Id`);
 ALTER TABLE `integration_aukro_deal` ADD CONSTRAINT `fk_84_integration_aukro_deal` FOREIGN KEY (`SellItemId`) REFERENCES `sell_item` (`Id`);
-ALTER TABLE `sell_item_vat` ADD CONSTRAINT `fk_85_sell_item_vat` FOREIGN KEY (`Id`) REFERENCES `sell_item` (`Id`);
+ALTER TABLE `sell_item_vat` ADD CONSTRAINT `fk_85_sell_item_vat` FOREIGN KEY (`Id`) REFERENCES `sell_item` (`Id`) ON DELETE CASCADE;
 ALTER TABLE `buy_item_unit` ADD CONSTRAINT `fk_86_buy_item_unit` FOREIGN KEY (`ProductUnitId`) REFERENCES `product_unit` (`Id`);
 ALTER TABLE `product_parcel` ADD CONSTRAINT `fk_87_product_parcel` FOREIGN KEY (`IdProduct`) REFERENCES `product` (`Id`) ON DELETE CASCADE;
 ALTER TABLE `product_serial_compose` ADD CONSTRAINT `fk_88_product_serial_compose` FOREIGN KEY (`IdProduct`) REFERENCES `product` (`Id`) ON DELETE CASCADE;
