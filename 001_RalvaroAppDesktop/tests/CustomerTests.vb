@@ -151,24 +151,5 @@ Public Class CustomerTests
         Combo.SelectedItem = Combo.Items.Cast(Of Country).First(Function(x) x.Code = Values(6))
     End Sub
 
-    ''' <summary>
-    ''' Runs Action, which opens a modal window; the last opened window of type T is handed to
-    ''' Reply, which closes it.
-    ''' </summary>
-    Private Shared Sub Answer(Of T As Form)(Action As Action, Reply As Action(Of T))
-        Dim Replied = False
-        Using Timer As New Timer With {.Interval = 300}
-            AddHandler Timer.Tick, Sub()
-                                       Dim Window = Application.OpenForms.OfType(Of T).LastOrDefault()
-                                       If Window IsNot Nothing AndAlso Not Replied Then
-                                           Replied = True
-                                           Reply(Window)
-                                       End If
-                                   End Sub
-            Timer.Start()
-            Action.Invoke()
-        End Using
-    End Sub
-
 
 End Class

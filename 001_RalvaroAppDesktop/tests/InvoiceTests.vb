@@ -200,14 +200,15 @@ Friend Module Dialogs
     End Property
 
     ''' <summary>
-    ''' Runs Action, which opens modal windows; each window that opens is handed once to Reply.
+    ''' Runs Action, which opens modal windows; each window that opens is handed once to Reply,
+    ''' when it shows. A task's wait window is left to close itself.
     ''' </summary>
     Public Sub Answer(Action As Action, Reply As Action(Of Form))
         Dim Seen As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
         Using Timer As New Timer With {.Interval = 300}
             AddHandler Timer.Tick, Sub()
-                                       For Each Window In Application.OpenForms.Cast(Of Form)().ToList()
-                                           If Seen.Add(Window) AndAlso Window.GetType().Name <> "PerformerForm" Then Reply(Window)
+                                       For Each Window In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.GetType().Name <> "PerformerForm" AndAlso Seen.Add(x)).ToList()
+                                           Reply(Window)
                                        Next
                                    End Sub
             Timer.Start()
@@ -224,22 +225,6 @@ Friend Module Dialogs
     End Sub
 
     ''' <summary>
-    ''' Runs Action; each window that opens is handed to Reply once.
-    ''' </summary>
-    Public Sub Respond(Action As Action, Reply As Action(Of Form))
-        Dim Seen As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
-        Using Timer As New Timer With {.Interval = 300}
-            AddHandler Timer.Tick, Sub()
-                                       For Each Window In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso Seen.Add(x)).ToList()
-                                           Reply(Window)
-                                       Next
-                                   End Sub
-            Timer.Start()
-            Action.Invoke()
-        End Using
-    End Sub
-
-    ''' <summary>
     ''' Answers Mono's save dialog: the file name box takes the path, then Save.
     ''' </summary>
     Public Sub SaveAs(Dialog As Form, Path As String)
@@ -253,22 +238,10 @@ Friend Module Dialogs
     End Function
 
     ''' <summary>
-    ''' Runs Action, which opens a modal window; the first window of type T is handed to Reply,
-    ''' which closes it.
+    ''' Runs Action; each window of type T that opens is handed once to Reply.
     ''' </summary>
     Public Sub Answer(Of T As Form)(Action As Action, Reply As Action(Of T))
-        Dim Replied = False
-        Using Timer As New Timer With {.Interval = 300}
-            AddHandler Timer.Tick, Sub()
-                                       Dim Window = Application.OpenForms.OfType(Of T).FirstOrDefault()
-                                       If Window IsNot Nothing AndAlso Not Replied Then
-                                           Replied = True
-                                           Reply(Window)
-                                       End If
-                                   End Sub
-            Timer.Start()
-            Action.Invoke()
-        End Using
+        Answer(Action, Sub(Window) If TypeOf Window Is T Then Reply(DirectCast(Window, T)))
     End Sub
 
     ''' <summary>

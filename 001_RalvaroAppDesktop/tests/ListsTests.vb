@@ -153,10 +153,10 @@ Public Class ListsTests
     Private Shared Sub RemoveFromCustomersList(Ids As Integer(), Menu As String, Column As String, Value As String, Inspect As Action(Of Form))
         Using Window As New Form, Grid As New DataGridControl With {.Dock = DockStyle.Fill}
             Dim ToolBar = Dialogs.ListOf("customer", $"Id IN ({String.Join(",", Ids)})", Window, Grid)
-            Dialogs.Respond(Sub() Dialogs.Click(ToolBar, Menu), Sub(List)
+            Dialogs.Answer(Sub() Dialogs.Click(ToolBar, Menu), Sub(List)
                                                                       Dim Rows = DirectCast(List.Controls.Find("Grid", True).Single(), DataGridView)
                                                                       Rows.CurrentCell = Rows.Rows.Cast(Of DataGridViewRow).Single(Function(x) CStr(x.Cells(Column).FormattedValue) = Value).Cells(Column)
-                                                                      Dialogs.Respond(AddressOf Dialogs.Item(List, "Smazat").PerformClick, Sub(Question) Question.DialogResult = DialogResult.Yes)
+                                                                      Dialogs.Answer(AddressOf Dialogs.Item(List, "Smazat").PerformClick, Sub(Question) Question.DialogResult = DialogResult.Yes)
                                                                       Inspect?.Invoke(List)
                                                                       Dialogs.Item(List, "OK").PerformClick()
                                                                   End Sub)

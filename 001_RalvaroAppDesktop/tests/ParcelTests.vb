@@ -102,9 +102,9 @@ Public Class ParcelTests
             DB.Database.ExecuteSqlCommand("INSERT INTO document_template (Scope, Title, OutputTitle, Content, Collated, Sequence, Copies, Version, IsCollection, HasDateRange, Enabled) VALUES ('parcel', 'Štítek zásilky', '', @p0, 0, 0, 1, 2, 0, 0, 1)",
                                           "<page size=""1000,600"" fontsize=""12""><text position=""50,50"" value=""Zasilka [id]"" /></page>")
             Try
-                Respond(Sub() Call New Controllers.Form.ParcelFormController(DB).ShowDialog(DB.Parcel.Find(Id)), Sub(Form)
+                Answer(Sub() Call New Controllers.Form.ParcelFormController(DB).ShowDialog(DB.Parcel.Find(Id)), Sub(Form)
                                                                                                                       Dim Card = DirectCast(Form, ParcelForm)
-                                                                                                                      Respond(AddressOf Card.tsbPrint.DropDownItems.Cast(Of ToolStripItem).Single(Function(x) x.Text = "Štítek zásilky").PerformClick, Sub(Dialog) Dialog.DialogResult = DialogResult.OK)
+                                                                                                                      Answer(AddressOf Card.tsbPrint.DropDownItems.Cast(Of ToolStripItem).Single(Function(x) x.Text = "Štítek zásilky").PerformClick, Sub(Dialog) Dialog.DialogResult = DialogResult.OK)
                                                                                                                       Card.tsbCancel.PerformClick()
                                                                                                                   End Sub)
                 Dim Pdf As String = Nothing
@@ -140,7 +140,7 @@ Public Class ParcelTests
         TestDatabase.Settings.FileDialogPath = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "ralvaro-parcel-tests-" & Guid.NewGuid().ToString("N"))).FullName
         Dim File = Path.Combine(TestDatabase.Settings.FileDialogPath, "export.csv")
         Try
-            WithGrid(Id, Sub(Bar) Respond(Sub() Click(Bar, Menu), Sub(Form)
+            WithGrid(Id, Sub(Bar) Answer(Sub() Click(Bar, Menu), Sub(Form)
                                                                       If TypeOf Form Is frmSelectListSpecification Then
                                                                           Dim List = DirectCast(Form.Controls.Find("lbItems", True).First(), ListBox)
                                                                           List.SelectedItem = List.Items.Cast(Of Tuple(Of Tasks.Export.Parcel.CzechPost.EntryType, String)).First(Function(x) x.Item2 = Kind)
@@ -167,7 +167,7 @@ Public Class ParcelTests
         Dim Shown As New List(Of String)
         Try
             WithStandIn(0, Sub(Data)
-                               WithGrid(Id, Sub(Bar) Respond(Sub() Click(Bar, "Po&dání Online"), Sub(Form)
+                               WithGrid(Id, Sub(Bar) Answer(Sub() Click(Bar, "Po&dání Online"), Sub(Form)
                                                                                                    If TypeOf Form Is IntegrationCzechPostResultForm Then
                                                                                                        Dim Result = DirectCast(Form, IntegrationCzechPostResultForm)
                                                                                                        Shown.AddRange(Result.ResultGridView.Rows.Cast(Of DataGridViewRow).Select(Function(x) CStr(x.Cells(2).Value)))
@@ -327,10 +327,6 @@ Public Class ParcelTests
             Grid.GridView.SelectAll()
             Act(Bar)
         End Using
-    End Sub
-
-    Private Shared Sub Answer(Of T As Form)(Action As Action, Reply As Action(Of T))
-        Respond(Action, Sub(Window) If TypeOf Window Is T Then Reply(DirectCast(Window, T)))
     End Sub
 
 End Class

@@ -64,7 +64,7 @@ Public Class SellTests
     Public Sub CompletesTheOrderToTheStatusTheSettingsName()
         Dim Id = NewSell()
         Try
-            WithGrid({Id}, Sub(Bar) Respond(Sub() Click(Bar, "Vyřídit"), Sub(Question) Question.DialogResult = DialogResult.Yes))
+            WithGrid({Id}, Sub(Bar) Answer(Sub() Click(Bar, "Vyřídit"), Sub(Question) Question.DialogResult = DialogResult.Yes))
             Using DB As New RalvaroContext
                 Dim Sell = DB.Sell.Find(Id)
                 Assert.Equal(DB.Setting.First().OrderCompletePrepay, Sell.IdStatus)
@@ -82,7 +82,7 @@ Public Class SellTests
     Public Sub MergesTheSelectedOrdersIntoTheFirst()
         Dim Ids = {NewSell("Kolo"), NewSell("Zvonek")}
         Try
-            WithGrid(Ids, Sub(Bar) Respond(Sub() Click(Bar, "Sloučit"), Sub(Input) Input.DialogResult = DialogResult.OK))
+            WithGrid(Ids, Sub(Bar) Answer(Sub() Click(Bar, "Sloučit"), Sub(Input) Input.DialogResult = DialogResult.OK))
             Using DB As New RalvaroContext
                 Assert.Null(DB.Sell.Find(Ids(1)))
                 Assert.Equal({"Kolo", "Zvonek"}, DB.Sell.Find(Ids(0)).ItemCollection.Select(Function(x) x.Title).OrderBy(Function(x) x))
@@ -98,7 +98,7 @@ Public Class SellTests
         Dim Id = NewSell()
         Dim Copy As Integer
         Try
-            WithGrid({Id}, Sub(Bar) Respond(Sub() Click(Bar, "Kopírovat"), Sub(Form) DirectCast(Form, SellForm).tsbOK.PerformClick()))
+            WithGrid({Id}, Sub(Bar) Answer(Sub() Click(Bar, "Kopírovat"), Sub(Form) DirectCast(Form, SellForm).tsbOK.PerformClick()))
             Using DB As New RalvaroContext
                 Copy = DB.Sell.Max(Function(x) x.Id)
                 Assert.NotEqual(Id, Copy)
@@ -115,7 +115,7 @@ Public Class SellTests
     Public Sub InvoicesAnOrder()
         Dim Id = NewSell()
         Try
-            WithGrid({Id}, Sub(Bar) Respond(Sub() Click(Bar, "Faktura"), AddressOf Confirm))
+            WithGrid({Id}, Sub(Bar) Answer(Sub() Click(Bar, "Faktura"), AddressOf Confirm))
             Using DB As New RalvaroContext
                 Dim Invoice = DB.Invoice.Single(Function(x) x.IdOrder = Id)
                 Assert.Equal("FV", Invoice.IdPrefix)
@@ -141,7 +141,7 @@ Public Class SellTests
                                                          End Sub)
         Dim Key As Object() = Nothing
         Try
-            WithGrid({Id}, Sub(Bar) Respond(Sub() Click(Bar, "Faktura"), AddressOf Confirm))
+            WithGrid({Id}, Sub(Bar) Answer(Sub() Click(Bar, "Faktura"), AddressOf Confirm))
             Using DB As New RalvaroContext
                 Dim Invoice = DB.Invoice.Single(Function(x) x.IdOrder = Id)
                 Key = {Invoice.Id, Invoice.IdPrefix}
@@ -191,7 +191,7 @@ Public Class SellTests
         Dim Id = NewSell()
         Dim MailTemplate = NewMailTemplate()
         Try
-            WithGrid({Id}, Sub(Bar) Respond(Sub() Click(Bar, "Odeslat..."), Sub(Form) If TypeOf Form Is frmSelectListSpecification Then Pick(Form, "Potvrzení") Else Confirm(Form)))
+            WithGrid({Id}, Sub(Bar) Answer(Sub() Click(Bar, "Odeslat..."), Sub(Form) If TypeOf Form Is frmSelectListSpecification Then Pick(Form, "Potvrzení") Else Confirm(Form)))
             Using DB As New RalvaroContext
                 Dim Mail = DB.Mail.Single(Function(x) x.SellId = Id)
                 Assert.Equal({"jan@novak.cz", "Potvrzení objednávky"}, {Mail.Recipient, Mail.Subject})
@@ -224,8 +224,8 @@ Public Class SellTests
             PreviousDialogFolder = TestDatabase.OpenFileDialogsIn(Folder)
             TestDatabase.Settings.FileDialogPath = Folder
             WithGrid({Id}, Sub(Bar)
-                               Respond(Sub() Click(Bar, "XLS..."), Sub(Form) If TypeOf Form Is frmSelectListSpecification Then Pick(Form, "Excel") Else SaveAs(Form, Xls))
-                               Respond(Sub() Click(Bar, "XML..."), Sub(Form)
+                               Answer(Sub() Click(Bar, "XLS..."), Sub(Form) If TypeOf Form Is frmSelectListSpecification Then Pick(Form, "Excel") Else SaveAs(Form, Xls))
+                               Answer(Sub() Click(Bar, "XML..."), Sub(Form)
                                                                       If TypeOf Form Is frmSelectXml Then
                                                                           DirectCast(Form.Controls.Find("ckbTransform", True).First(), CheckBox).Checked = True
                                                                           Form.DialogResult = DialogResult.OK
@@ -263,7 +263,7 @@ Public Class SellTests
                 Action = Insert(DB, "INSERT INTO sell_action_rule (HasInvoiceWithPrefixId) VALUES (NULL)")
                 DB.Database.ExecuteSqlCommand("INSERT INTO sell_action (Id, Automatic, CreateInvoiceCashPayment, ChangeStatusId, CreateParcel, SendMailTemplateId) VALUES (@p0, 0, 0, 2, 0, @p1)", Action, MailTemplate)
                 DB.Database.ExecuteSqlCommand("INSERT INTO cache_sell_action (ActionRuleId, SellId) VALUES (@p0, @p1)", Action, Id)
-                Respond(Sub() Call New Platform.Automation.SellActionCommandHandler(DB).Execute(New Dictionary(Of SellAction, IEnumerable(Of Sell)) From {{DB.SellAction.Find(Action), {DB.Sell.Find(Id)}}}), Sub(Form) If Form.Text = "Varování" Then Form.Close())
+                Answer(Sub() Call New Platform.Automation.SellActionCommandHandler(DB).Execute(New Dictionary(Of SellAction, IEnumerable(Of Sell)) From {{DB.SellAction.Find(Action), {DB.Sell.Find(Id)}}}), Sub(Form) If Form.Text = "Varování" Then Form.Close())
             End Using
             Using DB As New RalvaroContext
                 Assert.Equal("Potvrzení objednávky", DB.Mail.Single(Function(x) x.SellId = Id).Subject)
@@ -290,7 +290,7 @@ Public Class SellTests
                 DB.Database.ExecuteSqlCommand("UPDATE sell SET IdStatus = 5 WHERE Id = @p0", Ids(1))
             End Using
             Dim Shown As New List(Of String)
-            WithGrid(Ids, Sub(Bar) Respond(Sub() Click(Bar, "Stav"), Sub(Form)
+            WithGrid(Ids, Sub(Bar) Answer(Sub() Click(Bar, "Stav"), Sub(Form)
                                                                          Shown.Add(Form.Text)
                                                                          Form.Close()
                                                                      End Sub))
@@ -333,7 +333,7 @@ Public Class SellTests
         Try
             Dim Shown As List(Of String) = Nothing
             Using DB As New RalvaroContext
-                Respond(Sub() Call New SellFormController(DB).ShowDialog(DB.Sell.Find(Id)), Sub(Form)
+                Answer(Sub() Call New SellFormController(DB).ShowDialog(DB.Sell.Find(Id)), Sub(Form)
                                                                                              Shown = DirectCast(Form, SellForm).ViewModel.ItemCollection.Select(Function(x) x.Availability).ToList()
                                                                                              Form.Close()
                                                                                          End Sub)
@@ -368,7 +368,7 @@ Public Class SellTests
         Try
             Using DB As New RalvaroContext
                 Dim Item = New Factories.SellItemFactory().Create(DB.Product.Find(Product), DB)
-                Respond(Sub() Call New SellItemFormController(DB).Show(Item, SellItemFormController.SourceType.Sell), Sub(Form)
+                Answer(Sub() Call New SellItemFormController(DB).Show(Item, SellItemFormController.SourceType.Sell), Sub(Form)
                                                                                                                    If TypeOf Form Is Forms.Sell.ItemFormWithUnit Then
                                                                                                                        ' After the tick: the pick of the unit is a window of its own.
                                                                                                                        Form.BeginInvoke(Sub()
