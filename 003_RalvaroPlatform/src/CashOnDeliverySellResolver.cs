@@ -82,10 +82,14 @@ namespace Ralvaro.Platform
         /// </summary>
         private bool CompareMessagePost(string Message, string Name, string Surname)
         {
+            if (Message.Length < 26)
+            {
+                return false;
+            }
             Message = Message.Substring(26);
             int i = 0;
-            // Throws if no letter follows, since the index runs past the end of the string.
-            while (Char.IsLetter(Message[i]) == false)
+            // Stops at the end of the string if no letter follows.
+            while (i < Message.Length && Char.IsLetter(Message[i]) == false)
             {
                 i++;
             }
