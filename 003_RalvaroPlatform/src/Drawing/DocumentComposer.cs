@@ -159,7 +159,7 @@ namespace Ralvaro.Platform.Drawing {
                 } else if (node is BoxElement) {
                     // Boxes are placed whole; a box that does not fit starts a new page and is
                     // tried again there.
-                    if (this.CanExpand(destinationExpander, offset, (node as BoxElement).Size.Height)) {
+                    if (!destinationExpander.ChildList.Any() || this.CanExpand(destinationExpander, offset + (node as BoxElement).Position.Y, (node as BoxElement).Size.Height)) {
                         // A box's own Y is treated as a gap below the previous child, e.g. offset
                         // 100 and Y 10 places the box at 110.
                         offset += (node as BoxElement).Position.Y;
@@ -209,7 +209,7 @@ namespace Ralvaro.Platform.Drawing {
                 offset += source.Header.Height.Value;
             }
 
-            while (this.CanExpand(sourceExpander, offset, source)) {
+            while (this.CanExpand(sourceExpander, offset, source) || (source.ItemList.Any() && !destinationList.ItemList.Any() && destinationExpander.ChildList.Count == 1)) {
                 ListItemElement sourceItem = source.ItemList.First();
 
                 sourceItem.Height = this.GetListItemHeight(sourceItem);
@@ -221,8 +221,8 @@ namespace Ralvaro.Platform.Drawing {
             }
 
             // The footer only goes on the page holding the last item, and only if it also fits
-            // there.
-            if (!source.ItemList.Any() && this.CanAppendFooter(sourceExpander, offset, source)) {
+            // there or the page holds nothing else.
+            if (!source.ItemList.Any() && (this.CanAppendFooter(sourceExpander, offset, source) || (source.Footer != null && !destinationList.ItemList.Any() && destinationExpander.ChildList.Count == 1))) {
                 destinationList.Footer = source.Footer;
 
                 offset += source.Footer.Height.Value;
@@ -283,7 +283,7 @@ namespace Ralvaro.Platform.Drawing {
                 offset += this.ComputeRowHeight(source.Header, tableFont);
             }
 
-            while (this.CanExpand(sourceExpander, offset, source)) {
+            while (this.CanExpand(sourceExpander, offset, source) || (source.RowList.Any() && !destinationTable.RowList.Any() && destinationExpander.ChildList.Count == 1)) {
                 TableRowElement sourceRow = source.RowList.First();
 
                 destinationTable.RowList.Add(sourceRow);
@@ -292,7 +292,7 @@ namespace Ralvaro.Platform.Drawing {
                 offset += this.ComputeRowHeight(sourceRow, tableFont);
             }
 
-            if (this.CanAppendFooter(sourceExpander, offset, source)) {
+            if (this.CanAppendFooter(sourceExpander, offset, source) || (source.Footer != null && !source.RowList.Any() && !destinationTable.RowList.Any() && destinationExpander.ChildList.Count == 1)) {
                 destinationTable.Footer = source.Footer;
 
                 offset += this.ComputeRowHeight(destinationTable.Footer, tableFont);
