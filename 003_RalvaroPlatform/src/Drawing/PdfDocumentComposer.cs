@@ -75,6 +75,7 @@ namespace Ralvaro.Platform.Drawing
             var memory = new MemoryStream();
             // Re-encodes the image in its original format so PDFsharp can load it from a stream.
             source.Value.Save(memory, source.Value.RawFormat);
+            memory.Position = 0;
             graphics.DrawImage(
                 XImage.FromStream(memory),
                 source.Position.X * Scale,
