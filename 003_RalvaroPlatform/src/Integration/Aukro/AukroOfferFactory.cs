@@ -81,6 +81,7 @@ namespace Ralvaro.Platform.Integration.Aukro
             model.Form = IntegrationAukroOffer.FormType.BUYNOW;
 
             //Obrazky
+            if (source.Product == null)
             foreach (var itemImage in source.ImageCollection)
             {
                 var image = context.ProductImage.Create();
