@@ -440,10 +440,9 @@ namespace Ralvaro.Platform.Integration.Aukro
                     }
                 }
 
-                if (categoryParameter.Parameter.Setting != null)
+                if (categoryParameter.Parameter.Setting != null && categoryParameter.Parameter.Setting.DefaultOption != null)
                 {
-                    // The list can hold a null default option, and the caller's Select of Id would
-                    // then throw.
+                    // The list is only built when the setting has a default option.
                     return new List<IntegrationAukroParameterOption>
                     {
                         categoryParameter.Parameter.Setting.DefaultOption
