@@ -93,7 +93,7 @@ namespace Ralvaro.Platform
             {
                 // Ties are broken by finding the customer's first Aukro username in the payment
                 // message, compared case-insensitively with spaces removed from the message only.
-                if (sell.Customer != null && sell.Customer.IntegrationAukroCustomerCollection.Any() && Payment.Message.Replace(" ", "").ToLower().Contains(sell.Customer.IntegrationAukroCustomerCollection.First().Username.ToLower()))
+                if (sell.Customer != null && sell.Customer.IntegrationAukroCustomerCollection.Any() && Payment.Message != null && Payment.Message.Replace(" ", "").ToLower().Contains(sell.Customer.IntegrationAukroCustomerCollection.First().Username.ToLower()))
                 {
                     return sell;
                 }
