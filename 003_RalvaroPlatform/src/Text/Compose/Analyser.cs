@@ -357,9 +357,9 @@ namespace Ralvaro.Platform.Text.Compose
 			Match match = Regex.Match(Tag.ToLower(), string.Concat(Name.ToLower(), " *= *\"[^\"]+\""));
 			if (match.Success)
 			{
-				match = Regex.Match(match.Value, "=\".*\"");
-				// Drops the leading =" and the closing quote, then trims the rest.
-				str = match.Value.Substring(2, match.Length - 3).Trim();
+				match = Regex.Match(match.Value, "\".*\"");
+				// Drops the opening and the closing quote, then trims the rest.
+				str = match.Value.Substring(1, match.Length - 2).Trim();
 			}
 			return str;
 		}
