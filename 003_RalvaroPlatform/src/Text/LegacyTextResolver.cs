@@ -16,7 +16,7 @@ namespace Ralvaro.Platform.Text
     {
         private const string FirstPattern = @"FIRST\( *(?<source>.+) *\)";
 
-        private const string SelectPattern = @"SELECT\( *(?<source>.+) *, *(?<attribute>.+) *\)";
+        private const string SelectPattern = @"SELECT\( *(?<source>.+?) *, *(?<attribute>.+?) *\)";
 
         public static string GetAttribute(string Name, IExportable Entity, Context DB)
         {
@@ -59,7 +59,14 @@ namespace Ralvaro.Platform.Text
             var Match = FindSelectExpression(pattern);
             if (Match.Success)
             {
-                return ProcessSelectExpression(Match, Entity, DB);
+                int Start = Match.Index;
+                int End = Match.Index + Match.Length;
+                if (Start > 0 && End < pattern.Length && pattern[Start - 1] == '[' && pattern[End] == ']')
+                {
+                    Start -= 1;
+                    End += 1;
+                }
+                pattern = pattern.Substring(0, Start) + ProcessSelectExpression(Match, Entity, DB) + pattern.Substring(End);
             }
 
             // Brackets are replaced from last to first; since Replace acts on every occurrence,
