@@ -37,7 +37,7 @@ namespace Ralvaro.Platform.Text
 
         private const string FunctionPattern = @"(\w+)\((?<attribute>[@\w]+)(, *(?<attribute>[@\w]+))*\)";
 
-        private const string SelectPattern = @"^ *SELECT\( *(?<source>.+) *, *(?<attribute>.+) *\) *$";
+        private const string SelectPattern = @"^ *SELECT\( *(?<source>.+?) *, *(?<attribute>.+) *\) *$";
 
         private const string SubPattern = @"^ *SUB\( *(?<expression>.+) *, *(?<attribute>\w+) *\) *$";
 
@@ -212,6 +212,10 @@ namespace Ralvaro.Platform.Text
             // Result is attribute + inner, e.g. ADD(DIV(price, 2), shipping) with price 100 and
             // shipping 30 gives 80.
             DecimalValue innerValue = ProcessInnerExpression(Match.Groups["expression"].Value, Entity);
+            if (innerValue == null)
+            {
+                return null;
+            }
 
             string Attribute = Match.Groups["attribute"].Value;
             var value = ResolveAttributeValue(Entity, Attribute);
@@ -322,6 +326,10 @@ namespace Ralvaro.Platform.Text
         private DecimalValue ProcessSubExpression(Match Match, IExportable Entity)
         {
             DecimalValue innerValue = ProcessInnerExpression(Match.Groups["expression"].Value, Entity);
+            if (innerValue == null)
+            {
+                return null;
+            }
 
             string Attribute = Match.Groups["attribute"].Value;
             var value = ResolveAttributeValue(Entity, Attribute);
