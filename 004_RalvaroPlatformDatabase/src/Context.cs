@@ -152,7 +152,7 @@ namespace Ralvaro.Platform.Database
                 case "payment": return Payment;
                 case "parcel": return Parcel;
                 case "product": return Product;
-                case "product_serial": return ParcelUnit;
+                case "product_serial": return ProductUnit;
                 case "sell": return Sell;
                 case "sell_item": return SellItem;
                 case "product_serial_usage":
