@@ -151,9 +151,9 @@ namespace Ralvaro.Platform.Database
 				case "inv_zip":
 					return InvZip;
 				case "inv_country":
-					// InvCountry may be null when no invoice country code is set, and reading Name
-					// then throws.
-					return InvCountry.Name;
+					// InvCountry may be null when no invoice country code is set, and an empty
+					// string is then returned.
+					return InvCountry != null ? InvCountry.Name : string.Empty;
 				case "post_company":
 					return PostCompany;
 				case "post_name":
