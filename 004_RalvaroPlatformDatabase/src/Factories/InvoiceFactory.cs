@@ -208,6 +208,7 @@ namespace Ralvaro.Platform.Database.Factories
 
         private void MapInvoice(Sell source, Invoice destination)
         {
+            destination.CountryCode = source.InvCountryCode;
             destination.Company = source.InvCompany;
             destination.Name = source.InvName;
             destination.Surname = source.InvSurname;
