@@ -98,9 +98,9 @@ namespace Ralvaro.Platform.Database.Factories
             InvoiceItemVat result = context.InvoiceItemVat.Create();
             result.IsIncluded = true;
             result.Rate = rate;
-            // Price includes VAT: at rate 21, 121 gives base 100 and VAT 21. At rate 0, base is 0
-            // and the whole price counts as VAT.
-            result.Base = rate > 0 ? price / (1 + (rate / 100m)) : 0;
+            // Price includes VAT: at rate 21, 121 gives base 100 and VAT 21. At rate 0, base is the
+            // whole price and VAT is 0.
+            result.Base = rate > 0 ? price / (1 + (rate / 100m)) : price;
             result.Vat = price - result.Base;
             return result;
         }
