@@ -307,7 +307,7 @@ namespace Ralvaro.Platform.Database
         private decimal RoundUp(decimal result)
         {
             int exceed = Convert.ToInt32(result) % 1000;
-            result = Math.Floor(result / 1000) * 1000;
+            result = Math.Floor(Convert.ToInt32(result) / 1000m) * 1000;
 
             if (exceed != 0)
                 result += 1000;
