@@ -225,12 +225,12 @@ namespace Ralvaro.Platform.Database
                 decimal quantityToOrder = (decimal)(this.QuantitySellOngoingWithoutConfiguration - this.QuantityBuyOngoingWithoutConfiguration) - this.QuantityStockWithoutConfiguration + (decimal)this.QuantityOptimal;
                 if (quantityToOrder > 0)
                 {
-                    return (quantityToOrder);
+                    return (quantityToOrder + this.ChildProductCollection.Sum(x => x.QuantityToOrder));
                 }
                 else
                 {
-                    // Child amounts are added only on this branch, when the product's own amount
-                    // is zero or below.
+                    // When the product's own amount is zero or below, only the child amounts
+                    // are counted.
                     return (0 + this.ChildProductCollection.Sum(x => x.QuantityToOrder));
                 }
             }
