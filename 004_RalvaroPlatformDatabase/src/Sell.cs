@@ -194,8 +194,8 @@ namespace Ralvaro.Platform.Database {
 				case "customer":
 					return Customer;
 				case "first_payment":
-					// First() throws when the order has no payments.
-					return PaymentCollection.First();
+					// Returns null when the order has no payments.
+					return PaymentCollection.FirstOrDefault();
 				case "invoice":
 					// Returns the first invoice of the requested type, or null if there is none.
 					return InvoiceCollection.FirstOrDefault(x => x.Prefix.Type == InvoiceType.Invoice);
