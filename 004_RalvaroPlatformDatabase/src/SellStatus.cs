@@ -76,6 +76,8 @@ namespace Ralvaro.Platform.Database
 				ReadyToSend = sellStatus.ReadyToSend;
 				IdOrderStateAfterPay = sellStatus.IdOrderStateAfterPay;
 				OutOfStock = sellStatus.OutOfStock;
+				Confirmed = sellStatus.Confirmed;
+				ParameterRequired = sellStatus.ParameterRequired;
 				// Both the foreign key and the navigation are copied so they stay consistent when
 				// the entity is tracked.
 				StatusAfterPay = sellStatus.StatusAfterPay;
