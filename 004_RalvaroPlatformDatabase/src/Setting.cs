@@ -200,8 +200,9 @@ namespace Ralvaro.Platform.Database
         public static System.Drawing.Image GetOwnerLogoImage(Context context)
         {
             var Setting = context.Setting.First();
-            // Unlike the signature helper, there is no null check; an empty OwnerLogo makes the
-            // MemoryStream constructor throw.
+            // Like the signature helper, returns null when no logo is stored.
+            if (Setting.OwnerLogo == null)
+                return null;
             var MemoryStream = new MemoryStream(Setting.OwnerLogo);
 
             var Result = System.Drawing.Image.FromStream(MemoryStream);
