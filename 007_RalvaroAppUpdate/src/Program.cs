@@ -44,14 +44,17 @@ namespace Ralvaro.App.Update
 				directory.Delete(true);
 			}
 
-			foreach (var file in sourceDirectory.GetFiles().Where(x => !ApplicationContentExclusions.Contains(x.Name)))
+			string archiveFullPath = Path.GetFullPath(archivePath);
+
+			foreach (var file in sourceDirectory.GetFiles().Where(x => !ApplicationContentExclusions.Contains(x.Name)
+				&& !string.Equals(x.FullName, archiveFullPath, StringComparison.OrdinalIgnoreCase)))
 			{
 				file.Delete();
 			}
 
 			// ExtractToDirectory throws if a target file already exists, so the old content must
-			// be deleted first. An archive stored directly in the application folder would already
-			// be deleted by the file loop.
+			// be deleted first. An archive stored directly in the application folder is skipped
+			// by the file loop.
 			ZipFile.ExtractToDirectory(archivePath, applicationDirectoryPath);
 			File.Delete(archivePath);
 		}
