@@ -28,9 +28,12 @@ namespace Ralvaro.Platform.Integration.PrestaShop
 
         public async Task SetProductActivity(int productId, bool active)
         {
-            // Convert.ToInt16 sends the flag as 1 or 0. The response is neither read nor checked,
-            // so a failing status code does not throw here.
-            await httpClient.GetAsync($"webservice/product.php?ws_key=YOUR_WS_KEY&product_id={productId}&active={Convert.ToInt16(active)}");
+            // Convert.ToInt16 sends the flag as 1 or 0. A failing status code throws
+            // HttpRequestException.
+            using (var response = await httpClient.GetAsync($"webservice/product.php?ws_key=YOUR_WS_KEY&product_id={productId}&active={Convert.ToInt16(active)}"))
+            {
+                response.EnsureSuccessStatusCode();
+            }
         }
 
         #endregion Public Methods
