@@ -85,13 +85,13 @@ namespace Loggify
         public static void Flush()
         {
             // An empty queue returns at once without waiting on resetEvent2.
-            if (!queue.IsEmpty)
+            while (!queue.IsEmpty)
                 resetEvent2.Wait();
         }
 
         public static async Task FlushAsync()
         {
-            if (!queue.IsEmpty)
+            while (!queue.IsEmpty)
                 await Task.Run(() => resetEvent2.Wait());
         }
 
