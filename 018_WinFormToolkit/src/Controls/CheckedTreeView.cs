@@ -33,11 +33,11 @@ namespace WinFormToolkit.Controls
                     CheckAllChildNodes(e.Node, e.Node.Checked);
                 }
 
-                if (e.Node.Parent != null)
+                for (TreeNode parent = e.Node.Parent; parent != null; parent = parent.Parent)
                 {
                     // A parent is checked only when every child is. This set fires as Unknown, so
-                    // the change stops here and grandparents are not updated.
-                    e.Node.Parent.Checked = HasAllChildChecked(e.Node.Parent);
+                    // each ancestor is recalculated here in turn.
+                    parent.Checked = HasAllChildChecked(parent);
                 }
             }
         }
