@@ -158,13 +158,30 @@ namespace WinFormToolkit
                     form.Progress.Value = e;
                 };
 
+                Exception exception = null;
+
                 form.Load += async (s, e) =>
                 {
-                    await action(progress);
-                    form.DialogResult = DialogResult.OK;
+                    try
+                    {
+                        await action(progress);
+                    }
+                    catch (Exception ex)
+                    {
+                        exception = ex;
+                    }
+                    finally
+                    {
+                        form.DialogResult = DialogResult.OK;
+                    }
                 };
 
                 form.ShowDialog();
+
+                if (exception != null)
+                {
+                    throw exception;
+                }
             }
         }
 
@@ -213,13 +230,30 @@ namespace WinFormToolkit
         {
             using (var form = new PerformerForm())
             {
+                Exception exception = null;
+
                 form.Load += async (s, e) =>
                 {
-                    await task;
-                    form.DialogResult = DialogResult.OK;
+                    try
+                    {
+                        await task;
+                    }
+                    catch (Exception ex)
+                    {
+                        exception = ex;
+                    }
+                    finally
+                    {
+                        form.DialogResult = DialogResult.OK;
+                    }
                 };
 
                 form.ShowDialog();
+
+                if (exception != null)
+                {
+                    throw exception;
+                }
             }
         }
 
