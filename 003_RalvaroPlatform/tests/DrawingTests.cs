@@ -1,6 +1,8 @@
+using System;
 using System.Diagnostics;
 using System.IO;
 using System.Linq;
+using System.Threading;
 using Ralvaro.Platform.Database;
 using Ralvaro.Platform.Drawing;
 using Ralvaro.Platform.Text;
@@ -65,6 +67,36 @@ namespace Ralvaro.Platform.Tests
             Assert.Contains("strana 1/2", pages[0]);
             Assert.Contains("strana 2/2", pages[1]);
             Assert.Contains("Položka Zvonek", pages[1]);
+        }
+
+        [Fact]
+        public void RowsAndItemsTallerThanTheExpanderGoOnePerPage()
+        {
+            string[] pages = null;
+            var split = new Thread(() => pages = Compose(10));
+            split.Start();
+            if (!split.Join(TimeSpan.FromSeconds(30)))
+            {
+                split.Abort();
+            }
+
+            Assert.Equal(4, pages?.Length);
+            Assert.Matches(@"Zvonek\s+89", pages[1]);
+            Assert.Contains("Položka Zvonek", pages[3]);
+        }
+
+        [Fact]
+        public void ListItemsMayHoldATableWithoutFooter()
+        {
+            const string template = @"<page size=""2100,2970""><expander position=""100,200"" size=""1900,2500""><list source=""items"" width=""1000"">
+  <body><template height=""40""><table width=""1000""><columns><column width=""1000"" /></columns><header><cell value=""[title]"" /></header><body /></table></template></body>
+</list></expander></page>";
+            using (var db = new TestContext())
+            {
+                var page = Assert.Single(new DocumentComposer(db, new CollectionResolver(db), new TextResolver(db)).Compose(template, TestContext.NewSell()).PageList);
+
+                Assert.Equal(new[] { "Kolo", "Zvonek" }, page.Text.Select(x => x.Value));
+            }
         }
     }
 }
