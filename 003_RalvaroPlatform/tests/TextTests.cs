@@ -1,5 +1,6 @@
 using System;
 using System.Linq;
+using Ralvaro.Platform.Database;
 using Ralvaro.Platform.Text;
 using Ralvaro.Platform.Text.Resolve.Values;
 using Xunit;
@@ -31,6 +32,22 @@ namespace Ralvaro.Platform.Tests
                 Assert.Equal("Kolo", resolver.Resolve("SELECT(FIRST(items), title)", sell));
                 Assert.Equal("750 / 3", resolver.Resolve("[DIV(sum, 4)] / [@page]", sell.ItemCollection.First()));
                 Assert.Throws<ArgumentException>(() => resolver.Resolve("[@missing]", sell));
+            }
+        }
+
+        [Fact]
+        public void SelectsInARowNestedExpressionsAndSpacedTagAttributesResolve()
+        {
+            using (var db = new TestContext())
+            {
+                var sell = TestContext.NewSell();
+                sell.PaymentCollection.Add(new BankPayment { Id = 5 });
+                var resolver = new TextResolver(db);
+
+                Assert.Equal("750 Kč", resolver.Resolve("[SELECT(FIRST(items), DIV(price, 2))] Kč", sell));
+                Assert.Null(Record.Exception(() => resolver.Resolve("[ADD(sell_id, price)] [SUB(sell_id, price)]", sell.ItemCollection.First())));
+                Assert.Equal("Platba 5: Bankovní převod.", LegacyTextResolver.GetAttributeText("Platba [SELECT(first_payment, id)]: [SELECT(first_payment, type)].", sell, db));
+                Assert.Equal("Kolo;Zvonek", new TextComposer(db).Compose(sell, "<ralvaro_repeat source= \"items\" separator=\";\">[title]</ralvaro_repeat>", false));
             }
         }
     }
