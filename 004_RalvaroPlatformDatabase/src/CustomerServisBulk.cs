@@ -167,7 +167,7 @@ namespace Ralvaro.Platform.Database
 				case "post_zip":
 					return PostZip;
 				case "post_country":
-					return PostCountry.Name;
+					return PostCountry != null ? PostCountry.Name : string.Empty;
 				case "phone":
 					return Phone;
 				case "email":
