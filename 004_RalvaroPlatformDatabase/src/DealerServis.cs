@@ -130,15 +130,15 @@ namespace Ralvaro.Platform.Database
                 case "inv_street": return this.InvStreet;
                 case "inv_city": return this.InvCity;
                 case "inv_zip": return this.InvZip;
-                // Reads Name through the navigation property, so InvCountry must be loaded here.
-                case "inv_country": return this.InvCountry.Name;
+                // Reads Name through the navigation property, and gives null when InvCountry is not set.
+                case "inv_country": return this.InvCountry?.Name;
                 case "post_company": return this.PostCompany;
                 case "post_name": return this.PostName;
                 case "post_surname": return this.PostSurname;
                 case "post_street": return this.PostStreet;
                 case "post_city": return this.PostCity;
                 case "post_zip": return this.PostZip;
-                case "post_country": return this.PostCountry.Name;
+                case "post_country": return this.PostCountry?.Name;
                 case "phone": return this.Phone;
                 case "email": return this.Email;
                 case "item_in_title": return this.ProductInTitle;
