@@ -238,8 +238,8 @@ namespace Ralvaro.Platform.Database
                 case "inv_zip":
                     return InvZip;
                 case "inv_country":
-                    // Throws if InvCountry is not set or not loaded.
-                    return InvCountry.Name;
+                    // Gives null when InvCountry is not set.
+                    return InvCountry?.Name;
 
                 case "post_company":
                     return PostCompany;
@@ -254,7 +254,7 @@ namespace Ralvaro.Platform.Database
                 case "post_zip":
                     return PostZip;
                 case "post_country":
-                    return PostCountry.Name;
+                    return PostCountry?.Name;
 
                 case "phone":
                     return Phone;
