@@ -286,7 +286,7 @@ namespace Ralvaro.Platform.Database
                     return DB.Setting.First().OwnerDic;
 
                 case "owner_country":
-                    return DB.Setting.First().OwnerCountry.Name;
+                    return DB.Setting.First().OwnerCountry?.Name;
 
                 case "owner_phone":
                     return DB.Setting.First().OwnerPhone;
