@@ -23,8 +23,7 @@ namespace Ralvaro.Platform.Text.Resolve.AttributeReaders
         {
             this.DB = DB;
 
-            // The country keys dereference the country record, so a customer without one throws
-            // instead of yielding an empty value.
+            // The country keys yield an empty value for a customer without a country record.
             Attributes = new Dictionary<string, Func<Customer, IValue>>
             {
                 { "dic", (x) => { return new StringValue(x.Dic); } },
@@ -38,7 +37,7 @@ namespace Ralvaro.Platform.Text.Resolve.AttributeReaders
                 { "inv_street", (x) => { return new StringValue(x.InvStreet); } },
                 { "inv_city", (x) => { return new StringValue(x.InvCity); } },
                 { "inv_zip", (x) => { return new StringValue(x.InvZip); } },
-                { "inv_country", (x) => { return new StringValue(x.InvCountry.Name); } },
+                { "inv_country", (x) => { return new StringValue(x.InvCountry?.Name ?? string.Empty); } },
                 { "inv_full_name", (x) => { return new StringValue(!string.IsNullOrEmpty(x.InvCompany) ? x.InvCompany : x.FullInvName); } },
                 { "phone", (x) => { return new StringValue(x.Phone1); } },
                 { "post_company", (x) => { return new StringValue(x.PostCompany); } },
@@ -47,7 +46,7 @@ namespace Ralvaro.Platform.Text.Resolve.AttributeReaders
                 { "post_street", (x) => { return new StringValue(x.PostStreet); } },
                 { "post_city", (x) => { return new StringValue(x.PostCity); } },
                 { "post_zip", (x) => { return new StringValue(x.PostZip); } },
-                { "post_country", (x) => { return new StringValue(x.PostCountry.Name); } },
+                { "post_country", (x) => { return new StringValue(x.PostCountry?.Name ?? string.Empty); } },
                 { "post_full_name", (x) => { return new StringValue(!string.IsNullOrEmpty(x.PostCompany) ? x.PostCompany : (x.PostName + " " + x.PostSurname).Trim()); } }
             };
 
