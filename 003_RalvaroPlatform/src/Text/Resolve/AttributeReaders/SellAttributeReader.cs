@@ -65,7 +65,7 @@ namespace Ralvaro.Platform.Text.Resolve.AttributeReaders
 				{ "inv_street", x => new Values.StringValue(x.InvStreet) },
 				{ "inv_city", x => new Values.StringValue(x.InvCity) },
 				{ "inv_zip", x => new Values.StringValue(x.InvZip) },
-				{ "inv_country", x => new Values.StringValue(x.InvCountry.Name) },
+				{ "inv_country", x => new Values.StringValue(x.InvCountry?.Name ?? string.Empty) },
 				{ "inv_full_name", x => new Values.StringValue(!string.IsNullOrEmpty(x.InvCompany) ? x.InvCompany : x.FullInvName) },
 				{
 					"inv_person_name", x => {
@@ -85,7 +85,7 @@ namespace Ralvaro.Platform.Text.Resolve.AttributeReaders
 				{ "post_house_number", GetPostHouseNumber },
 				{ "post_city", x => new Values.StringValue(x.PostCity) },
 				{ "post_zip", x => new Values.StringValue(x.PostZip) },
-				{ "post_country", x => new Values.StringValue(x.PostCountry.Name) },
+				{ "post_country", x => new Values.StringValue(x.PostCountry?.Name ?? string.Empty) },
 				{ "post_full_name", x => new Values.StringValue(!string.IsNullOrEmpty(x.PostCompany) ? x.PostCompany : $"{ x.PostName } { x.PostSurname }".Trim()) },
 				{
 					"post_person_name", x => {
