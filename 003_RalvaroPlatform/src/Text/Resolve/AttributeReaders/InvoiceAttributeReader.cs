@@ -65,7 +65,7 @@ namespace Ralvaro.Platform.Text.Resolve.AttributeReaders
 					"company", x => new StringValue(x.Company)
 				},
 				{
-					"country", x => new StringValue(x.Country.Name)
+					"country", x => new StringValue(x.Country?.Name ?? string.Empty)
 				},
 				{
 					"date_created", x => new DateValue(x.DateCreated)
