@@ -78,7 +78,7 @@ namespace Ralvaro.Platform.Text.Resolve.AttributeReaders
                     "company", x => new StringValue(x.Company)
                 },
                 {
-                    "country", x => new StringValue(x.Country.Name)
+                    "country", x => new StringValue(x.Country?.Name ?? string.Empty)
                 },
                 {
                     "email", x => new StringValue(x.Email)
