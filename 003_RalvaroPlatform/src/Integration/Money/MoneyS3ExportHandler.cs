@@ -69,7 +69,7 @@ namespace Ralvaro.Platform.Integration.Money
                 Ulice = invoice.Street,
                 Misto = invoice.City,
                 PSC = invoice.Zip,
-                Stat = invoice.Country.Name
+                Stat = invoice.Country?.Name
             };
         }
 
