@@ -193,6 +193,7 @@ namespace Ralvaro.Platform.Database.Factories
             }
             else
             {
+                destination.CountryCode = source.CountryCode;
                 destination.Company = source.Company;
                 destination.Name = source.Name;
                 destination.Surname = source.Surname;
