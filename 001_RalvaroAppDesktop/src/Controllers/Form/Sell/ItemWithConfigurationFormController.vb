@@ -215,7 +215,7 @@ Namespace Controllers.Form.Sell
                     ' Rate / 100 is floating-point division in Visual Basic, hence the CDec before
                     ' dividing the Decimal value.
                     Me.Model.SellItemVat.Base = If(Me.Model.SellItemVat.Rate = 0,
-                        0, Value / CDec(1 + (Me.Model.SellItemVat.Rate / 100)))
+                        Value, Value / CDec(1 + (Me.Model.SellItemVat.Rate / 100)))
 
                     ' Base is set first because Vat is the remainder of the gross value.
                     Me.Model.SellItemVat.Vat = Value - Me.Model.SellItemVat.Base
@@ -248,7 +248,7 @@ Namespace Controllers.Form.Sell
             If IsVatIncluded Then
                 Me.Model.Price = Price
                 Me.Model.SellItemVat.Base = If(Me.Model.SellItemVat.Rate = 0,
-                    0, Price / CDec(1 + (Me.Model.SellItemVat.Rate / 100)))
+                    Price, Price / CDec(1 + (Me.Model.SellItemVat.Rate / 100)))
             Else
                 Me.Model.SellItemVat.Base = Price
                 Me.Model.Price = Price * CDec(1 + (Me.Model.SellItemVat.Rate / 100))
@@ -267,7 +267,7 @@ Namespace Controllers.Form.Sell
             If Me.Model.SellItemVat.IsIncluded Then
                 Me.Model.Price = Price
                 Me.Model.SellItemVat.Base = If(Me.Model.SellItemVat.Rate = 0,
-                        0, Price / CDec(1 + (Me.Model.SellItemVat.Rate / 100)))
+                        Price, Price / CDec(1 + (Me.Model.SellItemVat.Rate / 100)))
             Else
                 Me.Model.SellItemVat.Base = Price
                 Me.Model.Price = Price * CDec(1 + (Me.Model.SellItemVat.Rate / 100))
