@@ -73,7 +73,7 @@ Friend Class ItemWithUnitFormController
             If Model.SellItemVat.IsIncluded Then
                 ' Here the entered value includes VAT. At rate 21, a value of 121 gives a base of
                 ' 100 and VAT of 21. The / operator does not truncate, so 21/100 is 0.21.
-                Model.SellItemVat.Base = If(Model.SellItemVat.Rate <> 0, Value / CDec(1 + Model.SellItemVat.Rate / 100), 0)
+                Model.SellItemVat.Base = If(Model.SellItemVat.Rate <> 0, Value / CDec(1 + Model.SellItemVat.Rate / 100), Value)
                 Model.SellItemVat.Vat = Value - Model.SellItemVat.Base
                 Model.Price = Value
             Else
@@ -95,7 +95,7 @@ Friend Class ItemWithUnitFormController
 
         If IsVatIncluded Then
             Model.Price = Price
-            Model.SellItemVat.Base = If(Model.SellItemVat.Rate <> 0, Price / CDec(1 + Model.SellItemVat.Rate / 100), 0)
+            Model.SellItemVat.Base = If(Model.SellItemVat.Rate <> 0, Price / CDec(1 + Model.SellItemVat.Rate / 100), Price)
         Else
             Model.SellItemVat.Base = Price
             Model.Price = Price * CDec(1 + Model.SellItemVat.Rate / 100)
@@ -112,7 +112,7 @@ Friend Class ItemWithUnitFormController
         Model.SellItemVat.Rate = Value
         If Model.SellItemVat.IsIncluded Then
             Model.Price = Price
-            Model.SellItemVat.Base = If(Model.SellItemVat.Rate <> 0, Price / CDec(1 + Model.SellItemVat.Rate / 100), 0)
+            Model.SellItemVat.Base = If(Model.SellItemVat.Rate <> 0, Price / CDec(1 + Model.SellItemVat.Rate / 100), Price)
         Else
             Model.SellItemVat.Base = Price
             Model.Price = Price * CDec(1 + Model.SellItemVat.Rate / 100)
