@@ -76,7 +76,7 @@ Namespace Controllers.Form
 
                 If Model.InvoiceItemVat.IsIncluded Then
                     ' Included at 21 %: 121 / 1.21 gives Base 100, Vat 21 and Price 121.
-                    Model.InvoiceItemVat.Base = If(Model.InvoiceItemVat.Rate <> 0, Value / Convert.ToDecimal(1 + (Model.InvoiceItemVat.Rate / 100)), 0D)
+                    Model.InvoiceItemVat.Base = If(Model.InvoiceItemVat.Rate <> 0, Value / Convert.ToDecimal(1 + (Model.InvoiceItemVat.Rate / 100)), Value)
                     Model.InvoiceItemVat.Vat = Value - Model.InvoiceItemVat.Base
                     Model.Price = Value
                 Else
@@ -104,7 +104,7 @@ Namespace Controllers.Form
             Model.InvoiceItemVat.IsIncluded = IsVatIncluded
             If IsVatIncluded Then
                 Model.Price = Price
-                Model.InvoiceItemVat.Base = If(Model.InvoiceItemVat.Rate <> 0, Price / Convert.ToDecimal(1 + (Model.InvoiceItemVat.Rate / 100)), 0D)
+                Model.InvoiceItemVat.Base = If(Model.InvoiceItemVat.Rate <> 0, Price / Convert.ToDecimal(1 + (Model.InvoiceItemVat.Rate / 100)), Price)
             Else
                 Model.InvoiceItemVat.Base = Price
                 Model.Price = Price * Convert.ToDecimal(1 + (Model.InvoiceItemVat.Rate / 100))
@@ -124,7 +124,7 @@ Namespace Controllers.Form
             Model.InvoiceItemVat.Rate = Value
             If Model.InvoiceItemVat.IsIncluded Then
                 Model.Price = Price
-                Model.InvoiceItemVat.Base = If(Model.InvoiceItemVat.Rate <> 0, Price / Convert.ToDecimal(1 + (Model.InvoiceItemVat.Rate / 100)), 0D)
+                Model.InvoiceItemVat.Base = If(Model.InvoiceItemVat.Rate <> 0, Price / Convert.ToDecimal(1 + (Model.InvoiceItemVat.Rate / 100)), Price)
             Else
                 Model.InvoiceItemVat.Base = Price
                 Model.Price = Price * Convert.ToDecimal(1 + (Model.InvoiceItemVat.Rate / 100))
