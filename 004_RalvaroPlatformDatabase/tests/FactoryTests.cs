@@ -76,6 +76,30 @@ namespace Ralvaro.Platform.Database.Tests
         }
 
         [Fact]
+        public void ProformaOfAZeroRateLineIsAllBase()
+        {
+            using (var db = new TestContext(new Setting { OwnerIsVatPayer = true, InvoiceProformaPercent = 30 }))
+            {
+                var item = Item(db, SellItemType.Product, 1000);
+                item.SellItemVat = new SellItemVat { Rate = 0, IsIncluded = true, Base = 1000 };
+
+                var invoice = new InvoiceFactory().CreateBySell(9, new InvoicePrefix { Id = "ZF", Type = InvoiceType.Proforma }, SellWith(db, item), db);
+
+                var vat = invoice.ItemCollection.Single().InvoiceItemVat;
+                Assert.Equal((300m, 0m), (vat.Base, vat.Vat));
+            }
+        }
+
+        [Fact]
+        public void DeclaredPriceOfAParcelRoundsUpToAThousand()
+        {
+            using (var db = new TestContext(new Setting { ParcelPriceSource = Setting.ParcelPriceSourceType.Order, ParcelPriceRound = true }))
+            {
+                Assert.Equal(2000m, new Parcel().GetPrice(1999.5m, db));
+            }
+        }
+
+        [Fact]
         public void FinalInvoiceDeductsTaxDocumentsNotCredited()
         {
             using (var db = new TestContext(new Setting()))
