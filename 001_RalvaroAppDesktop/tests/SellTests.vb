@@ -40,6 +40,31 @@ Public Class SellTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' At the zero VAT rate the whole price is the base.
+    ''' </summary>
+    <Fact>
+    Public Sub AnItemAtTheZeroRateIsAllBase()
+        Dim Controller As New SellCreateController
+        Dim Key As Object() = Nothing
+        AddHandler Controller.SelectRequest, Sub(PrimaryKey) Key = PrimaryKey
+
+        Answer(Of SellForm)(AddressOf Controller.Create, Sub(Form)
+                                                             AddItem(Form.AddBlankButton, "Kniha", 300, 0)
+                                                             Form.tsbOK.PerformClick()
+                                                         End Sub)
+
+        Using DB As New RalvaroContext
+            Dim Sell = DB.Sell.Find(Key)
+            Try
+                Dim Vat = Sell.ItemCollection.Single().SellItemVat
+                Assert.Equal({0D, 300D, 0D}, {Vat.Rate, Vat.Base, Vat.Vat})
+            Finally
+                Delete(Sell.Id)
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ChangesTheStatusAlongTheWorkflow()
         Dim Id = NewSell()
@@ -414,9 +439,10 @@ Public Class SellTests
     ''' <summary>
     ''' Clicks the form's add button and fills the item dialog that opens.
     ''' </summary>
-    Private Shared Sub AddItem(Button As ToolStripItem, Title As String, Price As Decimal)
+    Private Shared Sub AddItem(Button As ToolStripItem, Title As String, Price As Decimal, Optional Rate As Byte? = Nothing)
         Answer(Of Forms.Sell.ItemForm)(AddressOf Button.PerformClick, Sub(ItemForm)
                                                                           ItemForm.TitleTextBox.Text = Title
+                                                                          If Rate.HasValue Then DirectCast(ItemForm.Controls.Find("RateComboBox", True).First(), ComboBox).SelectedValue = Rate.Value
                                                                           Dim PriceBox As Object = ItemForm.Controls.Find("PriceTextBox", True).First()
                                                                           PriceBox.Value = Price
                                                                           ItemForm.ValidateChildren()
