@@ -43,8 +43,9 @@ namespace Ralvaro.App.Installer.Update
             }
 
             // Every file except this executable is deleted, so the updater can go on running from
-            // the folder it is clearing.
-            foreach (var file in root.GetFiles().Where(x => x.Name != assemblyName))
+            // the folder it is clearing; an archive stored in that folder is kept until it is unpacked.
+            foreach (var file in root.GetFiles().Where(x => x.Name != assemblyName
+                && !string.Equals(x.FullName, Path.GetFullPath(args.First()), StringComparison.OrdinalIgnoreCase)))
             {
                 file.Delete();
             }
