@@ -134,9 +134,9 @@ namespace Ralvaro.Platform.Integration.PrestaShop
 
             order.id_order = int.Parse(content);
 
-            // The current_state sent is the new order id as a string; the response to this update
-            // is not read.
-            await httpClient.PutAsync($"{tablePrefix}orders/{order.id_order}", new StringContent(JsonConvert.SerializeObject(new { current_state = order.id_order.ToString() })));
+            // The current_state sent is the new order id as a string; a failing status of this
+            // update throws HttpRequestException.
+            (await httpClient.PutAsync($"{tablePrefix}orders/{order.id_order}", new StringContent(JsonConvert.SerializeObject(new { current_state = order.id_order.ToString() })))).EnsureSuccessStatusCode();
         }
 
         public async Task PostOrderCarrierAsync(OrderCarrier orderCarrier)
@@ -159,7 +159,7 @@ namespace Ralvaro.Platform.Integration.PrestaShop
         {
             // The whole entity is sent, so every field overwrites the stored row, not just the
             // quantity.
-            await httpClient.PutAsync($"{tablePrefix}stock_available/{stockAvailable.id_stock_available}", new StringContent(JsonConvert.SerializeObject(stockAvailable)));
+            (await httpClient.PutAsync($"{tablePrefix}stock_available/{stockAvailable.id_stock_available}", new StringContent(JsonConvert.SerializeObject(stockAvailable)))).EnsureSuccessStatusCode();
         }
     }
 }
