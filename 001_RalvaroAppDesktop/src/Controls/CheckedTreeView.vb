@@ -18,15 +18,17 @@ Friend Class CheckedTreeView
     Private Sub Me_AfterCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles Me.AfterCheck
 
         ' Code-set Checked values raise AfterCheck with Action Unknown; skipping those stops
-        ' re-entry, so a parent updated here never updates its own parent.
+        ' re-entry, so each ancestor is updated here in turn.
         If e.Action <> TreeViewAction.Unknown Then
             If e.Node.Nodes.Count > 0 Then
                 CheckAllChildNodes(e.Node, e.Node.Checked)
             End If
 
-            If e.Node.Parent IsNot Nothing Then
-                e.Node.Parent.Checked = HasAllChildChecked(e.Node.Parent)
-            End If
+            Dim Ancestor As TreeNode = e.Node.Parent
+            Do While Ancestor IsNot Nothing
+                Ancestor.Checked = HasAllChildChecked(Ancestor)
+                Ancestor = Ancestor.Parent
+            Loop
         End If
 
     End Sub
