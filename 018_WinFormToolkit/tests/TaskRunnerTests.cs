@@ -1,3 +1,4 @@
+using System;
 using System.Linq;
 using System.Windows.Forms;
 using Task;
@@ -43,5 +44,18 @@ public class TaskRunnerTests
         Assert.Equal(50, shownProgress);
         Assert.Equal("Import", shownTitle);
         Assert.Equal(MessageBoxResponse.YES, task.Answer);
+    }
+
+    [Fact]
+    public void FailingWorkClosesTheWaitWindowAndReachesTheCaller()
+    {
+        // A wait window still open after 5 s is closed, so a failure shows instead of a hang.
+        var timer = new Timer { Interval = 5000 };
+        timer.Tick += (s, e) => { foreach (var form in Application.OpenForms.OfType<PerformerForm>().ToList()) form.DialogResult = DialogResult.Cancel; };
+        timer.Start();
+
+        Assert.Equal("a", Assert.Throws<InvalidOperationException>(() => TaskRunner.Execute(async (IProgress<int> progress) => { await System.Threading.Tasks.Task.Yield(); throw new InvalidOperationException("a"); })).Message);
+        Assert.Equal("b", Assert.Throws<InvalidOperationException>(() => TaskRunner.Execute(System.Threading.Tasks.Task.Run(() => { throw new InvalidOperationException("b"); }))).Message);
+        timer.Stop();
     }
 }
