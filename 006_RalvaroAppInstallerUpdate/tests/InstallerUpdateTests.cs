@@ -48,6 +48,14 @@ public class InstallerUpdateTests
             Thread.Sleep(100);
         Assert.Equal(new[] { "RalvaroAppInstallerUpdate.exe", "RalvaroInstaller.exe", "started" }, Directory.GetFileSystemEntries(folder).Select(Path.GetFileName).OrderBy(x => x, StringComparer.Ordinal));
         Assert.False(File.Exists(zip));
+
+        // An archive lying in the updater's own folder is kept until it is unpacked.
+        zip = Path.Combine(folder, "update.zip");
+        ZipFile.CreateFromDirectory(release, zip);
+        Assert.Equal(0, Run(folder, $"\"{zip}\""));
+        for (var i = 0; i < 100 && !File.Exists(Path.Combine(folder, "started")); i++)
+            Thread.Sleep(100);
+        Assert.Equal(new[] { "RalvaroAppInstallerUpdate.exe", "RalvaroInstaller.exe", "started" }, Directory.GetFileSystemEntries(folder).Select(Path.GetFileName).OrderBy(x => x, StringComparer.Ordinal));
         Directory.Delete(root, true);
     }
 }

@@ -37,6 +37,15 @@ public class AppUpdateTests
         Assert.Equal(new[] { "installer", "lib", "unins000.dat", "unins000.exe" }, Directory.GetFileSystemEntries(app).Select(Path.GetFileName).OrderBy(x => x, StringComparer.Ordinal));
         Assert.Equal("new", File.ReadAllText(Path.Combine(app, "lib", "new.dll")));
         Assert.False(File.Exists(zip));
+
+        // An archive lying in the folder it updates is kept until it is unpacked.
+        zip = Path.Combine(app, "update.zip");
+        using (var archive = ZipFile.Open(zip, ZipArchiveMode.Create))
+        using (var writer = new StreamWriter(archive.CreateEntry("lib/new.dll").Open()))
+            writer.Write("newer");
+        Run(zip, app);
+        Assert.Equal("newer", File.ReadAllText(Path.Combine(app, "lib", "new.dll")));
+        Assert.False(File.Exists(zip));
         Directory.Delete(root, true);
     }
 }
