@@ -82,7 +82,7 @@ namespace Ralvaro.Platform
         /// </summary>
         private bool CompareMessagePost(string Message, string Name, string Surname)
         {
-            if (Message.Length < 26)
+            if (Message == null || Message.Length < 26)
             {
                 return false;
             }
