@@ -73,10 +73,11 @@ Public Class AukroTests
     ''' <summary>
     ''' A buy-now offer of 3 pieces at 250 Kč for a new product, listed as the product window lists it.
     ''' </summary>
-    Private Function ListOffer(DB As Context) As IntegrationAukroItem
+    Private Function ListOffer(DB As Context, Optional Picture As Image = Nothing) As IntegrationAukroItem
         Dim Product As Product = New Factories.ProductFactory().Create(DB)
         Product.Code = "AUKRO-TEST"
         Product.SetTitle("Telefon Aukro test", DB)
+        If Picture IsNot Nothing Then Product.ImageCollection.Add(New ProductImage With {.Name = "telefon.png", .Image = Picture})
         DB.Product.Add(Product)
         Dim Offer As IntegrationAukroOffer = New AukroOfferFactory().Create(Product, DB)
         Offer.Category = DB.IntegrationAukroCategory.Find(1)
@@ -142,6 +143,28 @@ Public Class AukroTests
                 Assert.Equal({199D, 5D}, {Item.Price, CDec(Item.Quantity)})
             Finally
                 Remove(DB)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Relisting an item of a product with an image, as the item grid's Vystavit znovu does, leaves the
+    ''' product its one image.
+    ''' </summary>
+    <Fact>
+    Public Sub RelistingKeepsTheProductsImages()
+        Using DB As New RalvaroContext
+            Dim Picture As New Image With {.Value = DB.Setting.First.OwnerLogo}
+            Try
+                Dim Item = ListOffer(DB, Picture)
+                Call New ListingTask(New AukroOfferFactory().Create(Item, DB), DB, Nothing).Run()
+
+                Using Other As New RalvaroContext
+                    Assert.Single(Other.ProductImage.Where(Function(x) x.ProductId = Item.ProductId))
+                End Using
+            Finally
+                Remove(DB)
+                DB.Database.ExecuteSqlCommand("DELETE FROM image WHERE Id = @p0", Picture.Id)
             End Try
         End Using
     End Sub
