@@ -193,6 +193,7 @@ namespace Ralvaro.Platform.Database.Factories
             }
             else
             {
+                destination.CountryCode = source.CountryCode;
                 destination.Company = source.Company;
                 destination.Name = source.Name;
                 destination.Surname = source.Surname;
@@ -208,6 +209,7 @@ namespace Ralvaro.Platform.Database.Factories
 
         private void MapInvoice(Sell source, Invoice destination)
         {
+            destination.CountryCode = source.InvCountryCode;
             destination.Company = source.InvCompany;
             destination.Name = source.InvName;
             destination.Surname = source.InvSurname;
