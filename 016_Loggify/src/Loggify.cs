@@ -11,8 +11,8 @@ namespace Loggify
     {
         private static readonly HttpClient client;
         private static readonly ConcurrentQueue<LoggifyEvent> queue;
-        private static readonly ManualResetEventSlim resetEvent1;
-        private static readonly ManualResetEventSlim resetEvent2;
+        private static readonly ManualResetEventSlim enqueued;
+        private static readonly ManualResetEventSlim drained;
 
         /// <summary>
         /// Write-only; setting it after the first request is sent makes HttpClient throw.
@@ -25,8 +25,8 @@ namespace Loggify
         {
             client = new HttpClient();
             queue = new ConcurrentQueue<LoggifyEvent>();
-            resetEvent1 = new ManualResetEventSlim();
-            resetEvent2 = new ManualResetEventSlim();
+            enqueued = new ManualResetEventSlim();
+            drained = new ManualResetEventSlim();
 
             Url = new Uri("http://log.example/");
 
@@ -35,10 +35,10 @@ namespace Loggify
                 while (true)
                 {
                     // Resetting both events before draining means an enqueue after this point sets
-                    // resetEvent1 again, so Wait below returns at once and that entry is picked up
+                    // enqueued again, so Wait below returns at once and that entry is picked up
                     // on the next pass.
-                    resetEvent1.Reset();
-                    resetEvent2.Reset();
+                    enqueued.Reset();
+                    drained.Reset();
 
                     while (queue.TryPeek(out LoggifyEvent e))
                     {
@@ -56,10 +56,10 @@ namespace Loggify
 
                     // Signals flushers that the queue was seen empty; it stays set until the next
                     // pass resets it.
-                    resetEvent2.Set();
+                    drained.Set();
                     // Waits on a pool thread: under Mono the thread that resumes after the post is a
                     // foreground one, and blocking it keeps the program from ending.
-                    await Task.Run(() => resetEvent1.Wait());
+                    await Task.Run(() => enqueued.Wait());
                 }
             });
         }
@@ -67,32 +67,32 @@ namespace Loggify
         public static void LogEvent(string type, EventLevel level)
         {
             queue.Enqueue(new LoggifyEvent(type, level));
-            resetEvent1.Set();
+            enqueued.Set();
         }
 
         public static void LogEvent(string type, EventLevel level, object value)
         {
             queue.Enqueue(new LoggifyEvent(type, level, value));
-            resetEvent1.Set();
+            enqueued.Set();
         }
 
         public static void LogException(Exception exception)
         {
             queue.Enqueue(new LoggifyEvent("Exception", EventLevel.Error, SerializeException(exception)));
-            resetEvent1.Set();
+            enqueued.Set();
         }
 
         public static void Flush()
         {
-            // An empty queue returns at once without waiting on resetEvent2.
+            // An empty queue returns at once without waiting on drained.
             while (!queue.IsEmpty)
-                resetEvent2.Wait();
+                drained.Wait();
         }
 
         public static async Task FlushAsync()
         {
             while (!queue.IsEmpty)
-                await Task.Run(() => resetEvent2.Wait());
+                await Task.Run(() => drained.Wait());
         }
 
         /// <summary>
