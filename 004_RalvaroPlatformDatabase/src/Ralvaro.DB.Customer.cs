@@ -67,7 +67,7 @@ namespace Ralvaro.Platform.Database
                 InvZip = ((Sell)Entity).InvZip;
                 // The sell's country is looked up again in this context so the customer points at
                 // the tracked Country row, not at an instance from another context.
-                InvCountry = ((Context)(object)DB).Country.Find(((Sell)Entity).InvCountry.Code);
+                InvCountry = ((Context)DB).Country.Find(((Sell)Entity).InvCountry.Code);
 
                 PostCompany = ((Sell)Entity).PostCompany;
                 PostName = ((Sell)Entity).PostName;
@@ -75,7 +75,7 @@ namespace Ralvaro.Platform.Database
                 PostStreet = ((Sell)Entity).PostStreet;
                 PostCity = ((Sell)Entity).PostCity;
                 PostZip = ((Sell)Entity).PostZip;
-                PostCountry = ((Context)(object)DB).Country.Find(((Sell)Entity).PostCountry.Code);
+                PostCountry = ((Context)DB).Country.Find(((Sell)Entity).PostCountry.Code);
 
                 Email = ((Sell)Entity).Email;
                 Phone1 = ((Sell)Entity).Phone;
