@@ -91,11 +91,11 @@ namespace Ralvaro.Integration.CzechPost
         private T DeserializeContent<T>(string content)
         {
             XmlSerializer serializer = new XmlSerializer(typeof(T));
-            using (var sww = new System.IO.StringReader(content))
+            using (var text = new System.IO.StringReader(content))
             {
-                using (var writer = XmlReader.Create(sww))
+                using (var reader = XmlReader.Create(text))
                 {
-                    return (T)serializer.Deserialize(writer);
+                    return (T)serializer.Deserialize(reader);
                 }
             }
         }
