@@ -398,10 +398,10 @@ Public Class Context
 
     Private Sub PopulateSellAvailability(ByVal Result As DataTable)
         ' Vytvořit sloupec
-        Dim ColumnCollection As DataColumn = New DataColumn("Availability", GetType(String))
+        Dim Column As DataColumn = New DataColumn("Availability", GetType(String))
 
         ' Add the column to the table.
-        Result.Columns.Add(ColumnCollection)
+        Result.Columns.Add(Column)
 
         ' Načíst kolekci položek prodeje
         Dim ItemCollection As List(Of Views.ProductSellItemQuantityOngoing) = Me.ProductSellItemQuantityOngoingView.AsNoTracking.ToList
@@ -428,7 +428,7 @@ Public Class Context
                 Dim ViewModel As String = GetSellAvailabilityViewModel(Availability)
 
                 ' Uložit do datového řádku
-                Row(ColumnCollection) = ViewModel
+                Row(Column) = ViewModel
             End If
 
             ' Snížit dostupnosti
@@ -455,11 +455,11 @@ Public Class Context
     End Function
 
     Private Function GetSellItemAvailability(SellItem As Views.ProductSellItemQuantityOngoing, ProductQuantityCollection As IEnumerable(Of Views.ProductQuantity)) As ProductAvailabilityType
-        Dim AvailibityCollection As Views.ProductQuantity = ProductQuantityCollection.Single(Function(x) x.Id = SellItem.IdProduct)
+        Dim Availibity As Views.ProductQuantity = ProductQuantityCollection.Single(Function(x) x.Id = SellItem.IdProduct)
 
-        If AvailibityCollection.StockQuantity >= SellItem.Quantity Then
+        If Availibity.StockQuantity >= SellItem.Quantity Then
             Return ProductAvailabilityType.OnStock
-        ElseIf AvailibityCollection.StockQuantity + AvailibityCollection.IncomingQuantity >= SellItem.Quantity Then
+        ElseIf Availibity.StockQuantity + Availibity.IncomingQuantity >= SellItem.Quantity Then
             Return ProductAvailabilityType.Ordered
         Else
             Return ProductAvailabilityType.ToOrder
