@@ -205,9 +205,7 @@ namespace Ralvaro.Platform.Database
                 return null;
             var MemoryStream = new MemoryStream(Setting.OwnerLogo);
 
-            var Result = System.Drawing.Image.FromStream(MemoryStream);
-
-            return Result;
+            return System.Drawing.Image.FromStream(MemoryStream);
         }
 
 
@@ -223,9 +221,7 @@ namespace Ralvaro.Platform.Database
             {
                 var MemoryStream = new MemoryStream(Setting.OwnerSignature);
 
-                var Result = System.Drawing.Image.FromStream(MemoryStream);
-
-                return Result;
+                return System.Drawing.Image.FromStream(MemoryStream);
             }
 
             return null;
