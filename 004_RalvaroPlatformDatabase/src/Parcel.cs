@@ -150,7 +150,7 @@ namespace Ralvaro.Platform.Database
         private void LoadCustomer(CustomerBase entity)
         {
             // The entity must be a Customer, not just a CustomerBase, or the cast throws.
-            if (!string.IsNullOrEmpty(((Customer)entity).PostStreet) || !string.IsNullOrEmpty(((Customer)entity).PostCity) || !string.IsNullOrEmpty(((Customer)entity).PostZip))
+            if (!string.IsNullOrEmpty(entity.PostStreet) || !string.IsNullOrEmpty(entity.PostCity) || !string.IsNullOrEmpty(entity.PostZip))
             {
                 Company = entity.PostCompany;
                 Name = entity.PostName;
@@ -178,8 +178,8 @@ namespace Ralvaro.Platform.Database
         /// </summary>
         private void LoadServisCustomer(CustomerServis entity, Context context)
         {
-            if (!string.IsNullOrEmpty(((CustomerServis)entity).PostStreet) || !string.IsNullOrEmpty(((CustomerServis)entity).PostCity) ||
-                !string.IsNullOrEmpty(((CustomerServis)entity).PostZip))
+            if (!string.IsNullOrEmpty(entity.PostStreet) || !string.IsNullOrEmpty(entity.PostCity) ||
+                !string.IsNullOrEmpty(entity.PostZip))
             {
                 Company = entity.PostCompany;
                 Name = entity.PostName;
@@ -205,8 +205,8 @@ namespace Ralvaro.Platform.Database
         }
         private void LoadServisCustomerBulk(CustomerServisBulk entity, Context context)
         {
-            if (!string.IsNullOrEmpty(((CustomerServisBulk)entity).PostStreet) || !string.IsNullOrEmpty(((CustomerServisBulk)entity).PostCity) ||
-                !string.IsNullOrEmpty(((CustomerServisBulk)entity).PostZip))
+            if (!string.IsNullOrEmpty(entity.PostStreet) || !string.IsNullOrEmpty(entity.PostCity) ||
+                !string.IsNullOrEmpty(entity.PostZip))
             {
                 Company = entity.PostCompany;
                 Name = entity.PostName;
@@ -230,8 +230,8 @@ namespace Ralvaro.Platform.Database
         }
         private void LoadServisDealer(DealerServis entity, Context context)
         {
-            if (!string.IsNullOrEmpty(((DealerServis)entity).PostStreet) || !string.IsNullOrEmpty(((DealerServis)entity).PostCity) ||
-                !string.IsNullOrEmpty(((DealerServis)entity).PostZip))
+            if (!string.IsNullOrEmpty(entity.PostStreet) || !string.IsNullOrEmpty(entity.PostCity) ||
+                !string.IsNullOrEmpty(entity.PostZip))
             {
                 Company = entity.PostCompany;
                 Name = entity.PostName;
@@ -255,8 +255,8 @@ namespace Ralvaro.Platform.Database
         }
         private void LoadServisDealerBulk(DealerServisBulk entity, Context context)
         {
-            if (!string.IsNullOrEmpty(((DealerServisBulk)entity).PostStreet) || !string.IsNullOrEmpty(((DealerServisBulk)entity).PostCity) ||
-                !string.IsNullOrEmpty(((DealerServisBulk)entity).PostZip))
+            if (!string.IsNullOrEmpty(entity.PostStreet) || !string.IsNullOrEmpty(entity.PostCity) ||
+                !string.IsNullOrEmpty(entity.PostZip))
             {
                 Company = entity.PostCompany;
                 Name = entity.PostName;

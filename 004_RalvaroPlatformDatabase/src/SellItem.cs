@@ -105,7 +105,7 @@ namespace Ralvaro.Platform.Database
         {
             // Matching ignores case; "sell" and "source" both return the parent order. A null Name
             // throws.
-            switch (Name.ToLower() as string)
+            switch (Name.ToLower())
             {
                 case "sell":
                     return Sell;
