@@ -96,7 +96,7 @@ namespace Ralvaro.Platform.Database
 			{
 				// The unit price is multiplied by the total quantity per item, e.g. 2 items at
 				// 10.50 with quantity 3 and 1 item at 5 with quantity 2 give 31.50 + 10 = 41.50.
-				return CustomerServisCollection.Sum((CustomerServis x) => x.ProductInPrice * (decimal)x.ProductInQuantityTotal);
+				return CustomerServisCollection.Sum((CustomerServis x) => x.ProductInPrice * x.ProductInQuantityTotal);
 			}
 		}
 
@@ -104,7 +104,7 @@ namespace Ralvaro.Platform.Database
 		{
 			get
 			{
-				return CustomerServisCollection.Sum((CustomerServis x) => x.ProductOutPrice * (decimal)x.ProductOutQuantityTotal);
+				return CustomerServisCollection.Sum((CustomerServis x) => x.ProductOutPrice * x.ProductOutQuantityTotal);
 			}
 		}
 

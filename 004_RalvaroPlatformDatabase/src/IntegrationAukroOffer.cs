@@ -112,9 +112,9 @@ namespace Ralvaro.Platform.Database
             get
             {
                 // Running items outrank planned ones; an offer with both reads as running.
-                if (Enumerable.Any<IntegrationAukroItem>((IEnumerable<IntegrationAukroItem>)Items, (Func<IntegrationAukroItem, bool>)(x => x.IdStatus == IntegrationAukroItem.StatusType.RUNNING)))
+                if (Enumerable.Any<IntegrationAukroItem>(Items, x => x.IdStatus == IntegrationAukroItem.StatusType.RUNNING))
                     return "Probíhá";
-                if (Enumerable.Any<IntegrationAukroItem>((IEnumerable<IntegrationAukroItem>)Items, (Func<IntegrationAukroItem, bool>)(x => x.IdStatus == IntegrationAukroItem.StatusType.PLANNED)))
+                if (Enumerable.Any<IntegrationAukroItem>(Items, x => x.IdStatus == IntegrationAukroItem.StatusType.PLANNED))
                     return "Naplánováno";
                 // Automatic listing with stock left but nothing running or planned reads as
                 // paused; automatic with no stock gives an empty text.
