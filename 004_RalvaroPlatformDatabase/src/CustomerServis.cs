@@ -215,7 +215,7 @@ namespace Ralvaro.Platform.Database
                 // True when the customer has any of post street, city or zip filled. The post
                 // address is then taken from the customer's post fields. Otherwise the invoice
                 // address is reused as the post address.
-                bool same = (!string.IsNullOrEmpty(((Customer)Entity).PostStreet) || !string.IsNullOrEmpty(((Customer)Entity).PostCity) || !string.IsNullOrEmpty(((Customer)Entity).PostZip));
+                bool hasPostAddress = (!string.IsNullOrEmpty(((Customer)Entity).PostStreet) || !string.IsNullOrEmpty(((Customer)Entity).PostCity) || !string.IsNullOrEmpty(((Customer)Entity).PostZip));
 
                 this.InvCompany = ((Customer)Entity).InvCompany;
                 this.InvName = ((Customer)Entity).InvName;
@@ -225,7 +225,7 @@ namespace Ralvaro.Platform.Database
                 this.InvZip = ((Customer)Entity).InvZip;
                 this.InvCountry = ((Customer)Entity).InvCountry;
 
-                if (same)
+                if (hasPostAddress)
                 {
                     this.PostCompany = ((Customer)Entity).PostCompany;
                     this.PostName = ((Customer)Entity).PostName;

@@ -229,7 +229,7 @@ namespace Ralvaro.Platform.Database
 				Customer = (Customer)Entity;
 				// The postal address counts as filled in when any of street, city or zip is set;
 				// otherwise the invoice address is used for posting.
-				bool flag = !string.IsNullOrEmpty(((Customer)Entity).PostStreet) || !string.IsNullOrEmpty(((Customer)Entity).PostCity) || !string.IsNullOrEmpty(((Customer)Entity).PostZip);
+				bool hasPostAddress = !string.IsNullOrEmpty(((Customer)Entity).PostStreet) || !string.IsNullOrEmpty(((Customer)Entity).PostCity) || !string.IsNullOrEmpty(((Customer)Entity).PostZip);
 				InvCompany = ((Customer)Entity).InvCompany;
 				InvName = ((Customer)Entity).InvName;
 				InvSurname = ((Customer)Entity).InvSurname;
@@ -239,7 +239,7 @@ namespace Ralvaro.Platform.Database
 				// Country navigations are assigned directly, so the country code foreign keys
 				// follow them only when the context resolves the relationship.
 				InvCountry = ((Customer)Entity).InvCountry;
-				if (flag)
+				if (hasPostAddress)
 				{
 					PostCompany = ((Customer)Entity).PostCompany;
 					PostName = ((Customer)Entity).PostName;

@@ -197,7 +197,7 @@ namespace Ralvaro.Platform.Database
                 // True when any of the customer's post street, city or zip is set. In that case
                 // the post fields are copied; otherwise the invoice address fills the post
                 // address.
-                bool same = (!string.IsNullOrEmpty(((Customer)Entity).PostStreet) || !string.IsNullOrEmpty(((Customer)Entity).PostCity) || !string.IsNullOrEmpty(((Customer)Entity).PostZip));
+                bool hasPostAddress = (!string.IsNullOrEmpty(((Customer)Entity).PostStreet) || !string.IsNullOrEmpty(((Customer)Entity).PostCity) || !string.IsNullOrEmpty(((Customer)Entity).PostZip));
 
                 this.InvCompany = ((Customer)Entity).InvCompany;
                 this.InvName = ((Customer)Entity).InvName;
@@ -207,7 +207,7 @@ namespace Ralvaro.Platform.Database
                 this.InvZip = ((Customer)Entity).InvZip;
                 this.InvCountry = ((Customer)Entity).InvCountry;
 
-                if (same)
+                if (hasPostAddress)
                 {
                     this.PostCompany = ((Customer)Entity).PostCompany;
                     this.PostName = ((Customer)Entity).PostName;
