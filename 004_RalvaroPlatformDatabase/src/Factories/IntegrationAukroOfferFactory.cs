@@ -51,10 +51,10 @@ namespace Ralvaro.Platform.Database.Factories
             }
             foreach (var parameter in source.ParameterCollection)
             {
-                var offerImage = context.IntegrationAukroOfferParameter.Create();
-                offerImage.CategoryParameterId = parameter.CategoryParameterId;
-                offerImage.Value = parameter.Value;
-                offerImage.CategoryParameter = parameter.CategoryParameter;
+                var offerParameter = context.IntegrationAukroOfferParameter.Create();
+                offerParameter.CategoryParameterId = parameter.CategoryParameterId;
+                offerParameter.Value = parameter.Value;
+                offerParameter.CategoryParameter = parameter.CategoryParameter;
                 // Options are cloned per parameter so the offer owns its own option rows.
                 foreach (var option in parameter.OptionCollection)
                 {
@@ -63,9 +63,9 @@ namespace Ralvaro.Platform.Database.Factories
                     offerParameterOption.ParameterId = option.ParameterId;
                     offerParameterOption.ParameterOptionId = option.ParameterOptionId;
                     offerParameterOption.ParameterOption = option.ParameterOption;
-                    offerImage.OptionCollection.Add(offerParameterOption);
+                    offerParameter.OptionCollection.Add(offerParameterOption);
                 }
-                result.ParameterCollection.Add(offerImage);
+                result.ParameterCollection.Add(offerParameter);
             }
             foreach (var shipment in source.ShipmentCollection)
             {
