@@ -11,16 +11,16 @@ namespace Ralvaro.Platform.Database.Factories
         /// </summary>
         public DealerServisBulk Create(Context context)
         {
-            var DealerServis = context.DealerServisBulk.Create();
+            var DealerServisBulk = context.DealerServisBulk.Create();
 
-            DealerServis.InvCountryCode = CountryCode.CzechRepublic;
-            DealerServis.PostCountryCode = CountryCode.CzechRepublic;
+            DealerServisBulk.InvCountryCode = CountryCode.CzechRepublic;
+            DealerServisBulk.PostCountryCode = CountryCode.CzechRepublic;
 
-            DealerServis.InvCountry = context.Country.Find(CountryCode.CzechRepublic);
-            DealerServis.PostCountry = context.Country.Find(CountryCode.CzechRepublic);
+            DealerServisBulk.InvCountry = context.Country.Find(CountryCode.CzechRepublic);
+            DealerServisBulk.PostCountry = context.Country.Find(CountryCode.CzechRepublic);
 
 
-            return DealerServis;
+            return DealerServisBulk;
         }
     }
 }
