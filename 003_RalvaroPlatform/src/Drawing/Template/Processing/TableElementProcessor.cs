@@ -94,23 +94,23 @@ namespace Ralvaro.Platform.Drawing.Template.Processing
             // The cursors start at the top and bottom of the left edge, and each is moved right by
             // each column width in turn to place the separators.
             Point bottomLeftPoint = leftPoint;
-            Point line = position;
-            Point balls = bottomLeftPoint;
+            Point topPoint = position;
+            Point bottomPoint = bottomLeftPoint;
 
             if (HasLeftBorder(source))
             {
                 result.Line.Add(new Line
                 {
-                    Start = line,
-                    End = balls,
+                    Start = topPoint,
+                    End = bottomPoint,
                     Width = source.Style != null ? source.Style.LeftBorder.Width : 1
                 });
             }
 
             foreach (TableColumnElement column in source.ColumnList)
             {
-                line.Offset(column.Width, 0);
-                balls.Offset(column.Width, 0);
+                topPoint.Offset(column.Width, 0);
+                bottomPoint.Offset(column.Width, 0);
 
                 // The separator after the last column is skipped because the right border already
                 // covers that edge.
@@ -118,8 +118,8 @@ namespace Ralvaro.Platform.Drawing.Template.Processing
                 {
                     result.Line.Add(new Line
                     {
-                        Start = line,
-                        End = balls,
+                        Start = topPoint,
+                        End = bottomPoint,
                         Width = source.Style != null ? source.Style.VerticalSeparator.Width : 1
                     });
                 }
@@ -130,8 +130,8 @@ namespace Ralvaro.Platform.Drawing.Template.Processing
             {
                 result.Line.Add(new Line
                 {
-                    Start = line,
-                    End = balls,
+                    Start = topPoint,
+                    End = bottomPoint,
                     Width = source.Style != null ? source.Style.RightBorder.Width : 1
                 });
             }
