@@ -93,9 +93,8 @@ namespace Ralvaro.Platform.Drawing.Template.Processing
 
             // The cursors start at the top and bottom of the left edge, and each is moved right by
             // each column width in turn to place the separators.
-            Point bottomLeftPoint = leftPoint;
             Point topPoint = position;
-            Point bottomPoint = bottomLeftPoint;
+            Point bottomPoint = leftPoint;
 
             if (HasLeftBorder(source))
             {
