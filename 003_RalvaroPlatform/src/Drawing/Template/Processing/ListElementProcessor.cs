@@ -99,7 +99,7 @@ namespace Ralvaro.Platform.Drawing.Template.Processing
 
             // Vertical borders are drawn last because their length is known only once every row
             // has been stacked.
-            Point bottomLef = leftPoint;
+            Point bottomLeft = leftPoint;
             
             Point bottomRight = rightPoint;
 
@@ -108,7 +108,7 @@ namespace Ralvaro.Platform.Drawing.Template.Processing
                 result.Line.Add(new Line
                 {
                     Start = position,
-                    End = bottomLef,
+                    End = bottomLeft,
                     Width = source.Style != null ? source.Style.LeftBorder.Width : 1
                 });
             }
