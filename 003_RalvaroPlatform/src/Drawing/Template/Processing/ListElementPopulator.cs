@@ -240,10 +240,9 @@ namespace Ralvaro.Platform.Drawing.Template.Processing
 
         private void PopulateText(TextElement text, IExportable entity)
         {
-            var text2 = textResolver.Resolve(text.Value, entity);
             // Tabs and line breaks become spaces so the text stays on one line: "A\r\nB" becomes
             // "A  B".
-            text.Value = Regex.Replace(text2, @"\t|\n|\r", " ");
+            text.Value = Regex.Replace(textResolver.Resolve(text.Value, entity), @"\t|\n|\r", " ");
         }
     }
 }
