@@ -43,7 +43,7 @@ namespace Ralvaro.Platform.Drawing.Template.Parsing.Element
             // Columns are optional, so a table without a "columns" element gets an empty list
             // rather than null.
             target.ColumnList = this.ParseColumnList(source);
-            target.RowList = this.ParserRowList(source);
+            target.RowList = this.ParseRowList(source);
 
             target.Header = this.ParseHeader(source);
             target.Footer = this.ParseFooter(source);
@@ -81,7 +81,7 @@ namespace Ralvaro.Platform.Drawing.Template.Parsing.Element
         /// Unlike columns, "body" is required here; the code reads its children without checking
         /// that it exists.
         /// </summary>
-        private IList<TableRowElement> ParserRowList(XElement source)
+        private IList<TableRowElement> ParseRowList(XElement source)
         {
             IList<TableRowElement> result = new List<TableRowElement>();
             var body = this._elementResolver.Resolve(source, "body");
