@@ -42,13 +42,13 @@ namespace Ralvaro.Platform.Drawing.Template.Parsing.Element.Table
             IList<TableCellElement> result = new List<TableCellElement>();
             var cells = source.Elements().Where(x => x.Name.LocalName.ToLower() == "cell");
 
-            foreach (var column in cells)
+            foreach (var cell in cells)
             {
                 // A cell carries only its value text; missing values are left to the string
                 // resolver.
                 var target = new TableCellElement
                 {
-                    Value = this._stringResolver.Resolve(column, "value")
+                    Value = this._stringResolver.Resolve(cell, "value")
                 };
 
                 result.Add(target);
