@@ -13,14 +13,14 @@ namespace Ralvaro.Platform.Drawing.Template.Parsing.Element.List
     {
         private readonly FontParser _fontParser;
         private readonly ParentParser _parentParser;
-        private readonly IntegerAttributeParser integerAttributeResolver;
+        private readonly IntegerAttributeParser integerAttributeParser;
         private readonly AttributeResolver attributeResolver;
 
         public ItemElementParser()
         {
             this._fontParser = new FontParser();
             this._parentParser = new ParentParser();
-            this.integerAttributeResolver = new IntegerAttributeParser();
+            this.integerAttributeParser = new IntegerAttributeParser();
             this.attributeResolver = new AttributeResolver();
         }
 
@@ -35,7 +35,7 @@ namespace Ralvaro.Platform.Drawing.Template.Parsing.Element.List
 
             if (attribute != null)
             {
-                target.Height = this.integerAttributeResolver.Parse(attribute, 1).First();
+                target.Height = this.integerAttributeParser.Parse(attribute, 1).First();
             }
 
             return target;
