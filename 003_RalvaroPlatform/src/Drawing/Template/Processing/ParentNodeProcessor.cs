@@ -53,7 +53,7 @@ namespace Ralvaro.Platform.Drawing.Template.Processing
                 // silently rather than failing.
                 if (_mapping.ContainsKey(node.GetType()))
                 {
-                    _mapping[node.GetType()]((INode)node, entity, result);
+                    _mapping[node.GetType()](node, entity, result);
                 }
             }
         }

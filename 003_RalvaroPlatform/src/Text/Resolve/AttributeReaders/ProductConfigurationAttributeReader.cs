@@ -36,7 +36,7 @@ namespace Ralvaro.Platform.Text.Resolve.AttributeReaders
             }
             else if (((ProductConfiguration)entity).Product != null)
             {
-                return productAttributeReader.GetValue((object)((ProductConfiguration)entity).Product, name);
+                return productAttributeReader.GetValue(((ProductConfiguration)entity).Product, name);
             }
 
             // An unknown name with no base product yields null rather than an exception.

@@ -71,7 +71,7 @@ namespace Ralvaro.Platform.Text.Resolve.CollectionReaders
             {
                 Title = SellItem.Product.GetTitle(),
                 Date = SellItem.Date,
-                Quantity = (decimal)SellItem.Quantity,
+                Quantity = SellItem.Quantity,
                 Sell = SellItem.Sell
             };
         }
@@ -87,7 +87,7 @@ namespace Ralvaro.Platform.Text.Resolve.CollectionReaders
             {
                 Title = Product.GetTitle(),
                 Date = SellItem.Date,
-                Quantity = ((decimal)SellItem.Quantity * Product.AssemblyProductCollection.Single(x => x.Assembly == SellItem.Assembly).Quantity),
+                Quantity = (SellItem.Quantity * Product.AssemblyProductCollection.Single(x => x.Assembly == SellItem.Assembly).Quantity),
                 Sell = SellItem.Sell
             };
         }
@@ -104,7 +104,7 @@ namespace Ralvaro.Platform.Text.Resolve.CollectionReaders
                 Title = Product.GetTitle(),
                 Date = SellItem.Date,
                 Price = SellItem.Price,
-                Quantity = ((decimal)SellItem.Quantity * Product.AssemblyProductCollection.Single(x => x.Assembly == SellItem.Assembly).Quantity),
+                Quantity = (SellItem.Quantity * Product.AssemblyProductCollection.Single(x => x.Assembly == SellItem.Assembly).Quantity),
                 Sell = SellItem.Sell
             };
         }
@@ -154,7 +154,7 @@ namespace Ralvaro.Platform.Text.Resolve.CollectionReaders
 
                     if (SellMove != null)
                     {
-                        SellMove.Quantity += ((decimal)SellItem.Quantity * Product.AssemblyProductCollection.Single(x => x.Assembly == SellItem.Assembly).Quantity);
+                        SellMove.Quantity += (SellItem.Quantity * Product.AssemblyProductCollection.Single(x => x.Assembly == SellItem.Assembly).Quantity);
 
                         continue;
                     }
@@ -174,7 +174,7 @@ namespace Ralvaro.Platform.Text.Resolve.CollectionReaders
 
                     if (SellMove != null)
                     {
-                        SellMove.Quantity += (decimal)SellItem.Quantity;
+                        SellMove.Quantity += SellItem.Quantity;
 
                         continue;
                     }
