@@ -173,15 +173,13 @@ namespace Ralvaro.Platform.Text.Compose
 					node.Document = this;
 					node.Parse(token.Value);
 					currentParent.Childs.Add(node);
-					TokenType tokenType = token.Type;
-					if (tokenType == TokenType.INSERT_START || tokenType == TokenType.REPEAT_START)
+					if (token.Type == TokenType.INSERT_START || token.Type == TokenType.REPEAT_START)
 					{
 						node.Parent = currentParent;
 						currentParent = (IParentNode)node;
 					}
 				}
-				TokenType tokenTypeAfterChild = token.Type;
-				if (tokenTypeAfterChild == TokenType.INSERT_END || tokenTypeAfterChild == TokenType.REPEAT_END)
+				if (token.Type == TokenType.INSERT_END || token.Type == TokenType.REPEAT_END)
 				{
 					// An end tag with no open block casts the document itself to IChildNode, which
 					// throws.
