@@ -36,19 +36,19 @@ namespace Ralvaro.Platform.Text
 
             // Each space-separated token is replaced in place; string Replace hits every
             // occurrence, so a token that is a substring of another can alter it too.
-            foreach (Match Match2 in Regex.Matches(Name, @"[^ ]+"))
+            foreach (Match Token in Regex.Matches(Name, @"[^ ]+"))
             {
-                if (Match2.Value.ToLower().StartsWith("static_"))
+                if (Token.Value.ToLower().StartsWith("static_"))
                 {
-                    Name = Name.Replace(Match2.Value, GetStaticAttribute(Match2.Value));
+                    Name = Name.Replace(Token.Value, GetStaticAttribute(Token.Value));
                 }
-                else if (Match2.Value.ToLower().StartsWith("owner_"))
+                else if (Token.Value.ToLower().StartsWith("owner_"))
                 {
-                    Name = Name.Replace(Match2.Value, Setting.GetAttribute(Match2.Value, DB));
+                    Name = Name.Replace(Token.Value, Setting.GetAttribute(Token.Value, DB));
                 }
                 else
                 {
-                    Name = Name.Replace(Match2.Value, Entity.GetAttribute(Match2.Value));
+                    Name = Name.Replace(Token.Value, Entity.GetAttribute(Token.Value));
                 }
             }
             return Name;
