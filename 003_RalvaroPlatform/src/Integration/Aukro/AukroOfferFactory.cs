@@ -182,13 +182,13 @@ namespace Ralvaro.Platform.Integration.Aukro
                 model.ParameterCollection.Add(offerParameter);
             }
 
-            foreach (var source_offererShipment in source.ShipmentCollection)
+            foreach (var sourceOfferShipment in source.ShipmentCollection)
             {
-                var offererShipment = context.IntegrationAukroOfferShipment.Create();
+                var offerShipment = context.IntegrationAukroOfferShipment.Create();
                 // The shipment copy is done by Load with this key instead of field-by-field as in
                 // the item overload.
-                offererShipment.Load("shop_aukro_offer_shipment", source_offererShipment, context);
-                model.ShipmentCollection.Add(offererShipment);
+                offerShipment.Load("shop_aukro_offer_shipment", sourceOfferShipment, context);
+                model.ShipmentCollection.Add(offerShipment);
             }
 
             return model;
