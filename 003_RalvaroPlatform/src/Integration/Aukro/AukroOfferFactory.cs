@@ -126,10 +126,10 @@ namespace Ralvaro.Platform.Integration.Aukro
             {
                 var offerShipment = context.IntegrationAukroOfferShipment.Create();
                 offerShipment.ShipmentId = itemShipment.ShipmentId;
-                ((IntegrationAukroShipmentUsage)offerShipment).Shipment = context.IntegrationAukroShipment.Find(itemShipment.ShipmentId);
-                ((IntegrationAukroShipmentUsage)offerShipment).PriceFirst = (decimal)itemShipment.FirstPrice;
-                ((IntegrationAukroShipmentUsage)offerShipment).PriceNext = (decimal)itemShipment.NextPrice;
-                ((IntegrationAukroShipmentUsage)offerShipment).ItemsInPackage = itemShipment.ItemsInPackage;
+                offerShipment.Shipment = context.IntegrationAukroShipment.Find(itemShipment.ShipmentId);
+                offerShipment.PriceFirst = itemShipment.FirstPrice;
+                offerShipment.PriceNext = itemShipment.NextPrice;
+                offerShipment.ItemsInPackage = itemShipment.ItemsInPackage;
                 model.ShipmentCollection.Add(offerShipment);
             }
 
