@@ -28,12 +28,12 @@ namespace Ralvaro.Platform.Integration.Aukro
             var result = new List<AukroItemChangeError>();
             // Items are grouped by account so each account logs in once. A login failure throws
             // and stops all remaining groups.
-            foreach (var item in args.ItemCollection.GroupBy((x) => x.IntegrationAukroAccount))
+            foreach (var group in args.ItemCollection.GroupBy((x) => x.IntegrationAukroAccount))
             {
-                string sessionString = Login(item.Key);
-                foreach (var i in item)
+                string sessionString = Login(group.Key);
+                foreach (var item in group)
                 {
-                    ExecuteItemChange(i, args.ChangeCollection, sessionString, result);
+                    ExecuteItemChange(item, args.ChangeCollection, sessionString, result);
                 }
             }
             return new AukroItemChangeResult() { ErrorCollection = result };
