@@ -346,11 +346,11 @@ namespace Ralvaro.Platform.Integration.CzechPost
                 IEnumerable<doParcelParamResult> result = response.doParcelParamResult.Where(x => x.recordNumber == parcel.Units.First().Id.ToString());
                 List<string> statuses = new List<string>();
 
-                foreach (doParcelStateResponse parcelParamResult in result.SelectMany(x => x.doParcelStateResponse))
+                foreach (doParcelStateResponse stateResponse in result.SelectMany(x => x.doParcelStateResponse))
                 {
                     // SingleOrDefault throws if the code table lists a response code twice.
-                    CzechPostParcelStateResponseCode code = codes.SingleOrDefault(y => y.responseCode == parcelParamResult.responseCode);
-                    statuses.Add(code != null ? $"{parcelParamResult.responseText} ({code.responseText})" : parcelParamResult.responseText);
+                    CzechPostParcelStateResponseCode code = codes.SingleOrDefault(y => y.responseCode == stateResponse.responseCode);
+                    statuses.Add(code != null ? $"{stateResponse.responseText} ({code.responseText})" : stateResponse.responseText);
                 }
 
                 lines.Add(string.Format("{0};{1};{2};{3}", parcel.Id, ParcelHelper.GetRecipientName(parcel), result.First().parcelCode.Trim(), string.Join(", ", statuses)));
