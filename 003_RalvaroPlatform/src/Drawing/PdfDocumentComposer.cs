@@ -115,16 +115,16 @@ namespace Ralvaro.Platform.Drawing
             if (source.Width > 0)
             {
                 var value = source.Value;
-                var width = graphics.MeasureString(source.Value, font, format);
+                var size = graphics.MeasureString(source.Value, font, format);
                 // Drops trailing characters one at a time until the text fits; an empty string
                 // ends the loop even if nothing fits.
-                while (width.Width > source.Width * Scale && value.Length > 0)
+                while (size.Width > source.Width * Scale && value.Length > 0)
                 {
                     value = value.Substring(0, value.Length - 1);
-                    width = graphics.MeasureString(value, font, format);
+                    size = graphics.MeasureString(value, font, format);
                 }
                 // Layout height is the measured height of the fitted text.
-                var layout = new XRect(position, new XSize(source.Width * Scale, width.Height));
+                var layout = new XRect(position, new XSize(source.Width * Scale, size.Height));
                 graphics.DrawString(value, font, XBrushes.Black, layout, format);
             }
             else
