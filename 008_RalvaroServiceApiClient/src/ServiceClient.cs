@@ -68,8 +68,7 @@ namespace Ralvaro.Service.Api.Client
         throw new NotImplementedException();
       }
 
-      var rs = JsonConvert.DeserializeObject<Account>(content);
-      return rs;
+      return JsonConvert.DeserializeObject<Account>(content);
     }
 
     /// <summary>Authenticates HTTP client</summary>
