@@ -546,10 +546,10 @@ Partial Friend Class SellForm
     Private Sub tsbCopyAddress_Click(sender As Object, e As EventArgs) Handles tsbCopyAddress.Click
 
 
-        ' The direction is 0 when the invoice tab is shown and 1 otherwise, so the copy follows
-        ' the visible tab.
+        ' The direction is InvToPost when the invoice tab is shown and PostToInv otherwise, so the
+        ' copy follows the visible tab.
         Helpers.Form.CustomerHelper.CopyAddress(InvAddressPanel, PostAddressPanel, AddressViewModelAdapter, Me.DataSource,
-                                                CType(If(tcAddress.SelectedTab Is tpInvAddress, 0, 1), Helpers.Form.CustomerHelper.DirectionType), Me.Database)
+                                                If(tcAddress.SelectedTab Is tpInvAddress, Helpers.Form.CustomerHelper.DirectionType.InvToPost, Helpers.Form.CustomerHelper.DirectionType.PostToInv), Me.Database)
 
     End Sub
 
