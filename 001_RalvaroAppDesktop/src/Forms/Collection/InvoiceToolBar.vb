@@ -33,10 +33,10 @@ Partial Class InvoiceToolBar
         Me.AddDropDownButton.Visible = (AvaiableInvoiceGroups > 1)
 
         ' Each menu item is shown only if at least one prefix of its Type value exists.
-        Me.AddInvoiceButton.Visible = ((From x In DB.InvoicePrefix Where x.Type = 0).Any)
-        Me.AddProformaButton.Visible = ((From x In DB.InvoicePrefix Where x.Type = 1).Any)
-        Me.AddTaxButton.Visible = ((From x In DB.InvoicePrefix Where x.Type = 2).Any)
-        Me.AddCreditButton.Visible = ((From x In DB.InvoicePrefix Where x.Type = 3).Any)
+        Me.AddInvoiceButton.Visible = ((From x In DB.InvoicePrefix Where x.Type = Model.InvoiceType.Invoice).Any)
+        Me.AddProformaButton.Visible = ((From x In DB.InvoicePrefix Where x.Type = Model.InvoiceType.Proforma).Any)
+        Me.AddTaxButton.Visible = ((From x In DB.InvoicePrefix Where x.Type = Model.InvoiceType.Tax).Any)
+        Me.AddCreditButton.Visible = ((From x In DB.InvoicePrefix Where x.Type = Model.InvoiceType.Credit).Any)
     End Sub
 
 #Region "Toolbar Event Handlers"
