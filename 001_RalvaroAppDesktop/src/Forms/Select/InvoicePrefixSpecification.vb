@@ -31,7 +31,7 @@ Class InvoicePrefixSpecification
     Public Overrides Function GetResult() As IList
         ' Only enabled series of the requested type are offered. The cast throws
         ' InvalidCastException unless the constructor received a Model.Context.
-        Return DirectCast(_DB, Model.Context).InvoicePrefix.Where(Function(x) x.Type = Type And x.Enabled).ToList
+        Return _DB.InvoicePrefix.Where(Function(x) x.Type = Type And x.Enabled).ToList
     End Function
 End Class
 End Namespace

@@ -84,8 +84,8 @@ Namespace Forms.Select
             ' afterwards so the shared context keeps the caller's setting.
             Dim temp = _DB.Configuration.LazyLoadingEnabled
             _DB.Configuration.LazyLoadingEnabled = False
-            DirectCast(_DB, Model.Context).BankAccount.Load()
-            Dim data = DirectCast(_DB, Model.Context).BankAccount.ToList()
+            _DB.BankAccount.Load()
+            Dim data = _DB.BankAccount.ToList()
             _DB.Configuration.LazyLoadingEnabled = temp
             Return data
         End Function
@@ -149,7 +149,7 @@ Namespace Forms.Select
         End Property
 
         Public Overrides Function GetResult() As IList
-            Return DirectCast(_DB, Model.Context).IntegrationXml.OrderBy(Function(x) x.Title).ToList
+            Return _DB.IntegrationXml.OrderBy(Function(x) x.Title).ToList
         End Function
 
     End Class
@@ -211,7 +211,7 @@ Namespace Forms.Select
         Public Overrides Function GetResult() As IList
             ' E-mail templates are listed by Sequence, not by Title as the other template lists
             ' are.
-            Return DirectCast(_DB, Model.Context).TemplateEmail.OrderBy(Function(x) x.Sequence).ToList
+            Return _DB.TemplateEmail.OrderBy(Function(x) x.Sequence).ToList
         End Function
     End Class
 

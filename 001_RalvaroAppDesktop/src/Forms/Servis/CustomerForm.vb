@@ -36,8 +36,8 @@ Public Class CustomerForm
         SerialOutPanel.LoadSerial(Me, False, "servis_customer", "product_serial_usage_item_out", "item_out")
         ' The status list is taken from the context's tracked entities, so the SelectedItem
         ' binding and Status refer to the same objects. The list is sorted by Sequence.
-        DirectCast(Database, Model.Context).ServisCustomerStatus.Load()
-        StatusBS.DataSource = DirectCast(Database, Model.Context).ServisCustomerStatus.Local.ToBindingList()
+        Database.ServisCustomerStatus.Load()
+        StatusBS.DataSource = Database.ServisCustomerStatus.Local.ToBindingList()
         StatusBS.Sort = "Sequence ASC"
         cbState.DataSource = StatusBS
         ' Mono's combo drops the item it shows when bound to a case without a status (.NET keeps it).

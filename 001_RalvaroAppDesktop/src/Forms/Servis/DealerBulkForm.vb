@@ -202,7 +202,7 @@ Public Class DealerBulkForm
         Dim PosY = 5
         ' This also removes the placeholder labels from the designer.
         pnlState.Controls.Clear()
-        For Each State In DirectCast(Database, Model.Context).ServisDealerStatus.ToList
+        For Each State In Database.ServisDealerStatus.ToList
             ' Statuses are compared by reference, so a claim counts only if its Status is the very
             ' instance this query returns.
             Dim CountStatus = DirectCast(DataSource, DealerServisBulk).DealerServisCollection.Select(Function(I) I).Where(Function(I) I.Status Is State).Count

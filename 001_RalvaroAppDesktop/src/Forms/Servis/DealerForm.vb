@@ -9,7 +9,6 @@ Imports Ralvaro.App.Desktop.Platform.Drawing
 Imports Ralvaro.App.Desktop.ViewModels
 Imports Ralvaro.Model
 Imports Ralvaro.Platform.Database
-Imports Context = Ralvaro.Platform.Database.Context
 
 Namespace Forms.Servis
   Public Class DealerForm
@@ -53,8 +52,8 @@ Namespace Forms.Servis
       SerialInPanel.LoadSerial(Me, True, "servis_dealer", "product_serial_usage_item_in", "item_in")
 
       ' Load statuses from database
-      CType(Database, Context).ServisDealerStatus.Load()
-      StatusBS.DataSource = CType(Database, Context).ServisDealerStatus.Local.ToBindingList()
+      Database.ServisDealerStatus.Load()
+      StatusBS.DataSource = Database.ServisDealerStatus.Local.ToBindingList()
       ' Statuses are offered in Sequence order, not in load order.
       StatusBS.Sort = "Sequence ASC"
 

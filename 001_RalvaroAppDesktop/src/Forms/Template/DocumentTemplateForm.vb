@@ -20,7 +20,7 @@ Public Class DocumentTemplateForm
 
         With Me.cbScope
             ' Only views allowed for printing are offered, sorted by name.
-            .DataSource = (From V In DirectCast(Me.Database, Global.Ralvaro.Model.Context).View Where V.AllowPrint = True Order By V.Name).ToList
+            .DataSource = (From V In Me.Database.View Where V.AllowPrint = True Order By V.Name).ToList
         End With
 
         Const BE As DataSourceUpdateMode = DataSourceUpdateMode.OnValidation
