@@ -1,5 +1,4 @@
 Imports System.Data.Entity
-Imports System.Data.Entity.Core.Common
 Imports System.Data.Entity.Infrastructure
 Imports MySql.Data.Entity
 Imports MySql.Data.MySqlClient
@@ -13,7 +12,7 @@ Public Class ContextConfiguration
     SetDefaultConnectionFactory(New MySqlConnectionFactory())
     SetProviderFactory(MySqlProviderInvariantName.ProviderName, MySqlClientFactory.Instance)
     SetProviderServices(MySqlProviderInvariantName.ProviderName, _
-                        CType(New MySqlProviderServices(), DbProviderServices))
+                        New MySqlProviderServices())
 
     ' The factory runs whenever a strategy is needed, so toggling Context.SuspendExecutionStrategy
     ' at runtime switches to the plain default strategy.

@@ -26,7 +26,7 @@ Friend Class SerialPanel
 
         Me.DB = DB
         ' Throws InvalidCastException unless the given product is a Platform.Database.Product.
-        Me.Product = CType(CObj(Product), Ralvaro.Platform.Database.Product)
+        Me.Product = CType(Product, Ralvaro.Platform.Database.Product)
 
         Me.SerialBGV.ViewProvider = New RalvaroViewProvider
         ' Must be set before ReloadData assigns the DataSource, or the grid generates a column for
