@@ -9,7 +9,7 @@ Imports Ralvaro.Platform.Database
 Imports Ralvaro.Platform.Integration.Aukro
 
 ''' <summary>
-''' Aukro offers and items (J23, J22): listing through the product window's ListingTask, price,
+''' Aukro offers and items: listing through the product window's ListingTask, price,
 ''' quantity and cancel through the item grid's handlers, against the Aukro stand-in on a port and
 ''' in a data folder of its own.
 ''' </summary>

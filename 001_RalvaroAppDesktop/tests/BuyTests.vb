@@ -5,7 +5,7 @@ Imports Ralvaro.Model
 Imports Ralvaro.Platform.Database
 
 ''' <summary>
-''' Buys (J12) through the buy window: create with items, item edit, status change and stock, item
+''' Buys through the buy window: create with items, item edit, status change and stock, item
 ''' CSV import, remove from the grid.
 ''' </summary>
 Public Class BuyTests

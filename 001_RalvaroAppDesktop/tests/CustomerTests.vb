@@ -5,7 +5,7 @@ Imports Ralvaro.App.Desktop.Forms
 Imports Ralvaro.Platform.Database
 
 ''' <summary>
-''' Customers (J13): the card with its two addresses through the create and modify controllers,
+''' Customers: the card with its two addresses through the create and modify controllers,
 ''' removal, the CSV lines of the export, and the address adapter round trip through the shared
 ''' AddressPanel.
 ''' </summary>

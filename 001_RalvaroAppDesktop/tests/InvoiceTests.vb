@@ -5,7 +5,7 @@ Imports Ralvaro.Platform.Database
 Imports InvoiceType = Ralvaro.Model.InvoiceType
 
 ''' <summary>
-''' Invoices (J14, J27): numbering per prefix, removal, the credit note, PDF and the two XML exports,
+''' Invoices: numbering per prefix, removal, the credit note, PDF and the two XML exports,
 ''' each through the controller or the invoice list's toolbar the program uses.
 ''' </summary>
 Public Class InvoiceTests

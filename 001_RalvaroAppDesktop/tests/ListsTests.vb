@@ -4,8 +4,8 @@ Imports Ralvaro.App.Desktop.Controllers.Form
 Imports Ralvaro.Platform.Database
 
 ''' <summary>
-''' Related lists (J28), notifications (J29), the welcome's example data (J7), the e-shop XML import
-''' (J30), printing (J35) and mail (J36).
+''' Related lists, notifications, the welcome's example data, the e-shop XML import, printing and
+''' mail.
 ''' </summary>
 Public Class ListsTests
 

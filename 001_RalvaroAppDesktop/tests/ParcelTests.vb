@@ -9,7 +9,7 @@ Imports Ralvaro.Platform.Database
 Imports Ralvaro.Platform.Integration.CzechPost
 
 ''' <summary>
-''' Parcels (J16): a parcel of two units for an order, the carriers' CSV files from the parcel grid,
+''' Parcels: a parcel of two units for an order, the carriers' CSV files from the parcel grid,
 ''' the Czech Post submission against the stand-in (stubs/StandIns on a free port of its own).
 ''' </summary>
 Public Class ParcelTests

@@ -2,7 +2,7 @@ Imports Ralvaro.App.Desktop
 Imports Ralvaro.Platform.Database
 
 ''' <summary>
-''' Payments (J15) through the payment list's toolbar: statement import, pairing by variable
+''' Payments through the payment list's toolbar: statement import, pairing by variable
 ''' symbol and unpairing, the balance window.
 ''' </summary>
 Public Class PaymentTests

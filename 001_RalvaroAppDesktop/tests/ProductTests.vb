@@ -5,7 +5,7 @@ Imports Ralvaro.App.Desktop.Forms
 Imports Ralvaro.Platform.Database
 
 ''' <summary>
-''' Products (J10): the product card through its create and modify controllers, copy and merge
+''' Products: the product card through its create and modify controllers, copy and merge
 ''' through the product toolbar on a loaded grid, removal, and the CSV lines of the export.
 ''' </summary>
 Public Class ProductTests

@@ -2,7 +2,7 @@ Imports Ralvaro.App.Desktop
 Imports Ralvaro.App.Desktop.Platform.Search
 
 ''' <summary>
-''' The search box's expressions (J9): word search, comparisons joined left to right, and the
+''' The search box's expressions: word search, comparisons joined left to right, and the
 ''' checks that turn bad input away.
 ''' </summary>
 Public Class SearchTests

@@ -5,7 +5,7 @@ Imports Ralvaro.App.Desktop.Forms
 Imports Ralvaro.Platform.Database
 
 ''' <summary>
-''' Sells (J11, J26, J36, J37): the order form and its items through the create controller, the
+''' Sells: the order form and its items through the create controller, the
 ''' grid's jobs through the order view controller, mail through the SMTP sink.
 ''' </summary>
 Public Class SellTests

@@ -4,8 +4,8 @@ Imports Ralvaro.App.Desktop.Controllers.Entity
 Imports Ralvaro.Platform.Database
 
 ''' <summary>
-''' Service cases (J18-J21) of the four kinds through their toolbars' controllers and cards, the
-''' completion of the customer kinds with its mail, and assemblies (J17) with their quantity rules.
+''' Service cases of the four kinds through their toolbars' controllers and cards, the
+''' completion of the customer kinds with its mail, and assemblies with their quantity rules.
 ''' </summary>
 Public Class ServisTests
 

@@ -3,7 +3,7 @@ Imports Ralvaro.App.Desktop.Forms
 Imports Ralvaro.App.Desktop.Forms.Setting
 
 ''' <summary>
-''' The settings window (J33, J34): each tree node shows its panel, and OK saves what the panels
+''' The settings window: each tree node shows its panel, and OK saves what the panels
 ''' changed on the setting row and in their lists.
 ''' </summary>
 Public Class SettingTests

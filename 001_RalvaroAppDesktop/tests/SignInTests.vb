@@ -52,7 +52,7 @@ Public Class StandInFixture
 End Class
 
 ''' <summary>
-''' J2 (the account path), J3 sign-in, J4 log-in and J5 update against the stand-ins.
+''' The account path, sign-in, log-in and update against the stand-ins.
 ''' </summary>
 Public Class SignInTests
     Implements IClassFixture(Of StandInFixture), IDisposable

@@ -3,7 +3,7 @@ Imports Ralvaro.App.Desktop.Controllers.Form
 Imports Ralvaro.Platform.Database
 
 ''' <summary>
-''' The start checks (J2 saved connection, J5 update) and the main window's module list (J6).
+''' The start checks (saved connection, update) and the main window's module list.
 ''' </summary>
 Public Class StartTests
 

@@ -2,7 +2,7 @@ Imports Ralvaro.App.Desktop
 Imports Ralvaro.App.Desktop.Controllers
 
 ''' <summary>
-''' A grid page from view_product through ViewController (J8) with a filter.
+''' A grid page from view_product through ViewController with a filter.
 ''' </summary>
 Public Class ViewControllerTests
 
