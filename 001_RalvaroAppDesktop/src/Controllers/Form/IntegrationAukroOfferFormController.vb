@@ -651,11 +651,11 @@ Namespace Controllers.Form
         ''' </summary>
         Private Sub Form_ShowProductRequest(Sender As IntegrationAukroOfferForm)
             Dim Controller As New ProductFormController(DB)
-            DirectCast(DB, Global.Ralvaro.Model.Context).StoreChanges()
+            DB.StoreChanges()
             If Controller.ShowDialog(DB.Product.Find(Model.IdProduct)) = DialogResult.OK Then
-                DirectCast(DB, Global.Ralvaro.Model.Context).CancelChanges()
+                DB.CancelChanges()
             Else
-                DirectCast(DB, Global.Ralvaro.Model.Context).RevertChanges()
+                DB.RevertChanges()
             End If
         End Sub
     End Class

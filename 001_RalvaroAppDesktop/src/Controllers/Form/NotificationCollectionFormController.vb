@@ -32,7 +32,7 @@ Namespace Controllers.Form
         ''' </summary>
         Public Overloads Function ShowDialog() As DialogResult
             Dim Since As Date = My.Settings.LastNotificationDate
-            Dim Notifications = CType(DB, Ralvaro.Model.Context).Notification.Where(Function(x) x.Date >= Since).OrderByDescending(Function(x) x.Date).ToList()
+            Dim Notifications = DB.Notification.Where(Function(x) x.Date >= Since).OrderByDescending(Function(x) x.Date).ToList()
             My.Settings.LastNotificationDate = Date.Now
             Return ShowDialog(Notifications)
         End Function
@@ -82,7 +82,7 @@ Namespace Controllers.Form
             Try
                 Dim Serializer As New System.Xml.Serialization.XmlSerializer(GetType(Ralvaro.Platform.Notification.SellAction))
                 Dim Message = CType(Serializer.Deserialize(New IO.StringReader(Notification.Message)), Ralvaro.Platform.Notification.SellAction)
-                Return Message.LogId.Select(Function(x) CType(DB, Ralvaro.Model.Context).Log.Find(x)).Where(Function(x) x IsNot Nothing).Select(Function(x) x.Content).ToList()
+                Return Message.LogId.Select(Function(x) DB.Log.Find(x)).Where(Function(x) x IsNot Nothing).Select(Function(x) x.Content).ToList()
             Catch ex As Exception
                 Return Nothing
             End Try

@@ -73,23 +73,23 @@ Friend Class ItemFormController
         Dim Controller As New ProductFormController(DB)
         ' The nested dialog works on the same DB context as this form. StoreChanges runs before it
         ' opens; OK then leads to CancelChanges and any other result to RevertChanges.
-        CType(DB, Global.Ralvaro.Model.Context).StoreChanges()
+        DB.StoreChanges()
         If Controller.ShowDialog(DB.Product.Find(Model.IdProduct)) = DialogResult.OK Then
-            CType(DB, Global.Ralvaro.Model.Context).CancelChanges()
+            DB.CancelChanges()
         Else
-            CType(DB, Global.Ralvaro.Model.Context).RevertChanges()
+            DB.RevertChanges()
         End If
     End Sub
 
     Private Sub Form_ShowBuyRequest(Sender As Forms.Buy.ItemForm, e As System.EventArgs)
         Dim Controller As New BuyFormController(DB)
-        CType(DB, Global.Ralvaro.Model.Context).StoreChanges()
+        DB.StoreChanges()
         ' IdBuy.Value throws if IdBuy has no value. The Buy link is enabled only when Model.Buy is
         ' set.
         If Controller.ShowDialog(DB.Buy.Find(Model.IdBuy.Value)) = DialogResult.OK Then
-            CType(DB, Global.Ralvaro.Model.Context).CancelChanges()
+            DB.CancelChanges()
         Else
-            CType(DB, Global.Ralvaro.Model.Context).RevertChanges()
+            DB.RevertChanges()
         End If
     End Sub
 

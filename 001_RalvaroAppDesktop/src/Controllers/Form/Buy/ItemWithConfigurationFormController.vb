@@ -132,11 +132,11 @@ Friend Class ItemWithConfigurationFormController
 
     Private Sub Form_ShowBuyRequest(Sender As Forms.Buy.ItemFormWithConfiguration, e As EventArgs)
         Dim Controller As New BuyFormController(DB)
-        CType(DB, Global.Ralvaro.Model.Context).StoreChanges()
+        DB.StoreChanges()
         If Controller.ShowDialog(DB.Buy.Find(Model.IdBuy.Value)) = DialogResult.OK Then
-            CType(DB, Global.Ralvaro.Model.Context).CancelChanges()
+            DB.CancelChanges()
         Else
-            CType(DB, Global.Ralvaro.Model.Context).RevertChanges()
+            DB.RevertChanges()
         End If
     End Sub
 
@@ -144,11 +144,11 @@ Friend Class ItemWithConfigurationFormController
         Dim Controller As New ProductFormController(DB)
         ' The product dialog shares this DB context. StoreChanges runs before it opens; OK then
         ' leads to CancelChanges and any other result to RevertChanges.
-        CType(DB, Global.Ralvaro.Model.Context).StoreChanges()
+        DB.StoreChanges()
         If Controller.ShowDialog(DB.Product.Find(Model.IdProduct)) = DialogResult.OK Then
-            CType(DB, Global.Ralvaro.Model.Context).CancelChanges()
+            DB.CancelChanges()
         Else
-            CType(DB, Global.Ralvaro.Model.Context).RevertChanges()
+            DB.RevertChanges()
         End If
     End Sub
 End Class
