@@ -46,13 +46,13 @@ Namespace Platform.Completion
             ' returned instead of OK.
             Try
                 If Setting.EmailTemplateOrderComplete IsNot Nothing Then
-                    Messaging.EmailHelper.SendByTemplate(CType(Model, Sell).Email, Model, Setting.EmailTemplateOrderComplete, DB)
+                    Messaging.EmailHelper.SendByTemplate(Model.Email, Model, Setting.EmailTemplateOrderComplete, DB)
                 End If
             Catch ex As Exception
                 Result = CompletionStatus.EmailFailed
             End Try
 
-            CType(Model, SellBase).AddHistory("Objednávka vyřízena", DB)
+            Model.AddHistory("Objednávka vyřízena", DB)
 
             Return Result
         End Function
