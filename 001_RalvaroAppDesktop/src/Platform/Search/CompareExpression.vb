@@ -39,7 +39,7 @@ Namespace Platform.Search
                     OperandSQL = String.Format("'%{0}%'", DirectCast(Operand, Operands.IntegerConstant).Value)
                 ElseIf TypeOf Operand Is Operands.StringConstant Then
                     ' Single quotes are doubled: O'Brien becomes '%O''Brien%'.
-                    OperandSQL = String.Format("'%{0}%'", Replace(CStr(DirectCast(Operand, Operands.StringConstant).Value), "'", "''"))
+                    OperandSQL = String.Format("'%{0}%'", Replace(DirectCast(Operand, Operands.StringConstant).Value, "'", "''"))
                 Else
                     ' LIKE with a decimal, date or boolean constant throws here.
                     Throw New NotImplementedException
