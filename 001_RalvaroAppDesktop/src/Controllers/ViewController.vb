@@ -555,7 +555,7 @@ Namespace Controllers
         ''' </summary>
         Private Function GetSearchPanelViewModel() As SearchPanelViewModel
             SearchPanelViewModel = New SearchPanelViewModel With {
-                        .PinDirection = CType(If(My.Settings.SearchEnabled, 1, 0), PinDirection),
+                        .PinDirection = If(My.Settings.SearchEnabled, PinDirection.DOWN, PinDirection.LEFT),
                         .FavoriteCollection = GetFavoriteCollectionViewModel()
             }
 
