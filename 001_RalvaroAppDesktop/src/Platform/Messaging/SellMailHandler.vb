@@ -107,11 +107,11 @@ Namespace Platform.Messaging
                         ' InvoiceType 0 selects Proforma, 1 selects Credit and 2 selects Tax.
                         ' If the sale lacks that type, Nothing is returned without falling back to
                         ' Invoice.
-                        If Template.InvoiceType = 0 Then
+                        If Template.InvoiceType = Global.Ralvaro.Platform.Database.DocumentTemplateInvoiceType.Proforma Then
                             Return DirectCast(Entity, Global.Ralvaro.Platform.Database.Sell).InvoiceCollection.FirstOrDefault(Function(x) x.Prefix.Type = Model.InvoiceType.Proforma)
-                        ElseIf Template.InvoiceType = 2 Then
+                        ElseIf Template.InvoiceType = Global.Ralvaro.Platform.Database.DocumentTemplateInvoiceType.Tax Then
                             Return DirectCast(Entity, Global.Ralvaro.Platform.Database.Sell).InvoiceCollection.FirstOrDefault(Function(x) x.Prefix.Type = Model.InvoiceType.Tax)
-                        ElseIf Template.InvoiceType = 1 Then
+                        ElseIf Template.InvoiceType = Global.Ralvaro.Platform.Database.DocumentTemplateInvoiceType.Credit Then
                             Return DirectCast(Entity, Global.Ralvaro.Platform.Database.Sell).InvoiceCollection.FirstOrDefault(Function(x) x.Prefix.Type = Model.InvoiceType.Credit)
                         End If
                     End If
