@@ -166,8 +166,7 @@ namespace Ralvaro.Platform.Integration.Money
             model.Ulice = setting.OwnerStreet;
             model.Misto = setting.OwnerCity;
             model.PSC = setting.OwnerZip;
-            // Find returns null for an unknown country code, and then .Name throws.
-            model.Stat = _context.Country.Find(setting.OwnerCountryCode).Name;
+            model.Stat = setting.OwnerCountry?.Name;
             return model;
         }
 
