@@ -8,6 +8,7 @@ Namespace Adapters
       Dim parts As New List(Of String)
       If ProductAction.CreateIntegrationShopProductByShop IsNot Nothing Then parts.Add("vystavit produkt na internetový obchod")
       Dim value As String = GetIDsString(parts)
+      If String.IsNullOrEmpty(value) Then Return String.Empty
       Return String.Format("{0}{1}.", value.Substring(0, 1).ToUpper, value.Substring(1))
     End Function
 #End Region
