@@ -304,6 +304,33 @@ Public Class SellTests
     End Sub
 
     ''' <summary>
+    ''' The waiting actions are listed under their titles, one that prints an invoice without
+    ''' creating one too.
+    ''' </summary>
+    <Fact>
+    Public Sub ListsAnActionThatPrintsWithoutCreatingAnInvoice()
+        Dim Id = NewSell()
+        Dim Action As Integer
+        Try
+            Using DB As New RalvaroContext
+                Action = Insert(DB, "INSERT INTO sell_action_rule (HasInvoiceWithPrefixId) VALUES (NULL)")
+                DB.Database.ExecuteSqlCommand("INSERT INTO sell_action (Id, Automatic, CreateInvoiceCashPayment, ChangeStatusId, CreateParcel, PrintInvoiceTemplateId) VALUES (@p0, 0, 0, 2, 0, (SELECT MIN(Id) FROM document_template WHERE Scope = 'invoice'))", Action)
+                Dim Groups As New List(Of String)
+                Answer(Of SellActionForm)(Sub() Call New SellActionFormController(DB).ShowDialog(), Sub(Form)
+                                                                                                          Groups.AddRange(DirectCast(Form.Controls.Find("ActionListView", True).Single(), ListView).Groups.Cast(Of ListViewGroup).Select(Function(x) x.Header))
+                                                                                                          Form.Close()
+                                                                                                      End Sub)
+                Assert.Contains("Změnit stav na Potvrzená a vytisknout fakturu.", Groups)
+            End Using
+        Finally
+            Using DB As New RalvaroContext
+                DB.Database.ExecuteSqlCommand("DELETE FROM sell_action WHERE Id = @p0; DELETE FROM sell_action_rule WHERE ActionId = @p0; DELETE FROM cache_sell_action WHERE ActionRuleId = @p0", Action)
+            End Using
+            Delete(Id)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Orders without a common next status cannot change status together; the grid says so and
     ''' leaves both as they are.
     ''' </summary>

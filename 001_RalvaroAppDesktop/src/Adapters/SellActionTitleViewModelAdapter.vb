@@ -82,7 +82,7 @@ Namespace Adapters
 
     Private Function GetPrintTitle(ByVal SellAction As Ralvaro.Platform.Database.SellAction) As String
       Dim parts As New List(Of String)
-      If SellAction.PrintInvoiceTemplateId.HasValue Then parts.Add(GetInvoiceTypeTitle(SellAction.CreateInvoicePrefix))
+      If SellAction.PrintInvoiceTemplateId.HasValue Then parts.Add(If(SellAction.CreateInvoicePrefix Is Nothing, "fakturu", GetInvoiceTypeTitle(SellAction.CreateInvoicePrefix)))
       If SellAction.PrintInvoiceCashPaymentTemplateId.HasValue Then parts.Add("potvrzení o platbě")
       Return GetIDsString(parts)
     End Function
