@@ -61,7 +61,12 @@ Namespace Components
         Public Sub SetViewModel(ViewModel As ParameterCollectionViewModel) Implements IComponent(Of ParameterCollectionViewModel).SetViewModel
             ' The panel is rebuilt from scratch: one empty row is left, and every parameter fills
             ' the current last row and then appends a new one.
+            Dim OldControls As List(Of Control) = ParameterTablePanel.Controls.Cast(Of Control)().ToList()
             ParameterTablePanel.Controls.Clear()
+            For Each OldControl As Control In OldControls
+                OldControl.Dispose()
+            Next
+            ParameterControlMapping.Clear()
             ParameterTablePanel.RowStyles.Clear()
             ParameterTablePanel.RowCount = 1
             ParameterTablePanel.RowStyles.Add(New RowStyle())
