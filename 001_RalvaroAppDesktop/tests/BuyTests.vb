@@ -183,6 +183,37 @@ Public Class BuyTests
     End Sub
 
     ''' <summary>
+    ''' A file with codes and no TITLE column is imported too: each item is titled by its code.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportsItemsFromCsvWithoutTitles()
+        Dim Folder = Directory.CreateDirectory(System.IO.Path.Combine(System.IO.Path.GetTempPath(), "ralvaro-buy-tests-" & Guid.NewGuid().ToString("N"))).FullName
+        Dim Path As String = System.IO.Path.Combine(Folder, "items.csv")
+        Dim Previous = TestDatabase.Settings.FileDialogPath, PreviousDialogFolder = TestDatabase.OpenFileDialogsIn(Folder)
+        TestDatabase.Settings.FileDialogPath = Folder
+        Try
+            File.WriteAllText(Path, "CODE;QUANTITY;PRICE" & vbLf & "T6-1;2;50" & vbLf & "T6-2;5;20" & vbLf)
+            Drive(Sub() Call New BuyCreateController().Create(),
+                  ("BuyForm", Sub(Window) DirectCast(Window, Forms.BuyForm).ItemImportButton.PerformClick()),
+                  ("DialogForm", Sub(Window) PickFile(Window, Path)),
+                  ("ItemPairForm", Sub(Window) DirectCast(Window, Forms.Buy.ItemPairForm).tsbOK.PerformClick()),
+                  ("MessageBoxForm", Sub(Window) Window.DialogResult = DialogResult.Yes),
+                  Confirm())
+
+            Using DB As New RalvaroContext
+                Dim Items = DB.BuyItem.Where(Function(x) x.Code.StartsWith("T6-")).OrderBy(Function(x) x.Code).ToList()
+                Assert.Equal({"T6-1", "T6-2"}, Items.Select(Function(x) x.Title))
+                Assert.Equal({2, 5}, Items.Select(Function(x) x.QuantityWithoutUnit))
+            End Using
+        Finally
+            Directory.Delete(Folder, True)
+            TestDatabase.Settings.FileDialogPath = Previous
+            TestDatabase.OpenFileDialogsIn(PreviousDialogFolder)
+            Clean("T6-")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Types the path into the file name box of Mono's file dialog and opens it.
     ''' </summary>
     Private Shared Sub PickFile(Window As Form, Path As String)

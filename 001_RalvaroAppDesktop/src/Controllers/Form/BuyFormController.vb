@@ -190,7 +190,7 @@ Friend Class BuyFormController
                     Column.Caption = Column.Caption.ToLower
                 Next
 
-                If (Not DT.Columns.Contains("code")) Or (Not DT.Columns.Contains("title")) Then
+                If (Not DT.Columns.Contains("code")) And (Not DT.Columns.Contains("title")) Then
                     MessageBox.Show("Soubor neobsahuje žádný ze sloupců CODE nebo TITLE. Import není možný.", "Chybný vstupní soubor", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Exit Sub
                 Else
@@ -207,7 +207,7 @@ Friend Class BuyFormController
                         If DT.Columns.Contains("quantity") Then Integer.TryParse(S.Item("quantity").ToString, BuyItem.QuantityWithoutUnit)
                         If DT.Columns.Contains("price") Then Decimal.TryParse(S.Item("price").ToString, BuyItem.Price)
 
-                        If BuyItem.Title <> "" Then
+                        If BuyItem.Title <> "" Or BuyItem.Code <> "" Then
 
                             If BuyItem.Code <> "" Then
                                 Dim Item = (From IB In DB.BuyItem Where IB.Code = BuyItem.Code And IB.Product IsNot Nothing).FirstOrDefault
@@ -240,7 +240,7 @@ Friend Class BuyFormController
                         End If
                     Next
 
-                    Dim Form As Forms.Buy.ItemPairForm = New Forms.Buy.ItemPairForm(BuyItems, DB)
+                    Using Form As Forms.Buy.ItemPairForm = New Forms.Buy.ItemPairForm(BuyItems, DB)
 
                     If Form.ShowDialog() = DialogResult.OK Then
                         For Each I In BuyItems
@@ -251,6 +251,7 @@ Friend Class BuyFormController
                             Me.Model.ItemCollection.Add(I)
                         Next
                     End If
+                    End Using
 
 
                     Common.SetSequenceNumbers("buy", "buy_item", Model)
