@@ -19,7 +19,7 @@ Namespace Controllers.Form.Collection.Distribution.ServisDealer
 
         Protected Overrides ReadOnly Property Text As String
             Get
-                Return "Vytvoření zásilek k reklamacím"
+                Return Me._Text
             End Get
         End Property
 
