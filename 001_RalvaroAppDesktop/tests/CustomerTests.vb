@@ -91,6 +91,24 @@ Public Class CustomerTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The card's list of orders opens again, with its toolbar, after it was closed.
+    ''' </summary>
+    <Fact>
+    Public Sub OrdersListOpensASecondTime()
+        Dim Id = NewCustomer()
+        Try
+            Using DB As New RalvaroContext
+                Dim Controller As New Controllers.Form.Collection.Interim.Customer.SellCollectionFormController(DB)
+                For Each Time In {1, 2}
+                    Assert.Equal({"CollectionModifyForm`1"}, TestDatabase.CloseWindows(Sub() Controller.ShowDialog(DB.Customer.Find(Id))))
+                Next
+            End Using
+        Finally
+            Delete(Id)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ExportsOneCsvLinePerCustomerWithBothAddresses()
         Using DB As New RalvaroContext

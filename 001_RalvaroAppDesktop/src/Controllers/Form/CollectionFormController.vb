@@ -62,6 +62,7 @@ Namespace Controllers.Form
 
             ' Assigning the WithEvents field wires the Handles methods below to the new form and
             ' unwires them from any earlier one.
+            Dim PreviousForm = Form
             Form = GetCollectionForm()
 
             AddHandler Form.FormClosed, AddressOf Me.Form_FormClosed
@@ -70,6 +71,11 @@ Namespace Controllers.Form
             AddHandler Form.Load, AddressOf Me.Form_Load
 
             Form.ViewModel = ViewModel
+            ' The earlier form is disposed only now that the toolbar, shared by every form of this
+            ' controller, has moved to the new one.
+            If PreviousForm IsNot Nothing AndAlso PreviousForm IsNot Form Then
+                PreviousForm.Dispose()
+            End If
 
             Return Form.ShowDialog()
         End Function
