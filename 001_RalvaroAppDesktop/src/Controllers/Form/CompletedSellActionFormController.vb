@@ -20,9 +20,10 @@ Namespace Controllers.Form
             ActionHandler = New Platform.Automation.SellActionCommandHandler(DB)
         End Sub
         Public Function ShowDialog(Model As System.Collections.Generic.IDictionary(Of SellAction, System.Collections.Generic.IEnumerable(Of Ralvaro.Platform.Database.Sell))) As System.Windows.Forms.DialogResult Implements IFormController(Of DialogResult, IDictionary(Of SellAction, IEnumerable(Of Ralvaro.Platform.Database.Sell))).ShowDialog
-            Dim Form = New SellActionForm
-            Form.LoadViewModel(GetViewModel(Model))
-            Return Form.ShowDialog()
+            Using Form = New SellActionForm
+                Form.LoadViewModel(GetViewModel(Model))
+                Return Form.ShowDialog()
+            End Using
         End Function
         Private Function GetViewModel(Model As System.Collections.Generic.IDictionary(Of SellAction, System.Collections.Generic.IEnumerable(Of Ralvaro.Platform.Database.Sell))) As ViewModels.SellActionCollectionViewModel
             Return New SellActionCollectionViewModel With {
