@@ -14,8 +14,9 @@ Namespace Controllers.Form
             Using Form As New Forms.Integration.IntegrationAukroOfferListingForm()
                 Form.TimeIntervalEnabled = TimeIntervalEnabled
                 ' Values are captured from change events while the form is open. The fields are
-                ' not reset between calls, so a value the form never reports keeps the one from a
-                ' previous dialog.
+                ' reset on each call, so a value the form never reports stays Nothing.
+                ListingDate = Nothing
+                TimeInterval = Nothing
                 AddHandler Form.ListingDateChanged, Sub(Value As Date?) ListingDate = Value
                 AddHandler Form.TimeIntervalChanged, Sub(Value As TimeSpan?) TimeInterval = Value
                 If Form.ShowDialog() = DialogResult.OK Then
