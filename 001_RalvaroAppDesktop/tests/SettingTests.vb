@@ -147,4 +147,38 @@ Public Class SettingTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Ticking the attachment of an e-mail template whose scope has no document template leaves it
+    ''' without an attachment.
+    ''' </summary>
+    <Fact>
+    Public Sub AttachmentNeedsADocumentTemplateOfTheScope()
+        Try
+            Using Form As New SettingForm
+                Dim Add = Find(Open(Form, "email"), "tsbAdd")
+                Dim Seen = TestDatabase.CloseWindows(Sub() Add.PerformClick(),
+                                                     Sub(Window)
+                                                         If Not TypeOf Window Is Template.EmailTemplateForm Then Return
+                                                         DirectCast(DirectCast(Window, BindingForm).DataSource, Ralvaro.Model.TemplateEmail).Title = "Testovací příloha"
+                                                         DirectCast(Window, BindingForm).ResetBinding()
+                                                         With DirectCast(Window.Controls.Find("ScopeComboBox", True).Single(), ComboBox)
+                                                             .SelectedItem = .Items.Cast(Of Ralvaro.Model.View).Single(Function(x) x.Id = "customer")
+                                                         End With
+                                                         DirectCast(Window.Controls.Find("AttachmentCheckBox", True).Single(), CheckBox).Checked = True
+                                                         Window.DialogResult = DialogResult.OK
+                                                     End Sub)
+                Assert.Equal({"EmailTemplateForm"}, Seen)
+                Assert.Empty(TestDatabase.CloseWindows(Sub() Form.tsbOK.PerformClick()))
+            End Using
+
+            Using Check As New RalvaroContext
+                Assert.Null(Check.TemplateEmail.Single(Function(x) x.Title = "Testovací příloha").AttachmentTemplate)
+            End Using
+        Finally
+            Using DB As New RalvaroContext
+                DB.Database.ExecuteSqlCommand("DELETE FROM template_email WHERE Id IN (SELECT Id FROM template WHERE Title = 'Testovací příloha'); DELETE FROM template WHERE Title = 'Testovací příloha'")
+            End Using
+        End Try
+    End Sub
+
 End Class

@@ -98,8 +98,11 @@ Namespace Controllers.Form
 
             ' Enabling with a template already chosen keeps it. Only disabling clears it.
             If Enabled And (Not Model.AttachmentTemplate.HasValue) Then
-                ' Picks the first template that fits the scope. First throws if none fits.
-                Model.AttachmentTemplate = GetAvailableDocumentTemplate().First.Id
+                ' Picks the first template that fits the scope. Leaves it unset if none fits.
+                Dim FirstTemplate As DocumentTemplate = GetAvailableDocumentTemplate().FirstOrDefault()
+                If FirstTemplate IsNot Nothing Then
+                    Model.AttachmentTemplate = FirstTemplate.Id
+                End If
             ElseIf Not Enabled Then
                 Model.AttachmentTemplate = Nothing
             End If
