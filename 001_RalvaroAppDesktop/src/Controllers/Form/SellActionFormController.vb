@@ -26,7 +26,7 @@ Friend Class SellActionFormController
     End Sub
 
     Public Function ShowDialog() As DialogResult Implements WinFormToolkit.IFormController(Of DialogResult).ShowDialog
-        Dim EntryForm As SellActionForm = New SellActionForm
+        Using EntryForm As SellActionForm = New SellActionForm
         EntryForm.LoadViewModel(GetViewModel)
 
         AddHandler EntryForm.FormClosed, AddressOf Form_Closed
@@ -36,6 +36,7 @@ Friend Class SellActionFormController
         AddHandler EntryForm.ShowSellRequest, AddressOf Form_ShowSellRequest
 
         Return EntryForm.ShowDialog
+        End Using
 
     End Function
 
