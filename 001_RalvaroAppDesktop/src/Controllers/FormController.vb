@@ -34,9 +34,13 @@ Friend MustInherit Class FormController(Of TViewModel)
 
             DB.CancelChanges()
 
+            DirectCast(Form, System.Windows.Forms.Form).Dispose()
+
             Return DialogResult.OK
         Else
             DB.RevertChanges()
+
+            DirectCast(Form, System.Windows.Forms.Form).Dispose()
 
             Return DialogResult.Cancel
         End If
