@@ -63,8 +63,6 @@ Namespace Controllers
                 Dim Result = Me.Controller.ShowDialog(Me.Model)
                 Me.FormController_FormClosed(Result)
 
-                RaiseEvent ModificationCompleted(PrimaryKey)
-
             End If
 
         End Sub
