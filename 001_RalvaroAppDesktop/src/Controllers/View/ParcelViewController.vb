@@ -127,12 +127,14 @@ Namespace Controllers.View
                     If Not (SelectedDocument Is Nothing) Then
                         Dim Controller As PrintingController = New PrintingController(Context)
                         Controller.Execute(SelectedRows, SelectedDocument)
-                        RaiseEvent RefreshRequest(Me)
                     End If
 
                     ' Runs even when no template was chosen. It saves whatever was changed through
                     ' this Context, including changes made by PrintingController.
                     Context.SaveChanges()
+                    If Not (SelectedDocument Is Nothing) Then
+                        RaiseEvent RefreshRequest(Me)
+                    End If
                 End If
             End Using
         End Sub
