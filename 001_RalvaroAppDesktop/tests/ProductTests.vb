@@ -152,6 +152,16 @@ Public Class ProductTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' With no row selected the summary only says so, as the other grid jobs do.
+    ''' </summary>
+    <Fact>
+    Public Sub SummaryWithoutASelectionOnlySaysSo()
+        Dim Shown As New List(Of String)
+        WithGrid("ZP-none", Sub(ToolBar, Grid) TestDatabase.CloseWindows(Sub() Click(ToolBar, "SummaryButton"), Sub(Window) Shown.Add(Window.Text)))
+        Assert.Equal({"Neplatná operace"}, Shown)
+    End Sub
+
     <Fact>
     Public Sub ExportsOneCsvLinePerProduct()
         Dim Id = NewProduct("ZP-X", "Talíř", 89.9D)

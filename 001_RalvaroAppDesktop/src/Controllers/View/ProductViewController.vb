@@ -251,7 +251,7 @@ Friend Class ProductViewController
                                     MessageBox.Show("Do zadaného umístění nelze zapisovat.", "Chyba", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 End Try
 
-                                My.Settings.FileDialogPath = SFD.InitialDirectory
+                                My.Settings.FileDialogPath = IO.Path.GetDirectoryName(SFD.FileName)
                             End If
                         End Using
 
@@ -271,7 +271,7 @@ Friend Class ProductViewController
                 Dim MinId = Products.Select(Function(I) I.Id).Min
 
                 'Show form and get input
-                Dim Form As New Forms.InputForm("Sloučení zboží", "Zadejte ID předmětu, do kterého si přejete vybrané položky vložit:", MinId.ToString, False)
+                Using Form As New Forms.InputForm("Sloučení zboží", "Zadejte ID předmětu, do kterého si přejete vybrané položky vložit:", MinId.ToString, False)
 
                 If Form.ShowDialog = Windows.Forms.DialogResult.OK Then
                     ' Non-numeric input is rejected before any merge runs.
@@ -324,6 +324,7 @@ Friend Class ProductViewController
                         MessageBox.Show("Zadaná hodnota není číslo.", "Chyba", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End If
                 End If
+                End Using
             End If
         End Using
     End Sub
@@ -342,11 +343,10 @@ Friend Class ProductViewController
                     ' whenever products were selected, whether or not a template was chosen.
                     Dim PrintingController As New PrintingController(DB)
                     PrintingController.Execute(Entities, Template)
-
-                    RaiseEvent RefreshRequest(Me)
                 End If
 
                 DB.SaveChanges()
+                If Template IsNot Nothing Then RaiseEvent RefreshRequest(Me)
             End If
         End Using
     End Sub
@@ -355,6 +355,7 @@ Friend Class ProductViewController
         Using DB As New RalvaroContext
             'Get entities
             Dim Entities = AdvancedGridViewHelper.GetSelectedEntities(Of Product)("product", DB, Grid)
+            If Entities Is Nothing Then Exit Sub
 
             Dim Summary As New List(Of String)
             ' Totals cover only the selected products. The selling value is stock times the
