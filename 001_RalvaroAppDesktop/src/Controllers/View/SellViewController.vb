@@ -357,7 +357,7 @@ Namespace Controllers.View
                 Dim Orders = AdvancedGridViewHelper.GetSelectedEntities(Of Sell)("sell", Context, Grid)
                 If Orders IsNot Nothing Then
                     Dim FirstID As Integer = Orders.Select(Function(I) I.Id).Min
-                    Dim Form = New InputForm("Sloučení objednávek", "Zadejte ID objednávky, do které si přejete vybrané položky vložit:", FirstID.ToString, False)
+                    Using Form As New InputForm("Sloučení objednávek", "Zadejte ID objednávky, do které si přejete vybrané položky vložit:", FirstID.ToString, False)
                     If Form.ShowDialog = DialogResult.OK Then
                         ' IsNumeric also accepts decimal input, which CInt then rounds to the
                         ' nearest integer. For example, "41.6" becomes 42.
@@ -394,6 +394,7 @@ Namespace Controllers.View
                             MessageBox.Show("Zadaná hodnota není číslo.", "Chyba", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         End If
                     End If
+                    End Using
                 End If
             End Using
         End Sub
@@ -412,9 +413,9 @@ Namespace Controllers.View
                     If SelectedTemplate IsNot Nothing Then
                         Dim Controller = New PrintingController(Context)
                         Controller.Execute(Sells, SelectedTemplate)
-                        RaiseEvent RefreshRequest(Me)
                     End If
                     Context.SaveChanges()
+                    If SelectedTemplate IsNot Nothing Then RaiseEvent RefreshRequest(Me)
                 End If
             End Using
         End Sub
@@ -921,6 +922,7 @@ Namespace Controllers.View
         ''' </summary>
         Private Sub ToolBar_ExportXmlButtonClicked(e As EventArgs)
             Dim Path As String = IO.Path.GetTempFileName
+            Try
             Using Context As New RalvaroContext
                 Dim Sells = AdvancedGridViewHelper.GetSelectedEntities(Of Sell)("sell", Context, Grid)
                 If Sells IsNot Nothing Then
@@ -961,10 +963,13 @@ Namespace Controllers.View
                         Catch ex As Exception
                             MessageBox.Show("Do zadaného umístění nelze zapisovat.", "Chyba", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         End Try
-                        My.Settings.FileDialogPath = Dialog.InitialDirectory
+                        My.Settings.FileDialogPath = IO.Path.GetDirectoryName(Dialog.FileName)
                     End If
                 End If
             End Using
+            Finally
+                If File.Exists(Path) Then File.Delete(Path)
+            End Try
         End Sub
 
         ''' <summary>
