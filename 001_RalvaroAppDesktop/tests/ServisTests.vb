@@ -124,6 +124,41 @@ Public Class ServisTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' "Přidat čárový kód" on the dealer cases' grid writes the typed code into the unit of the
+    ''' selected case's parcel.
+    ''' </summary>
+    <Fact>
+    Public Sub AddsTheBarcodeToTheParcelOfTheSelectedDealerCase()
+        Dim Id, Parcel As Integer
+        Using DB As New RalvaroContext
+            Dim Claim = New Factories.DealerServisFactory().Create(DB)
+            Claim.Status = DB.ServisDealerStatus.First()
+            Dim NewParcel = New Factories.ParcelFactory().Create(DB)
+            NewParcel.Units.Add(New ParcelUnit With {.WeightUnit = Ralvaro.Model.WeightUnitType.Gram, .SizeUnit = Ralvaro.Model.SizeUnitType.Centimeter})
+            Claim.ParcelCollection.Add(NewParcel)
+            DB.DealerServis.Add(Claim)
+            DB.SaveChanges()
+            Id = Claim.Id
+            Parcel = NewParcel.Id
+        End Using
+        Try
+            WithGrid("servis_dealer", Id, Sub(Grid)
+                                              Dim Bar = New Controllers.View.ServisDealerViewController(Grid).GetToolBar()
+                                              Drive(Sub() DirectCast(Bar.Items("ParcelButton"), ToolStripDropDownItem).DropDownItems("ParcelBarcodeAddButton").PerformClick(),
+                                                    ("InputForm", Sub(Window) Fill(DirectCast(Window, Forms.InputForm))))
+                                          End Sub)
+
+            Using DB As New RalvaroContext
+                Assert.Equal("SN-T1", DB.ParcelUnit.Single(Function(x) x.IdParcel = Parcel).Code)
+            End Using
+        Finally
+            Using DB As New RalvaroContext
+                DB.Database.ExecuteSqlCommand("DELETE FROM parcel_unit WHERE IdParcel = @p0; DELETE FROM parcel WHERE Id = @p0; DELETE FROM servis_dealer WHERE Id = @p1", Parcel, Id)
+            End Using
+        End Try
+    End Sub
+
     Private Shared Sub Fill(Window As Forms.InputForm)
         Window.InputTextBox.Text = "SN-T1"
         Window.OKButton.PerformClick()

@@ -100,11 +100,11 @@ Class ServisDealerViewController
                 If DocumentTemplate IsNot Nothing Then
                     Dim Controller = New PrintingController(DB)
                     Controller.Execute(Items, DocumentTemplate)
-                    RaiseEvent RefreshRequest(Me)
                 End If
 
                 ' This save runs whether or not a template was chosen.
                 DB.SaveChanges()
+                If DocumentTemplate IsNot Nothing Then RaiseEvent RefreshRequest(Me)
             End If
         End Using
     End Sub
@@ -143,7 +143,7 @@ Class ServisDealerViewController
     End Function
 
     Private Sub ToolBar_ParcelAddCodeButtonClicked(e As EventArgs)
-        ParcelHelper.AddBarcode("servis_customer", Grid)
+        ParcelHelper.AddBarcode("servis_dealer", Grid)
     End Sub
 
     Private Sub ToolBar_ParcelDisplayButtonClicked(e As EventArgs)
