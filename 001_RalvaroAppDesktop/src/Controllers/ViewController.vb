@@ -341,7 +341,7 @@ Namespace Controllers
             ' must come after it.
             RaiseEvent Loaded(ConstructLoadedEventArgs())
 
-            EntityViewController.HandleLoadedEvent()
+            EntityViewController?.HandleLoadedEvent()
         End Sub
 
 #End Region
@@ -397,7 +397,7 @@ Namespace Controllers
 
             RaiseEvent Reloaded(ConstructReloadedEventArgs())
 
-            EntityViewController.HandleLoadedEvent()
+            EntityViewController?.HandleLoadedEvent()
         End Sub
 
         Public Sub Reload()
@@ -672,8 +672,8 @@ Namespace Controllers
 
         Private Function GetIntegrationAukroCategoryViewModel(CategoryModel As IntegrationAukroCategoryDefinition, CategoryIDs As IEnumerable(Of Integer)) As TreeNodeViewModel
             ' Each category node is built once and then reused through
-            ' IntegrationAukroItemCategoryViewModelMapper, so its Checked state and its
-            ' ChildCollection carry over between calls. ChildCollection is a lazy query that runs
+            ' IntegrationAukroItemCategoryViewModelMapper, so its Checked state carries over
+            ' between calls, while its ChildCollection is replaced on each call. ChildCollection is a lazy query that runs
             ' again each time it is enumerated and hands back the same reused child nodes.
             Dim Collection As IEnumerable(Of TreeNodeViewModel) = CategoryModel.ChildCollection.
                 Select(Function(x) GetIntegrationAukroCategoryViewModel(x, CategoryIDs)).
@@ -685,6 +685,7 @@ Namespace Controllers
                 If Not IntegrationAukroItemCategoryViewModelMapper.HasViewModel(CategoryModel) Then
                     IntegrationAukroItemCategoryViewModelMapper.SetViewModel(CategoryModel, New TreeNodeViewModel With {.Name = CategoryModel.Name, .ChildCollection = Collection})
                 End If
+                IntegrationAukroItemCategoryViewModelMapper.GetViewModel(CategoryModel).ChildCollection = Collection
 
                 Return IntegrationAukroItemCategoryViewModelMapper.GetViewModel(CategoryModel)
             End If
@@ -824,7 +825,7 @@ Namespace Controllers
         End Sub
 
         Private Sub Grid_CellMouseDoubleClick(sender As Object, e As DataGridViewCellMouseEventArgs)
-            If (EntityViewController IsNot Nothing) AndAlso SelectionEnabled Then
+            If (EntityViewController IsNot Nothing) AndAlso SelectionEnabled AndAlso e.RowIndex >= 0 Then
                 EntityViewController.HandleSelectRequest(e)
             End If
 
@@ -923,7 +924,7 @@ Namespace Controllers
         End Sub
 
         Private Sub SearchBox_SearchSaveAsRequest(Value As String)
-            Dim InputForm As New InputForm("Nový filtr", "Zadejte název pro nový filtr", Value, False)
+            Using InputForm As New InputForm("Nový filtr", "Zadejte název pro nový filtr", Value, False)
 
             If InputForm.ShowDialog() = DialogResult.OK Then
                 ' SaveChanges assigns the new Id, which must exist before it is stored in
@@ -946,6 +947,7 @@ Namespace Controllers
                 ViewModel.SearchButton = GetSearchButtonViewModel(ViewModel.SelectedFavorite, ViewModel.SearchExpression)
                 GridControl.SearchBox.LoadViewModel(ViewModel)
             End If
+            End Using
         End Sub
 
         Private Sub SearchBox_SearchExpressionChanged(Value As String)
@@ -1316,7 +1318,7 @@ Namespace Controllers
         Private Function GetLastPageOffset() As Integer
             ' Integer division gives a zero-based page index. For example, 250 matching rows at
             ' 100 per page gives 2, which is the third page.
-            Return DB.GetViewRowCount(SelectedView.Id, GetFilter()) \ PageSize.Value
+            Return Math.Max(0, (DB.GetViewRowCount(SelectedView.Id, GetFilter()) - 1) \ PageSize.Value)
         End Function
 
         Private Function GetSortOrder() As SortOrder
