@@ -26,9 +26,13 @@ Public Class DecimalTextBox
         End Set
     End Property
     Private Sub ParseText()
-        ' Text of ten or more characters, such as "1234567.89", counts as zero even if numeric.
-        If IsNumeric(Text) And TextLength < 10 Then
-            _Value = CDec(Text)
+        ' Text that is not numeric, or too large for a Decimal, counts as zero.
+        If IsNumeric(Text) Then
+            Try
+                _Value = CDec(Text)
+            Catch ex As OverflowException
+                _Value = 0
+            End Try
         Else
             _Value = 0
         End If
