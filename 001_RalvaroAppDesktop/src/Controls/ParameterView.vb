@@ -50,7 +50,14 @@ Friend Class ParameterView
     ''' </summary>
     Private Sub Clear()
 
+        Dim Labels As New List(Of Control)
+        For Each C As Control In Me.Table.Controls
+            If Me.Table.GetColumn(C) = 0 Then Labels.Add(C)
+        Next
         Me.Table.Controls.Clear()
+        For Each C In Labels
+            C.Dispose()
+        Next
         Me.Table.RowStyles.Clear()
         Me.Table.RowCount = 1
         Me.Table.RowStyles.Add(New RowStyle())
