@@ -31,6 +31,8 @@ Friend Class SellSearchControl
                 ' "<=", "=", ">=" must match the enum order; with nothing selected the index is
                 ' -1.
                 .DateOperator = CType(DateOperatorComboBox.SelectedIndex, DateOperatorType)
+            Else
+                .Date = Nothing
             End If
 
         End With
