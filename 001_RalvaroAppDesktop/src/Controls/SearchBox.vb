@@ -121,6 +121,7 @@ Friend Class SearchBox
         RaiseEvent SearchCloseRequest()
     End Sub
     Private Sub FavoriteComboBox_SelectedValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles FavoriteComboBox.SelectedValueChanged
+        If SuppressEvents Then Return
         ' SelectedItem can be Nothing, and then Nothing is passed on.
         RaiseEvent FavoriteSelectionChangeRequest(DirectCast(FavoriteComboBox.SelectedItem, ComboBoxItemViewModel))
     End Sub
