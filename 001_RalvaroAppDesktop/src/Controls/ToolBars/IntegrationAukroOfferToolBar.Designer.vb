@@ -54,7 +54,7 @@ Partial Class IntegrationAukroOfferToolBar
         '
         'IntegrationAukroOfferToolBar
         '
-        Me.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.EditButton, Me.StartButton})
+        Me.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.EditButton, Me.RemoveButton, Me.StartButton})
         Me.ResumeLayout(False)
 
     End Sub
