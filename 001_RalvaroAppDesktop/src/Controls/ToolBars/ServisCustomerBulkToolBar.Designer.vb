@@ -143,8 +143,8 @@ Partial Class ServisCustomerBulkToolBar
         Me.tsbExportCsv.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.tsbExportCsv.Name = "tsbExportCsv"
         Me.tsbExportCsv.Size = New System.Drawing.Size(23, 22)
-        Me.tsbExportCsv.Text = "&Export do CSV"
-        Me.tsbExportCsv.ToolTipText = "Export do CSV (Alt+E)" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "Exportuje vybrané reklamace do CSV souboru" &
+        Me.tsbExportCsv.Text = "Export do &CSV"
+        Me.tsbExportCsv.ToolTipText = "Export do CSV (Alt+C)" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "Exportuje vybrané reklamace do CSV souboru" &
     ", dle nastavení programu."
         '
         'ServisCustomerBulkToolBar
