@@ -120,12 +120,18 @@ Namespace Controllers
             If Result = DialogResult.OK Then
 
                 ' BeforeSave, Save and AfterSave run in this order inside one ExecutionStrategy
-                ' call.
-                Database.ExecutionStrategy.Execute(Sub()
-                                                       Me.BeforeSave(Me.Model, Me.DB)
-                                                       Me.Save(Me.Model, Me.DB)
-                                                       Me.AfterSave(Me.Model, Me.DB)
-                                                   End Sub)
+                ' call. When the user gives up retrying, the owner still drops this controller
+                ' before the error goes on.
+                Try
+                    Database.ExecutionStrategy.Execute(Sub()
+                                                           Me.BeforeSave(Me.Model, Me.DB)
+                                                           Me.Save(Me.Model, Me.DB)
+                                                           Me.AfterSave(Me.Model, Me.DB)
+                                                       End Sub)
+                Catch
+                    RaiseEvent ModificationCompleted(Me.DB.GetPrimaryKey(Me.Model))
+                    Throw
+                End Try
 
                 RaiseEvent RefreshRequest()
                 ' The key is read after saving, so the owner can select the row that was written.

@@ -20,9 +20,11 @@ Friend Class ExecutionStrategy
         Console.WriteLine(ex.Message)
         maxRetryCount -= 1
 
-        ' Prompt only when a round is used up; Yes starts another round of two, No ends the loop.
+        ' Prompt only when a round is used up; Yes starts another round of two, No rethrows the last exception.
         If (maxRetryCount = 0 AndAlso MessageBox.Show("Vyskytla se chyba při ukládání nové položky. Přejete si uložení opakovat?", "Chyba", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes) Then
           maxRetryCount = defaultRetryCount
+        ElseIf maxRetryCount = 0 Then
+          Throw
         End If
       End Try
     Loop
