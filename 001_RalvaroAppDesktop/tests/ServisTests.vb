@@ -198,6 +198,22 @@ Public Class ServisTests
     End Sub
 
     ''' <summary>
+    ''' Edit and Remove on an assembly with no products yet do nothing, and the form goes on.
+    ''' </summary>
+    <Fact>
+    Public Sub EditAndRemoveDoNothingWhileAnAssemblyHasNoProducts()
+        Dim Reached As Boolean
+        Drive(AddressOf New AssemblyCreateController().Create,
+              ("AssemblyForm", Sub(Window)
+                                   Click(Window, "EditButton")
+                                   Click(Window, "RemoveButton")
+                                   Reached = True
+                                   Click(Window, "tsbCancel")
+                               End Sub))
+        Assert.True(Reached)
+    End Sub
+
+    ''' <summary>
     ''' The create, modify and remove jobs of a kind's toolbar, on Key.
     ''' </summary>
     Private Shared Function ToolBarJobs(ViewName As String, Key As Key) As Action()

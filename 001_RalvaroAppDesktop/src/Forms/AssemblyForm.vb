@@ -66,10 +66,13 @@ Friend Class AssemblyForm
         Me.LoadView()
     End Sub
     Private Sub EditUnitButton_Click(sender As Object, e As EventArgs) Handles ProductBGV.CellDoubleClick, EditButton.Click
+        If Me.ProductBGV.CurrentRow Is Nothing Then Return
+        If TypeOf e Is DataGridViewCellEventArgs AndAlso DirectCast(e, DataGridViewCellEventArgs).RowIndex < 0 Then Return
         RaiseEvent EditRequest(Me, Me.ProductBGV.CurrentRow.DataBoundItem.Object)
         Me.LoadView()
     End Sub
     Private Sub RemoveButton_Click(sender As Object, e As EventArgs) Handles RemoveButton.Click
+        If Me.ProductBGV.CurrentRow Is Nothing Then Return
         RaiseEvent RemoveRequest(Me, Me.ProductBGV.CurrentRow.DataBoundItem.Object)
         Me.LoadView()
     End Sub
