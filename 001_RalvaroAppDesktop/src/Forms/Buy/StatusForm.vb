@@ -54,7 +54,7 @@ Friend Class StatusForm
   End Sub
 
   Private Sub ChooseColorButton_Click(sender As Object, e As EventArgs) Handles ChooseColorButton.Click
-    Dim objColorDiaolog As New ColorDialog With {
+    Using objColorDiaolog As New ColorDialog With {
       .AllowFullOpen = False,
       .SolidColorOnly = True}
     If objColorDiaolog.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -62,6 +62,7 @@ Friend Class StatusForm
       Me.ViewModel.Color = objColorDiaolog.Color
       Me.ColorPanel.BackColor = objColorDiaolog.Color
     End If
+    End Using
   End Sub
 
 End Class
