@@ -153,6 +153,34 @@ Public Class PaymentTests
     End Sub
 
     ''' <summary>
+    ''' An amount typed into the cash payment window and not yet left reaches the payment when the
+    ''' receipt is saved as PDF (its save dialog is cancelled here), and the window keeps showing it.
+    ''' </summary>
+    <Fact>
+    Public Sub PdfOfACashPaymentTakesTheAmountBeingTyped()
+        Using DB As New RalvaroContext
+            Dim Payment = New Factories.CashPaymentFactory().Create(DB)
+            Dim Shown As Decimal
+            Dialogs.Answer(Sub() Call New Controllers.Form.CashPaymentFormController(DB).ShowDialog(Payment),
+                           Sub(Window)
+                               If TypeOf Window Is Forms.CashPaymentForm Then
+                                   Window.BeginInvoke(Sub()
+                                                          Dim Box = DirectCast(Window.Controls.Find("AmountTextBox", True).Single(), Controls.DecimalTextBox)
+                                                          Box.Focus()
+                                                          Box.Text = "1234"
+                                                          Dialogs.Item(Window, "PdfButton").PerformClick()
+                                                          Shown = Box.Value
+                                                          Window.DialogResult = DialogResult.OK
+                                                      End Sub)
+                               Else
+                                   Window.Close()
+                               End If
+                           End Sub)
+            Assert.Equal({1234D, 1234D}, {Payment.Amount, Shown})
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Whether some pixel of the label's area on screen is dark, that is, its text is painted.
     ''' </summary>
     Private Shared Function Painted(Window As Form, Label As Label) As Boolean

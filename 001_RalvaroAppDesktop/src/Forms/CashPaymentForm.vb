@@ -83,6 +83,7 @@ Partial Class CashPaymentForm
     End Sub
 
     Private Sub tsbOK_Click(sender As Object, e As EventArgs) Handles tsbOK.Click
+        ProcessTabKey(False)
         SaveView()
         ' Setting DialogResult closes a form shown with ShowDialog.
         DialogResult = DialogResult.OK
@@ -170,16 +171,18 @@ Partial Class CashPaymentForm
     End Sub
 
     Private Sub PrintItem_Click(sender As Object, e As EventArgs)
+        ' Leaving the focused box validates it, so its typed value is reported before the print.
+        ' No reload follows: the view model holds the amount, date and contacts as first loaded.
+        ProcessTabKey(False)
         SaveView()
         ' Every print item's Tag must hold a DocumentTemplate, or this cast throws.
         RaiseEvent PrintRequest(Me, DirectCast(DirectCast(sender, ToolStripMenuItem).Tag, DocumentTemplate), e)
-        LoadView()
     End Sub
 
     Private Sub PdfButton_Click(sender As Object, e As EventArgs) Handles PdfButton.Click
+        ProcessTabKey(False)
         SaveView()
         RaiseEvent PdfRequest(Me, e)
-        LoadView()
     End Sub
 
 End Class
