@@ -240,9 +240,9 @@ Partial Class CustomerForm
         Me.tsbCopy.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.tsbCopy.Name = "tsbCopy"
         Me.tsbCopy.Size = New System.Drawing.Size(78, 22)
-        Me.tsbCopy.Text = "&Kopírovat"
+        Me.tsbCopy.Text = "K&opírovat"
         Me.tsbCopy.ToolTipText = "Zkopíruje fakturační adresu do doručovací nebo naopak, dle aktuálně zobrazené zál" & _
-            "ožky.    Alt+K"
+            "ožky.    Alt+O"
         '
         'ParcelButton
         '
