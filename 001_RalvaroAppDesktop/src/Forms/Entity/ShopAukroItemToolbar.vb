@@ -34,7 +34,7 @@ Namespace Forms.Entity
             ' Does nothing when no row is selected.
             If AukroItem IsNot Nothing Then
                 ' The input box starts with the current quantity.
-                Dim InputForm As New Forms.InputForm("Změna množství", "Zadejte nové množství:", AukroItem.Quantity.ToString, False)
+                Using InputForm As New Forms.InputForm("Změna množství", "Zadejte nové množství:", AukroItem.Quantity.ToString, False)
                 ' Closing the dialog without OK changes nothing and shows no message.
                 If InputForm.ShowDialog = DialogResult.OK Then
                     Dim NewQuantity As Integer
@@ -56,6 +56,7 @@ Namespace Forms.Entity
                         MessageBox.Show("Zadané množství není platné.", "Chyba", MessageBoxButtons.OK, MessageBoxIcon.Hand)
                     End If
                 End If
+                End Using
             End If
         End Sub
 
