@@ -92,7 +92,7 @@ Partial Friend Class IntegrationAukroOfferListingForm
 
     Private Sub ListingDatePicker_ValueChanged(sender As Object, e As EventArgs) Handles ListingDatePicker.ValueChanged
 
-        RaiseEvent ListingDateChanged(Me.ListingDatePicker.Value)
+        If Me.ListingDateCheckBox.Checked Then RaiseEvent ListingDateChanged(Me.ListingDatePicker.Value)
 
     End Sub
 
@@ -110,13 +110,13 @@ Partial Friend Class IntegrationAukroOfferListingForm
 
         ' New TimeSpan carries minutes past 59 into hours, so 90 minutes and 30 seconds give
         ' 1:30:30.
-        RaiseEvent TimeIntervalChanged(New TimeSpan(0, Convert.ToInt32(Me.MinutesIntervalTextBox.Value), Convert.ToInt32(Me.SecondsIntervalTextBox.Value)))
+        If Me.TimeIntervalCheckBox.Checked Then RaiseEvent TimeIntervalChanged(New TimeSpan(0, Convert.ToInt32(Me.MinutesIntervalTextBox.Value), Convert.ToInt32(Me.SecondsIntervalTextBox.Value)))
 
     End Sub
 
     Private Sub SecondsIntervalTextBox_ValueChanged(sender As Object, e As EventArgs) Handles SecondsIntervalTextBox.ValueChanged
 
-        RaiseEvent TimeIntervalChanged(New TimeSpan(0, Convert.ToInt32(Me.MinutesIntervalTextBox.Value), Convert.ToInt32(Me.SecondsIntervalTextBox.Value)))
+        If Me.TimeIntervalCheckBox.Checked Then RaiseEvent TimeIntervalChanged(New TimeSpan(0, Convert.ToInt32(Me.MinutesIntervalTextBox.Value), Convert.ToInt32(Me.SecondsIntervalTextBox.Value)))
 
     End Sub
 
