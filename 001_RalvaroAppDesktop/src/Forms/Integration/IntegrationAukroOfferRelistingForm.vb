@@ -70,11 +70,11 @@ Class IntegrationAukroOfferRelistingForm
 
     Private Sub ListingDateCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListingDateCheckBox.CheckedChanged
         ListingDatePicker.Enabled = ListingDateCheckBox.Checked
-        RaiseEvent ListingDateChanged(If(ListingDateCheckBox.Checked, ListingDatePicker.Value, DateTime.MinValue))
+        RaiseEvent ListingDateChanged(If(ListingDateCheckBox.Checked, New DateTime?(ListingDatePicker.Value), Nothing))
     End Sub
 
     Private Sub ListingDatePicker_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListingDatePicker.ValueChanged
-        RaiseEvent ListingDateChanged(Me.ListingDatePicker.Value)
+        RaiseEvent ListingDateChanged(If(ListingDateCheckBox.Checked, New DateTime?(Me.ListingDatePicker.Value), Nothing))
     End Sub
 
 
@@ -86,16 +86,16 @@ Class IntegrationAukroOfferRelistingForm
         ' For example, 2 minutes and 30 seconds become 00:02:30. When unchecked, Nothing is
         ' reported.
         RaiseEvent TimeIntervalChanged(If(TimeIntervalCheckBox.Checked, _
-            New System.TimeSpan(0, Convert.ToInt32(MinutesIntervalTextBox.Value), Convert.ToInt32(SecondsIntervalTextBox.Value)), _
+            New TimeSpan?(New System.TimeSpan(0, Convert.ToInt32(MinutesIntervalTextBox.Value), Convert.ToInt32(SecondsIntervalTextBox.Value))), _
             Nothing))
     End Sub
 
     Private Sub MinutesIntervalTextBox_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MinutesIntervalTextBox.ValueChanged
-        RaiseEvent TimeIntervalChanged(New System.TimeSpan(0, Convert.ToInt32(MinutesIntervalTextBox.Value), Convert.ToInt32(SecondsIntervalTextBox.Value)))
+        RaiseEvent TimeIntervalChanged(If(TimeIntervalCheckBox.Checked, New TimeSpan?(New System.TimeSpan(0, Convert.ToInt32(MinutesIntervalTextBox.Value), Convert.ToInt32(SecondsIntervalTextBox.Value))), Nothing))
     End Sub
 
     Private Sub SecondsIntervalTextBox_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SecondsIntervalTextBox.ValueChanged
-        RaiseEvent TimeIntervalChanged(New System.TimeSpan(0, Convert.ToInt32(MinutesIntervalTextBox.Value), Convert.ToInt32(SecondsIntervalTextBox.Value)))
+        RaiseEvent TimeIntervalChanged(If(TimeIntervalCheckBox.Checked, New TimeSpan?(New System.TimeSpan(0, Convert.ToInt32(MinutesIntervalTextBox.Value), Convert.ToInt32(SecondsIntervalTextBox.Value))), Nothing))
     End Sub
 
     Private Sub AuctionCheckBox_CheckedChanged(sender As Object, e As EventArgs) Handles AuctionCheckBox.CheckedChanged
