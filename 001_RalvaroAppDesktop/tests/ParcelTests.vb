@@ -191,6 +191,36 @@ Public Class ParcelTests
     End Sub
 
     ''' <summary>
+    ''' The transmission date chosen in the submission window (its only focusable control) is the
+    ''' date the submission is recorded under.
+    ''' </summary>
+    <Fact>
+    Public Sub SubmitsUnderTheChosenTransmissionDate()
+        Dim Id = NewParcel()
+        Dim Chosen As Date
+        Try
+            WithStandIn(0, Sub(Data)
+                               WithGrid(Id, Sub(Bar) Answer(Sub() Click(Bar, "Po&dání Online"), Sub(Form)
+                                                                                                   If TypeOf Form Is IntegrationCzechPostTransactionForm Then
+                                                                                                       Dim Picker = Form.Controls.OfType(Of DateTimePicker)().Single()
+                                                                                                       Picker.Focus()
+                                                                                                       Picker.Value = Picker.Value.AddDays(7)
+                                                                                                       Chosen = Picker.Value.Date
+                                                                                                       DirectCast(Form, IntegrationCzechPostTransactionForm).tsbOK.PerformClick()
+                                                                                                   ElseIf TypeOf Form Is IntegrationCzechPostResultForm Then
+                                                                                                       DirectCast(Form, IntegrationCzechPostResultForm).tsbOK.PerformClick()
+                                                                                                   End If
+                                                                                               End Sub))
+                               Using DB As New RalvaroContext
+                                   Assert.Equal(Chosen, DB.IntegrationCzechPostTransaction.Find(DB.Parcel.Find(Id).IntegrationCzechPostParcel.TransactionId).Date.Date)
+                               End Using
+                           End Sub)
+        Finally
+            Delete(Id)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' While the Czech Post answers that the batch is unfinished, the submission asks again.
     ''' </summary>
     <Fact>

@@ -54,10 +54,11 @@ Friend Class IntegrationCzechPostTransactionForm
 	End Sub
 
 	Private Sub ConfirmButton_Click(sender As Object, e As EventArgs) Handles tsbOK.Click
-		' Moving focus off the date picker makes its Validated event fire, so
-		' TransmissionDateChanged is raised before the dialog closes even when the user never left
-		' the picker.
+		' Moving focus off the date picker makes its Validated event fire when another control can
+		' take focus; TransmissionDateChanged is also raised here so the chosen date is reported
+		' before the dialog closes even when the picker is the only focusable control.
 		ProcessTabKey(False)
+		RaiseEvent TransmissionDateChanged(TransmissionDatePicker.Value)
 		Me.DialogResult = DialogResult.OK
 	End Sub
 
