@@ -222,8 +222,9 @@ Friend Class InvoiceForm
 
     Private Sub EditItemButton_Click(sender As Object, e As EventArgs) Handles EditConfigurationButton.Click, ItemBGV.CellMouseDoubleClick
 
-        ' A double-click on a header or an empty grid leaves no current row.
+        ' An empty grid leaves no current row, and a double-click on a header has no row index.
         If ItemBGV.CurrentRow Is Nothing Then Return
+        If TypeOf e Is DataGridViewCellMouseEventArgs AndAlso DirectCast(e, DataGridViewCellMouseEventArgs).RowIndex < 0 Then Return
 
         SaveView()
         ' DataBoundItem is the BindingListView's row wrapper; .Object is the row view model
