@@ -49,9 +49,11 @@ Friend Class InvoiceItemForm
             .Title = TitleTextBox.Text
             ' Quantity
             Dim Value As String = QuantityTextBox.Text
-            ' The instance only reaches the shared TryParse; the ByRef result is written back even
-            ' when parsing fails.
-            .Quantity.TryParse(Value, .Quantity)
+            ' The quantity is written back only when the text parses as Short.
+            Dim Quantity As Short
+            If Short.TryParse(Value, Quantity) Then
+                .Quantity = Quantity
+            End If
         End With
     End Sub ' SaveView
 #Region " Form Events "
