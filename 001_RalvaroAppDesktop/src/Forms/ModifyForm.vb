@@ -77,7 +77,7 @@ Public Class ModifyForm
 
     Private Sub AccountComboBox_SelectedValueChanged(sender As Object, e As EventArgs) Handles AccountComboBox.SelectedValueChanged
         ' Also raised when AccountCollection binds the list, not only on a user's choice.
-        RaiseEvent AccountChanged(Me, AccountComboBox.SelectedItem)
+        If AccountCheckBox.Checked Then RaiseEvent AccountChanged(Me, AccountComboBox.SelectedItem)
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
