@@ -85,6 +85,7 @@ Friend Class DetailForm
             AddRelatedEntity("product", "product_parcel", DataSource, Model)
             BasicGridViewHelper.SelectEntity(ParcelBGV, Model)
         End If
+        Form.Dispose()
     End Sub
     Private Sub EditParcelButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditParcelButton.Click, ParcelBGV.DoubleClick
         Model = BasicGridViewHelper.GetSelectedEntity(Of ProductParcel)(ParcelBGV)
@@ -102,6 +103,7 @@ Friend Class DetailForm
             Else
                 Database.RevertChanges()
             End If
+            Form.Dispose()
         End If
     End Sub
     Private Sub RemoveParcelButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoveParcelButton.Click
