@@ -45,6 +45,8 @@ Friend Class DetailPanel
         ' 5.00 %, the level above which the label turns red.
         If Product.ServisPercentage > 0.05 Then
             lblServisPercentage.ForeColor = Color.Red
+        Else
+            lblServisPercentage.ResetForeColor()
         End If
         chartPrice.Series("Buy").Points.DataBind(Product.BuyItemCollection, "Date", "Price", "")
         chartPrice.Series("Sell").Points.DataBind(Product.SellItemCollection, "Date", "Price", "")
