@@ -449,6 +449,76 @@ Public Class SellTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A double-click on the item grid of an order without items has no row to open: it throws
+    ''' nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub ADoubleClickOnTheEmptyItemGridOpensNothing()
+        Dim Id As Integer
+        Using DB As New RalvaroContext
+            Dim Sell = New Factories.SellFactory().Create(DB)
+            DB.Sell.Add(Sell)
+            DB.SaveChanges()
+            Id = Sell.Id
+        End Using
+        Try
+            Dim Failure As Exception = Nothing
+            Using DB As New RalvaroContext
+                Answer(Of SellForm)(Sub() Call New SellFormController(DB).ShowDialog(DB.Sell.Find(Id)), Sub(Form)
+                                                                                                          Try
+                                                                                                              ' The protected OnDoubleClick raises DoubleClick as the mouse does.
+                                                                                                              GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Form.ItemBGV, {EventArgs.Empty})
+                                                                                                          Catch ex As Reflection.TargetInvocationException
+                                                                                                              Failure = ex.InnerException
+                                                                                                          End Try
+                                                                                                          Form.Close()
+                                                                                                      End Sub)
+            End Using
+            Assert.Null(Failure)
+        Finally
+            Delete(Id)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Items taken over from a purchase show in the item grid at once, and the price with them.
+    ''' </summary>
+    <Fact>
+    Public Sub ItemsAddedFromAPurchaseShowInTheGrid()
+        Dim Id, Buy As Integer
+        Using DB As New RalvaroContext
+            Dim Sell = New Factories.SellFactory().Create(DB)
+            DB.Sell.Add(Sell)
+            DB.SaveChanges()
+            Id = Sell.Id
+            Buy = Insert(DB, "INSERT INTO buy (IdStatus, DateCreated) VALUES (1, NOW())")
+            DB.Database.ExecuteSqlCommand("INSERT INTO buy_item (IdBuy, Title, Price, Quantity, Date, Sequence) VALUES (@p0, 'Kolo', 100, 2, NOW(), 1)", Buy)
+        End Using
+        Try
+            Dim Rows As Integer, Price As String = Nothing
+            Using DB As New RalvaroContext
+                Answer(Of SellForm)(Sub() Call New SellFormController(DB).ShowDialog(DB.Sell.Find(Id)), Sub(Form)
+                                                                                                          Answer(Of SelectForm)(AddressOf Form.AddBuyButton.PerformClick, Sub(Pick)
+                                                                                                                                                                            Dim Grid = Pick.DataGridControl.GridView
+                                                                                                                                                                            Grid.CurrentCell = Grid.Rows.Cast(Of DataGridViewRow)().Single(Function(x) CInt(x.Cells("Id").Value) = Buy).Cells(0)
+                                                                                                                                                                            Pick.tsbOK.PerformClick()
+                                                                                                                                                                        End Sub)
+                                                                                                          Rows = Form.ItemBGV.Rows.Count
+                                                                                                          Price = Form.lblPrice.Text
+                                                                                                          Form.Close()
+                                                                                                      End Sub)
+            End Using
+            Assert.Equal(1, Rows)
+            Assert.Equal(200D.ToString("C2"), Price)
+        Finally
+            Delete(Id)
+            Using DB As New RalvaroContext
+                DB.Database.ExecuteSqlCommand("DELETE FROM buy WHERE Id = @p0", Buy)
+            End Using
+        End Try
+    End Sub
+
     Private Shared Function NewSell(Optional Title As String = "Kolo") As Integer
         Using DB As New RalvaroContext
             Dim Sell = New Factories.SellFactory().Create(DB)

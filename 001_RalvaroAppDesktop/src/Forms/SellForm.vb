@@ -21,6 +21,7 @@ Partial Friend Class SellForm
     Public Event ItemEditRequest(ByVal Sender As SellForm, ByVal ViewModel As ViewModels.Sell.ItemRowViewModel)
     Public Event ItemRemoveRequest(ByVal Sender As SellForm, ByVal ViewModel As ViewModels.Sell.ItemRowViewModel)
     Public Event ItemImportRequest(ByVal Sender As SellForm)
+    Public Event ItemCollectionChanged(ByVal Sender As SellForm)
     Public Event ItemUpRequest(ByVal Sender As SellForm, ByVal ViewModel As ViewModels.Sell.ItemRowViewModel)
     Public Event ItemDownRequest(ByVal Sender As SellForm, ByVal ViewModel As ViewModels.Sell.ItemRowViewModel)
     Public Event ItemMoveToSellRequest(ByVal Sender As SellForm, ByVal ViewModelCollection As IEnumerable(Of ViewModels.Sell.ItemRowViewModel))
@@ -418,8 +419,9 @@ Partial Friend Class SellForm
 
     Private Sub tsbHistory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbHistory.Click
 
-        Dim HistoryForm As New frmHistory("sell", DataSource)
-        HistoryForm.ShowDialog()
+        Using HistoryForm As New frmHistory("sell", DataSource)
+            HistoryForm.ShowDialog()
+        End Using
 
     End Sub
 
@@ -731,7 +733,12 @@ Partial Friend Class SellForm
                 DataSource.ItemCollection.Add(SellItem)
                 AddSequenceNumber("sell", "sell_item", DataSource, SellItem)
             Next
+            ' The controller builds the view model that LoadView shows.
+            RaiseEvent ItemCollectionChanged(Me)
         End If
+
+        LoadView()
+        UpdatePrice()
     End Sub
 
     Private Sub tsbAddExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbAddExcel.Click
@@ -742,8 +749,9 @@ Partial Friend Class SellForm
     End Sub
 
     Private Sub tsbEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbEdit.Click, ItemBGV.DoubleClick
-        ' CurrentRow must exist; the buttons are enabled only while the item collection is
-        ' non-empty. This handler also serves double-click on the grid.
+        ' The buttons are enabled only while the item collection is non-empty, but double-click
+        ' on the grid also reaches this handler, so a missing CurrentRow is skipped.
+        If Me.ItemBGV.CurrentRow Is Nothing Then Exit Sub
         RaiseEvent ItemEditRequest(Me, Me.ItemBGV.CurrentRow.DataBoundItem.Object)
         LoadView()
         UpdatePrice()

@@ -70,6 +70,7 @@ Friend Class SellFormController
         AddHandler Form.ItemEditRequest, AddressOf Form_ItemEditRequest
         AddHandler Form.ItemRemoveRequest, AddressOf Form_ItemRemoveRequest
         AddHandler Form.ItemImportRequest, AddressOf Form_ItemImportRequest
+        AddHandler Form.ItemCollectionChanged, Sub(Sender) Reload(Sender)
         AddHandler Form.ItemUpRequest, Sub(Sender, Row) MoveItem(Sender, Row, -1)
         AddHandler Form.ItemDownRequest, Sub(Sender, Row) MoveItem(Sender, Row, 1)
         AddHandler Form.ItemMoveToSellRequest, AddressOf Form_ItemMoveToSellRequest
