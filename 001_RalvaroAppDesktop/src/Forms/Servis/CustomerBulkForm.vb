@@ -232,7 +232,11 @@ Public Class CustomerBulkForm
 
         Dim lastY As Integer = 5
         ' This drops the designer labels and the rows from any earlier call.
+        Dim OldStateControls = pnlState.Controls.Cast(Of Control).ToList()
         pnlState.Controls.Clear()
+        For Each OldStateControl In OldStateControls
+            OldStateControl.Dispose()
+        Next
 
         For Each servisStatus As ServisCustomerStatus In Database.ServisCustomerStatus.ToList
 
@@ -321,8 +325,9 @@ Public Class CustomerBulkForm
     End Sub
 
     Private Sub tsbHistory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbHistory.Click
-        Dim HistoryForm As New frmHistory("servis_customer_bulk", DataSource)
-        HistoryForm.ShowDialog()
+        Using HistoryForm As New frmHistory("servis_customer_bulk", DataSource)
+            HistoryForm.ShowDialog()
+        End Using
     End Sub
 
     Private Sub tsbPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs)
