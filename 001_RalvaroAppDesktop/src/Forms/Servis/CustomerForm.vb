@@ -157,6 +157,7 @@ Public Class CustomerForm
         Dim NewItem As Ralvaro.Platform.Database.Product
 
         NewItem = SelectForm.GetSelectedEntity()
+        SelectForm.Dispose()
 
         If NewItem IsNot Nothing Then
             With DirectCast(DataSource, Model.ServisCustomerBase)
@@ -184,6 +185,7 @@ Public Class CustomerForm
         Dim SelectedSell As Ralvaro.Platform.Database.Sell
 
         SelectedSell = SelectForm.GetSelectedEntity(Of Ralvaro.Platform.Database.Sell)()
+        SelectForm.Dispose()
 
         If SelectedSell IsNot Nothing Then
 
@@ -196,6 +198,7 @@ Public Class CustomerForm
             If SelectedSell.ItemCollection.Count > 1 Then
                 Dim ItemSelectForm As New SelectBasicForm("sell_item", SelectedSell.ItemCollection)
                 SelectedItem = ItemSelectForm.GetSelectedEntity()
+                ItemSelectForm.Dispose()
             ElseIf SelectedSell.ItemCollection.Count = 1 Then
                 SelectedItem = SelectedSell.ItemCollection(0)
             End If
@@ -290,7 +293,7 @@ Public Class CustomerForm
 
         End With
 
-
+        BindingSource.ResetBindings(False)
         TabControl1.SelectedTab = tpOutgoingItem
         ItemEnable()
 
@@ -388,6 +391,7 @@ Public Class CustomerForm
 
         'dialogové okno vždy pouze zobrazuje
         historyDialogue.ShowDialog()
+        historyDialogue.Dispose()
     End Sub
 
     Private Sub tsbEmail_Click(sender As System.Object, e As System.EventArgs) Handles tsbEmail.Click
