@@ -201,7 +201,11 @@ Public Class DealerBulkForm
         ' PosY 53 and a panel height of 57.
         Dim PosY = 5
         ' This also removes the placeholder labels from the designer.
+        Dim OldStateControls = pnlState.Controls.Cast(Of Control).ToList()
         pnlState.Controls.Clear()
+        For Each OldStateControl In OldStateControls
+            OldStateControl.Dispose()
+        Next
         For Each State In Database.ServisDealerStatus.ToList
             ' Statuses are compared by reference, so a claim counts only if its Status is the very
             ' instance this query returns.
