@@ -193,7 +193,7 @@ Namespace Forms.Servis
 
     Private Sub tsbSelectItemOut_Click(sender As System.Object, e As System.EventArgs) Handles tsbSelectItemOut.Click
       ' Open form with list of items
-      Dim select_window As New SelectForm("product", Me.Database, Nothing)
+      Using select_window As New SelectForm("product", Me.Database, Nothing)
 
       ' Get the object
       Dim selected As Ralvaro.Platform.Database.Product = CType(select_window.GetSelectedEntity(), Ralvaro.Platform.Database.Product)
@@ -212,11 +212,12 @@ Namespace Forms.Servis
           TabControl1.SelectedTab = tpOutgoingItem
         End With
       End If
+      End Using
     End Sub
 
     Private Sub tsbSelectItemOutServisCustomer_Click(sender As System.Object, e As System.EventArgs) Handles tsbSelectItemOutServisCustomer.Click
       ' Open form to select parent servis customer
-      Dim select_window As SelectForm = New SelectForm("servis_customer", Me.Database, Nothing)
+      Using select_window As SelectForm = New SelectForm("servis_customer", Me.Database, Nothing)
 
       ' Get entity from select window
       Dim selected As ServisCustomerBase = CType(select_window.GetSelectedEntity(), ServisCustomerBase)
@@ -236,6 +237,7 @@ Namespace Forms.Servis
         ' Disable/Enable controls
         ItemEnable()
       End If
+      End Using
     End Sub
 
     Private Sub tsbRemoveItemOut_Click(sender As System.Object, e As System.EventArgs) Handles tsbRemoveItemOut.Click
@@ -285,6 +287,7 @@ Namespace Forms.Servis
         Next
       End With
 
+      BindingSource.ResetBindings(False)
       TabControl1.SelectedTab = tpIncomingItem
       ItemEnable()
     End Sub
@@ -393,8 +396,9 @@ Namespace Forms.Servis
 
     Private Sub tsbHistory_Click(sender As System.Object, e As System.EventArgs) Handles tsbHistory.Click
       ' Define window
-      Dim window As New frmHistory("servis", CType(DataSource, ServisDealerBase))
-      window.ShowDialog()
+      Using window As New frmHistory("servis", CType(DataSource, ServisDealerBase))
+        window.ShowDialog()
+      End Using
     End Sub
 
 #End Region ' Printing
