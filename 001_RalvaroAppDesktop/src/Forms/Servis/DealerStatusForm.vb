@@ -28,7 +28,7 @@ Public Class DealerStatusForm
     End Sub
 
     Private Sub cmdColorChoose_Click(sender As Object, e As EventArgs) Handles cmdColorChoose.Click
-        Dim cdLabel As New ColorDialog()
+        Using cdLabel As New ColorDialog()
         cdLabel.AllowFullOpen = False
         cdLabel.SolidColorOnly = True
 
@@ -38,6 +38,7 @@ Public Class DealerStatusForm
             CType(DataSource, Ralvaro.Model.ServisDealerStatus).ColorRgb = cdLabel.Color
             pColor.DataBindings("BackColor").ReadValue()
         End If
+        End Using
 
     End Sub
 
