@@ -50,9 +50,9 @@ Friend Class CountryPanel
 
     Private Function GetCheckState(ByVal Country As Country) As CheckState
 
-        ' Only the Czech Republic starts checked; every other country starts unchecked.
+        ' The Czech Republic is locked as indeterminate; every other country starts unchecked.
         If Country.Code = CountryCode.CzechRepublic Then
-            Return CheckState.Checked
+            Return CheckState.Indeterminate
         Else
             Return CheckState.Unchecked
         End If
