@@ -181,4 +181,24 @@ Public Class SettingTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Two mail templates added one after the other, before saving, get different sequence numbers.
+    ''' </summary>
+    <Fact>
+    Public Sub MailTemplatesAddedTogetherGetTheirOwnSequence()
+        Using Form As New SettingForm
+            For Each Title In {"Testovací šablona 1", "Testovací šablona 2"}
+                Click(Open(Form, "email"), "tsbAdd", Sub(Window)
+                                                         Dim Template = DirectCast(DirectCast(Window, BindingForm).DataSource, Ralvaro.Model.TemplateEmail)
+                                                         Template.Title = Title
+                                                         Template.View = DirectCast(Window, BindingForm).Database.View.Find("sell")
+                                                         DirectCast(Window, BindingForm).ResetBinding()
+                                                     End Sub)
+            Next
+
+            Dim Added = Form.DB.TemplateEmail.Local.Where(Function(x) {"Testovací šablona 1", "Testovací šablona 2"}.Contains(x.Title)).ToList()
+            Assert.Equal(2, Added.Select(Function(x) x.Sequence).Distinct().Count())
+        End Using
+    End Sub
+
 End Class

@@ -134,7 +134,7 @@ Partial Friend Class EmailPanel
         Dim Model = DB.TemplateEmail.Create
         ' The cast to Integer? makes Max return Nothing on an empty table instead of throwing, so
         ' the first template gets -1 + 1 = 0; with a maximum of 4 the new one gets 5.
-        Model.Sequence = DB.TemplateEmail.Max(Function(x) CType(x.Sequence, Integer?)).GetValueOrDefault(-1) + 1
+        Model.Sequence = DB.Template.Local.OfType(Of Model.TemplateEmail).Max(Function(x) CType(x.Sequence, Integer?)).GetValueOrDefault(-1) + 1
 
         ' Each StoreChanges is paired with exactly one CancelChanges on OK or RevertChanges on any
         ' other dialog result.
