@@ -201,4 +201,24 @@ Public Class SettingTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A double click on an invoice series in use opens no edit dialog, as its Upravit button is
+    ''' disabled.
+    ''' </summary>
+    <Fact>
+    Public Sub SeriesInUseDoesNotOpenOnDoubleClick()
+        Dim Key = InvoiceTests.NewInvoice()
+        Try
+            Using Form As New SettingForm
+                Dim List = DirectCast(Open(Form, "invoice").Controls.Find("PrefixListView", True).Single(), ListView)
+                List.Items.Cast(Of ListViewItem).Single(Function(x) x.Text = "FV").Selected = True
+                Dim DoubleClick = GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+
+                Assert.Empty(TestDatabase.CloseWindows(Sub() DoubleClick.Invoke(List, {New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)})))
+            End Using
+        Finally
+            InvoiceTests.Delete(Key)
+        End Try
+    End Sub
+
 End Class

@@ -126,7 +126,7 @@ Friend Class InvoicePanel
 
         Dim prefix = Me.GetSelectedPrefix
 
-        If Not prefix Is Nothing AndAlso Me.FormController.ShowDialog(prefix) = DialogResult.OK Then
+        If Not prefix Is Nothing AndAlso Me.IsEditButtonEnabled AndAlso Me.FormController.ShowDialog(prefix) = DialogResult.OK Then
             Call Me.LoadViewModel()
             Call Me.SelectPrefix(prefix)
         End If
