@@ -221,4 +221,20 @@ Public Class SettingTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Smazat with no status selected says so and leaves the list as it is.
+    ''' </summary>
+    <Fact>
+    Public Sub RemoveWithNothingSelectedOnlySaysSo()
+        Using Form As New SettingForm
+            Dim Panel = Open(Form, "buy")
+            Dim List = DirectCast(Panel.Controls.Find("ListBox", True).Single(), ListBox)
+            Dim Count = List.Items.Count
+            List.SelectedIndex = -1
+
+            Assert.Single(TestDatabase.CloseWindows(Sub() Find(Panel, "RemoveButton").PerformClick()))
+            Assert.Equal(Count, List.Items.Count)
+        End Using
+    End Sub
+
 End Class

@@ -63,7 +63,9 @@ Friend MustInherit Class ListControl(Of TEntity) : Inherits UserControl
     Protected Overridable Sub RemoveButton_Click(sender As Object, e As EventArgs) Handles RemoveButton.Click
         ' An entity reported as used is never removed. The message is shown instead, and the list
         ' is left unchanged.
-        If Me.IsEntityUsed(ListBoxHelper.GetSelectedEntity(Of TEntity)(Me.ListBox)) Then
+        Dim Entity As TEntity = ListBoxHelper.GetSelectedEntity(Of TEntity)(Me.ListBox)
+        If Entity Is Nothing Then Exit Sub
+        If Me.IsEntityUsed(Entity) Then
             MessageBox.Show(Me.EntityUsedMessage, "Chyba", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
