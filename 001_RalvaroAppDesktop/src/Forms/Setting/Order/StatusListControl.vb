@@ -60,7 +60,7 @@ Namespace Forms.Setting.Order
             ' matching revert or cancel call.
             Model = ListBoxHelper.GetSelectedEntity(ListBox) : If Model Is Nothing Then Exit Sub
             DB.StoreChanges()
-            Dim Form As New StatusForm With {.ViewModel = GetViewModel(Model)}
+            Using Form As New StatusForm With {.ViewModel = GetViewModel(Model)}
             If Form.ShowDialog = Windows.Forms.DialogResult.OK Then
                 ' Refresh so the changed title and colour show, then select the edited entry
                 ' again.
@@ -68,6 +68,7 @@ Namespace Forms.Setting.Order
             Else
                 DB.RevertChanges()
             End If
+            End Using
         End Sub
         Public Overrides Function IsEntityUsed(Status As SellStatus) As Boolean
             ' A status that another loaded status names as its StatusAfterPay is in use. Only the
@@ -90,12 +91,13 @@ Namespace Forms.Setting.Order
             Return Result
         End Function
         Private Sub Add(Model As SellStatus, ListBox As ListBox)
-            Dim Form As New StatusForm With {.ViewModel = GetViewModel(Model)}
+            Using Form As New StatusForm With {.ViewModel = GetViewModel(Model)}
             If Form.ShowDialog = Windows.Forms.DialogResult.OK Then
                 ' The view's DataSource is the context's local binding list, so adding to it makes
                 ' the context track the new status for insert.
                 SaveViewModel(Form.ViewModel, Model) : CType(ListBox.DataSource, Equin.ApplicationFramework.BindingListView(Of SellStatus)).DataSource.Add(Model) : ListBoxHelper.SelectEntity(Model, ListBox)
             End If
+            End Using
         End Sub
         ''' <summary>
         ''' Every field copied in GetViewModel must also be copied back here, or edits to that field
