@@ -67,10 +67,14 @@ Partial Friend Class OwnerPanel
     Private Sub LoadOwnerPictures()
 
         Try
-            ' The streams stay open because GDI+ reads from them for the image's lifetime. Any
-            ' failure, such as no stored logo, ends the block before the signature line and keeps
-            ' the earlier images.
+            ' The streams stay open because GDI+ reads from them for the image's lifetime. A
+            ' failure, such as no stored logo, keeps the earlier image and does not stop the
+            ' other one from loading.
             picOwnerLogo.Image = Image.FromStream(New IO.MemoryStream(DB.Setting.First.OwnerLogo))
+        Catch ex As Exception
+            'not important
+        End Try
+        Try
             picOwnerSignature.Image = Image.FromStream(New IO.MemoryStream(DB.Setting.First.OwnerSignature))
         Catch ex As Exception
             'not important
