@@ -85,7 +85,7 @@ Public Class TemplateForm
     Private Sub SaveTemplate()
         Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\Ralvaro\tmp")
 
-        IO.File.WriteAllText(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\Ralvaro\tmp\aukro_template__view.html", txtContent.Text, Encoding.Default)
+        IO.File.WriteAllText(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\Ralvaro\tmp\aukro_template_view.html", txtContent.Text, Encoding.Default)
     End Sub
 
 End Class
