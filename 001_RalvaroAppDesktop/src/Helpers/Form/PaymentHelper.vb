@@ -29,10 +29,11 @@ Public Class PaymentHelper
     End Sub
 
     ''' <summary>
-    ''' Only Sell is cleared. Invoice is left as it is.
+    ''' Both Sell and Invoice are cleared.
     ''' </summary>
     Public Shared Sub NotPair(ByVal Form As Ralvaro.App.Desktop.BindingForm, ByVal Payment As Payment, ByVal DB As Ralvaro.Model.Context)
         Payment.Sell = Nothing
+        Payment.Invoice = Nothing
         Initialize(Form, Payment, DB)
     End Sub
 
