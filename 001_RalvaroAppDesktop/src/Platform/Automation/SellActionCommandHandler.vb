@@ -25,6 +25,7 @@ Class SellActionCommandHandler
 
     Sub Execute(ByVal Command As Dictionary(Of SellAction, IEnumerable(Of Sell)))
         Dim Document As New PrintDocument
+        Dim CanPrint As Boolean = True
 
         ' The printer dialog appears only when some action has an invoice template, and it appears
         ' before the actions run.
@@ -34,6 +35,8 @@ Class SellActionCommandHandler
             If Dialog.ShowDialog = DialogResult.OK Then
                 Document.PrinterSettings = Dialog.PrinterSettings
                 Document.DefaultPageSettings = Dialog.PrinterSettings.DefaultPageSettings
+            Else
+                CanPrint = False
             End If
         End If
 
@@ -41,7 +44,7 @@ Class SellActionCommandHandler
         ' above.
         Dim Collection = WinFormToolkit.TaskRunner.Execute("Automatizace objednávek", Function() ActionHandler.Execute(Command))
 
-        If Collection.PrintRequestCollection.Any Then
+        If CanPrint AndAlso Collection IsNot Nothing AndAlso Collection.PrintRequestCollection.Any Then
 
             For Each Item In Collection.PrintRequestCollection
                 PrintingHandler.Execute(Document, {Item.Item1}, Item.Item2)
