@@ -712,6 +712,7 @@ Namespace Platform.Drawing.Legacy
             ' 50, slot 4, ItemsX 3 and NextY 100 give 950.
             Dim LineHeight As Integer = PaperHeight - Top - (((ItemCount + PrintFrom) \ ItemsX) * NextY)
 
+            Using DrawFont As New System.Drawing.Font(Font, Size, FontStyle)
             m = Regex.Match(Item, "dispersion=[0-9]+(\.[0-9]+)?")
             If m.Success Then
 
@@ -727,11 +728,11 @@ Namespace Platform.Drawing.Legacy
                         ' Right to left starts with the last character at LineX and steps left, so
                         ' the text ends at LineX. Prefix and suffix wrap every single character
                         ' here.
-                        e.Graphics.DrawString(Prefix & Text(Text.Length - 1 - i) & Sufix, New System.Drawing.Font(Font, Size, FontStyle), c, LineX - (i * DispersionY), LineY)
+                        e.Graphics.DrawString(Prefix & Text(Text.Length - 1 - i) & Sufix, DrawFont, c, LineX - (i * DispersionY), LineY)
 
                     Else
 
-                        e.Graphics.DrawString(Prefix & Text(i) & Sufix, New System.Drawing.Font(Font, Size, FontStyle), c, LineX + (i * DispersionY), LineY)
+                        e.Graphics.DrawString(Prefix & Text(i) & Sufix, DrawFont, c, LineX + (i * DispersionY), LineY)
 
                     End If
                 Next
@@ -749,18 +750,19 @@ Namespace Platform.Drawing.Legacy
                 If m.Success Then
 
                     Dim format As New StringFormat
-                    ' LineAlignment is the vertical alignment, so Far puts the text at the bottom
-                    ' of the rectangle. The horizontal alignment stays Near.
-                    format.LineAlignment = StringAlignment.Far
-                    e.Graphics.DrawString(txt, New System.Drawing.Font(Font, Size, FontStyle), c, Rect, format)
+                    ' Alignment is the horizontal alignment, so Far puts the text at the right edge
+                    ' of the rectangle. The vertical alignment stays Near.
+                    format.Alignment = StringAlignment.Far
+                    e.Graphics.DrawString(txt, DrawFont, c, Rect, format)
 
                 Else
 
-                    e.Graphics.DrawString(txt, New System.Drawing.Font(Font, Size, FontStyle), c, Rect)
+                    e.Graphics.DrawString(txt, DrawFont, c, Rect)
 
                 End If
 
             End If
+            End Using
 
         End Sub
 
@@ -788,7 +790,10 @@ Namespace Platform.Drawing.Legacy
 
             If Template.BackgroundImage IsNot Nothing Then
                 Using MS As New IO.MemoryStream(Template.BackgroundImage)
-                    Background = System.Drawing.Image.FromStream(MS)
+                    Using Img As System.Drawing.Image = System.Drawing.Image.FromStream(MS)
+                        Background = New Bitmap(Img)
+                        Background.SetResolution(Img.HorizontalResolution, Img.VerticalResolution)
+                    End Using
                 End Using
 
             End If
@@ -841,11 +846,11 @@ Namespace Platform.Drawing.Legacy
 
                 ' Slots per sheet. The first sheet has PrintCountPerPage - PrintFrom free slots.
                 Dim PrintCountPerPage As Integer = ItemsX * ItemsY
-                Dim PrintPageCount As Integer = PrintItems.Count - 1
                 ' The index of the last item, used as the loop bound.
-                Dim PrintItemsCountPerPage As Integer = PrintCountPerPage - PrintFrom
+                Dim PrintPageCount As Integer = PrintItems.Count - 1
 
-                For PageItemIndex = 0 To PrintPageCount Step PrintItemsCountPerPage
+                Dim PageItemIndex As Integer = 0
+                Do While PageItemIndex <= PrintPageCount
 
                     ' Waits until Document_PrintPage has set Data back to Nothing before the next
                     ' batch is filled.
@@ -862,10 +867,11 @@ Namespace Platform.Drawing.Legacy
                     Next
 
                     FormDocument.Print()
+                    PageItemIndex += PrintCountPerPage - PrintFrom
                     ' The start offset applies to the first sheet only.
                     PrintFrom = 0
 
-                Next
+                Loop
 
             Else
                 ' After a cancelled dialog, no batch stays behind to block the next print.
