@@ -92,13 +92,15 @@ Class PrintingHandler
     End Sub
 
     Private Shared Sub PrintLine(ByVal e As PrintPageEventArgs, ByVal Item As Ralvaro.Platform.Drawing.Line)
-        Dim Pen = New Pen(Brushes.Black, Item.Width)
-        e.Graphics.DrawLine(Pen, Item.Start, Item.End)
+        Using Pen = New Pen(Brushes.Black, Item.Width)
+            e.Graphics.DrawLine(Pen, Item.Start, Item.End)
+        End Using
     End Sub
 
     Private Shared Sub PrintRectangle(ByVal e As PrintPageEventArgs, ByVal Item As Ralvaro.Platform.Drawing.Rectangle)
-        Dim Pen = New Pen(Brushes.Black, Item.BorderWidth)
-        e.Graphics.DrawRectangle(Pen, Item.Position.X, Item.Position.Y, Item.Size.Width, Item.Size.Height)
+        Using Pen = New Pen(Brushes.Black, Item.BorderWidth)
+            e.Graphics.DrawRectangle(Pen, Item.Position.X, Item.Position.Y, Item.Size.Width, Item.Size.Height)
+        End Using
     End Sub
 
     Private Shared Sub PrintText(ByVal e As PrintPageEventArgs, ByVal Item As Ralvaro.Platform.Drawing.Text)
