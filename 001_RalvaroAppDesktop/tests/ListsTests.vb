@@ -234,6 +234,37 @@ Public Class ListsTests
     End Sub
 
     ''' <summary>
+    ''' On a Czech system (decimal comma) an item price with decimals, written in the XML with a
+    ''' dot, keeps its value.
+    ''' </summary>
+    <Fact>
+    Public Sub XmlImportKeepsADecimalPriceOnACzechSystem()
+        Dim Path = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(Path, "<winstrom><faktura-vydana><cisObj>TESTXML-3</cisObj><firma>code:TESTXML</firma><faktura-vydana-polozka><nazev>Kolo</nazev><mnozMj>1</mnozMj><cenaMj>1500.50</cenaMj></faktura-vydana-polozka></faktura-vydana></winstrom>")
+        Dim Task As New Tasks.Shop.Xml.ImportTask
+        AddHandler Task.FileDialogRequest, Sub(Sender, Dialog)
+                                               Dialog.FileName = Path
+                                               Sender.SetResponse(DialogResult.OK)
+                                           End Sub
+        Dim Culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("cs-CZ")
+        Using DB As New RalvaroContext
+            Try
+                Task.Run()
+
+                Dim Order = DB.IntegrationXmlOrder.Where(Function(x) x.Id = "TESTXML-3").Select(Function(x) x.Sell).ToList().Cast(Of Sell).Single()
+                Assert.Equal(1500.5D, Order.ItemCollection.Single().Price)
+            Finally
+                Threading.Thread.CurrentThread.CurrentCulture = Culture
+                DB.Database.ExecuteSqlCommand("DELETE i FROM sell_item i JOIN integration_xml_order o ON o.IdOrder = i.IdSell WHERE o.Id = 'TESTXML-3';" &
+                    " UPDATE sell s JOIN integration_xml_order o ON o.IdOrder = s.Id SET s.Identifier = 'test-xml' WHERE o.Id = 'TESTXML-3'; DELETE FROM integration_xml_order WHERE Id = 'TESTXML-3'")
+                RemoveSells(DB)
+                IO.File.Delete(Path)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Runs Print, accepting any print dialog it opens, and gives the text of the PDF that the PDF
     ''' printer of CUPS (printer-driver-cups-pdf: queue "PDF", the default, its files in
     ''' RALVARO_PDF_DIR, else ~/PDF) wrote for it.

@@ -169,13 +169,13 @@ Friend Class ImportTask
         Return Order
     End Function
     ''' <summary>
-    ''' The value is parsed with the current culture's separators. Any failure, including a missing
+    ''' The value is parsed with a dot as the decimal separator. Any failure, including a missing
     ''' element, gives 0 instead of stopping the import.
     ''' </summary>
     Private Function GetDecimalValue(ByVal Element As System.Xml.XmlElement, ByVal Name As String) As Decimal
         Dim Result As Decimal
         Try
-            Result = Decimal.Parse(GetChildValue(Element, Name))
+            Result = Decimal.Parse(GetChildValue(Element, Name), System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.InvariantCulture)
         Catch ex As Exception
             Result = 0
         End Try
@@ -249,12 +249,20 @@ Friend Class ImportTask
             Result.AddedCustomers.Add(Customer)
         End If
         'aktualizace
+        Dim Changed = IsCustomerChanged(ShopXmlCustomer.Customer, Node)
         LoadCustomer(ShopXmlCustomer.Customer, Node)
         'upozorňuje pouze při změně, nebyli-li nově založený
-        If Not Result.AddedCustomers.Contains(ShopXmlCustomer.Customer) Then
+        If Changed AndAlso Not Result.AddedCustomers.Contains(ShopXmlCustomer.Customer) Then
             Result.UpdatedCustomers.Add(ShopXmlCustomer.Customer)
         End If
     End Sub
+    Private Function IsCustomerChanged(ByVal Customer As Model.CustomerBase, ByVal Node As CustomerNode) As Boolean
+        Return Customer.InvCompany <> Node.InvCompany OrElse Customer.InvStreet <> Node.InvStreet OrElse
+            Customer.InvCity <> Node.InvCity OrElse Customer.InvZip <> Node.InvZip OrElse
+            Customer.PostCompany <> Node.PostCompany OrElse Customer.PostStreet <> Node.PostStreet OrElse
+            Customer.PostCity <> Node.PostCity OrElse Customer.PostZip <> Node.PostZip OrElse
+            Customer.Phone1 <> Node.Phone OrElse Customer.Email <> Node.Email
+    End Function
     Private Sub SaveCustomers(ByVal Nodes As IList(Of CustomerNode), ByVal Account As Model.IntegrationXml, ByVal DB As RalvaroContext, ByVal Result As Result)
         For Each Node In Nodes
             SaveCustomer(Node, Account, DB, Result)
