@@ -255,11 +255,13 @@ Public Class Context
         ' Otevřít spojení
         Me.Database.Connection.Open()
 
-        ' Naplnit data
-        Result.Load(Command.ExecuteReader())
-
-        ' Zrušit spojení
-        Me.Database.Connection.Close()
+        Try
+            ' Naplnit data
+            Result.Load(Command.ExecuteReader())
+        Finally
+            ' Zrušit spojení
+            Me.Database.Connection.Close()
+        End Try
 
         ' Aktualizovat množství
         If ViewName = "product" Then
@@ -295,11 +297,14 @@ Public Class Context
         ' Otevřít spojení
         Me.Database.Connection.Open()
 
-        ' Spustit příkaz
-        Dim Result As Integer = CType(Command.ExecuteScalar, Integer)
-
-        ' Zrušit spojení
-        Me.Database.Connection.Close()
+        Dim Result As Integer
+        Try
+            ' Spustit příkaz
+            Result = CType(Command.ExecuteScalar, Integer)
+        Finally
+            ' Zrušit spojení
+            Me.Database.Connection.Close()
+        End Try
 
         ' Vrátit data
         Return Result

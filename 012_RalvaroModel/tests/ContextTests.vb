@@ -77,4 +77,17 @@ Public Class ContextTests
             Assert.Equal(EntityState.Detached, DB.Entry(Vat).State)
         End Using
     End Sub
+
+    ''' <summary>
+    ''' A count whose query fails closes the connection again, so the next count runs. Needs the
+    ''' MariaDB of .ci/db (the view view_sell).
+    ''' </summary>
+    <Fact>
+    Public Sub ACountAfterAFailedOneRuns()
+        Using DB As New TestContext
+            Assert.ThrowsAny(Of Exception)(Function() DB.GetViewRowCount("sell", "NoSuchColumn = 1"))
+
+            Assert.True(DB.GetViewRowCount("sell", Nothing) >= 0)
+        End Using
+    End Sub
 End Class
