@@ -78,6 +78,10 @@ Public MustInherit Class Task
         Dim Response As MessageBoxResponse = ShowMessageBox(Parameter)
         Sender.SetResponse(Response)
     End Sub
+    Private Sub SubTask_DialogRequest(ByVal Sender As Task, ByVal Parameter As DialogRequest)
+        Dim Response As Object = ShowDialog(Parameter)
+        Sender.SetResponse(Response)
+    End Sub
     ''' <summary>
     ''' These are raised again with this task as sender, so the host only ever sees the outer task.
     ''' </summary>
@@ -136,20 +140,30 @@ Public MustInherit Class Task
     End Sub
     ''' <summary>
     ''' Runs the subtask synchronously. With AllowInteraction False, its requests reach no handler,
-    ''' so its ShowMessageBox returns whatever Response it already holds. Handlers are never
-    ''' removed, so passing the same instance again attaches them twice and forwards each request
-    ''' twice.
+    ''' so its ShowMessageBox returns whatever Response it already holds. Handlers are removed
+    ''' once the subtask finishes, so the same instance can be run again.
     ''' </summary>
     Protected Sub RunSubTask(ByVal Task As Task, Optional ByVal AllowInteraction As Boolean = True)
         'If AllowInteraction then add subordinate tasks handlers
         If AllowInteraction Then
             AddHandler Task.MessageBoxRequest, AddressOf SubTask_MessageBoxRequest
+            AddHandler Task.DialogRequest, AddressOf SubTask_DialogRequest
             AddHandler Task.MessageChangeRequest, AddressOf SubTask_MessageChangeRequest
             AddHandler Task.ProgressChangeRequest, AddressOf SubTask_ProgressChangeRequest
             AddHandler Task.ProgressStyleChangeRequest, AddressOf SubTask_ProgressStyleChangeRequest
         End If
         'Run subtask
-        Task.Run()
+        Try
+            Task.Run()
+        Finally
+            If AllowInteraction Then
+                RemoveHandler Task.MessageBoxRequest, AddressOf SubTask_MessageBoxRequest
+                RemoveHandler Task.DialogRequest, AddressOf SubTask_DialogRequest
+                RemoveHandler Task.MessageChangeRequest, AddressOf SubTask_MessageChangeRequest
+                RemoveHandler Task.ProgressChangeRequest, AddressOf SubTask_ProgressChangeRequest
+                RemoveHandler Task.ProgressStyleChangeRequest, AddressOf SubTask_ProgressStyleChangeRequest
+            End If
+        End Try
     End Sub
 #End Region
 
