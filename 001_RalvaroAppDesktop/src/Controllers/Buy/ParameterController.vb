@@ -17,7 +17,7 @@ Namespace Controllers.Buy
             ' Runs before the dialog opens. Each way out of the dialog ends with a matching
             ' CancelChanges or RevertChanges call on the same context.
             DB.StoreChanges()
-            Dim Form As New Forms.ParameterForm With {
+            Using Form As New Forms.ParameterForm With {
                 .Items = GetParameterList(Model)
             }
             Form.Text = "Parametry položky nákupu"
@@ -28,6 +28,7 @@ Namespace Controllers.Buy
             Else
                 DB.RevertChanges()
             End If
+            End Using
         End Sub
 
         Private Function GetParameterList(Model As Ralvaro.Platform.Database.BuyItem) As IList(Of Controls.IViewParameter)
