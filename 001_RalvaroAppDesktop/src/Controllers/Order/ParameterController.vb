@@ -23,7 +23,7 @@ Namespace Controllers.Order
             ' form is not confirmed.
             Me.DB.StoreChanges()
 
-            Dim Form As New ParameterForm With {
+            Using Form As New ParameterForm With {
                 .Items = Me.GetParameterList(Model)
             }
 
@@ -43,6 +43,7 @@ Namespace Controllers.Order
                 Me.DB.RevertChanges()
 
             End If
+            End Using
 
         End Sub
 
