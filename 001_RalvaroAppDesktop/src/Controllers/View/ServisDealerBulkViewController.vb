@@ -100,12 +100,11 @@ Class ServisDealerBulkViewController
                 If DocumentTemplate IsNot Nothing Then
                     Dim Controller = New PrintingController(DB)
                     Controller.Execute(Items, DocumentTemplate)
-
-                    RaiseEvent RefreshRequest(Me)
                 End If
 
                 ' This save runs whether or not a template was chosen.
                 DB.SaveChanges()
+                If DocumentTemplate IsNot Nothing Then RaiseEvent RefreshRequest(Me)
             End If
         End Using
     End Sub
