@@ -122,12 +122,12 @@ Friend Class ServisCustomerBulkViewController
             If Document IsNot Nothing Then
                 Dim PrintingController As New PrintingController(DB)
                 PrintingController.Execute(Items, Document)
-                RaiseEvent RefreshRequest(Me)
             End If
 
             ' Runs whether or not a template was chosen, so anything DB tracks at this point is
             ' saved either way.
             DB.SaveChanges()
+            If Document IsNot Nothing Then RaiseEvent RefreshRequest(Me)
         End Using
     End Sub
 
