@@ -145,8 +145,8 @@ Partial Class ServisCustomerToolBar
         Me.tsbExportCsv.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.tsbExportCsv.Name = "tsbExportCsv"
         Me.tsbExportCsv.Size = New System.Drawing.Size(23, 22)
-        Me.tsbExportCsv.Text = "&Export do CSV"
-        Me.tsbExportCsv.ToolTipText = "Export do CSV (Alt+E)" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "Exportuje vybrané reklamace do CSV souboru, d" & _
+        Me.tsbExportCsv.Text = "Export do &CSV"
+        Me.tsbExportCsv.ToolTipText = "Export do CSV (Alt+C)" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "Exportuje vybrané reklamace do CSV souboru, d" & _
     "le nastavení programu."
         '
         'ServisCustomerToolBar
