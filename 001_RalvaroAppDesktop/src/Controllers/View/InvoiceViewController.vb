@@ -278,7 +278,8 @@ Namespace Controllers.View
     Private Sub ToolBar_PrintButtonClicked(e As EventArgs)
       Using Db As New RalvaroContext
         Dim PrintController As New Controllers.Invoice.InvoicePrintController(Db)
-        PrintController.Print(Helpers.AdvancedGridViewHelper.GetSelectedEntities(Of Ralvaro.Platform.Database.Invoice)("invoice", Db, Grid))
+        Dim Entities As List(Of Ralvaro.Platform.Database.Invoice) = Helpers.AdvancedGridViewHelper.GetSelectedEntities(Of Ralvaro.Platform.Database.Invoice)("invoice", Db, Grid)
+        If Entities IsNot Nothing Then PrintController.Print(Entities)
       End Using
     End Sub
 
