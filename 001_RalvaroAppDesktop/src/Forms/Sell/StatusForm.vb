@@ -149,7 +149,7 @@ Friend Class StatusForm
     ''' Zobrazení dialogu pro výběr barvy.
     ''' </summary>
     Private Sub ChooseColorButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChooseColorButton.Click
-        Dim dlg = New ColorDialog With {.AllowFullOpen = False, .SolidColorOnly = True}
+        Using dlg = New ColorDialog With {.AllowFullOpen = False, .SolidColorOnly = True}
         If dlg.ShowDialog() = DialogResult.OK Then
             ' Saves pending edits first, because LoadView reloads every control from ViewModel and
             ' would discard them.
@@ -157,6 +157,7 @@ Friend Class StatusForm
             ViewModel.Color = dlg.Color
             LoadView()
         End If
+        End Using
     End Sub
 
     ''' <summary>
