@@ -29,7 +29,7 @@ Public Class CustomerStatusForm
     End Sub
 
     Private Sub cmdColorChoose_Click(sender As Object, e As EventArgs) Handles cmdColorChoose.Click
-        Dim cdLabel As New ColorDialog()
+        Using cdLabel As New ColorDialog()
         cdLabel.AllowFullOpen = False
         cdLabel.SolidColorOnly = True
 
@@ -39,6 +39,7 @@ Public Class CustomerStatusForm
             CType(DataSource, Ralvaro.Model.ServisCustomerStatus).ColorRgb = cdLabel.Color
             pColor.DataBindings("BackColor").ReadValue()
         End If
+        End Using
 
     End Sub
 
