@@ -61,7 +61,7 @@ Namespace Forms.Setting.Buy
       ' Paired with RevertChanges below, so that cancelling the dialog undoes any edits made from
       ' here on.
       DB.StoreChanges()
-      Dim StatusForm As New StatusForm With {.ViewModel = GetViewModel(Model)}
+      Using StatusForm As New StatusForm With {.ViewModel = GetViewModel(Model)}
       If StatusForm.ShowDialog = DialogResult.OK Then
         SaveViewModel(StatusForm.ViewModel, Model)
         DB.CancelChanges()
@@ -71,6 +71,7 @@ Namespace Forms.Setting.Buy
       Else
         DB.RevertChanges()
       End If
+      End Using
     End Sub
 
     Public Overrides Function IsEntityUsed(Status As BuyStatus) As Boolean
@@ -92,7 +93,7 @@ Namespace Forms.Setting.Buy
     End Function
 
     Private Sub Add(Model As BuyStatus, ListBox As ListBox)
-      Dim StatusForm As New StatusForm With {.ViewModel = GetViewModel(Model)}
+      Using StatusForm As New StatusForm With {.ViewModel = GetViewModel(Model)}
       If StatusForm.ShowDialog = DialogResult.OK Then
         SaveViewModel(StatusForm.ViewModel, Model)
         ' Adding through DbSet.Local's binding list also adds the entity to the context, so a new
@@ -100,6 +101,7 @@ Namespace Forms.Setting.Buy
         CType(ListBox.DataSource, BindingListView(Of BuyStatus)).DataSource.Add(Model)
         Helpers.ListBoxHelper.SelectEntity(Model, ListBox)
       End If
+      End Using
     End Sub
 
     Private Sub SaveViewModel(ViewModel As StatusViewModel, Model As BuyStatus)
