@@ -19,6 +19,12 @@ Public MustInherit Class FormTask
         If AllowInteraction Then
             AddHandler Task.FileDialogRequest, AddressOf SubTask_ShowFileDialogRequest
         End If
-        MyBase.RunSubTask(Task, AllowInteraction)
+        Try
+            MyBase.RunSubTask(Task, AllowInteraction)
+        Finally
+            If AllowInteraction Then
+                RemoveHandler Task.FileDialogRequest, AddressOf SubTask_ShowFileDialogRequest
+            End If
+        End Try
     End Sub
 End Class
