@@ -239,8 +239,9 @@ Namespace Platform.Drawing.Legacy
                 ' The border is drawn only for a width above zero.
                 If Me.BorderWidth > 0 Then
 
-                    Dim Pen As New Pen(Brushes.Black, Me.BorderWidth)
-                    e.Graphics.DrawRectangle(Pen, Me.X, Me.Y, Me.Width, Me.Height)
+                    Using Pen As New Pen(Brushes.Black, Me.BorderWidth)
+                        e.Graphics.DrawRectangle(Pen, Me.X, Me.Y, Me.Width, Me.Height)
+                    End Using
 
                 End If
 
@@ -307,8 +308,9 @@ Namespace Platform.Drawing.Legacy
 
             Public Sub Print(e As Printing.PrintPageEventArgs) Implements Printable.Print
 
-                Dim Pen As New System.Drawing.Pen(Me.Color, Me.Width)
-                e.Graphics.DrawLine(Pen, Me.StartPoint, Me.EndPoint)
+                Using Pen As New System.Drawing.Pen(Me.Color, Me.Width)
+                    e.Graphics.DrawLine(Pen, Me.StartPoint, Me.EndPoint)
+                End Using
 
             End Sub
 
@@ -1245,8 +1247,9 @@ Namespace Platform.Drawing.Legacy
 
                 If Style IsNot Nothing AndAlso Style.HeaderSeparator IsNot Nothing Then
 
-                    Dim Pen As New System.Drawing.Pen(System.Drawing.Color.Black, Style.HeaderSeparator.Width)
-                    e.Graphics.DrawLine(Pen, Position, New Point(Position.X + Me.Width, Position.Y))
+                    Using Pen As New System.Drawing.Pen(System.Drawing.Color.Black, Style.HeaderSeparator.Width)
+                        e.Graphics.DrawLine(Pen, Position, New Point(Position.X + Me.Width, Position.Y))
+                    End Using
 
                 End If
 
@@ -1267,8 +1270,9 @@ Namespace Platform.Drawing.Legacy
 
                         If Style IsNot Nothing AndAlso Style.BodySeparator IsNot Nothing Then
 
-                            Dim Pen As New System.Drawing.Pen(System.Drawing.Color.Black, Style.BodySeparator.Width)
-                            e.Graphics.DrawLine(Pen, Position, New Point(Position.X + Me.Width, Position.Y))
+                            Using Pen As New System.Drawing.Pen(System.Drawing.Color.Black, Style.BodySeparator.Width)
+                                e.Graphics.DrawLine(Pen, Position, New Point(Position.X + Me.Width, Position.Y))
+                            End Using
 
                         End If
 
@@ -1643,6 +1647,7 @@ Namespace Platform.Drawing.Legacy
                 End If
 
                 e.Graphics.DrawString(PrintText, PrintFont, System.Drawing.Brushes.Black, New RectangleF(PrintPoint, PrintSize), New StringFormat(StringFormatFlags.NoWrap))
+                PrintFont.Dispose()
 
             End Sub
 
@@ -1654,29 +1659,33 @@ Namespace Platform.Drawing.Legacy
 
                 If Node.TopBorder IsNot Nothing Then
 
-                    Dim Pen As New System.Drawing.Pen(System.Drawing.Color.Black, Node.TopBorder.Width)
-                    e.Graphics.DrawLine(Pen, ParentPosition, New Point(ParentPosition.X + Me.Width, ParentPosition.Y))
+                    Using Pen As New System.Drawing.Pen(System.Drawing.Color.Black, Node.TopBorder.Width)
+                        e.Graphics.DrawLine(Pen, ParentPosition, New Point(ParentPosition.X + Me.Width, ParentPosition.Y))
+                    End Using
 
                 End If
 
                 If Node.LeftBorder IsNot Nothing Then
 
-                    Dim Pen As New System.Drawing.Pen(System.Drawing.Color.Black, Node.LeftBorder.Width)
-                    e.Graphics.DrawLine(Pen, ParentPosition, New Point(ParentPosition.X, ParentPosition.Y + Me.GetHeight()))
+                    Using Pen As New System.Drawing.Pen(System.Drawing.Color.Black, Node.LeftBorder.Width)
+                        e.Graphics.DrawLine(Pen, ParentPosition, New Point(ParentPosition.X, ParentPosition.Y + Me.GetHeight()))
+                    End Using
 
                 End If
 
                 If Node.RightBorder IsNot Nothing Then
 
-                    Dim Pen As New System.Drawing.Pen(System.Drawing.Color.Black, Node.RightBorder.Width)
-                    e.Graphics.DrawLine(Pen, New Point(ParentPosition.X + Me.Width, ParentPosition.Y), New Point(ParentPosition.X + Me.Width, ParentPosition.Y + Me.GetHeight()))
+                    Using Pen As New System.Drawing.Pen(System.Drawing.Color.Black, Node.RightBorder.Width)
+                        e.Graphics.DrawLine(Pen, New Point(ParentPosition.X + Me.Width, ParentPosition.Y), New Point(ParentPosition.X + Me.Width, ParentPosition.Y + Me.GetHeight()))
+                    End Using
 
                 End If
 
                 If Node.BottomBorder IsNot Nothing Then
 
-                    Dim Pen As New System.Drawing.Pen(System.Drawing.Color.Black, Node.BottomBorder.Width)
-                    e.Graphics.DrawLine(Pen, New Point(ParentPosition.X, ParentPosition.Y + Me.GetHeight()), New Point(ParentPosition.X + Me.Width, ParentPosition.Y + Me.GetHeight()))
+                    Using Pen As New System.Drawing.Pen(System.Drawing.Color.Black, Node.BottomBorder.Width)
+                        e.Graphics.DrawLine(Pen, New Point(ParentPosition.X, ParentPosition.Y + Me.GetHeight()), New Point(ParentPosition.X + Me.Width, ParentPosition.Y + Me.GetHeight()))
+                    End Using
 
                 End If
 
