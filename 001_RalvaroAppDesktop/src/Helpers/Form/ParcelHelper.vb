@@ -22,7 +22,7 @@ Public Class ParcelHelper
             ' exactly one code remains across all parcels.
             Dim Codes = Entity.ParcelCollection.SelectMany(Function(x) x.Units).Select(Function(x) x.Code).Where(Function(x) x <> String.Empty).ToList
 
-            Dim Form = New InputForm("Čárový kód", "Zadejte číslo zásilky:", If(Codes.Count = 1, Codes.First, String.Empty), False)
+            Using Form As New InputForm("Čárový kód", "Zadejte číslo zásilky:", If(Codes.Count = 1, Codes.First, String.Empty), False)
             If Form.ShowDialog() = DialogResult.OK Then
                 ' Parcel and unit are picked after the code is typed. Cancelling either pick
                 ' discards the code.
@@ -34,6 +34,7 @@ Public Class ParcelHelper
                     End If
                 End If
             End If
+            End Using
         End If
     End Sub
 
