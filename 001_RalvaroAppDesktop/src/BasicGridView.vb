@@ -90,6 +90,8 @@ Public Class BasicGridView
     End Sub
 
     Private Sub Me_CellMouseDoubleClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles Me.CellMouseDoubleClick
+        ' A double-click on a column header opens no row.
+        If e.RowIndex < 0 Then Return
         RaiseEvent RowOpen()
     End Sub
 
