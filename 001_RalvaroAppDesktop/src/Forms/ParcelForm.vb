@@ -220,6 +220,7 @@ Friend Class ParcelForm
     End Sub
 
     Private Sub EditUnitButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles EditUnitButton.Click, UnitGridView.CellDoubleClick
+        If TypeOf e Is DataGridViewCellEventArgs AndAlso CType(e, DataGridViewCellEventArgs).RowIndex < 0 Then Return
         Dim Unit = GetSelectedUnit()
         If Unit Is Nothing Then Return
         SaveView()
