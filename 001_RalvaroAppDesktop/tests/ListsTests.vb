@@ -63,6 +63,40 @@ Public Class ListsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A double-click on a sell action notification whose log names an action deleted since (no
+    ''' action has its id) lists the completed actions without it.
+    ''' </summary>
+    <Fact>
+    Public Sub ANotificationOfADeletedActionOpens()
+        Using DB As New RalvaroContext
+            TestDatabase.Settings.LastNotificationDate = Date.Now.AddMinutes(-1)
+            Dim Action = DB.Database.SqlQuery(Of Integer)("SELECT COALESCE(MAX(Id), 0) + 1 FROM sell_action").Single()
+            DB.Database.ExecuteSqlCommand("INSERT INTO log (Type, Content) VALUES (0, @p0)", Action & ":1")
+            Dim Log = DB.Database.SqlQuery(Of Integer)("SELECT MAX(Id) FROM log").Single()
+            DB.Database.ExecuteSqlCommand("INSERT INTO notification (Date, Type, Message) VALUES (NOW(), 'Sell.Action', @p0)", $"<SellAction><LogId>{Log}</LogId></SellAction>")
+            Try
+                Dim Failure As Exception = Nothing, Shown As New List(Of String)
+                TestDatabase.CloseWindows(Function() New NotificationCollectionFormController(DB).ShowDialog(), Sub(Window)
+                                                                                                                  Dim Grid = DirectCast(Window.Controls.Find("Grid", True).Single(), DataGridView)
+                                                                                                                  Grid.CurrentCell = Grid.Rows(0).Cells.Cast(Of DataGridViewCell).First(Function(x) x.Visible)
+                                                                                                                  Shown.AddRange(TestDatabase.CloseWindows(Sub()
+                                                                                                                                                               Try
+                                                                                                                                                                   ' The protected OnCellMouseDoubleClick raises the event as the mouse does.
+                                                                                                                                                                   GetType(DataGridView).GetMethod("OnCellMouseDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Grid, {New DataGridViewCellMouseEventArgs(Grid.CurrentCell.ColumnIndex, 0, 1, 1, New MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0))})
+                                                                                                                                                               Catch ex As Reflection.TargetInvocationException
+                                                                                                                                                                   Failure = ex.InnerException
+                                                                                                                                                               End Try
+                                                                                                                                                           End Sub))
+                                                                                                              End Sub)
+                Assert.Null(Failure)
+                Assert.Equal({"SellActionForm"}, Shown)
+            Finally
+                DB.Database.ExecuteSqlCommand("DELETE FROM notification WHERE Message = @p0; DELETE FROM log WHERE Id = @p1", $"<SellAction><LogId>{Log}</LogId></SellAction>", Log)
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub MailGoesThroughSmtpAndIsRecorded()
         Using DB As New RalvaroContext

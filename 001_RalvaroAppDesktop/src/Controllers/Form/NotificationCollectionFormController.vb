@@ -92,7 +92,8 @@ Namespace Controllers.Form
             If Notification Is Nothing OrElse Notification.Type <> "Sell.Action" Then Return
             Dim Logs = GetSellActionLogs(Notification)
             If Logs Is Nothing Then Return
-            Dim Actions = Logs.ToDictionary(Function(x) DB.SellAction.Find(Integer.Parse(x.Substring(0, x.IndexOf(":")))),
+            ' A log whose action has since been deleted names no key and is left out.
+            Dim Actions = Logs.Where(Function(x) DB.SellAction.Find(Integer.Parse(x.Substring(0, x.IndexOf(":")))) IsNot Nothing).ToDictionary(Function(x) DB.SellAction.Find(Integer.Parse(x.Substring(0, x.IndexOf(":")))),
                                             Function(x) x.Substring(x.IndexOf(":") + 1).Split(","c).Select(Function(y) DB.Sell.Find(Integer.Parse(y))).ToList().AsEnumerable())
             Using Controller As New CompletedSellActionFormController(DB)
                 Controller.ShowDialog(Actions)
