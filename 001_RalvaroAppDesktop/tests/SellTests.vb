@@ -304,6 +304,33 @@ Public Class SellTests
     End Sub
 
     ''' <summary>
+    ''' The waiting actions are listed under their titles, one that prints an invoice without
+    ''' creating one too.
+    ''' </summary>
+    <Fact>
+    Public Sub ListsAnActionThatPrintsWithoutCreatingAnInvoice()
+        Dim Id = NewSell()
+        Dim Action As Integer
+        Try
+            Using DB As New RalvaroContext
+                Action = Insert(DB, "INSERT INTO sell_action_rule (HasInvoiceWithPrefixId) VALUES (NULL)")
+                DB.Database.ExecuteSqlCommand("INSERT INTO sell_action (Id, Automatic, CreateInvoiceCashPayment, ChangeStatusId, CreateParcel, PrintInvoiceTemplateId) VALUES (@p0, 0, 0, 2, 0, (SELECT MIN(Id) FROM document_template WHERE Scope = 'invoice'))", Action)
+                Dim Groups As New List(Of String)
+                Answer(Of SellActionForm)(Sub() Call New SellActionFormController(DB).ShowDialog(), Sub(Form)
+                                                                                                          Groups.AddRange(DirectCast(Form.Controls.Find("ActionListView", True).Single(), ListView).Groups.Cast(Of ListViewGroup).Select(Function(x) x.Header))
+                                                                                                          Form.Close()
+                                                                                                      End Sub)
+                Assert.Contains("Změnit stav na Potvrzená a vytisknout fakturu.", Groups)
+            End Using
+        Finally
+            Using DB As New RalvaroContext
+                DB.Database.ExecuteSqlCommand("DELETE FROM sell_action WHERE Id = @p0; DELETE FROM sell_action_rule WHERE ActionId = @p0; DELETE FROM cache_sell_action WHERE ActionRuleId = @p0", Action)
+            End Using
+            Delete(Id)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Orders without a common next status cannot change status together; the grid says so and
     ''' leaves both as they are.
     ''' </summary>
@@ -418,6 +445,76 @@ Public Class SellTests
             Delete(Id)
             Using DB As New RalvaroContext
                 DB.Database.ExecuteSqlCommand("DELETE FROM buy_item WHERE IdProduct = @p0; DELETE FROM product_unit WHERE ProductId = @p0; DELETE FROM product WHERE Id = @p0", Product)
+            End Using
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A double-click on the item grid of an order without items has no row to open: it throws
+    ''' nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub ADoubleClickOnTheEmptyItemGridOpensNothing()
+        Dim Id As Integer
+        Using DB As New RalvaroContext
+            Dim Sell = New Factories.SellFactory().Create(DB)
+            DB.Sell.Add(Sell)
+            DB.SaveChanges()
+            Id = Sell.Id
+        End Using
+        Try
+            Dim Failure As Exception = Nothing
+            Using DB As New RalvaroContext
+                Answer(Of SellForm)(Sub() Call New SellFormController(DB).ShowDialog(DB.Sell.Find(Id)), Sub(Form)
+                                                                                                          Try
+                                                                                                              ' The protected OnDoubleClick raises DoubleClick as the mouse does.
+                                                                                                              GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Form.ItemBGV, {EventArgs.Empty})
+                                                                                                          Catch ex As Reflection.TargetInvocationException
+                                                                                                              Failure = ex.InnerException
+                                                                                                          End Try
+                                                                                                          Form.Close()
+                                                                                                      End Sub)
+            End Using
+            Assert.Null(Failure)
+        Finally
+            Delete(Id)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Items taken over from a purchase show in the item grid at once, and the price with them.
+    ''' </summary>
+    <Fact>
+    Public Sub ItemsAddedFromAPurchaseShowInTheGrid()
+        Dim Id, Buy As Integer
+        Using DB As New RalvaroContext
+            Dim Sell = New Factories.SellFactory().Create(DB)
+            DB.Sell.Add(Sell)
+            DB.SaveChanges()
+            Id = Sell.Id
+            Buy = Insert(DB, "INSERT INTO buy (IdStatus, DateCreated) VALUES (1, NOW())")
+            DB.Database.ExecuteSqlCommand("INSERT INTO buy_item (IdBuy, Title, Price, Quantity, Date, Sequence) VALUES (@p0, 'Kolo', 100, 2, NOW(), 1)", Buy)
+        End Using
+        Try
+            Dim Rows As Integer, Price As String = Nothing
+            Using DB As New RalvaroContext
+                Answer(Of SellForm)(Sub() Call New SellFormController(DB).ShowDialog(DB.Sell.Find(Id)), Sub(Form)
+                                                                                                          Answer(Of SelectForm)(AddressOf Form.AddBuyButton.PerformClick, Sub(Pick)
+                                                                                                                                                                            Dim Grid = Pick.DataGridControl.GridView
+                                                                                                                                                                            Grid.CurrentCell = Grid.Rows.Cast(Of DataGridViewRow)().Single(Function(x) CInt(x.Cells("Id").Value) = Buy).Cells(0)
+                                                                                                                                                                            Pick.tsbOK.PerformClick()
+                                                                                                                                                                        End Sub)
+                                                                                                          Rows = Form.ItemBGV.Rows.Count
+                                                                                                          Price = Form.lblPrice.Text
+                                                                                                          Form.Close()
+                                                                                                      End Sub)
+            End Using
+            Assert.Equal(1, Rows)
+            Assert.Equal(200D.ToString("C2"), Price)
+        Finally
+            Delete(Id)
+            Using DB As New RalvaroContext
+                DB.Database.ExecuteSqlCommand("DELETE FROM buy WHERE Id = @p0", Buy)
             End Using
         End Try
     End Sub

@@ -147,4 +147,94 @@ Public Class SettingTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Ticking the attachment of an e-mail template whose scope has no document template leaves it
+    ''' without an attachment.
+    ''' </summary>
+    <Fact>
+    Public Sub AttachmentNeedsADocumentTemplateOfTheScope()
+        Try
+            Using Form As New SettingForm
+                Dim Add = Find(Open(Form, "email"), "tsbAdd")
+                Dim Seen = TestDatabase.CloseWindows(Sub() Add.PerformClick(),
+                                                     Sub(Window)
+                                                         If Not TypeOf Window Is Template.EmailTemplateForm Then Return
+                                                         DirectCast(DirectCast(Window, BindingForm).DataSource, Ralvaro.Model.TemplateEmail).Title = "Testovací příloha"
+                                                         DirectCast(Window, BindingForm).ResetBinding()
+                                                         With DirectCast(Window.Controls.Find("ScopeComboBox", True).Single(), ComboBox)
+                                                             .SelectedItem = .Items.Cast(Of Ralvaro.Model.View).Single(Function(x) x.Id = "customer")
+                                                         End With
+                                                         DirectCast(Window.Controls.Find("AttachmentCheckBox", True).Single(), CheckBox).Checked = True
+                                                         Window.DialogResult = DialogResult.OK
+                                                     End Sub)
+                Assert.Equal({"EmailTemplateForm"}, Seen)
+                Assert.Empty(TestDatabase.CloseWindows(Sub() Form.tsbOK.PerformClick()))
+            End Using
+
+            Using Check As New RalvaroContext
+                Assert.Null(Check.TemplateEmail.Single(Function(x) x.Title = "Testovací příloha").AttachmentTemplate)
+            End Using
+        Finally
+            Using DB As New RalvaroContext
+                DB.Database.ExecuteSqlCommand("DELETE FROM template_email WHERE Id IN (SELECT Id FROM template WHERE Title = 'Testovací příloha'); DELETE FROM template WHERE Title = 'Testovací příloha'")
+            End Using
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Two mail templates added one after the other, before saving, get different sequence numbers.
+    ''' </summary>
+    <Fact>
+    Public Sub MailTemplatesAddedTogetherGetTheirOwnSequence()
+        Using Form As New SettingForm
+            For Each Title In {"Testovací šablona 1", "Testovací šablona 2"}
+                Click(Open(Form, "email"), "tsbAdd", Sub(Window)
+                                                         Dim Template = DirectCast(DirectCast(Window, BindingForm).DataSource, Ralvaro.Model.TemplateEmail)
+                                                         Template.Title = Title
+                                                         Template.View = DirectCast(Window, BindingForm).Database.View.Find("sell")
+                                                         DirectCast(Window, BindingForm).ResetBinding()
+                                                     End Sub)
+            Next
+
+            Dim Added = Form.DB.TemplateEmail.Local.Where(Function(x) {"Testovací šablona 1", "Testovací šablona 2"}.Contains(x.Title)).ToList()
+            Assert.Equal(2, Added.Select(Function(x) x.Sequence).Distinct().Count())
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A double click on an invoice series in use opens no edit dialog, as its Upravit button is
+    ''' disabled.
+    ''' </summary>
+    <Fact>
+    Public Sub SeriesInUseDoesNotOpenOnDoubleClick()
+        Dim Key = InvoiceTests.NewInvoice()
+        Try
+            Using Form As New SettingForm
+                Dim List = DirectCast(Open(Form, "invoice").Controls.Find("PrefixListView", True).Single(), ListView)
+                List.Items.Cast(Of ListViewItem).Single(Function(x) x.Text = "FV").Selected = True
+                Dim DoubleClick = GetType(Control).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+
+                Assert.Empty(TestDatabase.CloseWindows(Sub() DoubleClick.Invoke(List, {New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)})))
+            End Using
+        Finally
+            InvoiceTests.Delete(Key)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Smazat with no status selected says so and leaves the list as it is.
+    ''' </summary>
+    <Fact>
+    Public Sub RemoveWithNothingSelectedOnlySaysSo()
+        Using Form As New SettingForm
+            Dim Panel = Open(Form, "buy")
+            Dim List = DirectCast(Panel.Controls.Find("ListBox", True).Single(), ListBox)
+            Dim Count = List.Items.Count
+            List.SelectedIndex = -1
+
+            Assert.Single(TestDatabase.CloseWindows(Sub() Find(Panel, "RemoveButton").PerformClick()))
+            Assert.Equal(Count, List.Items.Count)
+        End Using
+    End Sub
+
 End Class
