@@ -44,10 +44,10 @@ Namespace Controllers.Form.Collection.Interim.ServisCustomer
         End Sub
 
         Private Sub ToolBar_EditRequest(sender As Object, e As EventArgs) Handles ToolBar.EditRequest
-            Dim Se = GetSelectedEntity()
+            Dim Entity = GetSelectedEntity()
             ' An Edit request with no selection does nothing.
-            If Se IsNot Nothing Then
-                ModifyController.Modify(Se)
+            If Entity IsNot Nothing Then
+                ModifyController.Modify(Entity)
             End If
         End Sub
 
