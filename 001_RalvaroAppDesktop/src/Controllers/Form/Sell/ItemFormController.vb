@@ -48,19 +48,19 @@ Namespace Controllers.Form.Sell
         End Function
 
         Protected Overrides Function CreateForm() As Forms.IForm(Of ItemViewModel)
-            Dim fm = New ItemForm()
-            AddHandler fm.TitleChangeRequest, AddressOf Form_TitleChangeRequest
-            AddHandler fm.PriceChangeRequest, AddressOf Form_PriceChangeRequest
-            AddHandler fm.QuantityChangeRequest, AddressOf Form_QuantityChangeRequest
-            AddHandler fm.DateChangeRequest, AddressOf Form_DateChangeRequest
-            AddHandler fm.ShowParameterRequest, AddressOf Form_ShowParameterRequest
-            AddHandler fm.ShowProductRequest, AddressOf Form_ShowProductRequest
-            AddHandler fm.ShowSellRequest, AddressOf Form_ShowSellRequest
-            AddHandler fm.ShowShopAukroRequest, AddressOf Form_ShowShopAukroRequest
-            AddHandler fm.VatInclusionChangeRequest, AddressOf Form_VatInclusionChangeRequest
-            AddHandler fm.VatRateChangeRequest, AddressOf Form_VatRateChangeRequest
+            Dim Form = New ItemForm()
+            AddHandler Form.TitleChangeRequest, AddressOf Form_TitleChangeRequest
+            AddHandler Form.PriceChangeRequest, AddressOf Form_PriceChangeRequest
+            AddHandler Form.QuantityChangeRequest, AddressOf Form_QuantityChangeRequest
+            AddHandler Form.DateChangeRequest, AddressOf Form_DateChangeRequest
+            AddHandler Form.ShowParameterRequest, AddressOf Form_ShowParameterRequest
+            AddHandler Form.ShowProductRequest, AddressOf Form_ShowProductRequest
+            AddHandler Form.ShowSellRequest, AddressOf Form_ShowSellRequest
+            AddHandler Form.ShowShopAukroRequest, AddressOf Form_ShowShopAukroRequest
+            AddHandler Form.VatInclusionChangeRequest, AddressOf Form_VatInclusionChangeRequest
+            AddHandler Form.VatRateChangeRequest, AddressOf Form_VatRateChangeRequest
 
-            Return fm
+            Return Form
         End Function
 
         ''' <summary>
