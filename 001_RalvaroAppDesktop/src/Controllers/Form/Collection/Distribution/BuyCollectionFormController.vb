@@ -74,7 +74,7 @@ Namespace Controllers.Form.Collection.Distribution
         ''' Only on OK does the copy enter the list and the context, after which it is selected.
         ''' With no selection, nothing happens.
         ''' </summary>
-        Private Sub Toolbar_CopyRequest(sendr As Object, e As EventArgs) Handles ToolBar.CopyRequest
+        Private Sub Toolbar_CopyRequest(sender As Object, e As EventArgs) Handles ToolBar.CopyRequest
             Dim SelectedModel As Ralvaro.Platform.Database.Buy = Me.GetSelectedEntity
             If SelectedModel Is Nothing Then Return
             Dim NewBuy As Ralvaro.Platform.Database.Buy = BuyFactory.Create(SelectedModel, DB)
