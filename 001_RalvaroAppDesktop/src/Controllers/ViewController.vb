@@ -1737,10 +1737,10 @@ Namespace Controllers
             If SelectedView.SortColumn IsNot Nothing Then
                 ' The lookup is by Name, which LoadColumns sets to Header. A sort column the user
                 ' has not shown yields Nothing and gets no glyph.
-                Dim X As DataGridViewColumn = GridControl.GridView.Columns(SelectedView.SortColumn.Header)
+                Dim SortColumn As DataGridViewColumn = GridControl.GridView.Columns(SelectedView.SortColumn.Header)
 
-                If X IsNot Nothing Then
-                    X.HeaderCell.SortGlyphDirection = GetSortOrder()
+                If SortColumn IsNot Nothing Then
+                    SortColumn.HeaderCell.SortGlyphDirection = GetSortOrder()
                 End If
             End If
         End Sub
