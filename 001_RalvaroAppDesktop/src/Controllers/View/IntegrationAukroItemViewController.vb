@@ -68,13 +68,13 @@ Namespace Controllers.View
                                 .ItemCollection = selectedItems,
                                 .ChangeCollection = (New List(Of IAukroItemChangeModel) From {model.PriceChange, model.QuantityChange}).Where(Function(x) x IsNot Nothing)
                             }
-                            Dim result2 As AukroItemChangeResult
+                            Dim changeResult As AukroItemChangeResult
                             Using handler As New AukroItemChangeHandler(db)
-                                result2 = TaskRunner.Execute(Of AukroItemChangeResult)("Změna nabídky na Aukro.cz...", Function() handler.Execute(args))
+                                changeResult = TaskRunner.Execute(Of AukroItemChangeResult)("Změna nabídky na Aukro.cz...", Function() handler.Execute(args))
                                 ' All errors are joined into one warning. The grid refreshes even
                                 ' then, because some items may already have changed.
-                                If result2.ErrorCollection.Any() Then
-                                    MessageBox.Show(String.Join(vbNewLine, result2.ErrorCollection.Select(Function(x) x.Message)), "Varování", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                                If changeResult.ErrorCollection.Any() Then
+                                    MessageBox.Show(String.Join(vbNewLine, changeResult.ErrorCollection.Select(Function(x) x.Message)), "Varování", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                 End If
                             End Using
                             RaiseEvent RefreshRequest(Me)
