@@ -234,24 +234,24 @@ Friend Class ProductViewController
                             Dim Content = Composer.Compose(ExportingModel, SelectedTemplate.Content, True, If(SelectedTemplate.CultureInfo IsNot Nothing, New System.Globalization.CultureInfo(SelectedTemplate.CultureInfo), Globalization.CultureInfo.CurrentCulture))
 
                             'Save file
-                            Dim SFD As New SaveFileDialog
-                            With SFD
+                            Dim Dialog As New SaveFileDialog
+                            With Dialog
                                 .InitialDirectory = My.Settings.FileDialogPath
                                 .Filter = "Soubory XML|*.xml|All Files|*.*"
                                 .FileName = String.Format("ralvaro_{0}_export.xml", DB.View.Find("product").Name.ToLower.Replace(" ", "_"))
                             End With
 
-                            If SFD.ShowDialog = Windows.Forms.DialogResult.OK Then
+                            If Dialog.ShowDialog = Windows.Forms.DialogResult.OK Then
                                 Try
                                     ' Writes UTF-8 or the system ANSI code page depending on the
                                     ' application setting.
-                                    IO.File.WriteAllText(SFD.FileName, Content,
+                                    IO.File.WriteAllText(Dialog.FileName, Content,
                                                          If(My.Application.DefinitionRepository.Setting.IsUTF8Enabled, System.Text.Encoding.UTF8, System.Text.Encoding.Default))
                                 Catch ex As Exception
                                     MessageBox.Show("Do zadaného umístění nelze zapisovat.", "Chyba", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                 End Try
 
-                                My.Settings.FileDialogPath = IO.Path.GetDirectoryName(SFD.FileName)
+                                My.Settings.FileDialogPath = IO.Path.GetDirectoryName(Dialog.FileName)
                             End If
                         End Using
 
@@ -283,20 +283,20 @@ Friend Class ProductViewController
                         If DestinationProduct IsNot Nothing Then
                             'Call stored procedure
                             Dim NotMerged As New List(Of ProductBase)
-                            For Each AProduct In Products
+                            For Each Product In Products
                                 ' This is a reference comparison. It works because Find returns
                                 ' the instance already tracked by this context when the
                                 ' destination is among the selected products, so the destination
                                 ' is never merged into itself.
-                                If AProduct IsNot DestinationProduct Then
+                                If Product IsNot DestinationProduct Then
                                     Try
                                         ' The procedure runs on the database straight away, so
                                         ' SaveChanges is not needed. Each product is merged
                                         ' separately, so one failure does not stop the rest.
                                         ' Failed products are collected and reported together.
-                                        DB.Database.ExecuteSqlCommand("CALL proc_merge_product(@p0, @p1)", AProduct.Id, DestinationProduct.Id)
+                                        DB.Database.ExecuteSqlCommand("CALL proc_merge_product(@p0, @p1)", Product.Id, DestinationProduct.Id)
                                     Catch ex As Exception
-                                        NotMerged.Add(AProduct)
+                                        NotMerged.Add(Product)
                                     End Try
                                 End If
                             Next
