@@ -330,13 +330,13 @@ Namespace Controllers.View
             ' Only actions cached for this product are offered. An empty list shows no dialog.
             Dim ProductsActionList As List(Of ProductAction) = (From x In Db.ProductActionCache Where x.ProductId = Entity.Id Select x.ProductAction).ToList
             If ProductsActionList.Any Then
-              Dim ActionObj As ProductAction = New Controllers.Form.Selection.ProductActionSelectionFormController().ShowDialog(ProductsActionList)
-              If ActionObj IsNot Nothing Then
+              Dim SelectedAction As ProductAction = New Controllers.Form.Selection.ProductActionSelectionFormController().ShowDialog(ProductsActionList)
+              If SelectedAction IsNot Nothing Then
                 Dim CommandHandler As New Platform.Automation.ProductActionCommandHandler(Db)
                 Try
                   ' The action receives a map from the chosen action to the products it runs on.
                   ' Here that is just the clicked product.
-                  Await CommandHandler.ExecuteAsync(New Dictionary(Of ProductAction, IEnumerable(Of Product)) From {{ActionObj, {Entity}}})
+                  Await CommandHandler.ExecuteAsync(New Dictionary(Of ProductAction, IEnumerable(Of Product)) From {{SelectedAction, {Entity}}})
                 Catch ex As Exception
                   MessageBox.Show(ex.Message, "Chyba", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
