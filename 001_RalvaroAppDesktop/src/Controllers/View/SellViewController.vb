@@ -364,7 +364,7 @@ Namespace Controllers.View
                         If IsNumeric(Form.Input) Then
                             Dim Target As Sell = Context.Sell.Find(CInt(Form.Input))
                             If Target IsNot Nothing Then
-                                Dim UnmergedIDs As New List(Of SellBase)
+                                Dim UnmergedOrders As New List(Of SellBase)
                                 For Each Order As Sell In Orders
                                     ' Find returns the instance this context already tracks. So
                                     ' when the target is part of the selection, this reference
@@ -378,12 +378,12 @@ Namespace Controllers.View
                                             ' the loop.
                                             Context.Database.ExecuteSqlCommand("CALL proc_merge_sell(@p0, @p1)", Order.Id, Target.Id)
                                         Catch ex As Exception
-                                            UnmergedIDs.Add(Order)
+                                            UnmergedOrders.Add(Order)
                                         End Try
                                     End If
                                 Next
-                                If UnmergedIDs.Any Then
-                                    MessageBox.Show(String.Format("Objedkávky s ID {0} nebylo možné sloučit.", Common.GetIDsString(UnmergedIDs.Select(Function(x) x.Id.ToString).ToList)), "Varování", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                                If UnmergedOrders.Any Then
+                                    MessageBox.Show(String.Format("Objedkávky s ID {0} nebylo možné sloučit.", Common.GetIDsString(UnmergedOrders.Select(Function(x) x.Id.ToString).ToList)), "Varování", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                 End If
                                 RaiseEvent RefreshRequest(Me)
                                 PrimaryKeySelector.SelectPrimaryKey(Target.Id)
