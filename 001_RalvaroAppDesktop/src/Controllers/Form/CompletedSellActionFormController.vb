@@ -34,39 +34,39 @@ Namespace Controllers.Form
             }
         End Function
         Private Function GetGroupViewModelCollection(SellActions As IEnumerable(Of SellAction)) As IEnumerable(Of ListViewGroup)
-            Dim vm As New List(Of ListViewGroup)
-            For Each i In SellActions
-                Dim GroupViewModel As New System.Windows.Forms.ListViewGroup(SellActionTitleViewModelAdapter.GetViewModel(i))
-                GroupViewModelMapper.SetViewModel(i, GroupViewModel)
-                vm.Add(GroupViewModel)
+            Dim ViewModel As New List(Of ListViewGroup)
+            For Each Action In SellActions
+                Dim GroupViewModel As New System.Windows.Forms.ListViewGroup(SellActionTitleViewModelAdapter.GetViewModel(Action))
+                GroupViewModelMapper.SetViewModel(Action, GroupViewModel)
+                ViewModel.Add(GroupViewModel)
             Next
-            Return vm
+            Return ViewModel
         End Function
         Private Function GetItemViewModelCollection(Model As Collections.Generic.IDictionary(Of SellAction, IEnumerable(Of Ralvaro.Platform.Database.Sell))) As Collections.Generic.IEnumerable(Of Windows.Forms.ListViewItem)
-            Dim vm As New List(Of ListViewItem)
+            Dim ViewModel As New List(Of ListViewItem)
             ' A sell listed under several actions appears once per action, each time in that
             ' action's group.
-            For Each i In Model
-                For Each j In i.Value
-                    Dim item = GetItemViewModel(i.Key, j)
-                    vm.Add(item)
+            For Each Pair In Model
+                For Each Sell As Ralvaro.Platform.Database.Sell In Pair.Value
+                    Dim item = GetItemViewModel(Pair.Key, Sell)
+                    ViewModel.Add(item)
                 Next
             Next
-            Return vm
+            Return ViewModel
         End Function
-        Private Function GetItemViewModel(Action As SellAction, S As Ralvaro.Platform.Database.Sell) As ListViewItem
+        Private Function GetItemViewModel(Action As SellAction, Sell As Ralvaro.Platform.Database.Sell) As ListViewItem
             ' Column order is Id, first item title, invoice name, status, delivery, payment, price
             ' and creation date. The price and the short "d" date format follow the current
             ' culture.
             Return New ListViewItem(New String() {
-                                    S.Id.ToString,
-                                    S.FirstItemTitle,
-                                    S.FullInvName,
-                                    S.Status.Value,
-                                    Global.Ralvaro.Platform.SellHelper.GetDeliveryTitle(S.DeliveryType),
-                                    S.PaymentType.Value,
-                                    S.Price.ToString,
-                                    S.DateCreated.ToString("d")
+                                    Sell.Id.ToString,
+                                    Sell.FirstItemTitle,
+                                    Sell.FullInvName,
+                                    Sell.Status.Value,
+                                    Global.Ralvaro.Platform.SellHelper.GetDeliveryTitle(Sell.DeliveryType),
+                                    Sell.PaymentType.Value,
+                                    Sell.Price.ToString,
+                                    Sell.DateCreated.ToString("d")
                                   }, GroupViewModelMapper.GetViewModel(Action))
         End Function
         Public Sub Dispose() Implements IDisposable.Dispose
