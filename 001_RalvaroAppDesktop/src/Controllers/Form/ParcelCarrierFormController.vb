@@ -44,11 +44,11 @@ Friend Class ParcelCarrierFormController
     ''' replacing what is already there.
     ''' </summary>
     Private Sub PopulateTypes(Model As ICollection(Of Ralvaro.Platform.Database.ParcelType), ViewModel As ICollection(Of ViewModels.ComboBoxItemViewModel))
-        For Each MODEL_TYPE In Model
+        For Each ModelType In Model
             Dim NewViewModel As New ViewModels.ComboBoxItemViewModel With {
-                .Value = MODEL_TYPE.Title}
+                .Value = ModelType.Title}
 
-            TypeViewModelMapper.SetViewModel(MODEL_TYPE, NewViewModel)
+            TypeViewModelMapper.SetViewModel(ModelType, NewViewModel)
 
             ViewModel.Add(NewViewModel)
         Next
