@@ -334,7 +334,7 @@ Namespace Controllers.Form
         End Sub
 
         Private Sub Form_FragileChanged(ByVal Sender As ParcelForm, _
-                                        ByVal ViewModel As Boolean)
+                                        ByVal Value As Boolean)
             ' Configuration is read, one field is changed, and all of it is written back, so
             ' fragile, voluminous and size never overwrite each other. An empty string starts from
             ' a fresh configuration.
@@ -343,18 +343,18 @@ Namespace Controllers.Form
                 JsonConvert.DeserializeObject(Of CzechPostParcelConfiguration)(Model.Configuration),
                 New CzechPostParcelConfiguration
             )
-            CzechPostParcelConfiguration.Fragile = ViewModel
+            CzechPostParcelConfiguration.Fragile = Value
             Model.Configuration = JsonConvert.SerializeObject(CzechPostParcelConfiguration)
         End Sub
 
         Private Sub Form_VoluminousChanged(ByVal Sender As ParcelForm, _
-                                           ByVal ViewModel As Boolean)
+                                           ByVal Value As Boolean)
             Dim CzechPostParcelConfiguration = If(
                 Not String.IsNullOrEmpty(Model.Configuration),
                 JsonConvert.DeserializeObject(Of CzechPostParcelConfiguration)(Model.Configuration),
                 New CzechPostParcelConfiguration
             )
-            CzechPostParcelConfiguration.Voluminous = ViewModel
+            CzechPostParcelConfiguration.Voluminous = Value
             Model.Configuration = JsonConvert.SerializeObject(CzechPostParcelConfiguration)
         End Sub
 
