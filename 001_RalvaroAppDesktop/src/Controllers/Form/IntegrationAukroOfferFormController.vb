@@ -99,8 +99,7 @@ Namespace Controllers.Form
 
                 AddHandler .PropertyPanel.AutomaticListingChanged, AddressOf Form_PropertyPanel_AutomaticListingChanged
                 AddHandler .PropertyPanel.IterativeListingChanged, AddressOf Form_PropertyPanel_IterativeListingChanged
-                ' This event carries the iteration type, not a quantity.
-                AddHandler .PropertyPanel.IterationTypeChanged, AddressOf Form_PropertyPanel_IterativeQuantityChanged
+                AddHandler .PropertyPanel.IterationTypeChanged, AddressOf Form_PropertyPanel_IterationTypeChanged
                 AddHandler .PropertyPanel.QuantityChanged, AddressOf Form_PropertyPanel_QuantityChanged
                 AddHandler .PropertyPanel.StockQuantityChanged, AddressOf Form_PropertyPanel_StockQuantityChanged
                 AddHandler .PropertyPanel.PriceChanged, AddressOf Form_PropertyPanel_PriceChanged
@@ -170,8 +169,8 @@ Namespace Controllers.Form
             End If
         End Sub
 
-        Private Sub Form_PropertyPanel_IterativeQuantityChanged(IterationQuantity As IntegrationAukroOfferIterationType)
-            Model.IterationType = IterationQuantity
+        Private Sub Form_PropertyPanel_IterationTypeChanged(IterationType As IntegrationAukroOfferIterationType)
+            Model.IterationType = IterationType
         End Sub
 
         ''' <summary>
