@@ -390,8 +390,8 @@ Namespace Controllers.Form
         ''' exists only when a Setting exists, and is enabled only while the offer follows it.
         ''' </summary>
         Private Function GetSingleSelectionParameterViewModel(CategoryParameter As IntegrationAukroCategoryParameter) As IParameterViewModel
-            For Each Option_ As IntegrationAukroParameterOption In CategoryParameter.Parameter.OptionCollection
-                ParameterOptionViewModelMapper.SetViewModel(Option_, New ComboBoxItemViewModel With {.Value = Option_.Name})
+            For Each ParameterOption As IntegrationAukroParameterOption In CategoryParameter.Parameter.OptionCollection
+                ParameterOptionViewModelMapper.SetViewModel(ParameterOption, New ComboBoxItemViewModel With {.Value = ParameterOption.Name})
             Next
 
             Dim Selected As IntegrationAukroParameterOption = AukroOfferHelper.GetSelectedParameterOption(Model, CategoryParameter, Configuration, DB)
@@ -460,8 +460,8 @@ Namespace Controllers.Form
         End Sub
 
         Private Function GetMultiSelectionParameterViewModel(CategoryParameter As IntegrationAukroCategoryParameter) As IParameterViewModel
-            For Each Option_ As IntegrationAukroParameterOption In CategoryParameter.Parameter.OptionCollection
-                ParameterOptionViewModelMapper.SetViewModel(Option_, New ComboBoxItemViewModel With {.Value = Option_.Name})
+            For Each ParameterOption As IntegrationAukroParameterOption In CategoryParameter.Parameter.OptionCollection
+                ParameterOptionViewModelMapper.SetViewModel(ParameterOption, New ComboBoxItemViewModel With {.Value = ParameterOption.Name})
             Next
 
             Dim OfferParameter As IntegrationAukroOfferParameter = Model.ParameterCollection.SingleOrDefault(Function(x) x.CategoryParameter Is CategoryParameter)
@@ -506,8 +506,8 @@ Namespace Controllers.Form
                             RemovalOptionCollection.Remove(OfferOption)
                         End If
                     Next
-                    For Each RemovalOffer As IntegrationAukroOfferParameterOption In RemovalOptionCollection
-                        DB.IntegrationAukroOfferParameterOption.Remove(RemovalOffer)
+                    For Each RemovalOption As IntegrationAukroOfferParameterOption In RemovalOptionCollection
+                        DB.IntegrationAukroOfferParameterOption.Remove(RemovalOption)
                     Next
                 ElseIf OfferParameter IsNot Nothing Then
                     DB.IntegrationAukroOfferParameter.Remove(OfferParameter)
