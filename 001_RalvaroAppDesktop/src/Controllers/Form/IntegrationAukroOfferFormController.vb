@@ -590,36 +590,35 @@ Namespace Controllers.Form
         End Sub
 
         ''' <summary>
-        ''' Inside this method the local Model is the category parameter and the offer is Me.Model.
         ''' If the offer has its own selection, it is removed so the parameter falls back to the
         ''' helper's selection. Otherwise the combo's current item is stored as the offer's own
         ''' selection. The combo is then refreshed from the new state.
         ''' </summary>
         Private Sub Form_ParameterOverrideClicked(Sender As IntegrationAukroOfferForm, ViewModel As IParameterViewModel)
-            Dim Model As IntegrationAukroCategoryParameter = ParameterViewModelMapper.GetModel(ViewModel)
-            If HasCustomSelection(Model) Then
-                Dim OfferParameter As IntegrationAukroOfferParameter = Me.Model.ParameterCollection.SingleOrDefault(Function(x) x.CategoryParameter Is Model)
+            Dim CategoryParameter As IntegrationAukroCategoryParameter = ParameterViewModelMapper.GetModel(ViewModel)
+            If HasCustomSelection(CategoryParameter) Then
+                Dim OfferParameter As IntegrationAukroOfferParameter = Model.ParameterCollection.SingleOrDefault(Function(x) x.CategoryParameter Is CategoryParameter)
                 If OfferParameter IsNot Nothing Then
                     DB.IntegrationAukroOfferParameter.Remove(OfferParameter)
                 End If
             Else
-                SetSingleSelectionParameterViewModel(ViewModel, Model)
+                SetSingleSelectionParameterViewModel(ViewModel, CategoryParameter)
             End If
 
-            Dim Selected = AukroOfferHelper.GetSelectedParameterOption(Me.Model, Model, Configuration, DB)
+            Dim Selected = AukroOfferHelper.GetSelectedParameterOption(Model, CategoryParameter, Configuration, DB)
 
             With DirectCast(ViewModel, OverridableComboBoxParameterViewModel).ComboBox
-                .Enabled = HasCustomSelection(Model) OrElse Model.Parameter.Setting Is Nothing
+                .Enabled = HasCustomSelection(CategoryParameter) OrElse CategoryParameter.Parameter.Setting Is Nothing
                 .SelectedItem = If(Selected Is Nothing, Nothing, ParameterOptionViewModelMapper.GetViewModel(Selected))
-                .OverrideButton.Enabled = Not HasCustomSelection(Model)
+                .OverrideButton.Enabled = Not HasCustomSelection(CategoryParameter)
             End With
 
             Sender.SetViewModel(ViewModel)
         End Sub
 
         Private Sub Form_ParameterValueChanged(Sender As IntegrationAukroOfferForm, ViewModel As IParameterViewModel)
-            Dim Model As IntegrationAukroCategoryParameter = ParameterViewModelMapper.GetModel(ViewModel)
-            ParameterViewModelSetterMapping(Model.Parameter.Type).Invoke(ViewModel, Model)
+            Dim CategoryParameter As IntegrationAukroCategoryParameter = ParameterViewModelMapper.GetModel(ViewModel)
+            ParameterViewModelSetterMapping(CategoryParameter.Parameter.Type).Invoke(ViewModel, CategoryParameter)
         End Sub
 
         ''' <summary>
