@@ -218,15 +218,15 @@ Namespace Components
 
             ' Změna hodnoty view modelu při změně hodnot v komponentě.
             If TypeOf ParameterViewModel Is TextBoxParameterViewModel(Of Decimal?) Then
-                Dim NullableDecimalValue As Decimal
+                Dim DecimalValue As Decimal
 
                 ' Empty or unparsable text sets the value to Nothing while the box keeps showing
                 ' the text. Under a culture with a comma separator "12,5" gives 12.5, and "abc"
                 ' gives Nothing.
                 If Not String.IsNullOrEmpty(CType(sender, TextBox).Text) _
-                    AndAlso Decimal.TryParse(CType(sender, TextBox).Text, NullableDecimalValue) Then
+                    AndAlso Decimal.TryParse(CType(sender, TextBox).Text, DecimalValue) Then
 
-                    CType(ParameterViewModel, TextBoxParameterViewModel(Of Decimal?)).Value = NullableDecimalValue
+                    CType(ParameterViewModel, TextBoxParameterViewModel(Of Decimal?)).Value = DecimalValue
 
                 Else
 
