@@ -196,16 +196,14 @@ Friend Class BuyFormController
                 Else
                     Dim BuyItems As BindingList(Of Ralvaro.Platform.Database.BuyItem) = New BindingList(Of Ralvaro.Platform.Database.BuyItem)
 
-                    For Each R As DataRow In DT.Rows
-                        Dim S As DataRow = R
-
+                    For Each Row As DataRow In DT.Rows
                         Dim BuyItem As Ralvaro.Platform.Database.BuyItem = DB.BuyItem.Create
 
-                        If DT.Columns.Contains("code") Then BuyItem.Code = S.Item("code").ToString
-                        If DT.Columns.Contains("title") Then BuyItem.Title = S.Item("title").ToString
+                        If DT.Columns.Contains("code") Then BuyItem.Code = Row.Item("code").ToString
+                        If DT.Columns.Contains("title") Then BuyItem.Title = Row.Item("title").ToString
 
-                        If DT.Columns.Contains("quantity") Then Integer.TryParse(S.Item("quantity").ToString, BuyItem.QuantityWithoutUnit)
-                        If DT.Columns.Contains("price") Then Decimal.TryParse(S.Item("price").ToString, BuyItem.Price)
+                        If DT.Columns.Contains("quantity") Then Integer.TryParse(Row.Item("quantity").ToString, BuyItem.QuantityWithoutUnit)
+                        If DT.Columns.Contains("price") Then Decimal.TryParse(Row.Item("price").ToString, BuyItem.Price)
 
                         If BuyItem.Title <> "" Or BuyItem.Code <> "" Then
 
