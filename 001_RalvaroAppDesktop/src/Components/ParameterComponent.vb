@@ -78,7 +78,7 @@ Namespace Components
 
                 ' Přidání labelu.
                 Dim Label As Label = New Label()
-                Label.Anchor = (CType(AnchorStyles.Top Or AnchorStyles.Right, AnchorStyles))
+                Label.Anchor = AnchorStyles.Top Or AnchorStyles.Right
                 Label.AutoSize = True
                 Label.Margin = New Padding(3, 6, 3, 6)
                 Label.Text = Parameter.Name
@@ -256,7 +256,7 @@ Namespace Components
         Private Sub ComboBoxParameterControl_OverrideClicked(Sender As OverridableComboBoxComponent)
             ' The mapped parameter view model is passed on, so subscribers never need the control
             ' itself.
-            RaiseEvent OverrideClicked(Me, ParameterControlMapping(CType(Sender, Control)))
+            RaiseEvent OverrideClicked(Me, ParameterControlMapping(Sender))
         End Sub
 
         ''' <summary>
@@ -265,7 +265,7 @@ Namespace Components
         ''' <param name="Sender">Instance <see cref="OverridableComboBoxComponent"/>, která vyvolala událost.</param>
         ''' <param name="ViewModel">Vybraná položka v <see cref="OverridableComboBoxComponent"/>.</param>
         Private Sub ComboBoxParameterControl_ValueChanged(Sender As OverridableComboBoxComponent, ViewModel As ComboBoxItemViewModel)
-            Dim ParameterViewModel As IParameterViewModel = ParameterControlMapping(CType(Sender, Control))
+            Dim ParameterViewModel As IParameterViewModel = ParameterControlMapping(Sender)
             ' The selection is stored before the event is raised, so handlers see the new item.
             CType(ParameterViewModel, OverridableComboBoxParameterViewModel).ComboBox.SelectedItem = ViewModel
 

@@ -54,7 +54,7 @@ Namespace Controllers.Form
             AddHandler Form.ComposeRequest, AddressOf Form_ComposeRequest
             AddHandler Form.PrintRequest, AddressOf Form_PrintRequest
             AddHandler Form.SourceRequest, AddressOf Form_SourceRequest
-            AddHandler DirectCast(Form, IParcelForm).CzechPostSizeChanged, AddressOf Form_SizeChanged
+            AddHandler Form.CzechPostSizeChanged, AddressOf Form_SizeChanged
             Return Form
         End Function
 
