@@ -1274,13 +1274,11 @@ Namespace Controllers
 #Region "EventArgs Construction"
 
         Private Function ConstructLoadedEventArgs() As LoadedEventArgs
-            Dim e As New LoadedEventArgs With {
+            Return New LoadedEventArgs With {
                     .Title = SelectedView.Name,
                     .ToolBar = If(EntityViewController IsNot Nothing, EntityViewController.GetToolBar(), Nothing),
                     .Pagination = ConstructPaginationViewModel()
                 }
-
-            Return e
         End Function
 
         Private Function ConstructReloadedEventArgs() As ReloadedEventArgs

@@ -48,8 +48,7 @@ Namespace Controllers.Form
             ' action's group.
             For Each Pair In Model
                 For Each Sell As Ralvaro.Platform.Database.Sell In Pair.Value
-                    Dim item = GetItemViewModel(Pair.Key, Sell)
-                    ViewModel.Add(item)
+                    ViewModel.Add(GetItemViewModel(Pair.Key, Sell))
                 Next
             Next
             Return ViewModel

@@ -56,8 +56,7 @@ Friend Class SellActionFormController
         ' The object initializer sets GroupCollection before ItemCollection. Groups must be mapped
         ' first, because each item looks up its group through GroupViewModelMapper. Distinct gives
         ' one group per SellAction, even when several view rows share the same action.
-        Dim ViewModel As ViewModels.SellActionCollectionViewModel = New ViewModels.SellActionCollectionViewModel With {.GroupCollection = GetGroupViewModelCollection(Actions.Select(Function(x) x.SellAction).Distinct), .ItemCollection = GetItemViewModelCollection(Actions)}
-        Return ViewModel
+        Return New ViewModels.SellActionCollectionViewModel With {.GroupCollection = GetGroupViewModelCollection(Actions.Select(Function(x) x.SellAction).Distinct), .ItemCollection = GetItemViewModelCollection(Actions)}
     End Function
 
     Private Function GetGroupViewModelCollection(SellActions As IEnumerable(Of Ralvaro.Platform.Database.SellAction)) As IEnumerable(Of ListViewGroup)

@@ -33,9 +33,7 @@ Friend Class DiscountItemFormController
     Protected Overrides Function GetViewModel(Model As Ralvaro.Platform.Database.SellItem) As ViewModels.Sell.DiscountItemViewModel
         ' SubTotal adds the discount back onto the sale price. With a sale price of 900 and an
         ' item price of -100, SubTotal is 1000 and Discount is 100.
-        Dim ViewModel As ViewModels.Sell.DiscountItemViewModel = New ViewModels.Sell.DiscountItemViewModel With {.SubTotal = Model.Sell.Price - Model.Price, .Discount = -Model.Price}
-
-        Return ViewModel
+        Return New ViewModels.Sell.DiscountItemViewModel With {.SubTotal = Model.Sell.Price - Model.Price, .Discount = -Model.Price}
     End Function
 
     Private Sub Form_DiscountValueChangeRequest(Value As Decimal)
