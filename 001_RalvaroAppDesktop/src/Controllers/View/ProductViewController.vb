@@ -175,8 +175,7 @@ Friend Class ProductViewController
                     Dim ClonedEntity = ProductFactory.Create(Entity, DB)
                     DB.Product.Add(ClonedEntity)
 
-                    Dim DialogResult = Controller.ShowDialog(ClonedEntity)
-                    If DialogResult = Windows.Forms.DialogResult.OK Then
+                    If Controller.ShowDialog(ClonedEntity) = Windows.Forms.DialogResult.OK Then
                         DB.SaveChanges()
 
                         ' Refreshes before selecting so the grid already contains the new row when
@@ -409,9 +408,7 @@ Friend Class ProductViewController
                 Dim NewDistributions = CreateBuys(Entities, DB)
 
                 'Show and handle
-                Dim DialogResult As DialogResult = CollectionController.Show(Entities, NewDistributions)
-
-                If DialogResult = Windows.Forms.DialogResult.OK Then
+                If CollectionController.Show(Entities, NewDistributions) = Windows.Forms.DialogResult.OK Then
                     DB.SaveChanges()
 
                     RaiseEvent RefreshRequest(Me)
@@ -464,9 +461,7 @@ Friend Class ProductViewController
                 Dim Buys = Entities.SelectMany(Function(x) x.BuyItemCollection).Select(Function(x) x.Buy).Where(Function(x) x IsNot Nothing).Distinct.ToList
 
                 'Show and handle
-                Dim DialogResult As DialogResult = CollectionController.Show(Entities, Buys)
-
-                If DialogResult = Windows.Forms.DialogResult.OK Then
+                If CollectionController.Show(Entities, Buys) = Windows.Forms.DialogResult.OK Then
                     DB.SaveChanges()
 
                     RaiseEvent RefreshRequest(Me)
@@ -492,9 +487,7 @@ Friend Class ProductViewController
                 Dim NewDistributions = CreateSells(Entities, DB)
 
                 'Show and handle
-                Dim DialogResult As DialogResult = CollectionController.Show(Entities, NewDistributions)
-
-                If DialogResult = Windows.Forms.DialogResult.OK Then
+                If CollectionController.Show(Entities, NewDistributions) = Windows.Forms.DialogResult.OK Then
                     DB.SaveChanges()
 
                     RaiseEvent RefreshRequest(Me)
@@ -544,9 +537,7 @@ Friend Class ProductViewController
                 Dim Sells = Entities.SelectMany(Function(x) x.SellItemCollection).Select(Function(x) x.Sell).Where(Function(x) x IsNot Nothing).Distinct.ToList
 
                 'Show and handle
-                Dim DialogResult As DialogResult = CollectionController.Show(Entities, Sells)
-
-                If DialogResult = Windows.Forms.DialogResult.OK Then
+                If CollectionController.Show(Entities, Sells) = Windows.Forms.DialogResult.OK Then
                     DB.SaveChanges()
 
                     RaiseEvent RefreshRequest(Me)
