@@ -88,9 +88,9 @@ Namespace Controllers
         ''' copies.
         ''' </summary>
         Private ReadOnly IntegrationAukroItemStatusViewModelCollection As New Dictionary(Of Byte, ComboBoxItemViewModel) From {
-            {CByte(0), New ComboBoxItemViewModel With {.Value = "Naplánováno"}},
-            {CByte(1), New ComboBoxItemViewModel With {.Value = "Probíhá"}},
-            {CByte(2), New ComboBoxItemViewModel With {.Value = "Skončeno"}}
+            {CByte(Ralvaro.Platform.Database.IntegrationAukroItem.StatusType.PLANNED), New ComboBoxItemViewModel With {.Value = "Naplánováno"}},
+            {CByte(Ralvaro.Platform.Database.IntegrationAukroItem.StatusType.RUNNING), New ComboBoxItemViewModel With {.Value = "Probíhá"}},
+            {CByte(Ralvaro.Platform.Database.IntegrationAukroItem.StatusType.ENDED), New ComboBoxItemViewModel With {.Value = "Skončeno"}}
         }
 
         Private ReadOnly IntegrationAukroItemCategoryViewModelMapper As New ViewModelMapper(Of IntegrationAukroCategoryDefinition, TreeNodeViewModel)
