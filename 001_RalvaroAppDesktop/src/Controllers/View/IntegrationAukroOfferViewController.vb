@@ -177,8 +177,8 @@ Namespace Controllers.View
             ElseIf PrimaryKeyList.Count > 1 Then ' Editace více položek
                 Using Database As New RalvaroContext
                     Using ModifyFormController = New ModifyFormController(Database)
-                        Dim InstructionSet As IntegrationAukroOfferModificationInstruction = ModifyFormController.ShowDialog()
-                        If InstructionSet IsNot Nothing Then
+                        Dim Instruction As IntegrationAukroOfferModificationInstruction = ModifyFormController.ShowDialog()
+                        If Instruction IsNot Nothing Then
 
                             TaskRunner.Execute(
                             Sub(Progress As TaskKit.IProgressCounter)
@@ -192,20 +192,20 @@ Namespace Controllers.View
                                     Dim Source As IntegrationAukroOffer = Database.IntegrationAukroOffer.Find(PrimaryKey)
                                     If Source IsNot Nothing Then
 
-                                        ' A field left as Nothing in the instruction set leaves
+                                        ' A field left as Nothing in the instruction leaves
                                         ' that value unchanged.
-                                        If InstructionSet.Account IsNot Nothing Then
-                                            Source.Account = InstructionSet.Account
+                                        If Instruction.Account IsNot Nothing Then
+                                            Source.Account = Instruction.Account
                                         End If
 
-                                        If InstructionSet.Category IsNot Nothing Then
-                                            Source.Category = InstructionSet.Category
+                                        If Instruction.Category IsNot Nothing Then
+                                            Source.Category = Instruction.Category
                                             ' A category chosen explicitly replaces any dynamic
                                             ' category.
                                             Source.HasDynamicCategory = False
                                         End If
 
-                                        If InstructionSet.Price IsNot Nothing Then
+                                        If Instruction.Price IsNot Nothing Then
                                             ' With no buy-now price of its own, the offer falls
                                             ' back to the product price. If both are Nothing, the
                                             ' nullable arithmetic below also gives Nothing.
@@ -214,17 +214,17 @@ Namespace Controllers.View
                                                 PriceCurrent = Source.Product?.GetPrice()
                                             End If
 
-                                            Select Case InstructionSet.Price.Method
+                                            Select Case Instruction.Price.Method
                                                 Case PriceChangeMethod.AbsoluteValue
-                                                    Source.PriceBuyNow = InstructionSet.Price.Value
+                                                    Source.PriceBuyNow = Instruction.Price.Value
 
                                                 ' Adds the value, e.g. 200 + (-20) = 180.
                                                 Case PriceChangeMethod.AbsoluteChange
-                                                    Source.PriceBuyNow = PriceCurrent + InstructionSet.Price.Value
+                                                    Source.PriceBuyNow = PriceCurrent + Instruction.Price.Value
 
                                                 ' Multiplies by the value, e.g. 200 * 1.1 = 220.
                                                 Case PriceChangeMethod.RelativeChange
-                                                    Source.PriceBuyNow = PriceCurrent * InstructionSet.Price.Value
+                                                    Source.PriceBuyNow = PriceCurrent * Instruction.Price.Value
 
                                                 Case Else
                                                     ' Throwing here stops the loop, but offers saved
