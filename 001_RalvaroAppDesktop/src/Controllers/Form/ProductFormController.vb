@@ -81,14 +81,14 @@ Namespace Controllers.Form
             Return ViewModel
         End Function
         Private Function GetTitleViewModel() As ViewModels.LanguageViewModel
-            Dim vm = New ViewModels.LanguageViewModel With {
+            Dim TitleViewModel = New ViewModels.LanguageViewModel With {
                     .DefaultLanguage = Global.Ralvaro.Model.LanguageType.Czech,
                     .Values = DB.Language.Where(Function(x) x.Visible).ToList.ToDictionary(Function(x) x.Id, Function(x) Model.GetTitle(x.Id))
                     }
             ' The Czech title must always have an entry because it is the default language. If
             ' Czech is not a visible language, an empty title is added for it.
-            If Not vm.Values.ContainsKey(Global.Ralvaro.Model.LanguageType.Czech) Then vm.Values.Add(Global.Ralvaro.Model.LanguageType.Czech, String.Empty)
-            Return vm
+            If Not TitleViewModel.Values.ContainsKey(Global.Ralvaro.Model.LanguageType.Czech) Then TitleViewModel.Values.Add(Global.Ralvaro.Model.LanguageType.Czech, String.Empty)
+            Return TitleViewModel
         End Function
         Private Sub Form_BuyRequest(ByVal sender As Forms.ProductForm, ByVal e As EventArgs)
             BuyCollectionFormController.ShowDialog(Model)
@@ -226,9 +226,9 @@ Namespace Controllers.Form
             End Using
         End Sub
         Private Function GetIntegrationAukroOfferRowViewModel(ByVal Offer As IntegrationAukroOffer) As OfferRowViewModel
-            Dim vm As New OfferRowViewModel
-            MapIntegrationAukroOfferRowViewModel(Offer, vm)
-            Return vm
+            Dim OfferViewModel As New OfferRowViewModel
+            MapIntegrationAukroOfferRowViewModel(Offer, OfferViewModel)
+            Return OfferViewModel
         End Function
         Private Sub MapIntegrationAukroOfferRowViewModel(Source As IntegrationAukroOffer, Destination As OfferRowViewModel)
             Destination.CategoryString = Source.CategoryString
