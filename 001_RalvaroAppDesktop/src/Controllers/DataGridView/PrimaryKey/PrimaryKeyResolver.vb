@@ -30,7 +30,7 @@ Namespace Controllers.DataGridView.PrimaryKey
         Public Function GetPrimaryKeyList() As IEnumerable(Of Object()) Implements IPrimaryKeyResolver.GetPrimaryKeyList
             Dim list As New List(Of Object())         ' Must be empty - Returns nothing in case of non-database entities
 
-            For Each row As DataGridViewRow In Grid.SelectedRows.Cast(Of Object).Select(Function(x) DirectCast(x, DataGridViewRow)).OrderBy(Function(x) x.Index).Select(Function(x) x)
+            For Each row As DataGridViewRow In Grid.SelectedRows.Cast(Of DataGridViewRow).OrderBy(Function(x) x.Index)
                 If row.DataBoundItem Is Nothing Then Continue For
 
                 list.Add(GetPrimaryKey(row.DataBoundItem.Row))
