@@ -594,11 +594,11 @@ Partial Friend Class SellForm
             If DialogResult = System.Windows.Forms.DialogResult.OK Then
 
                 ' SaveChanges must come before Reload. Otherwise the form's copy would reload the
-                ' old row and HasCustomerDiffrence would compare stale values.
+                ' old row and HasCustomerDifference would compare stale values.
                 RalvaroContext.SaveChanges()
                 Me.Database.Entry(Customer).Reload()
 
-                If Me.HasCustomerDiffrence AndAlso
+                If Me.HasCustomerDifference AndAlso
                     MessageBox.Show("Udaje zákazníka jsou odlišné od kontaktních údajů v objednávce. Přejete si změny propsat do objednávky?",
                                     "Změna zákazníka",
                                     MessageBoxButtons.YesNo,
@@ -622,7 +622,7 @@ Partial Friend Class SellForm
     ''' </summary>
     ''' <returns>Informaci o tom, zda jsou Kontaktní údaje a adresa v objednávce různé nežli která je napojená na adresář zákazníků.</returns>
     ''' <remarks></remarks>
-    Private Function HasCustomerDiffrence() As Boolean
+    Private Function HasCustomerDifference() As Boolean
 
         Dim Customer As Ralvaro.Platform.Database.Customer = CType(Me.DataSource, Ralvaro.Platform.Database.Sell).Customer
         Dim Sell As Ralvaro.Platform.Database.Sell = CType(Me.DataSource, Ralvaro.Platform.Database.Sell)

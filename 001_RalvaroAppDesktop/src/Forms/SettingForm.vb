@@ -94,7 +94,7 @@ Class SettingForm
         DB.Configuration.LazyLoadingEnabled = True
     End Sub
 
-#Region "Keybord"
+#Region "Keyboard"
 
     Private Sub Me_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode

@@ -242,7 +242,7 @@ Class ImageHelper
         Dim Codecs As ImageCodecInfo() = ImageCodecInfo.GetImageEncoders()
 
         ' Zformátujeme seznam kodeků do podoby vstupní pro dialog.
-        Dim CodecDecriptions As String = String.Join("|", (From codec As ImageCodecInfo In Codecs
+        Dim CodecDescriptions As String = String.Join("|", (From codec As ImageCodecInfo In Codecs
             Select String.Format("Soubory {0} ({1})|{1}",
             codec.FormatDescription,
             codec.FilenameExtension)
@@ -250,7 +250,7 @@ Class ImageHelper
 
         ' The filter alternates description|pattern. The first entry joins every encoder's
         ' extensions with ";", and the last entry matches any file.
-        Return String.Format("Všechny soubory obrázků ({1})|{1}|{0}|Všechny soubory|*", CodecDecriptions,
+        Return String.Format("Všechny soubory obrázků ({1})|{1}|{0}|Všechny soubory|*", CodecDescriptions,
             String.Join(";", (From codec As ImageCodecInfo In Codecs
             Select codec.FilenameExtension).ToArray))
     End Function 'GetImageFilter
@@ -277,7 +277,7 @@ Class ImageHelper
         ' Centres the picture in the 96x96 square. For 96x48 the padding is 0 horizontally and
         ' (96-48)/2 = 24 vertically. The rest stays white from Clear.
         Dim WidthPadding As Integer = (MaximalSize - Width) / 2
-        Dim HightPadding As Integer = (MaximalSize - Height) / 2
+        Dim HeightPadding As Integer = (MaximalSize - Height) / 2
 
         Dim Bitmap As New Bitmap(MaximalSize, MaximalSize, PixelFormat.Format24bppRgb)
 
@@ -286,7 +286,7 @@ Class ImageHelper
         Graphic.Clear(Color.White)
         Graphic.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
         Graphic.DrawImage(Image,
-            New Rectangle(WidthPadding, HightPadding, Width, Height),
+            New Rectangle(WidthPadding, HeightPadding, Width, Height),
             New Rectangle(0, 0, Image.Width, Image.Height),
             GraphicsUnit.Pixel
         )

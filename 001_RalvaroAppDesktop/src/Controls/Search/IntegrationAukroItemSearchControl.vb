@@ -28,7 +28,7 @@ Friend Class IntegrationAukroItemSearchControl
             .SelectedStatus = Me.StatusComboBox.SelectedItem
             .Id = Me.TryParseLong(Me.IdTextBox.Text)
             .Title = Me.TitleTextBox.Text
-            Me.SaveNodeCollectionVewModel(Me.CategoryTreeView.Nodes)
+            Me.SaveNodeCollectionViewModel(Me.CategoryTreeView.Nodes)
         End With
         Return Me.ViewModel
     End Function
@@ -84,14 +84,14 @@ Friend Class IntegrationAukroItemSearchControl
     ''' Uloží kolekci uzlů videm do modelu zobrazení.
     ''' </summary>
     ''' <param name="NodeCollection">Kolekce uzlů</param>
-    Private Sub SaveNodeCollectionVewModel(NodeCollection As TreeNodeCollection)
+    Private Sub SaveNodeCollectionViewModel(NodeCollection As TreeNodeCollection)
         For Each Node As TreeNode In NodeCollection
             ' Every node must carry in Tag the TreeNodeViewModel that LoadNodeCollectionViewModel
             ' put there, because the state is written back into those same objects.
-            Dim Categopry As TreeNodeViewModel = Node.Tag
-            Categopry.Checked = Node.Checked
-            Categopry.Expanded = Node.IsExpanded
-            Me.SaveNodeCollectionVewModel(Node.Nodes)
+            Dim Category As TreeNodeViewModel = Node.Tag
+            Category.Checked = Node.Checked
+            Category.Expanded = Node.IsExpanded
+            Me.SaveNodeCollectionViewModel(Node.Nodes)
         Next
     End Sub
     ''' <summary>

@@ -19,7 +19,7 @@ Friend Class IntegrationAukroOfferSearchControl
             .Title = TitleTextBox.Text
 
             'Save category tree view
-            SaveNodeCollectionVewModel(CategoryTreeView.Nodes)
+            SaveNodeCollectionViewModel(CategoryTreeView.Nodes)
         End With
 
         Return ViewModel
@@ -64,7 +64,7 @@ Friend Class IntegrationAukroOfferSearchControl
         'Expand node
         If Category.Expanded Then node.Expand()
     End Sub
-    Private Sub SaveNodeCollectionVewModel(ByVal NodeCollection As TreeNodeCollection)
+    Private Sub SaveNodeCollectionViewModel(ByVal NodeCollection As TreeNodeCollection)
         For Each node As TreeNode In NodeCollection
             ' The cast relies on every node's Tag having been set by LoadNodeCollectionViewModel.
             ' A node added any other way has no view model here, and the next line fails.
@@ -73,7 +73,7 @@ Friend Class IntegrationAukroOfferSearchControl
             category.Expanded = node.IsExpanded
 
             'Save children
-            SaveNodeCollectionVewModel(node.Nodes)
+            SaveNodeCollectionViewModel(node.Nodes)
         Next
     End Sub
 

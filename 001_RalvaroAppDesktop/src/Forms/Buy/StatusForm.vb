@@ -54,13 +54,13 @@ Friend Class StatusForm
   End Sub
 
   Private Sub ChooseColorButton_Click(sender As Object, e As EventArgs) Handles ChooseColorButton.Click
-    Using objColorDiaolog As New ColorDialog With {
+    Using dlg As New ColorDialog With {
       .AllowFullOpen = False,
       .SolidColorOnly = True}
-    If objColorDiaolog.ShowDialog = Windows.Forms.DialogResult.OK Then
+    If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
       ' The view model changes at once; Cancel does not reset this colour.
-      Me.ViewModel.Color = objColorDiaolog.Color
-      Me.ColorPanel.BackColor = objColorDiaolog.Color
+      Me.ViewModel.Color = dlg.Color
+      Me.ColorPanel.BackColor = dlg.Color
     End If
     End Using
   End Sub

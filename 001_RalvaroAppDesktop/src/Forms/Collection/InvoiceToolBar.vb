@@ -25,12 +25,12 @@ Partial Class InvoiceToolBar
         Me.InitializeComponent()
 
         'Druhy dokladů
-        Dim AvaiableInvoiceGroups As Integer = (From x In DB.InvoicePrefix Select x.Type).Distinct().Count()
+        Dim AvailableInvoiceGroups As Integer = (From x In DB.InvoicePrefix Select x.Type).Distinct().Count()
         ' Zero or one distinct prefix type shows the plain button, so the plain button also
         ' appears when no prefixes exist. With exactly one type, AddRequest is raised and the
         ' listener must pick the document type itself.
-        Me.AddButton.Visible = AvaiableInvoiceGroups <= 1
-        Me.AddDropDownButton.Visible = (AvaiableInvoiceGroups > 1)
+        Me.AddButton.Visible = AvailableInvoiceGroups <= 1
+        Me.AddDropDownButton.Visible = (AvailableInvoiceGroups > 1)
 
         ' Each menu item is shown only if at least one prefix of its Type value exists.
         Me.AddInvoiceButton.Visible = ((From x In DB.InvoicePrefix Where x.Type = Model.InvoiceType.Invoice).Any)

@@ -8,11 +8,11 @@ Public Class DateConverter
     Public Function Convert(value As Object, targetType As Type, parameter As Object, culture As CultureInfo) As Object Implements IValueConverter.Convert
 
         ' A future date gives a negative span, so it also shows "Nyní".
-        Dim SpanDifferencs As TimeSpan = DateTime.Now - CDate(value)
-        If SpanDifferencs.TotalMinutes < 1 Then
+        Dim SpanDifference As TimeSpan = DateTime.Now - CDate(value)
+        If SpanDifference.TotalMinutes < 1 Then
             Return "Nyní"
         End If
-        Return $"Před {ConvertTimeWord(SpanDifferencs)}"
+        Return $"Před {ConvertTimeWord(SpanDifference)}"
 
     End Function
 

@@ -37,7 +37,7 @@ Public Class CustomerBulkForm
 
         ' Přidejte libovolnou inicializaci po volání InitializeComponent().
         ItemBGV.ViewProvider = New RalvaroViewProvider
-        AllControlsInitilize(Me)
+        AllControlsInitialize(Me)
     End Sub
 
 
@@ -193,14 +193,14 @@ Public Class CustomerBulkForm
     ''' This recurses so that a mouse press on any control hides the state popup. Only controls
     ''' present at construction get the handler, so the rows added by LoadState do not.
     ''' </summary>
-    Private Sub AllControlsInitilize(ByVal sender As Control)
+    Private Sub AllControlsInitialize(ByVal sender As Control)
         For Each obj As Control In sender.Controls
 
             AddHandler obj.MouseDown, AddressOf AllControls_Click
 
             If obj.Controls.Count > 0 Then
 
-                AllControlsInitilize(obj)
+                AllControlsInitialize(obj)
             End If
         Next
     End Sub

@@ -109,20 +109,20 @@ Public Class CustomerForm
         ' For a product with AllowUnit, ProductInQuantity and ProductOutQuantity hold only the
         ' pieces without a serial number ("Bez SN"). For example, 3 received with 2 linked serials
         ' gives ProductInQuantity 1, and the question below is asked.
-        Dim ProductWhithoutUnit As Boolean = False
+        Dim ProductWithoutUnit As Boolean = False
 
         With DirectCast(DataSource, Model.ServisCustomerBase)
             If .IncomingProduct IsNot Nothing AndAlso DirectCast(.IncomingProduct, Ralvaro.Platform.Database.Product).AllowUnit Then
-                ProductWhithoutUnit = .ProductInQuantity > 0
+                ProductWithoutUnit = .ProductInQuantity > 0
             End If
             If .OutgoingProduct IsNot Nothing AndAlso DirectCast(.OutgoingProduct, Ralvaro.Platform.Database.Product).AllowUnit Then
-                ProductWhithoutUnit = ProductWhithoutUnit OrElse .ProductOutQuantity > 0
+                ProductWithoutUnit = ProductWithoutUnit OrElse .ProductOutQuantity > 0
             End If
         End With
 
         ' Saves straight away when nothing is unlinked; otherwise it saves only on Yes. Setting
         ' DialogResult closes the modal form.
-        If Not ProductWhithoutUnit OrElse _
+        If Not ProductWithoutUnit OrElse _
            MessageBox.Show("V reklamaci byly nalezeny položky bez vazby na seriové číslo. Přejete si reklamaci přesto uložit?", "Položky bez vazby na seriové číslo", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = DialogResult.Yes Then
             DialogResult = Windows.Forms.DialogResult.OK
         End If

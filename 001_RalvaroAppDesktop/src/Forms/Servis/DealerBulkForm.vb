@@ -37,7 +37,7 @@ Public Class DealerBulkForm
         InitializeComponent()
         ' Assigned after InitializeComponent, which sets ViewProvider to Nothing.
         ItemBGV.ViewProvider = New RalvaroViewProvider
-        AllControlsInitilize(Me)
+        AllControlsInitialize(Me)
     End Sub
 #End Region
 
@@ -171,10 +171,10 @@ Public Class DealerBulkForm
     ''' Recursively hooks MouseDown on every nested control so that any click hides the status
     ''' panel. Labels that LoadState adds later are not hooked.
     ''' </summary>
-    Private Sub AllControlsInitilize(sender As Control)
+    Private Sub AllControlsInitialize(sender As Control)
         For Each Control As Control In sender.Controls
             AddHandler Control.MouseDown, AddressOf AllControls_Click
-            If Control.Controls.Count > 0 Then AllControlsInitilize(Control)
+            If Control.Controls.Count > 0 Then AllControlsInitialize(Control)
         Next
     End Sub
 

@@ -28,7 +28,7 @@ Namespace Forms.Servis
 
 #End Region ' Barcode/Parcel request to MainForm
 
-#Region " Variabless "
+#Region " Variables "
 
     Private StatusBS As New BindingSource
 
@@ -38,7 +38,7 @@ Namespace Forms.Servis
 
     Private AddressViewModelAdapter As New AddressViewModelAdapter
 
-#End Region ' Variabless
+#End Region ' Variables
 
 #Region " Loading and closing form "
 
