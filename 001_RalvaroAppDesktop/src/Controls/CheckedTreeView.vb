@@ -5,8 +5,8 @@ Friend Class CheckedTreeView
 
     Public Function HasAllChildChecked(ByVal Node As TreeNode) As Boolean
 
-        For Each oNd As TreeNode In Node.Nodes
-            If oNd.Checked = False Then
+        For Each ChildNode As TreeNode In Node.Nodes
+            If ChildNode.Checked = False Then
                 Return False
             End If
         Next
@@ -34,10 +34,10 @@ Friend Class CheckedTreeView
     End Sub
 
     Private Sub CheckAllChildNodes(ByVal Node As TreeNode, ByVal Checked As Boolean)
-        For Each oNd As TreeNode In Node.Nodes
-            oNd.Checked = Checked
-            If oNd.Nodes.Count > 0 Then
-               CheckAllChildNodes(oNd, Checked)
+        For Each ChildNode As TreeNode In Node.Nodes
+            ChildNode.Checked = Checked
+            If ChildNode.Nodes.Count > 0 Then
+               CheckAllChildNodes(ChildNode, Checked)
             End If
         Next
     End Sub

@@ -100,13 +100,13 @@ Friend Class NotificationForm
 
         Select Case notification.Type
             Case "Sell.Action"
-                Dim actn As Ralvaro.Platform.Notification.SellAction = Me.GetSellActionNotification(notification)
-                If actn IsNot Nothing Then
+                Dim notify As Ralvaro.Platform.Notification.SellAction = Me.GetSellActionNotification(notification)
+                If notify IsNot Nothing Then
                     Dim controller As New Ralvaro.App.Desktop.Controllers.Form.CompletedSellActionFormController(Me.DB)
                     ' Maps each action to its sells. Every log must name a different action, since
                     ' ToDictionary throws on a repeated key. The sells are looked up lazily, so DB
                     ' must stay usable while the dialog is open.
-                    Dim logs As Dictionary(Of Ralvaro.Platform.Database.SellAction, IEnumerable(Of Ralvaro.Platform.Database.Sell)) = actn.LogId.Select(Function(x) CType(Me.DB, Ralvaro.Model.Context).Log.Find(x)).Where(Function(x) x IsNot Nothing).Select(Function(x) x.Content).Where(Function(x) Me.DB.SellAction.Find(Integer.Parse(x.Substring(0, x.IndexOf(":")))) IsNot Nothing).ToDictionary(Function(x) Me.DB.SellAction.Find(Integer.Parse(x.Substring(0, x.IndexOf(":")))), Function(x) x.Substring(x.IndexOf(":") + 1).Split(",").ToList.Select(Function(y) Me.DB.Sell.Find(Integer.Parse(y))).AsEnumerable)
+                    Dim logs As Dictionary(Of Ralvaro.Platform.Database.SellAction, IEnumerable(Of Ralvaro.Platform.Database.Sell)) = notify.LogId.Select(Function(x) CType(Me.DB, Ralvaro.Model.Context).Log.Find(x)).Where(Function(x) x IsNot Nothing).Select(Function(x) x.Content).Where(Function(x) Me.DB.SellAction.Find(Integer.Parse(x.Substring(0, x.IndexOf(":")))) IsNot Nothing).ToDictionary(Function(x) Me.DB.SellAction.Find(Integer.Parse(x.Substring(0, x.IndexOf(":")))), Function(x) x.Substring(x.IndexOf(":") + 1).Split(",").ToList.Select(Function(y) Me.DB.Sell.Find(Integer.Parse(y))).AsEnumerable)
                     controller.ShowDialog(logs)
                 End If
         End Select

@@ -96,10 +96,10 @@ Class ItemFormWithConfiguration
     End Sub
 
     Private Sub QuantityTextBox_Validated(sender As Object, e As EventArgs) Handles QuantityTextBox.Validated
-        Dim tmp As Short
+        Dim Value As Short
         ' Text that does not parse as a Short, or falls outside its range, raises nothing.
-        If Short.TryParse(Me.QuantityWithoutConfigurationTextBox.Text, tmp) Then
-            RaiseEvent QuantityChanged(Me, tmp)
+        If Short.TryParse(Me.QuantityWithoutConfigurationTextBox.Text, Value) Then
+            RaiseEvent QuantityChanged(Me, Value)
         End If
     End Sub
 

@@ -97,19 +97,19 @@ Public Class ItemPairForm
     End Sub
 
     ''' <summary>
-    ''' Row r is filled from the r-th BuyItem in the list, so grid rows must stay in the same order
-    ''' as the bound list.
+    ''' Each row is filled from the BuyItem at the same index in the list, so grid rows must stay in
+    ''' the same order as the bound list.
     ''' </summary>
     Private Sub RefreshGrid()
-        Dim r As Integer = 0
+        Dim RowIndex As Integer = 0
         ' The cast works because the constructor binds a BindingList(Of BuyItem).
-        For Each it As Ralvaro.Platform.Database.BuyItem In CType(Me.Grid.DataSource, IList(Of BuyItem))
-            If (it.Product IsNot Nothing) Then
-                Me.Grid.Rows(r).Cells("StockTitle").Value = it.Product.GetTitle()
+        For Each Item As Ralvaro.Platform.Database.BuyItem In CType(Me.Grid.DataSource, IList(Of BuyItem))
+            If (Item.Product IsNot Nothing) Then
+                Me.Grid.Rows(RowIndex).Cells("StockTitle").Value = Item.Product.GetTitle()
             Else
-                Me.Grid.Rows(r).Cells("StockTitle").Value = Nothing
+                Me.Grid.Rows(RowIndex).Cells("StockTitle").Value = Nothing
             End If
-            r += 1
+            RowIndex += 1
         Next
     End Sub
 End Class

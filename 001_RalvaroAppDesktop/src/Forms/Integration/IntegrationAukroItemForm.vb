@@ -192,11 +192,11 @@ Namespace Forms.Integration
         End Sub
 
         Private Sub SelectImages(ByVal FileNames As List(Of String))
-            For Each li As ListViewItem In Me.ImageListView.Items
+            For Each Item As ListViewItem In Me.ImageListView.Items
                 ' Names must match an item's Text exactly, including case. Items that are not in
                 ' the list are deselected.
-                Dim Checked As Boolean = FileNames.Contains(li.Text)
-                li.Selected = Checked
+                Dim Checked As Boolean = FileNames.Contains(Item.Text)
+                Item.Selected = Checked
             Next
         End Sub
 

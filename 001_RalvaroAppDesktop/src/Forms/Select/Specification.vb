@@ -241,12 +241,12 @@ Namespace Forms.Select
         Public Overrides Function GetResult() As IList
             ' The list is built in memory with no database query. Its insertion order is the order
             ' shown.
-            Dim x As New List(Of Tuple(Of Tasks.Export.Parcel.CzechPost.EntryType, String))
-            x.Add(New Tuple(Of Tasks.Export.Parcel.CzechPost.EntryType, String)(Tasks.Export.Parcel.CzechPost.EntryType.RegisteredLetter, "Doporučená zásilka"))
-            x.Add(New Tuple(Of Tasks.Export.Parcel.CzechPost.EntryType, String)(Tasks.Export.Parcel.CzechPost.EntryType.Standard, "Do Ruky/Na Poštu"))
-            x.Add(New Tuple(Of Tasks.Export.Parcel.CzechPost.EntryType, String)(Tasks.Export.Parcel.CzechPost.EntryType.Above30kg, "Nad 30 kg"))
-            x.Add(New Tuple(Of Tasks.Export.Parcel.CzechPost.EntryType, String)(Tasks.Export.Parcel.CzechPost.EntryType.Above50kg, "Nad 50 kg"))
-            Return x
+            Dim Result As New List(Of Tuple(Of Tasks.Export.Parcel.CzechPost.EntryType, String))
+            Result.Add(New Tuple(Of Tasks.Export.Parcel.CzechPost.EntryType, String)(Tasks.Export.Parcel.CzechPost.EntryType.RegisteredLetter, "Doporučená zásilka"))
+            Result.Add(New Tuple(Of Tasks.Export.Parcel.CzechPost.EntryType, String)(Tasks.Export.Parcel.CzechPost.EntryType.Standard, "Do Ruky/Na Poštu"))
+            Result.Add(New Tuple(Of Tasks.Export.Parcel.CzechPost.EntryType, String)(Tasks.Export.Parcel.CzechPost.EntryType.Above30kg, "Nad 30 kg"))
+            Result.Add(New Tuple(Of Tasks.Export.Parcel.CzechPost.EntryType, String)(Tasks.Export.Parcel.CzechPost.EntryType.Above50kg, "Nad 50 kg"))
+            Return Result
         End Function
     End Class
 

@@ -282,8 +282,8 @@ Namespace Forms.Servis
 
         ' Clearing first means repeated fills never duplicate incoming serial entries.
         .ProductSerialUsageIn.Clear()
-        For Each srl In .ProductSerialUsageOut
-          .ProductSerialUsageIn.Add(srl.Copy())
+        For Each usage In .ProductSerialUsageOut
+          .ProductSerialUsageIn.Add(usage.Copy())
         Next
       End With
 

@@ -90,31 +90,31 @@ Partial Friend Class OwnerPanel
     ''' </summary>
     Public Function GetImageFilter() As String
 
-        Dim sb1 As New System.Text.StringBuilder
+        Dim Extensions As New System.Text.StringBuilder
         Dim Delimiter = ""
 
-        Dim dic As New Dictionary(Of String, String)
+        Dim Filters As New Dictionary(Of String, String)
 
         For Each ImageCodecInfo In System.Drawing.Imaging.ImageCodecInfo.GetImageEncoders
-            sb1.Append(Delimiter)
-            sb1.Append(ImageCodecInfo.FilenameExtension)
+            Extensions.Append(Delimiter)
+            Extensions.Append(ImageCodecInfo.FilenameExtension)
             Delimiter = ";"
-            dic.Add(String.Format("{0} Files: ({1})", ImageCodecInfo.FormatDescription, ImageCodecInfo.FilenameExtension), ImageCodecInfo.FilenameExtension)
+            Filters.Add(String.Format("{0} Files: ({1})", ImageCodecInfo.FormatDescription, ImageCodecInfo.FilenameExtension), ImageCodecInfo.FilenameExtension)
         Next
 
-        Dim sb2 As New System.Text.StringBuilder
+        Dim Filter As New System.Text.StringBuilder
 
-        If sb1.Length > 0 Then
-            sb2.AppendFormat("{0}|{1}", "All Images", sb1.ToString)
+        If Extensions.Length > 0 Then
+            Filter.AppendFormat("{0}|{1}", "All Images", Extensions.ToString)
         End If
 
-        dic.Add("All Files", "*.*")
+        Filters.Add("All Files", "*.*")
 
-        For Each keyvaluepair In dic
-            sb2.AppendFormat("|{0}|{1}", keyvaluepair.Key, keyvaluepair.Value)
+        For Each keyvaluepair In Filters
+            Filter.AppendFormat("|{0}|{1}", keyvaluepair.Key, keyvaluepair.Value)
         Next
 
-        Return sb2.ToString
+        Return Filter.ToString
 
     End Function
 

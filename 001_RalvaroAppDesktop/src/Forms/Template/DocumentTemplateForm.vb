@@ -23,10 +23,10 @@ Public Class DocumentTemplateForm
             .DataSource = (From V In Me.Database.View Where V.AllowPrint = True Order By V.Name).ToList
         End With
 
-        Const BE As DataSourceUpdateMode = DataSourceUpdateMode.OnValidation
-        Me.cbScope.DataBindings.Add(New Binding("SelectedValue", Me.BindingSource, "Scope", False, BE))
+        Const UpdateMode As DataSourceUpdateMode = DataSourceUpdateMode.OnValidation
+        Me.cbScope.DataBindings.Add(New Binding("SelectedValue", Me.BindingSource, "Scope", False, UpdateMode))
         ' Version holds the list position, not the year: picking "2018" stores 2.
-        Me.VersionComboBox.DataBindings.Add(New Binding("SelectedIndex", BindingSource, "Version", False, BE))
+        Me.VersionComboBox.DataBindings.Add(New Binding("SelectedIndex", BindingSource, "Version", False, UpdateMode))
 
         ' Lze nastavit z časového rozsahu vytvořit sestu. Pouze pro produkty.
         Me.DateRangeCheckBox.Visible = DirectCast(Me.DataSource, Global.Ralvaro.Platform.Database.DocumentTemplate).Scope = "product"

@@ -37,45 +37,45 @@ Friend Class ShipmentForm
         Me.DialogResult = DialogResult.Cancel
     End Sub
 
-    Private cbm As ComboBox
-    Private columnCell As DataGridViewCell
+    Private EditingComboBox As ComboBox
+    Private EditingCell As DataGridViewCell
 
     Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit
         ' The grid reuses its editing combo; without removal, handlers would pile up, one per
         ' edit.
-        If cbm IsNot Nothing Then RemoveHandler cbm.SelectedIndexChanged, AddressOf Me.cbm_SelectedIndexChanged
+        If EditingComboBox IsNot Nothing Then RemoveHandler EditingComboBox.SelectedIndexChanged, AddressOf Me.EditingComboBox_SelectedIndexChanged
     End Sub
 
     Private Sub DataGridView1_EditingControlShowing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles DataGridView1.EditingControlShowing
         If TypeOf e.Control Is ComboBox Then
-            cbm = DirectCast(e.Control, ComboBox)
-            If cbm IsNot Nothing Then AddHandler cbm.SelectedIndexChanged, AddressOf Me.cbm_SelectedIndexChanged
+            EditingComboBox = DirectCast(e.Control, ComboBox)
+            If EditingComboBox IsNot Nothing Then AddHandler EditingComboBox.SelectedIndexChanged, AddressOf Me.EditingComboBox_SelectedIndexChanged
             ' Saved since the current cell may move before the deferred EndEdit runs.
-            columnCell = DataGridView1.CurrentCell
+            EditingCell = DataGridView1.CurrentCell
         End If
     End Sub
 
-    Private Sub cbm_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub EditingComboBox_SelectedIndexChanged(sender As Object, e As EventArgs)
         ' Deferred so the commit runs after the combo finishes its selection change.
         Me.BeginInvoke(CType(AddressOf EndEdit, MethodInvoker))
     End Sub
 
     Private Sub EndEdit()
-        If cbm IsNot Nothing Then
+        If EditingComboBox IsNot Nothing Then
             ' Index 3 is OrderDelivery, which has no ValueMember, so the item itself is stored;
             ' user column reordering does not change ColumnIndex.
-            If columnCell.ColumnIndex = 3 Then
-                Dim obj = cbm.SelectedItem
-                DataGridView1(columnCell.ColumnIndex, columnCell.RowIndex).Value = obj
+            If EditingCell.ColumnIndex = 3 Then
+                Dim obj = EditingComboBox.SelectedItem
+                DataGridView1(EditingCell.ColumnIndex, EditingCell.RowIndex).Value = obj
 
                 DataGridView1.EndEdit()
 
             Else
                 ' Status and payment items must be KeyValuePair(Of Integer, String); the cell gets
                 ' the Key.
-                Dim obj = DirectCast(cbm.SelectedItem, KeyValuePair(Of Integer, String))
+                Dim obj = DirectCast(EditingComboBox.SelectedItem, KeyValuePair(Of Integer, String))
 
-                DataGridView1(columnCell.ColumnIndex, columnCell.RowIndex).Value = obj.Key
+                DataGridView1(EditingCell.ColumnIndex, EditingCell.RowIndex).Value = obj.Key
 
                 DataGridView1.EndEdit()
 

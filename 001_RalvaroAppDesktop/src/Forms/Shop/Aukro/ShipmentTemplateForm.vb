@@ -69,11 +69,11 @@ Namespace Forms.Shop.Aukro
 
         Private Sub tsbAdd_Click(sender As System.Object, e As System.EventArgs) Handles tsbAdd.Click
             Dim ItemsToAdd As New List(Of Object)
-            For Each api As IntegrationAukroShipment In Database.IntegrationAukroShipment
+            For Each Shipment As IntegrationAukroShipment In Database.IntegrationAukroShipment
                 ' Shipments already in the template are left out, compared by reference rather
                 ' than by key.
-                If Not CType(DataSource, IntegrationAukroShipmentTemplate).ShipmentCollection.Any(Function(PS) PS.Shipment Is api) Then
-                    ItemsToAdd.Add(api)
+                If Not CType(DataSource, IntegrationAukroShipmentTemplate).ShipmentCollection.Any(Function(PS) PS.Shipment Is Shipment) Then
+                    ItemsToAdd.Add(Shipment)
                 End If
             Next
             AukroHelper.AddShipment("shop_aukro_shipment_template", "shop_aukro_shipment_template_shipment", DataSource, ItemsToAdd, ShipmentBGV, Database)
