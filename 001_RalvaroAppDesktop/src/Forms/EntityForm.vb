@@ -37,11 +37,11 @@ Friend Class EntityForm
 
         ' Controls(0) is toolMain, the only strip the designer adds; clearing and re-adding keeps
         ' it first, followed by the toolbar built for this grid.
-        Dim SearchPanel = ToolStripContainer1.TopToolStripPanel.Controls(0)
+        Dim MainToolStrip = ToolStripContainer1.TopToolStripPanel.Controls(0)
         Dim toolbar = Specification.GetToolbar(Grid)
 
         ToolStripContainer1.TopToolStripPanel.Controls.Clear()
-        ToolStripContainer1.TopToolStripPanel.Controls.AddRange(New Control() {SearchPanel, toolbar})
+        ToolStripContainer1.TopToolStripPanel.Controls.AddRange(New Control() {MainToolStrip, toolbar})
 
         Grid.AutoGenerateColumns = False
         Grid.DataSource = Specification.GetDatasource

@@ -35,7 +35,7 @@ Partial Friend Class SellForm
     ''' <summary>
     ''' The same ToolTip instance also carries the customer score text on CustomerScorePanel.
     ''' </summary>
-    Private BankAccountToolTip As New ToolTip  'tip pro ukazani cip zakaznika
+    Private ToolTip As New ToolTip  'tip pro ukazani cip zakaznika
     Private AssemblyController As Controllers.Form.Sell.ItemWithConfigurationFormController
     Private PrintController As PrintingController
     Private ReadOnly AddressViewModelAdapter As New Adapters.AddressViewModelAdapter
@@ -68,7 +68,7 @@ Partial Friend Class SellForm
         Me.ItemBGV.ViewProvider = New RalvaroViewProvider
 
         'Tooltip pro bankovni ucet
-        Me.BankAccountToolTip.SetToolTip(Me.cmdBankChoose, "Vybrání bankovního účtu ze seznamu uložených účtů. Alt+Ú")
+        Me.ToolTip.SetToolTip(Me.cmdBankChoose, "Vybrání bankovního účtu ze seznamu uložených účtů. Alt+Ú")
 
         AddHandler Me.ItemContextMenuStrip.Items.Add("Přenést do nové objednávky...").Click, AddressOf ItemContextMenuStrip_MoveToSell_Click
         AddHandler Me.ItemContextMenuStrip.Items.Add("Kopírovat číslo nabídky na Aukro.cz").Click, AddressOf ItemContextMenuStrip_CopyIntegrationAukroItemId_Click
@@ -240,7 +240,7 @@ Partial Friend Class SellForm
             Me.CustomerScorePanel.BackgroundImage = Nothing
             ' With no customer, both the icon and the tooltip are cleared, so no score from an
             ' earlier customer stays visible.
-            Me.BankAccountToolTip.SetToolTip(CustomerScorePanel, "")
+            Me.ToolTip.SetToolTip(CustomerScorePanel, "")
 
         Else
 
@@ -248,7 +248,7 @@ Partial Friend Class SellForm
             Me.CustomerScorePanel.BackgroundImage = ScoreViewModelAdapter.GetViewModel(Score)
             ' The indexer throws KeyNotFoundException for a score that is missing from
             ' CustomerScoreTextMapping, which holds only Positive, Neutral and Negative.
-            Me.BankAccountToolTip.SetToolTip(CustomerScorePanel, String.Format("Zákazník má {0} hodnocení.", CustomerScoreTextMapping(Score)))
+            Me.ToolTip.SetToolTip(CustomerScorePanel, String.Format("Zákazník má {0} hodnocení.", CustomerScoreTextMapping(Score)))
 
         End If
 
@@ -865,8 +865,8 @@ Partial Friend Class SellForm
 
         ' Pending edits are committed first so the invoice dialog sees the current order values.
         ProcessTabKey(False)
-        Dim PaymentController As New Controllers.Form.Collection.Interim.Sell.InvoiceCollectionFormController(Me.Database)
-        PaymentController.ShowDialog(Me.DataSource)
+        Dim InvoiceController As New Controllers.Form.Collection.Interim.Sell.InvoiceCollectionFormController(Me.Database)
+        InvoiceController.ShowDialog(Me.DataSource)
         lblPaid.DataBindings("Text").ReadValue()
 
     End Sub

@@ -104,11 +104,11 @@ Class ImageHelper
         If FolderBrowserDialog.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             Dim ToDownloadImages As List(Of ProductImage) = GetSelectedProductImages(ListView, Product)
 
-            Dim ExistingFiles As List(Of String) = ToDownloadImages.Select(Function(x) x.Name).ToList
+            Dim FileNames As List(Of String) = ToDownloadImages.Select(Function(x) x.Name).ToList
 
             ' A single answer covers every selected file. The question is asked only if at least
             ' one target file already exists.
-            If IsFileExist(FolderBrowserDialog.SelectedPath, ExistingFiles) = False OrElse MessageBox.Show(ExistingFileWarning, "Varování", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
+            If IsFileExist(FolderBrowserDialog.SelectedPath, FileNames) = False OrElse MessageBox.Show(ExistingFileWarning, "Varování", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
                 For Each Image As ProductImage In ToDownloadImages
                     File.WriteAllBytes(FolderBrowserDialog.SelectedPath & "\" & Image.Name, Image.Image.Value)
                 Next Image

@@ -101,9 +101,9 @@ Namespace Helpers
                 Dim PreviousEntity = ListBox.Items(ListBox.SelectedIndex - 1).Object
                 ' Sequence values are swapped, e.g. selected 5 and previous 3 become 3 and 5; the
                 ' selection then moves up one row.
-                Dim PreviousSequence As Integer = SelectedEntity.Sequence
+                Dim SelectedSequence As Integer = SelectedEntity.Sequence
                 SelectedEntity.Sequence = PreviousEntity.Sequence
-                PreviousEntity.Sequence = PreviousSequence
+                PreviousEntity.Sequence = SelectedSequence
                 ListBox.SelectedIndex -= 1
             End If
         End Sub
@@ -112,10 +112,10 @@ Namespace Helpers
             ' below.
             If ListBox.SelectedIndex >= 0 AndAlso ListBox.SelectedIndex < ListBox.Items.Count - 1 Then
                 Dim SelectedEntity = ListBox.SelectedItem.Object
-                Dim PreviousEntity = ListBox.Items(ListBox.SelectedIndex + 1).Object
-                Dim PreviousSequence As Integer = SelectedEntity.Sequence
-                SelectedEntity.Sequence = PreviousEntity.Sequence
-                PreviousEntity.Sequence = PreviousSequence
+                Dim NextEntity = ListBox.Items(ListBox.SelectedIndex + 1).Object
+                Dim SelectedSequence As Integer = SelectedEntity.Sequence
+                SelectedEntity.Sequence = NextEntity.Sequence
+                NextEntity.Sequence = SelectedSequence
                 ListBox.SelectedIndex += 1
             End If
         End Sub

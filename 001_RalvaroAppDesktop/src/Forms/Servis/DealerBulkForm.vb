@@ -101,20 +101,20 @@ Public Class DealerBulkForm
         AddressViewModelAdapter.SaveViewModel(DirectCast(DataSource, ICustomer), AddressType.Postage, PostAddressPanel.SaveViewModel())
 
         ' kontrola, zda jsou v reklamaci položky bez vazby na seriové číslo
-        Dim hasEmptyProducts = False
+        Dim hasQuantityWithoutSerial = False
         For Each Item In DirectCast(DataSource, DealerServisBulk).DealerServisCollection
             ' The first claim whose outgoing or incoming product has AllowUnit and a quantity
             ' above zero stops the scan. A missing product or a zero quantity never flags a claim.
             If Item.OutgoingProduct IsNot Nothing AndAlso
                 DirectCast(Item.OutgoingProduct, Ralvaro.Platform.Database.Product).AllowUnit AndAlso
                 Item.ProductOutQuantity > 0 Then
-                hasEmptyProducts = True
+                hasQuantityWithoutSerial = True
                 Exit For
             Else
                 If Item.IncomingProduct IsNot Nothing AndAlso
                     DirectCast(Item.IncomingProduct, Ralvaro.Platform.Database.Product).AllowUnit AndAlso
                     Item.ProductInQuantity > 0 Then
-                    hasEmptyProducts = True
+                    hasQuantityWithoutSerial = True
                     Exit For
                 End If
             End If
@@ -122,7 +122,7 @@ Public Class DealerBulkForm
 
         ' The dialog appears only when a flagged claim exists. Answering No leaves the form open,
         ' and the claims are not overwritten.
-        If Not hasEmptyProducts OrElse
+        If Not hasQuantityWithoutSerial OrElse
             MessageBox.Show(
                 "V reklamaci byly nalezeny položky bez vazby na seriové číslo. " &
                 "Přejete si reklamaci přesto uložit?",

@@ -140,21 +140,21 @@ Namespace Forms.Servis
       AddressViewModelAdapter.SaveViewModel(DataSource, AddressViewModelAdapter.AddressType.Invoice, InvAddressPanel.SaveViewModel())
       AddressViewModelAdapter.SaveViewModel(DataSource, AddressViewModelAdapter.AddressType.Postage, PostAddressPanel.SaveViewModel())
 
-      Dim numberNoSerial As Boolean = False
+      Dim hasQuantityWithoutSerial As Boolean = False
       With CType(DataSource, ServisDealerBase)
         If .IncomingProduct IsNot Nothing AndAlso CType(.IncomingProduct, Ralvaro.Platform.Database.Product).AllowUnit Then
-          numberNoSerial = .ProductInQuantity > 0
+          hasQuantityWithoutSerial = .ProductInQuantity > 0
         End If
 
         If .OutgoingProduct IsNot Nothing AndAlso CType(.OutgoingProduct, Ralvaro.Platform.Database.Product).AllowUnit Then
-          numberNoSerial = numberNoSerial OrElse .ProductOutQuantity > 0
+          hasQuantityWithoutSerial = hasQuantityWithoutSerial OrElse .ProductOutQuantity > 0
         End If
       End With
 
       ' For a product with AllowUnit, any quantity in the "without SN" field counts as units not
       ' tied to a serial number. For example, ProductOutQuantity = 2 on such a product asks the
       ' user first. Answering No leaves DialogResult unset, so the form stays open.
-      If Not numberNoSerial OrElse
+      If Not hasQuantityWithoutSerial OrElse
          MessageBox.Show("V reklamaci byly nalezeny položky bez vazby na seriové číslo. Přejete si reklamaci přesto uložit?",
                          "Položky bez vazby na seriové číslo",
                          MessageBoxButtons.YesNo,
@@ -341,13 +341,13 @@ Namespace Forms.Servis
       With CType(DataSource, ServisDealerBase)
         ' Once a product is chosen, its title comes from the product, so the title boxes are
         ' locked.
-        Dim replaceItemInOutRequired = .OutgoingProduct IsNot Nothing
-        txtOutgoingTitle.Enabled = Not replaceItemInOutRequired
-        txtOutgoingTitleSerial.Enabled = Not replaceItemInOutRequired
+        Dim hasProduct = .OutgoingProduct IsNot Nothing
+        txtOutgoingTitle.Enabled = Not hasProduct
+        txtOutgoingTitleSerial.Enabled = Not hasProduct
 
-        replaceItemInOutRequired = .IncomingProduct IsNot Nothing
-        txtIncomingTitle.Enabled = Not replaceItemInOutRequired
-        txtIncomingTitleSerial.Enabled = Not replaceItemInOutRequired
+        hasProduct = .IncomingProduct IsNot Nothing
+        txtIncomingTitle.Enabled = Not hasProduct
+        txtIncomingTitleSerial.Enabled = Not hasProduct
       End With
 
       ' A side can be filled only while empty and removed only while set. Replacing an item means

@@ -15,8 +15,8 @@ Public Class ParcelHelper
                 Exit Sub
             End If
 
-            Dim CaseController = New ParcelController(DB)
-            CaseController.AddLocalRelated(EntityType, Entity)
+            Dim ParcelController = New ParcelController(DB)
+            ParcelController.AddLocalRelated(EntityType, Entity)
         Else
             ' Codes that are empty or Nothing are skipped. The prompt is prefilled only when
             ' exactly one code remains across all parcels.

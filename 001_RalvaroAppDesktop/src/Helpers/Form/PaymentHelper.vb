@@ -42,8 +42,8 @@ Public Class PaymentHelper
             ' The order is edited in its own context, loaded fresh by Id, so its save does not
             ' commit pending changes in DB. On cancel nothing is saved.
             Using Database As New RalvaroContext
-                Dim CaseController = New Controllers.Form.SellFormController(Database)
-                If CaseController.ShowDialog(Database.Sell.Find(Payment.Sell.Id)) = DialogResult.OK Then
+                Dim SellController = New Controllers.Form.SellFormController(Database)
+                If SellController.ShowDialog(Database.Sell.Find(Payment.Sell.Id)) = DialogResult.OK Then
                     Database.SaveChanges()
                     ' Reload brings the saved values into DB's copy and drops any unsaved edits
                     ' made to it there.

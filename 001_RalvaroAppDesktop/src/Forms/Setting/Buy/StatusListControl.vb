@@ -30,7 +30,7 @@ Namespace Forms.Setting.Buy
       End Get
     End Property
 
-    Public Sub Initialize(OrderPanel As BuyPanel, DB As Ralvaro.Platform.Database.Context)
+    Public Sub Initialize(BuyPanel As BuyPanel, DB As Ralvaro.Platform.Database.Context)
       MyBase.Initialize(New BindingListView(Of BuyStatus)(DB.BuyStatus.Local.ToBindingList), DB)
     End Sub
 
