@@ -55,7 +55,7 @@ Public Class DecimalTextBox
         PrintValue()
     End Sub
 
-    Private Sub TextBoxPrice_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.TextChanged
+    Private Sub Me_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.TextChanged
         ParseText()
     End Sub
 

@@ -65,7 +65,7 @@ Friend Class AssemblyForm
         ' the grid is reloaded.
         Me.LoadView()
     End Sub
-    Private Sub EditUnitButton_Click(sender As Object, e As EventArgs) Handles ProductBGV.CellDoubleClick, EditButton.Click
+    Private Sub EditButton_Click(sender As Object, e As EventArgs) Handles ProductBGV.CellDoubleClick, EditButton.Click
         If Me.ProductBGV.CurrentRow Is Nothing Then Return
         If TypeOf e Is DataGridViewCellEventArgs AndAlso DirectCast(e, DataGridViewCellEventArgs).RowIndex < 0 Then Return
         RaiseEvent EditRequest(Me, Me.ProductBGV.CurrentRow.DataBoundItem.Object)

@@ -150,7 +150,7 @@ Partial Friend Class BankPaymentForm
         LoadView()
     End Sub
 
-    Private Sub tsbNotPair_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsbOrderNotPair.Click
+    Private Sub tsbOrderNotPair_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsbOrderNotPair.Click
         RaiseEvent RemoveRemunerationRequest(Me, e)
         LoadView()
     End Sub

@@ -93,7 +93,7 @@ Partial Class CashPaymentForm
         DialogResult = DialogResult.Cancel
     End Sub
 
-    Private Sub txtAmount_TextChanged(sender As Object, e As EventArgs) Handles AmountTextBox.TextChanged
+    Private Sub AmountTextBox_TextChanged(sender As Object, e As EventArgs) Handles AmountTextBox.TextChanged
 
     End Sub
 
@@ -166,7 +166,7 @@ Partial Class CashPaymentForm
         LoadView()
     End Sub
 
-    Private Sub AddressChangeMenuItem_Click(sender As Object, e As EventArgs) Handles tsbChangeAddress.Click
+    Private Sub tsbChangeAddress_Click(sender As Object, e As EventArgs) Handles tsbChangeAddress.Click
         Form.SimpleCustomerHelper.ChangeAddress(Me)
     End Sub
 

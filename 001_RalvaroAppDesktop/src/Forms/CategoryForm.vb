@@ -13,7 +13,7 @@ Public Class CategoryForm
         ParamBGV.ViewProvider = vp
     End Sub
 
-    Private Sub frmItemTemplate_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Me_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The columns come from the stored view, which FormClosing saves back.
         ParamBGV.LoadView()
         Common.SetSequenceNumbers("category", "category_param", DataSource)

@@ -37,7 +37,7 @@ Friend Class ConfirmationDialogForm
 
     End Sub
 
-    Private Sub DetailButton_Click(sender As Object, e As EventArgs) Handles ProtocolButton.Click
+    Private Sub ProtocolButton_Click(sender As Object, e As EventArgs) Handles ProtocolButton.Click
 
         RaiseEvent ProtocolButtonClicked(Me, e)
 

@@ -155,7 +155,7 @@ Friend Class InvoiceForm
     ''' <summary>
     ''' Raised only when focus leaves the picker, not on every change.
     ''' </summary>
-    Private Sub CreateDatePicker_Validated(sender As Object, e As EventArgs) Handles DateCreatedPicker.Validated
+    Private Sub DateCreatedPicker_Validated(sender As Object, e As EventArgs) Handles DateCreatedPicker.Validated
 
         RaiseEvent CreateDateChanged(Me, DateCreatedPicker.Value)
 
@@ -167,7 +167,7 @@ Friend Class InvoiceForm
 
     End Sub
 
-    Private Sub DueDatePicker_Validated(sender As Object, e As EventArgs) Handles DateDuePicker.Validated
+    Private Sub DateDuePicker_Validated(sender As Object, e As EventArgs) Handles DateDuePicker.Validated
 
         RaiseEvent DueDateChanged(Me, DateDuePicker.Value)
 

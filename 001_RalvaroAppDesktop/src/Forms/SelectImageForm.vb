@@ -17,7 +17,7 @@ Public Class SelectImageForm
         ImageListView.Select()
     End Sub
 
-    Private Sub frmSelect_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub Me_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyCode
 
             ' KeyPreview routes these keys here while the list has focus.
@@ -46,14 +46,14 @@ Public Class SelectImageForm
 
     End Function
 
-    Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles tsbOK.Click
+    Private Sub tsbOK_Click(sender As Object, e As EventArgs) Handles tsbOK.Click
 
         ' Setting DialogResult closes the modal form and becomes ShowDialog's return value.
         DialogResult = DialogResult.OK
 
     End Sub
 
-    Private Sub Cancel_Button_Click(sender As Object, e As EventArgs) Handles tsbCancel.Click
+    Private Sub tsbCancel_Click(sender As Object, e As EventArgs) Handles tsbCancel.Click
 
         DialogResult = DialogResult.Cancel
 

@@ -719,7 +719,7 @@ Partial Friend Class SellForm
         UpdatePrice()
     End Sub
 
-    Private Sub tsbAddBuy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddBuyButton.Click
+    Private Sub AddBuyButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddBuyButton.Click
         Dim Buy As Ralvaro.Platform.Database.Buy = New SelectForm("buy", Me.Database, Nothing).GetSelectedEntity(Of Ralvaro.Platform.Database.Buy)
         If Buy IsNot Nothing Then
             ' The purchase is reloaded so its item collection reflects the database before it is

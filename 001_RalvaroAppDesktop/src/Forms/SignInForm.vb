@@ -10,7 +10,7 @@ Public Class SignInForm
     ''' The register event carries no field values; the caller must combine the values from the
     ''' earlier Changed events.
     ''' </summary>
-    Private Sub LoginButton_Click(sender As Object, e As EventArgs) Handles SignInButton.Click
+    Private Sub SignInButton_Click(sender As Object, e As EventArgs) Handles SignInButton.Click
         RaiseEvent SignInButtonClicked(Me)
     End Sub
 

@@ -34,17 +34,16 @@ Friend Class IntegrationAukroItemToolBar
 #End Region
 
 #Region "StopButton events"
-    Private Sub CancelButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles StopButton.Click
+    Private Sub StopButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles StopButton.Click
         RaiseEvent StopButtonClicked(e)
     End Sub
 #End Region
 
-#Region "ListingButton events"
+#Region "StartButton events"
     ''' <summary>
-    ''' The Handles clause, not the method name, binds this to StartButton; raising with no
-    ''' subscriber does nothing.
+    ''' Raising with no subscriber does nothing.
     ''' </summary>
-    Private Sub ListingButton_Clicked(ByVal sender As Object, ByVal e As EventArgs) Handles StartButton.Click
+    Private Sub StartButton_Clicked(ByVal sender As Object, ByVal e As EventArgs) Handles StartButton.Click
         RaiseEvent StartButtonClicked(e)
     End Sub
 #End Region

@@ -36,13 +36,13 @@ Friend Class IntegrationAukroOfferToolBar
 #End Region
 
 #Region "EditButton events"
-    Private Sub tsbEdit_Click(sender As Object, e As EventArgs) Handles EditButton.Click
+    Private Sub EditButton_Click(sender As Object, e As EventArgs) Handles EditButton.Click
         RaiseEvent EditButtonClicked(e)
     End Sub
 #End Region
 
 #Region "RemoveButton events"
-    Private Sub tsbRemove_Click(sender As Object, e As EventArgs) Handles RemoveButton.Click
+    Private Sub RemoveButton_Click(sender As Object, e As EventArgs) Handles RemoveButton.Click
         RaiseEvent RemoveButtonClicked(e)
     End Sub
 #End Region

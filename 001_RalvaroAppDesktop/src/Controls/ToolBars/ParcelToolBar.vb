@@ -58,7 +58,7 @@ Friend Class ParcelToolBar
 
     End Sub
 
-    Private Sub tsbPrint_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles PrintButton.Click
+    Private Sub PrintButton_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles PrintButton.Click
 
         RaiseEvent PrintButtonClicked(e)
     End Sub

@@ -73,14 +73,14 @@ Partial Class ProductToolBar
     ''' SellButton and BuyButton raise nothing themselves; only their menu items do, so merely
     ''' opening either drop-down never reaches the hosting screen.
     ''' </summary>
-    Private Sub SellAddButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SellCreateButton.Click
+    Private Sub SellCreateButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SellCreateButton.Click
         RaiseEvent SellCreateButtonClicked(e)
     End Sub
     Private Sub SellDisplayButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SellDisplayButton.Click
         RaiseEvent SellDisplayButtonClicked(e)
     End Sub
 
-    Private Sub BuyAddButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BuyCreateButton.Click
+    Private Sub BuyCreateButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BuyCreateButton.Click
         RaiseEvent BuyCreateButtonClicked(e)
     End Sub
 

@@ -144,7 +144,7 @@ Class ItemFormWithConfiguration
     ''' This is wired to LostFocus, not TextChanged, so the counts refresh only when the box loses
     ''' focus.
     ''' </summary>
-    Private Sub QuantityWithoutConfigurationTextBox_TextChanged(sender As Object, e As EventArgs) Handles QuantityWithoutConfigurationTextBox.LostFocus
+    Private Sub QuantityWithoutConfigurationTextBox_LostFocus(sender As Object, e As EventArgs) Handles QuantityWithoutConfigurationTextBox.LostFocus
         Me.QuantityTextBox_Validated(sender, e)
         Me.LoadView()
     End Sub

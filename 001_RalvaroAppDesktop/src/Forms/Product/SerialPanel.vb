@@ -55,7 +55,7 @@ Friend Class SerialPanel
         Me.SerialBGV.SaveView()
     End Sub
 
-    Private Sub tsbEditSerial_Click(sender As Object, e As EventArgs) Handles SerialBGV.DoubleClick
+    Private Sub SerialBGV_DoubleClick(sender As Object, e As EventArgs) Handles SerialBGV.DoubleClick
         BasicGridViewHelper.EditRelatedForm("product_serial", DB, Me.SerialBGV)
     End Sub
 

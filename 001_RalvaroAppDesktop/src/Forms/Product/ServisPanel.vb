@@ -41,14 +41,14 @@ Class ServisPanel
         ServisDealerDGV.SaveView()
     End Sub
 
-    Private Sub tsbServisCustomer_DoubleClick(sender As Object, e As System.EventArgs) Handles ServisCustomerDGV.DoubleClick
+    Private Sub ServisCustomerDGV_DoubleClick(sender As Object, e As System.EventArgs) Handles ServisCustomerDGV.DoubleClick
         BasicGridViewHelper.EditRelatedForm("servis_customer", DB, ServisCustomerDGV)
         ' Raised after every double-click, whatever the edit form did, so the parent reloads even
         ' when nothing changed.
         RaiseEvent ReloadDetailRequest()
     End Sub
 
-    Private Sub tsbServisDealer_DoubleClick(sender As Object, e As System.EventArgs) Handles ServisDealerDGV.DoubleClick
+    Private Sub ServisDealerDGV_DoubleClick(sender As Object, e As System.EventArgs) Handles ServisDealerDGV.DoubleClick
         BasicGridViewHelper.EditRelatedForm("servis_dealer", DB, ServisDealerDGV)
         RaiseEvent ReloadDetailRequest()
     End Sub

@@ -164,9 +164,9 @@ Class ItemFormWithConfiguration
 
 
     ''' <summary>
-    ''' Despite its name, this runs on LostFocus, not on each keystroke.
+    ''' This runs on LostFocus, not on each keystroke.
     ''' </summary>
-    Private Sub QuantityWithoutConfigurationTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles QuantityWithoutConfigurationTextBox.LostFocus
+    Private Sub QuantityWithoutConfigurationTextBox_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles QuantityWithoutConfigurationTextBox.LostFocus
         Me.LoadView()
     End Sub
 
@@ -190,7 +190,7 @@ Class ItemFormWithConfiguration
     ''' Text that is not an Int16 (outside -32768 to 32767, or not numeric) raises nothing, and the
     ''' view model keeps its old quantity.
     ''' </summary>
-    Private Sub QuantityTextBox_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles QuantityWithoutConfigurationTextBox.Validated
+    Private Sub QuantityWithoutConfigurationTextBox_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles QuantityWithoutConfigurationTextBox.Validated
         Dim Value As Int16
         If Int16.TryParse(Me.QuantityWithoutConfigurationTextBox.Text, Value) Then
             RaiseEvent QuantityChanged(Me, Value)

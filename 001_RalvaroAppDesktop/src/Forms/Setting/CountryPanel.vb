@@ -39,7 +39,7 @@ Friend Class CountryPanel
 
     End Sub
 
-    Private Sub LanguageListBox_ItemCheck(sender As Object, e As ItemCheckEventArgs) Handles CountryListBox.ItemCheck
+    Private Sub CountryListBox_ItemCheck(sender As Object, e As ItemCheckEventArgs) Handles CountryListBox.ItemCheck
 
         ' An indeterminate item keeps that state whatever is clicked.
         If e.CurrentValue = CheckState.Indeterminate Then

@@ -53,7 +53,7 @@ Partial Friend Class OwnerPanel
         End If
     End Sub
 
-    Private Sub btnSignatureLoad_Click(sender As Object, e As EventArgs) Handles btnOwnerSignatureLoad.Click
+    Private Sub btnOwnerSignatureLoad_Click(sender As Object, e As EventArgs) Handles btnOwnerSignatureLoad.Click
         Dim ofd As New OpenFileDialog
         ofd.Filter = GetImageFilter()
 

@@ -32,7 +32,7 @@ Friend Class CompletionForm
 
     End Sub
 
-    Private Sub DetailButton_Click(sender As Object, e As EventArgs) Handles OverviewButton.Click
+    Private Sub OverviewButton_Click(sender As Object, e As EventArgs) Handles OverviewButton.Click
 
         ' Raising the event leaves the dialog open.
         RaiseEvent OverviewRequest()
