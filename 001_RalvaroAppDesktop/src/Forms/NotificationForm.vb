@@ -81,7 +81,7 @@ Friend Class NotificationForm
         If notify IsNot Nothing Then
             ' Each log Content is read as "actionId:sellId,sellId,…"; "5:12,13,14" counts 3. Logs
             ' that no longer exist are skipped.
-            Dim count As Integer = notify.LogId.Select(Function(x) CType(Me.DB, Ralvaro.Model.Context).Log.Find(x)).Where(Function(x) x IsNot Nothing).Select(Function(x) x.Content).Sum(Function(x) x.Substring(2).Split(",").Count)
+            Dim count As Integer = notify.LogId.Select(Function(x) Me.DB.Log.Find(x)).Where(Function(x) x IsNot Nothing).Select(Function(x) x.Content).Sum(Function(x) x.Substring(2).Split(",").Count)
             ' Exactly one order uses the singular wording; every other count, zero included, uses
             ' the plural.
             If count = 1 Then
@@ -106,7 +106,7 @@ Friend Class NotificationForm
                     ' Maps each action to its sells. Every log must name a different action, since
                     ' ToDictionary throws on a repeated key. The sells are looked up lazily, so DB
                     ' must stay usable while the dialog is open.
-                    Dim logs As Dictionary(Of Ralvaro.Platform.Database.SellAction, IEnumerable(Of Ralvaro.Platform.Database.Sell)) = notify.LogId.Select(Function(x) CType(Me.DB, Ralvaro.Model.Context).Log.Find(x)).Where(Function(x) x IsNot Nothing).Select(Function(x) x.Content).Where(Function(x) Me.DB.SellAction.Find(Integer.Parse(x.Substring(0, x.IndexOf(":")))) IsNot Nothing).ToDictionary(Function(x) Me.DB.SellAction.Find(Integer.Parse(x.Substring(0, x.IndexOf(":")))), Function(x) x.Substring(x.IndexOf(":") + 1).Split(",").ToList.Select(Function(y) Me.DB.Sell.Find(Integer.Parse(y))).AsEnumerable)
+                    Dim logs As Dictionary(Of Ralvaro.Platform.Database.SellAction, IEnumerable(Of Ralvaro.Platform.Database.Sell)) = notify.LogId.Select(Function(x) Me.DB.Log.Find(x)).Where(Function(x) x IsNot Nothing).Select(Function(x) x.Content).Where(Function(x) Me.DB.SellAction.Find(Integer.Parse(x.Substring(0, x.IndexOf(":")))) IsNot Nothing).ToDictionary(Function(x) Me.DB.SellAction.Find(Integer.Parse(x.Substring(0, x.IndexOf(":")))), Function(x) x.Substring(x.IndexOf(":") + 1).Split(",").ToList.Select(Function(y) Me.DB.Sell.Find(Integer.Parse(y))).AsEnumerable)
                     controller.ShowDialog(logs)
                 End If
         End Select
