@@ -9,8 +9,7 @@ Public Class CategoryForm
         InitializeComponent()
         ' This must come after InitializeComponent, because the designer code sets ViewProvider to
         ' Nothing.
-        Dim vp As RalvaroViewProvider = New RalvaroViewProvider()
-        ParamBGV.ViewProvider = vp
+        ParamBGV.ViewProvider = New RalvaroViewProvider()
     End Sub
 
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles MyBase.Load

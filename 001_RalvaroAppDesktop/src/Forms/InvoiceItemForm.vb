@@ -48,10 +48,9 @@ Friend Class InvoiceItemForm
             ' Name
             .Title = TitleTextBox.Text
             ' Quantity
-            Dim Value As String = QuantityTextBox.Text
             ' The quantity is written back only when the text parses as Short.
             Dim Quantity As Short
-            If Short.TryParse(Value, Quantity) Then
+            If Short.TryParse(QuantityTextBox.Text, Quantity) Then
                 .Quantity = Quantity
             End If
         End With

@@ -347,8 +347,6 @@ Partial Friend Class SellForm
 
     Private Function HasMissingSerial() As Boolean
 
-        Dim Result As Boolean
-
         For Each SellItem As Ralvaro.Platform.Database.SellItem In DataSource.ItemCollection
 
             If SellItem.Product Is Nothing Then
@@ -364,7 +362,7 @@ Partial Friend Class SellForm
 
         Next
 
-        Return Result
+        Return False
 
     End Function
 

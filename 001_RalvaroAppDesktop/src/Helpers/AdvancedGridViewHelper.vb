@@ -84,8 +84,7 @@ Friend Class AdvancedGridViewHelper
                     ' zero shows nothing.
                     If _Failed.Count > 1 Then
                         Dim _Failed_ID As List(Of String) = _Failed.Select(Function(x) x.GetAttribute("id")).ToList()
-                        Dim _Failed_String As String = GetIDsString(_Failed_ID)
-                        MessageBox.Show($"Zasílání emailů k položkám s ID {_Failed_String} selhalo. Zkontrolujte prosím správnost zadaných emailových adres a nastavení programu.", "Chyba", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                        MessageBox.Show($"Zasílání emailů k položkám s ID {GetIDsString(_Failed_ID)} selhalo. Zkontrolujte prosím správnost zadaných emailových adres a nastavení programu.", "Chyba", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     ElseIf _Failed.Count = 1 Then
                         MessageBox.Show($"Zasílání emailu k položce s ID {_Failed.First.GetAttribute("id")} selhalo. Zkontrolujte prosím správnost zadané emailové adresy a nastavení programu.", "Chyba", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     End If
@@ -160,13 +159,11 @@ Friend Class AdvancedGridViewHelper
     End Function
 
     Private Shared Function GetSelectedID(ViewName As String, Grid As DataGridView) As Object()
-        Dim _Provider As New Controllers.DataGridView.PrimaryKeyResolverProvider(Grid)
-        Return _Provider.Provide(ViewName).GetPrimaryKey
+        Return New Controllers.DataGridView.PrimaryKeyResolverProvider(Grid).Provide(ViewName).GetPrimaryKey
     End Function
 
     Private Shared Function GetSelectedIDs(ViewName As String, Grid As DataGridView) As IList(Of Object())
-        Dim _Provider As New Controllers.DataGridView.PrimaryKeyResolverProvider(Grid)
-        Return _Provider.Provide(ViewName).GetPrimaryKeyList
+        Return New Controllers.DataGridView.PrimaryKeyResolverProvider(Grid).Provide(ViewName).GetPrimaryKeyList
     End Function
 
 #End Region

@@ -39,8 +39,7 @@ Namespace Forms.Integration
             InitializeComponent()
 
             ' Add any initialization after the InitializeComponent() call.
-            Dim Provider As New RalvaroViewProvider
-            Me.ShipmentBGV.ViewProvider = Provider
+            Me.ShipmentBGV.ViewProvider = New RalvaroViewProvider
         End Sub
         Private Sub SaveData()
             SaveCategoryFields()
@@ -195,8 +194,7 @@ Namespace Forms.Integration
             For Each Item As ListViewItem In Me.ImageListView.Items
                 ' Names must match an item's Text exactly, including case. Items that are not in
                 ' the list are deselected.
-                Dim Checked As Boolean = FileNames.Contains(Item.Text)
-                Item.Selected = Checked
+                Item.Selected = FileNames.Contains(Item.Text)
             Next
         End Sub
 

@@ -37,8 +37,7 @@ Friend Class ConfigurationPanel
         If CType(e, DataGridViewCellMouseEventArgs).RowIndex < 0 Then Return
         Dim SelectedEntity = BasicGridViewHelper.GetSelectedEntity(Of Ralvaro.Platform.Database.Product)(ConfigurationBGV)
         If Not SelectedEntity Is Nothing Then
-            Dim Result = Controller.ShowDialog(SelectedEntity)
-            If Result = DialogResult.OK Then
+            If Controller.ShowDialog(SelectedEntity) = DialogResult.OK Then
                 ConfigurationBGV.RefreshView()
                 ' Keeps the edited product selected after the refresh.
                 BasicGridViewHelper.SelectEntity(ConfigurationBGV, SelectedEntity)

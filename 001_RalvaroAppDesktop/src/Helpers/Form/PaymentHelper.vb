@@ -11,8 +11,7 @@ Public Class PaymentHelper
     Public Shared Sub ChooseOrder(ByVal Form As Ralvaro.App.Desktop.BindingForm, ByVal Payment As Payment, ByVal DB As Ralvaro.Model.Context)
         With Payment
             If .Sell Is Nothing Then
-                Dim FmSelectOrder = New SelectForm("sell", DB, Nothing)
-                Dim Selected = FmSelectOrder.GetSelectedEntity()
+                Dim Selected = New SelectForm("sell", DB, Nothing).GetSelectedEntity()
                 If Selected IsNot Nothing Then
                     Payment.Load("sell", Selected, DB)
                 End If

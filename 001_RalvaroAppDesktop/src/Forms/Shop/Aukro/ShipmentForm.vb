@@ -65,17 +65,14 @@ Friend Class ShipmentForm
             ' Index 3 is OrderDelivery, which has no ValueMember, so the item itself is stored;
             ' user column reordering does not change ColumnIndex.
             If EditingCell.ColumnIndex = 3 Then
-                Dim obj = EditingComboBox.SelectedItem
-                DataGridView1(EditingCell.ColumnIndex, EditingCell.RowIndex).Value = obj
+                DataGridView1(EditingCell.ColumnIndex, EditingCell.RowIndex).Value = EditingComboBox.SelectedItem
 
                 DataGridView1.EndEdit()
 
             Else
                 ' Status and payment items must be KeyValuePair(Of Integer, String); the cell gets
                 ' the Key.
-                Dim obj = DirectCast(EditingComboBox.SelectedItem, KeyValuePair(Of Integer, String))
-
-                DataGridView1(EditingCell.ColumnIndex, EditingCell.RowIndex).Value = obj.Key
+                DataGridView1(EditingCell.ColumnIndex, EditingCell.RowIndex).Value = DirectCast(EditingComboBox.SelectedItem, KeyValuePair(Of Integer, String)).Key
 
                 DataGridView1.EndEdit()
 

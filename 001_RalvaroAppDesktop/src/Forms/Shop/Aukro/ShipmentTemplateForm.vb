@@ -20,8 +20,7 @@ Namespace Forms.Shop.Aukro
             InitializeComponent()
 
             ' Přidejte prosím libovolnou inicializaci po zavolání metody InitializeComponent().
-            Dim Provider As New RalvaroViewProvider
-            ShipmentBGV.ViewProvider = Provider
+            ShipmentBGV.ViewProvider = New RalvaroViewProvider
         End Sub
 
         Private Sub Me_Load(sender As Object, e As System.EventArgs) Handles Me.Load
