@@ -29,8 +29,7 @@ Class InvoicePrefixSpecification
     End Sub
 
     Public Overrides Function GetResult() As IList
-        ' Only enabled series of the requested type are offered. The cast throws
-        ' InvalidCastException unless the constructor received a Model.Context.
+        ' Only enabled series of the requested type are offered.
         Return _DB.InvoicePrefix.Where(Function(x) x.Type = Type And x.Enabled).ToList
     End Function
 End Class

@@ -54,10 +54,6 @@ Namespace Forms.Select
     ''' </summary>
     Friend Class BankAccountSpecification
         Inherits Specification
-        ''' <summary>
-        ''' Derived constructors accept only Model.Context, so the DirectCast back to Model.Context
-        ''' in GetResult always succeeds for these instances.
-        ''' </summary>
         Public Sub New(DB As Model.Context)
             MyBase.New(DB)
         End Sub
