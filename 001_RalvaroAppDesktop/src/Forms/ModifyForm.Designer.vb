@@ -36,7 +36,7 @@ Partial Class ModifyForm
         Me.Label3 = New System.Windows.Forms.Label()
         Me.AccountCheckBox = New System.Windows.Forms.CheckBox()
         Me.AccountComboBox = New System.Windows.Forms.ComboBox()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.OkButton = New System.Windows.Forms.Button()
         Me.Button2 = New System.Windows.Forms.Button()
         Me.PriceTextBox = New Ralvaro.App.Desktop.Controls.DecimalTextBox()
         Me.PriceMethodPanel.SuspendLayout()
@@ -179,15 +179,15 @@ Partial Class ModifyForm
         Me.AccountComboBox.TabIndex = 1020
         Me.AccountComboBox.ValueMember = "Login"
         '
-        'Button1
+        'OkButton
         '
-        Me.Button1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Button1.Location = New System.Drawing.Point(137, 258)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(75, 23)
-        Me.Button1.TabIndex = 1021
-        Me.Button1.Text = "OK"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.OkButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.OkButton.Location = New System.Drawing.Point(137, 258)
+        Me.OkButton.Name = "OkButton"
+        Me.OkButton.Size = New System.Drawing.Size(75, 23)
+        Me.OkButton.TabIndex = 1021
+        Me.OkButton.Text = "OK"
+        Me.OkButton.UseVisualStyleBackColor = True
         '
         'Button2
         '
@@ -215,13 +215,13 @@ Partial Class ModifyForm
         '
         'ModifyForm
         '
-        Me.AcceptButton = Me.Button1
+        Me.AcceptButton = Me.OkButton
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.Button2
         Me.ClientSize = New System.Drawing.Size(304, 293)
         Me.Controls.Add(Me.Button2)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.OkButton)
         Me.Controls.Add(Me.AccountComboBox)
         Me.Controls.Add(Me.Label3)
         Me.Controls.Add(Me.AccountCheckBox)
@@ -260,7 +260,7 @@ Partial Class ModifyForm
     Friend WithEvents Label3 As Label
     Private WithEvents AccountCheckBox As CheckBox
     Friend WithEvents AccountComboBox As ComboBox
-    Friend WithEvents Button1 As Button
+    Friend WithEvents OkButton As Button
     Friend WithEvents Button2 As Button
     Private WithEvents Label2 As Label
 End Class

@@ -80,7 +80,7 @@ Public Class ModifyForm
         If AccountCheckBox.Checked Then RaiseEvent AccountChanged(Me, AccountComboBox.SelectedItem)
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub OkButton_Click(sender As Object, e As EventArgs) Handles OkButton.Click
         ' The OK button has no DialogResult of its own, so setting it here is what closes the
         ' dialog with OK.
         DialogResult = DialogResult.OK
