@@ -73,12 +73,12 @@ Namespace Forms.Setting.Order
         Public Overrides Function IsEntityUsed(Status As SellStatus) As Boolean
             ' A status that another loaded status names as its StatusAfterPay is in use. Only the
             ' context's local statuses are scanned.
-            Dim StatusAfterPay As Boolean
+            Dim IsStatusAfterPay As Boolean
             For Each Item In DB.SellStatus.Local
-                If Item.StatusAfterPay Is Status Then StatusAfterPay = True : Exit For
+                If Item.StatusAfterPay Is Status Then IsStatusAfterPay = True : Exit For
             Next
             Return ExternalPanel.OrderStatusComboBox.SelectedItem Is Status Or ShopAukroPanel.cbOrderStateNewItem.Enabled AndAlso
-                ShopAukroPanel.cbOrderStateNewItem.SelectedItem Is Status Or OrderPanel.cbOrderCompletePrePay.SelectedItem Is Status Or OrderPanel.cbOrderCompletePostpay.SelectedItem Is Status Or DB.Sell.Where(Function(O) O.IdStatus = Status.Id).Count > 0 Or StatusAfterPay
+                ShopAukroPanel.cbOrderStateNewItem.SelectedItem Is Status Or OrderPanel.cbOrderCompletePrePay.SelectedItem Is Status Or OrderPanel.cbOrderCompletePostpay.SelectedItem Is Status Or DB.Sell.Where(Function(O) O.IdStatus = Status.Id).Count > 0 Or IsStatusAfterPay
         End Function
         Private Function GetViewModel(Model As SellStatus) As StatusViewModel
             ViewModelMapper.Clear()
