@@ -29,14 +29,14 @@ Public Class CustomerStatusForm
     End Sub
 
     Private Sub cmdColorChoose_Click(sender As Object, e As EventArgs) Handles cmdColorChoose.Click
-        Using cdLabel As New ColorDialog()
-        cdLabel.AllowFullOpen = False
-        cdLabel.SolidColorOnly = True
+        Using dlg As New ColorDialog()
+        dlg.AllowFullOpen = False
+        dlg.SolidColorOnly = True
 
-        If cdLabel.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' The model is changed directly, bypassing the binding, so ReadValue refreshes the
             ' panel's colour.
-            CType(DataSource, Ralvaro.Model.ServisCustomerStatus).ColorRgb = cdLabel.Color
+            CType(DataSource, Ralvaro.Model.ServisCustomerStatus).ColorRgb = dlg.Color
             pColor.DataBindings("BackColor").ReadValue()
         End If
         End Using

@@ -28,14 +28,14 @@ Public Class DealerStatusForm
     End Sub
 
     Private Sub cmdColorChoose_Click(sender As Object, e As EventArgs) Handles cmdColorChoose.Click
-        Using cdLabel As New ColorDialog()
-        cdLabel.AllowFullOpen = False
-        cdLabel.SolidColorOnly = True
+        Using dlg As New ColorDialog()
+        dlg.AllowFullOpen = False
+        dlg.SolidColorOnly = True
 
-        If cdLabel.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' The colour is set on the object itself, not through the binding, so ReadValue is
             ' needed to repaint the swatch.
-            CType(DataSource, Ralvaro.Model.ServisDealerStatus).ColorRgb = cdLabel.Color
+            CType(DataSource, Ralvaro.Model.ServisDealerStatus).ColorRgb = dlg.Color
             pColor.DataBindings("BackColor").ReadValue()
         End If
         End Using
