@@ -41,21 +41,21 @@ Public Class TimeMeter
     End Sub
 
     Public Overrides Function ToString() As String
-        Dim StringBuilder As String = String.Empty
+        Dim Text As String = String.Empty
         For Each Entry As KeyValuePair(Of String, List(Of TimeSpan)) In Result
             'Action
-            StringBuilder = StringBuilder & Entry.Key
+            Text = Text & Entry.Key
             'Time
             For Each Duration As TimeSpan In Entry.Value
                 ' The "c" format turns 90.5 s into 00:01:30.5000000. Each action gets one line,
                 ' with its durations tab-separated.
-                StringBuilder = StringBuilder & vbTab & Duration.ToString("c")
+                Text = Text & vbTab & Duration.ToString("c")
             Next
             'Newline
-            StringBuilder = StringBuilder & vbNewLine
+            Text = Text & vbNewLine
         Next
         ' Returns an empty string when no action has been stopped.
-        Return StringBuilder
+        Return Text
     End Function
 
 End Class
