@@ -43,11 +43,11 @@ namespace TaskKit
             subCounter.ProgressChanged += (sender, e) =>
             {
                 //Handle progress changed from sub counter
-                int nwProgr = Convert.ToInt32(1.0 / total.Value * e + 100.0 * step / total.Value);
+                int newProgress = Convert.ToInt32(1.0 / total.Value * e + 100.0 * step / total.Value);
 
-                if (nwProgr != progress)
-                    ProgressChanged?.Invoke(this, nwProgr);
-                progress = nwProgr;
+                if (newProgress != progress)
+                    ProgressChanged?.Invoke(this, newProgress);
+                progress = newProgress;
 
             };
             subCounter.MessageChanged += (sender, e) =>
