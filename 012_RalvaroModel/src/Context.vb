@@ -416,7 +416,7 @@ Public Class Context
         Dim ProductQuantityCollection As IQueryable(Of Views.ProductQuantity) = GetProductQuantityCollection()
 
         ' Načíst informaci o dostupnosti produktů
-        Dim AvailibityCollection As List(Of Views.ProductQuantity) = ProductQuantityCollection.Where(Function(x) ProductIdCollection.Contains(x.Id)).ToList
+        Dim AvailabilityCollection As List(Of Views.ProductQuantity) = ProductQuantityCollection.Where(Function(x) ProductIdCollection.Contains(x.Id)).ToList
 
         ' Načíst identifikátory prodeje
         Dim IdSellCollection As IEnumerable(Of Integer) = ItemCollection.OrderByDescending(Function(x) x.Confirmed).ThenBy(Function(x) x.DateCreated).ThenBy(Function(x) x.IdSell).Select(Function(x) x.IdSell).Distinct()
@@ -429,7 +429,7 @@ Public Class Context
             ' Dohledat prodej
             If Row IsNot Nothing Then
                 ' Určit dostupnost prodeje
-                Dim Availability As ProductAvailabilityType = GetSellAvailability(SellItemCollection, AvailibityCollection)
+                Dim Availability As ProductAvailabilityType = GetSellAvailability(SellItemCollection, AvailabilityCollection)
                 Dim ViewModel As String = GetSellAvailabilityViewModel(Availability)
 
                 ' Uložit do datového řádku
@@ -438,12 +438,12 @@ Public Class Context
 
             ' Snížit dostupnosti
             For Each SellItem As Views.ProductSellItemQuantityOngoing In SellItemCollection
-                Dim Availibity As Views.ProductQuantity = AvailibityCollection.Single(Function(x) x.Id = SellItem.IdProduct)
-                Dim QuantityOnStock As Integer = Math.Min(Availibity.StockQuantity, SellItem.Quantity)
-                Dim QuantityIncoming As Integer = If(QuantityOnStock < SellItem.Quantity, Math.Min(Availibity.IncomingQuantity, SellItem.Quantity - QuantityOnStock), 0)
+                Dim ProductAvailability As Views.ProductQuantity = AvailabilityCollection.Single(Function(x) x.Id = SellItem.IdProduct)
+                Dim QuantityOnStock As Integer = Math.Min(ProductAvailability.StockQuantity, SellItem.Quantity)
+                Dim QuantityIncoming As Integer = If(QuantityOnStock < SellItem.Quantity, Math.Min(ProductAvailability.IncomingQuantity, SellItem.Quantity - QuantityOnStock), 0)
 
-                Availibity.StockQuantity -= QuantityOnStock
-                Availibity.IncomingQuantity -= QuantityIncoming
+                ProductAvailability.StockQuantity -= QuantityOnStock
+                ProductAvailability.IncomingQuantity -= QuantityIncoming
             Next
         Next
     End Sub
@@ -460,11 +460,11 @@ Public Class Context
     End Function
 
     Private Function GetSellItemAvailability(SellItem As Views.ProductSellItemQuantityOngoing, ProductQuantityCollection As IEnumerable(Of Views.ProductQuantity)) As ProductAvailabilityType
-        Dim Availibity As Views.ProductQuantity = ProductQuantityCollection.Single(Function(x) x.Id = SellItem.IdProduct)
+        Dim ProductAvailability As Views.ProductQuantity = ProductQuantityCollection.Single(Function(x) x.Id = SellItem.IdProduct)
 
-        If Availibity.StockQuantity >= SellItem.Quantity Then
+        If ProductAvailability.StockQuantity >= SellItem.Quantity Then
             Return ProductAvailabilityType.OnStock
-        ElseIf Availibity.StockQuantity + Availibity.IncomingQuantity >= SellItem.Quantity Then
+        ElseIf ProductAvailability.StockQuantity + ProductAvailability.IncomingQuantity >= SellItem.Quantity Then
             Return ProductAvailabilityType.Ordered
         Else
             Return ProductAvailabilityType.ToOrder
