@@ -26,7 +26,7 @@ Friend Class LoginStartupCheckHandler
         If HasConnectionSetting() AndAlso TryConnect() Then
             Return New StartupCheckResult(True)
         ElseIf Not HasAccountSetting() Then
-            Return ShowSingInForm()
+            Return ShowSignInForm()
         ElseIf HasAccountSetting() AndAlso TryGetConnectionSetting() AndAlso TryConnect() Then
             Return New StartupCheckResult(True)
             'není možné se připojit
@@ -38,7 +38,7 @@ Friend Class LoginStartupCheckHandler
             Return ShowLogInForm()
         End If
     End Function
-    Private Function ShowSingInForm() As StartupCheckResult
+    Private Function ShowSignInForm() As StartupCheckResult
         Using Controller As New SignInFormController()
             ' The two forms can switch to each other repeatedly; any result other than
             ' switching or Success ends with False.
@@ -57,7 +57,7 @@ Friend Class LoginStartupCheckHandler
             Select Case Controller.ShowDialog()
                 'přejde na registraci
                 Case LogInFormControllerResult.SignIn
-                    Return ShowSingInForm()
+                    Return ShowSignInForm()
                 Case LogInFormControllerResult.Success
                     Return New StartupCheckResult(True)
             End Select
