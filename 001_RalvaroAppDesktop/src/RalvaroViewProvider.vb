@@ -29,44 +29,44 @@ Friend Class RalvaroViewProvider
 
         ' Only columns with saved user input are shown, placed in their saved display order.
         For Each Column As DataGridColumnViewModel In DataGridView.ColumnCollection.Where(Function(x) x.UserInput IsNot Nothing).OrderBy(Function(x) x.UserInput.Index)
-            Dim Temp As DataGridViewColumn
+            Dim GridColumn As DataGridViewColumn
 
             If ViewName = "payment" And Column.Header = "Source" Then
-                Temp = New TextAndImageColumn()
+                GridColumn = New TextAndImageColumn()
             ElseIf Column.Type = ViewColumnType.Boolean Then
-                Temp = New DataGridViewCheckBoxColumn() With {.SortMode = DataGridViewColumnSortMode.Automatic}
+                GridColumn = New DataGridViewCheckBoxColumn() With {.SortMode = DataGridViewColumnSortMode.Automatic}
             Else
-                Temp = New DataGridViewTextBoxColumn()
+                GridColumn = New DataGridViewTextBoxColumn()
 
                 If Column.Type = ViewColumnType.Decimal Then
-                    Temp.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+                    GridColumn.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                 End If
 
                 If Column.Type = ViewColumnType.Integer Then
-                    Temp.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+                    GridColumn.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
 
                     If ViewName = "assembly_product" AndAlso Column.Header = "Quantity" Then
                         If Not IsAssemblyQuantityDecimalEnabled() Then
                             ' F0 shows the quantity as a whole number when decimal quantities
                             ' are off.
-                            Temp.DefaultCellStyle.Format = "F0"
+                            GridColumn.DefaultCellStyle.Format = "F0"
                         End If
                     End If
                 End If
 
                 If Column.Type = ViewColumnType.DateTime Then
-                    Temp.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-                    Temp.DefaultCellStyle.Format = "d.M.yyyy"
+                    GridColumn.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
+                    GridColumn.DefaultCellStyle.Format = "d.M.yyyy"
                 End If
             End If
 
             ' Name equals Header so that Save can match grid columns back to the model.
-            Temp.DataPropertyName = Column.Header
-            Temp.HeaderText = Column.Title
-            Temp.Width = If(Column.UserInput Is Nothing, 100, Column.UserInput.Width)
-            Temp.Name = Column.Header
+            GridColumn.DataPropertyName = Column.Header
+            GridColumn.HeaderText = Column.Title
+            GridColumn.Width = If(Column.UserInput Is Nothing, 100, Column.UserInput.Width)
+            GridColumn.Name = Column.Header
 
-            View.Columns.Add(Temp)
+            View.Columns.Add(GridColumn)
         Next
 
         Return View
