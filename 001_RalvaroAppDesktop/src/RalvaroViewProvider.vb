@@ -74,16 +74,16 @@ Friend Class RalvaroViewProvider
 
     Public Sub Save(ViewName As String, View As GridViewSetting) Implements IGridViewProvider.Save
         ' Load must have run for ViewName first, or the indexer throws KeyNotFoundException.
-        Dim Find As DataGridViewModel = DataGridViewCache(ViewName)
+        Dim DataGridView As DataGridViewModel = DataGridViewCache(ViewName)
 
-        If Find IsNot Nothing Then
-            Find.CurrentRow = View.CurrentRow
-            Find.FirstColumn = View.FirstColumn
-            Find.FirstRow = View.FirstRow
-            Find.SortColumn = View.SortColumn
-            Find.SortOrder = View.SortOrder
+        If DataGridView IsNot Nothing Then
+            DataGridView.CurrentRow = View.CurrentRow
+            DataGridView.FirstColumn = View.FirstColumn
+            DataGridView.FirstRow = View.FirstRow
+            DataGridView.SortColumn = View.SortColumn
+            DataGridView.SortOrder = View.SortOrder
 
-            For Each Model As DataGridColumnViewModel In Find.ColumnCollection
+            For Each Model As DataGridColumnViewModel In DataGridView.ColumnCollection
                 ' SingleOrDefault throws if two grid columns share a name.
                 Dim Column As DataGridViewColumn = View.Columns.SingleOrDefault(Function(x) x.Name = Model.Header)
 
