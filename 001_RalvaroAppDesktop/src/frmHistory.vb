@@ -10,8 +10,7 @@ Public Class frmHistory
     Public Sub New(ByVal EntityType As String, ByRef Entity As Object)
         InitializeComponent()
 
-        Dim vp As New RalvaroViewProvider
-        HistoryBGV.ViewProvider = vp
+        HistoryBGV.ViewProvider = New RalvaroViewProvider
         HistoryBGV.UseSort = False
 
         Select Case EntityType
@@ -20,9 +19,7 @@ Public Class frmHistory
                 HistoryBGV.ViewName = "order_history"
                 HistoryBGV.LoadView()
 
-                Dim s As SellBase = CType(Entity, SellBase)
-                Dim bl As New BindingListView(Of SellHistory)(CType(s.History, System.Collections.IList))
-                HistoryBGV.DataSource = bl
+                HistoryBGV.DataSource = New BindingListView(Of SellHistory)(CType(CType(Entity, SellBase).History, System.Collections.IList))
         End Select
     End Sub
 
