@@ -1271,23 +1271,23 @@ Namespace Platform.Drawing.Legacy
             GridDocument = New Printing.PrintDocument()
 
             ' Open the print dialog
-            Dim printDialog1 As New PrintDialog
-            printDialog1.Document = GridDocument
-            printDialog1.UseEXDialog = True
+            Dim PrintDialog As New PrintDialog
+            PrintDialog.Document = GridDocument
+            PrintDialog.UseEXDialog = True
 
             ' Get permission from user and then print 
             GridDocument.DefaultPageSettings.Landscape = True
             ' Landscape is set just above, before the dialog, so it is what the dialog offers.
-            If System.Windows.Forms.DialogResult.OK = printDialog1.ShowDialog() Then
-                GridDocument.PrinterSettings = printDialog1.PrinterSettings
+            If System.Windows.Forms.DialogResult.OK = PrintDialog.ShowDialog() Then
+                GridDocument.PrinterSettings = PrintDialog.PrinterSettings
                 GridDocument.DocumentName = "ralvaro_vypis"
                 GridDocument.Print()
             End If
 
         End Sub
 
-#Region "printDocument1_BeginPrint"
-        Private Shared Sub printDocument1_BeginPrint(ByVal sender As System.Object, ByVal e As Printing.PrintEventArgs) Handles GridDocument.BeginPrint
+#Region "GridDocument_BeginPrint"
+        Private Shared Sub GridDocument_BeginPrint(ByVal sender As System.Object, ByVal e As Printing.PrintEventArgs) Handles GridDocument.BeginPrint
 
             Try
 
@@ -1320,8 +1320,8 @@ Namespace Platform.Drawing.Legacy
         End Sub
 #End Region
 
-#Region "printDocument1_PrintPage"
-        Private Shared Sub printDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles GridDocument.PrintPage
+#Region "GridDocument_PrintPage"
+        Private Shared Sub GridDocument_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles GridDocument.PrintPage
             PrintGraphics.Prepare(e.Graphics)
             Try
                 ' Set the left margin and the top margin of the printout.
