@@ -847,10 +847,10 @@ Namespace Platform.Drawing.Legacy
                 ' Slots per sheet. The first sheet has PrintCountPerPage - PrintFrom free slots.
                 Dim PrintCountPerPage As Integer = ItemsX * ItemsY
                 ' The index of the last item, used as the loop bound.
-                Dim PrintPageCount As Integer = PrintItems.Count - 1
+                Dim LastItemIndex As Integer = PrintItems.Count - 1
 
                 Dim PageItemIndex As Integer = 0
-                Do While PageItemIndex <= PrintPageCount
+                Do While PageItemIndex <= LastItemIndex
 
                     ' Waits until Document_PrintPage has set Data back to Nothing before the next
                     ' batch is filled.
