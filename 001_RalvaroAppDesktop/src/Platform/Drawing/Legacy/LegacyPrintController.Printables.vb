@@ -101,15 +101,13 @@ Namespace Platform.Drawing.Legacy
             End Sub
 
             Public Sub New(ByRef Node As System.Xml.XmlNode, ByRef Parent As PrintablePosition)
-                Dim P As PrintablePosition = Parent
                 ' The origin is copied without the setters. Width and Height go through them while
                 ' MaxX and MaxY are still 0, which sets the child's limits to the parent's right
                 ' and bottom edge.
-                Me._X = P._X
-                Me._Y = P._Y
-                Me.Width = P.Width
-                Me.Height = P.Height
-                P = Nothing
+                Me._X = Parent._X
+                Me._Y = Parent._Y
+                Me.Width = Parent.Width
+                Me.Height = Parent.Height
                 If Node IsNot Nothing Then
 
                     For Each Attribute As System.Xml.XmlAttribute In Node.Attributes
