@@ -116,32 +116,32 @@ Namespace Platform.Drawing.Legacy
                                 ' position is an offset from the parent's origin, applied through
                                 ' the clamping setters. Only digit runs are read, so a minus sign
                                 ' is ignored. Anything other than exactly two numbers is skipped.
-                                Dim VMC As MatchCollection = Regex.Matches(Attribute.Value, "[0-9]+")
-                                If VMC.Count = 2 Then
-                                    Me.X += VMC(0).Value
-                                    Me.Y += VMC(1).Value
+                                Dim Numbers As MatchCollection = Regex.Matches(Attribute.Value, "[0-9]+")
+                                If Numbers.Count = 2 Then
+                                    Me.X += Numbers(0).Value
+                                    Me.Y += Numbers(1).Value
                                 End If
                                 Exit Select
                             Case "size"
                                 ' size needs exactly two numbers, and width and height one each. A
                                 ' size reaching the parent's edge or beyond is ignored by the
                                 ' setters.
-                                Dim VMC As MatchCollection = Regex.Matches(Attribute.Value, "[0-9]+")
-                                If VMC.Count = 2 Then
-                                    Me.Width = VMC(0).Value
-                                    Me.Height = VMC(1).Value
+                                Dim Numbers As MatchCollection = Regex.Matches(Attribute.Value, "[0-9]+")
+                                If Numbers.Count = 2 Then
+                                    Me.Width = Numbers(0).Value
+                                    Me.Height = Numbers(1).Value
                                 End If
                                 Exit Select
                             Case "width"
-                                Dim VMC As MatchCollection = Regex.Matches(Attribute.Value, "[0-9]+")
-                                If VMC.Count = 1 Then
-                                    Me.Width = VMC(0).Value
+                                Dim Numbers As MatchCollection = Regex.Matches(Attribute.Value, "[0-9]+")
+                                If Numbers.Count = 1 Then
+                                    Me.Width = Numbers(0).Value
                                 End If
                                 Exit Select
                             Case "height"
-                                Dim VMC As MatchCollection = Regex.Matches(Attribute.Value, "[0-9]+")
-                                If VMC.Count = 1 Then
-                                    Me.Height = VMC(0).Value
+                                Dim Numbers As MatchCollection = Regex.Matches(Attribute.Value, "[0-9]+")
+                                If Numbers.Count = 1 Then
+                                    Me.Height = Numbers(0).Value
                                 End If
                                 Exit Select
                         End Select
@@ -285,15 +285,15 @@ Namespace Platform.Drawing.Legacy
                 For Each A As System.Xml.XmlAttribute In Node.Attributes
                     Select Case A.Name.ToLower
                         Case "start"
-                            Dim VMC As MatchCollection = Regex.Matches(A.Value, "[0-9]+")
-                            If VMC.Count = 2 Then
-                                Me.StartPoint = New Point(Parent.X + VMC(0).Value, Parent.Y + VMC(1).Value)
+                            Dim Numbers As MatchCollection = Regex.Matches(A.Value, "[0-9]+")
+                            If Numbers.Count = 2 Then
+                                Me.StartPoint = New Point(Parent.X + Numbers(0).Value, Parent.Y + Numbers(1).Value)
                             End If
                             Exit Select
                         Case "end"
-                            Dim VMC As MatchCollection = Regex.Matches(A.Value, "[0-9]+")
-                            If VMC.Count = 2 Then
-                                Me.EndPoint = New Point(Parent.X + VMC(0).Value, Parent.Y + VMC(1).Value)
+                            Dim Numbers As MatchCollection = Regex.Matches(A.Value, "[0-9]+")
+                            If Numbers.Count = 2 Then
+                                Me.EndPoint = New Point(Parent.X + Numbers(0).Value, Parent.Y + Numbers(1).Value)
                             End If
                             Exit Select
                         Case "width"
@@ -1300,23 +1300,23 @@ Namespace Platform.Drawing.Legacy
 
                         Case "start"
 
-                            Dim VMC As MatchCollection = Regex.Matches(A.Value, "[0-9]+")
+                            Dim Numbers As MatchCollection = Regex.Matches(A.Value, "[0-9]+")
 
-                            If VMC.Count = 2 Then
+                            If Numbers.Count = 2 Then
 
                                 ' List line coordinates are taken as given, not offset by a
                                 ' parent.
-                                Result.StartPoint = New Point(VMC(0).Value, VMC(1).Value)
+                                Result.StartPoint = New Point(Numbers(0).Value, Numbers(1).Value)
 
                             End If
 
                         Case "end"
 
-                            Dim VMC As MatchCollection = Regex.Matches(A.Value, "[0-9]+")
+                            Dim Numbers As MatchCollection = Regex.Matches(A.Value, "[0-9]+")
 
-                            If VMC.Count = 2 Then
+                            If Numbers.Count = 2 Then
 
-                                Result.EndPoint = New Point(VMC(0).Value, VMC(1).Value)
+                                Result.EndPoint = New Point(Numbers(0).Value, Numbers(1).Value)
 
                             End If
 
@@ -1341,8 +1341,8 @@ Namespace Platform.Drawing.Legacy
                     Select Case A.Name.ToLower
                         Case "height"
 
-                            Dim VMC As MatchCollection = Regex.Matches(A.Value, "[0-9]+")
-                            If VMC.Count = 1 Then Result.Height = VMC(0).Value
+                            Dim Numbers As MatchCollection = Regex.Matches(A.Value, "[0-9]+")
+                            If Numbers.Count = 1 Then Result.Height = Numbers(0).Value
 
                     End Select
                 Next
@@ -1444,11 +1444,11 @@ Namespace Platform.Drawing.Legacy
 
                         Case "width"
 
-                            Dim VMC As MatchCollection = Regex.Matches(A.Value, "[0-9]+")
+                            Dim Numbers As MatchCollection = Regex.Matches(A.Value, "[0-9]+")
 
-                            If VMC.Count = 1 Then
+                            If Numbers.Count = 1 Then
 
-                                Result.Width = VMC(0).Value
+                                Result.Width = Numbers(0).Value
 
                             End If
 
@@ -1480,12 +1480,12 @@ Namespace Platform.Drawing.Legacy
 
                         Case "position"
 
-                            Dim VMC As MatchCollection = Regex.Matches(A.Value, "[0-9]+")
+                            Dim Numbers As MatchCollection = Regex.Matches(A.Value, "[0-9]+")
 
-                            If VMC.Count = 2 Then
+                            If Numbers.Count = 2 Then
 
-                                Result.X = VMC(0).Value
-                                Result.Y = VMC(1).Value
+                                Result.X = Numbers(0).Value
+                                Result.Y = Numbers(1).Value
 
                             End If
 
@@ -1499,11 +1499,11 @@ Namespace Platform.Drawing.Legacy
 
                         Case "width"
 
-                            Dim VMC As MatchCollection = Regex.Matches(A.Value, "[0-9]+")
+                            Dim Numbers As MatchCollection = Regex.Matches(A.Value, "[0-9]+")
 
-                            If VMC.Count = 1 Then
+                            If Numbers.Count = 1 Then
 
-                                Result.Width = VMC(0).Value
+                                Result.Width = Numbers(0).Value
 
                             End If
 
