@@ -187,16 +187,16 @@ Friend Class ImportTask
         Return Element.GetElementsByTagName(Name)(0).FirstChild.Value
     End Function
     Private Function GetFilePath() As String
-        Dim F As New OpenFileDialog
-        F.InitialDirectory = My.Settings.FileDialogPath
-        F.Filter = "XML soubor (*.xml)|*.xml|All files (*.*)|*.*"
+        Dim Dialog As New OpenFileDialog
+        Dialog.InitialDirectory = My.Settings.FileDialogPath
+        Dialog.Filter = "XML soubor (*.xml)|*.xml|All files (*.*)|*.*"
         ' Puts the process's current directory back after the dialog; the chosen folder is
         ' remembered in settings instead.
-        F.RestoreDirectory = True
+        Dialog.RestoreDirectory = True
 
-        If ShowFileDialog(F) = Windows.Forms.DialogResult.OK Then
-            My.Settings.FileDialogPath = System.IO.Path.GetDirectoryName(F.FileName)
-            Return F.FileName
+        If ShowFileDialog(Dialog) = Windows.Forms.DialogResult.OK Then
+            My.Settings.FileDialogPath = System.IO.Path.GetDirectoryName(Dialog.FileName)
+            Return Dialog.FileName
         End If
         Return Nothing
     End Function
