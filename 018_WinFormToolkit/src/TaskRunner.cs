@@ -299,16 +299,16 @@ namespace WinFormToolkit
             return task.Result;
         }
 
-        public static TResult Execute<TResult>(System.Threading.Tasks.Task<TResult> func)
+        public static TResult Execute<TResult>(System.Threading.Tasks.Task<TResult> task)
         {
-            return Execute("Vyčkejte prosím", func);
+            return Execute("Vyčkejte prosím", task);
         }
 
         /// <summary>
         /// An exception from the task is captured in Load and rethrown here, on the caller's side,
         /// after the dialog has closed.
         /// </summary>
-        public static TResult Execute<TResult>(string title, System.Threading.Tasks.Task<TResult> func)
+        public static TResult Execute<TResult>(string title, System.Threading.Tasks.Task<TResult> task)
         {
             TResult result = default(TResult);
 
@@ -320,7 +320,7 @@ namespace WinFormToolkit
                 {
                     try
                     {
-                        result = await func;
+                        result = await task;
                     }
                     catch (Exception ex)
                     {
