@@ -8,7 +8,7 @@ Friend Class RunnableFormTask
     Private Sub Task_FileDialogRequest(Sender As Task, Parameter As FileDialog)
         _Status = RunnableTaskStatus.REQUESTING
         RaiseEvent FileDialogRequest(Me, Parameter)
-        EventPerformer.WaitOne()
+        ResponseSet.WaitOne()
         _Status = RunnableTaskStatus.RUNNING
     End Sub
 

@@ -24,7 +24,7 @@ Public Class RunnableTask
     ''' Starts unsignalled. A Set made before WaitOne is kept, so answering inside the event
     ''' handler still lets the job continue.
     ''' </summary>
-    Protected EventPerformer As New Threading.AutoResetEvent(False)
+    Protected ResponseSet As New Threading.AutoResetEvent(False)
 #End Region
 
 #Region "Properties"
@@ -72,7 +72,7 @@ Public Class RunnableTask
         RaiseEvent DialogRequest(Me, Parameter)
         ' Blocks the job until SetResponse is called; raising this on the thread that must
         ' answer would hang it.
-        Me.EventPerformer.WaitOne()
+        Me.ResponseSet.WaitOne()
         Me._Status = RunnableTaskStatus.RUNNING
     End Sub
 
@@ -83,7 +83,7 @@ Public Class RunnableTask
     Private Sub Task_MessageBoxRequest(Sender As Task, Parameter As MessageBoxRequest) Handles Task.MessageBoxRequest
         Me._Status = RunnableTaskStatus.REQUESTING
         RaiseEvent MessageBoxRequest(Me, Parameter)
-        Me.EventPerformer.WaitOne()
+        Me.ResponseSet.WaitOne()
         Me._Status = RunnableTaskStatus.RUNNING
     End Sub
 
@@ -114,7 +114,7 @@ Public Class RunnableTask
         ' The answer is stored before Set, so the job finds it as soon as it wakes.
         Me.Task.SetResponse(Value)
         Me._Status = RunnableTaskStatus.RUNNING
-        Me.EventPerformer.Set()
+        Me.ResponseSet.Set()
     End Sub
 #End Region
 
