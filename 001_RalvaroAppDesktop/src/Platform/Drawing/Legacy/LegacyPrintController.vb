@@ -600,7 +600,7 @@ Namespace Platform.Drawing.Legacy
 
             End Using
 
-            Dim c As Brush = Brushes.Black
+            Dim TextBrush As Brush = Brushes.Black
             Dim Font As String = GeneralFont
             Dim Size As Integer = GeneralSize
             Dim Left As Integer = GeneralLeft
@@ -653,12 +653,12 @@ Namespace Platform.Drawing.Legacy
 
                 Dim SpaceNumber As Integer = Regex.Match(m.Value, "[0-9]+").Value
 
-                Dim oldS As String = Text
+                Dim UnspacedText As String = Text
                 Text = ""
 
-                For i As Integer = 0 To oldS.Length - 1
+                For i As Integer = 0 To UnspacedText.Length - 1
 
-                    Text &= oldS(i)
+                    Text &= UnspacedText(i)
 
                     If (i + 1) Mod SpaceNumber = 0 Then
                         Text &= " "
@@ -728,11 +728,11 @@ Namespace Platform.Drawing.Legacy
                         ' Right to left starts with the last character at LineX and steps left, so
                         ' the text ends at LineX. Prefix and suffix wrap every single character
                         ' here.
-                        e.Graphics.DrawString(Prefix & Text(Text.Length - 1 - i) & Sufix, DrawFont, c, LineX - (i * DispersionY), LineY)
+                        e.Graphics.DrawString(Prefix & Text(Text.Length - 1 - i) & Sufix, DrawFont, TextBrush, LineX - (i * DispersionY), LineY)
 
                     Else
 
-                        e.Graphics.DrawString(Prefix & Text(i) & Sufix, DrawFont, c, LineX + (i * DispersionY), LineY)
+                        e.Graphics.DrawString(Prefix & Text(i) & Sufix, DrawFont, TextBrush, LineX + (i * DispersionY), LineY)
 
                     End If
                 Next
@@ -753,11 +753,11 @@ Namespace Platform.Drawing.Legacy
                     ' Alignment is the horizontal alignment, so Far puts the text at the right edge
                     ' of the rectangle. The vertical alignment stays Near.
                     format.Alignment = StringAlignment.Far
-                    e.Graphics.DrawString(txt, DrawFont, c, Rect, format)
+                    e.Graphics.DrawString(txt, DrawFont, TextBrush, Rect, format)
 
                 Else
 
-                    e.Graphics.DrawString(txt, DrawFont, c, Rect)
+                    e.Graphics.DrawString(txt, DrawFont, TextBrush, Rect)
 
                 End If
 
