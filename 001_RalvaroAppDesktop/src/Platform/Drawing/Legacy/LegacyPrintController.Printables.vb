@@ -909,7 +909,7 @@ Namespace Platform.Drawing.Legacy
                 ' Without an image nothing is drawn.
                 If Source IsNot Nothing Then
 
-                    Dim OriginRatio As Double = Me.Width / CDbl(Me.Height)
+                    Dim BoxRatio As Double = Me.Width / CDbl(Me.Height)
                     Dim SourceRatio As Double = Me.Source.Width / CDbl(Me.Source.Height)
 
                     Dim PrintX As Integer
@@ -921,7 +921,7 @@ Namespace Platform.Drawing.Legacy
                     ' the axis with room to spare. A 200 by 100 box with a 400 by 400 image gives
                     ' a 100 by 100 image at X + 50. A height of zero makes the box ratio infinite
                     ' or NaN.
-                    If OriginRatio > SourceRatio Then
+                    If BoxRatio > SourceRatio Then
 
                         PrintWidth = ((Me.Height / CDbl(Me.Source.Height)) * Me.Source.Width)
                         PrintHeight = Me.Height
