@@ -1130,11 +1130,7 @@ Namespace Platform.Drawing.Legacy
 
                                     For Each TempItem In RepeatTemplate
 
-                                        Dim TempItemValue As String = TempItem.Value
-
-                                        TempItemValue = LegacyTextResolver.GetAttributeText(TempItemValue, SourceItem, DB)
-
-                                        Fragments.Add(New TextFragment(TempItemValue, TempItem.Font))
+                                        Fragments.Add(New TextFragment(LegacyTextResolver.GetAttributeText(TempItem.Value, SourceItem, DB), TempItem.Font))
 
                                     Next
 
