@@ -78,12 +78,12 @@ namespace Ralvaro.Integration.CzechPost
         private string SerializeContent<T>(T content)
         {
             XmlSerializer serializer = new XmlSerializer(typeof(T));
-            using (var sww = new XmlStringWriter())
+            using (var stringWriter = new XmlStringWriter())
             {
-                using (var writer = XmlWriter.Create(sww))
+                using (var writer = XmlWriter.Create(stringWriter))
                 {
                     serializer.Serialize(writer, content);
-                    return sww.ToString();
+                    return stringWriter.ToString();
                 }
             }
         }
