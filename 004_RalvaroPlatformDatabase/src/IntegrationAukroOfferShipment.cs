@@ -29,14 +29,14 @@ namespace Ralvaro.Platform.Database
         {
             if (EntityType == "shop_aukro_offer_shipment")
             {
-                var _obj = (IntegrationAukroOfferShipment)Entity;
-                IdOffer = _obj.IdOffer;
-                ShipmentId = _obj.ShipmentId;
-                PriceFirst = _obj.PriceFirst;
-                PriceNext = _obj.PriceNext;
-                ItemsInPackage = _obj.ItemsInPackage;
-                Offer = _obj.Offer;
-                Shipment = _obj.Shipment;
+                var source = (IntegrationAukroOfferShipment)Entity;
+                IdOffer = source.IdOffer;
+                ShipmentId = source.ShipmentId;
+                PriceFirst = source.PriceFirst;
+                PriceNext = source.PriceNext;
+                ItemsInPackage = source.ItemsInPackage;
+                Offer = source.Offer;
+                Shipment = source.Shipment;
             }
             else if (EntityType == "integration_aukro_shipment")
             {

@@ -25,13 +25,13 @@ namespace Ralvaro.Platform.Database
         {
             if (EntityType == "shop_aukro_shipment_template")
             {
-                var _obj = (IntegrationAukroShipmentTemplate)Entity;
-                Title = _obj.Title;
-                DeliveryWhoPays = _obj.DeliveryWhoPays;
-                DeliveryAbroad = _obj.DeliveryAbroad;
-                PaymentPre = _obj.PaymentPre;
-                Sequence = _obj.Sequence;
-                foreach (IntegrationAukroShipmentTemplateShipment _parcel in _obj.ShipmentCollection)
+                var source = (IntegrationAukroShipmentTemplate)Entity;
+                Title = source.Title;
+                DeliveryWhoPays = source.DeliveryWhoPays;
+                DeliveryAbroad = source.DeliveryAbroad;
+                PaymentPre = source.PaymentPre;
+                Sequence = source.Sequence;
+                foreach (IntegrationAukroShipmentTemplateShipment _parcel in source.ShipmentCollection)
                 {
                     // A fresh entity is created so the source rows are left untouched.
                     IntegrationAukroShipmentTemplateShipment _shipment = ((Context)DB).IntegrationAukroShipmentTemplateShipment.Create();

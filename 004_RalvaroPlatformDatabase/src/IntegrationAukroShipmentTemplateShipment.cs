@@ -40,11 +40,11 @@ namespace Ralvaro.Platform.Database
             {
                 // The template id and link are not copied, so the caller must set the template
                 // separately.
-                var _obj = (IntegrationAukroShipmentTemplateShipment)Entity;
-                PriceFirst = _obj.PriceFirst;
-                PriceNext = _obj.PriceNext;
-                ItemsInPackage = _obj.ItemsInPackage;
-                Shipment = _obj.Shipment;
+                var source = (IntegrationAukroShipmentTemplateShipment)Entity;
+                PriceFirst = source.PriceFirst;
+                PriceNext = source.PriceNext;
+                ItemsInPackage = source.ItemsInPackage;
+                Shipment = source.Shipment;
             }
         }
     }
