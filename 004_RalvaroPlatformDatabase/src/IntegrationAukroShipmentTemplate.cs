@@ -31,15 +31,15 @@ namespace Ralvaro.Platform.Database
                 DeliveryAbroad = source.DeliveryAbroad;
                 PaymentPre = source.PaymentPre;
                 Sequence = source.Sequence;
-                foreach (IntegrationAukroShipmentTemplateShipment _parcel in source.ShipmentCollection)
+                foreach (IntegrationAukroShipmentTemplateShipment sourceShipment in source.ShipmentCollection)
                 {
                     // A fresh entity is created so the source rows are left untouched.
-                    IntegrationAukroShipmentTemplateShipment _shipment = ((Context)DB).IntegrationAukroShipmentTemplateShipment.Create();
+                    IntegrationAukroShipmentTemplateShipment shipment = ((Context)DB).IntegrationAukroShipmentTemplateShipment.Create();
                     // The link to this template is set first, then prices and shipment are copied
                     // from the source line.
-                    _shipment.Load(EntityType, this, DB);
-                    _shipment.Load("shop_aukro_shipment_template_shipment", _parcel, DB);
-                    ShipmentCollection.Add(_shipment);
+                    shipment.Load(EntityType, this, DB);
+                    shipment.Load("shop_aukro_shipment_template_shipment", sourceShipment, DB);
+                    ShipmentCollection.Add(shipment);
                 }
             }
         }
