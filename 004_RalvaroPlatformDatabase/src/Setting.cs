@@ -199,13 +199,13 @@ namespace Ralvaro.Platform.Database
         /// </summary>
         public static System.Drawing.Image GetOwnerLogoImage(Context context)
         {
-            var Setting = context.Setting.First();
+            var setting = context.Setting.First();
             // Like the signature helper, returns null when no logo is stored.
-            if (Setting.OwnerLogo == null)
+            if (setting.OwnerLogo == null)
                 return null;
-            var MemoryStream = new MemoryStream(Setting.OwnerLogo);
+            var stream = new MemoryStream(setting.OwnerLogo);
 
-            return System.Drawing.Image.FromStream(MemoryStream);
+            return System.Drawing.Image.FromStream(stream);
         }
 
 
@@ -214,14 +214,14 @@ namespace Ralvaro.Platform.Database
         /// </summary>
         public static System.Drawing.Image GetOwnerLogoSignature(Context context)
         {
-            var Setting = context.Setting.First();
+            var setting = context.Setting.First();
 
 
-            if (Setting.OwnerSignature != null)
+            if (setting.OwnerSignature != null)
             {
-                var MemoryStream = new MemoryStream(Setting.OwnerSignature);
+                var stream = new MemoryStream(setting.OwnerSignature);
 
-                return System.Drawing.Image.FromStream(MemoryStream);
+                return System.Drawing.Image.FromStream(stream);
             }
 
             return null;
