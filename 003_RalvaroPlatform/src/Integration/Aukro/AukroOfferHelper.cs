@@ -352,11 +352,11 @@ namespace Ralvaro.Platform.Integration.Aukro
 
                     if (Math.Max(image.Width, image.Height) > 1024)
                     {
-                        using (var stream2 = new MemoryStream())
+                        using (var resizedStream = new MemoryStream())
                         {
-                            image.ResizeImage(new Size(1024, 1024), true).Save(stream2, image.RawFormat);
+                            image.ResizeImage(new Size(1024, 1024), true).Save(resizedStream, image.RawFormat);
 
-                            return stream2.ToArray();
+                            return resizedStream.ToArray();
                         }
                     }
                     else
@@ -401,11 +401,11 @@ namespace Ralvaro.Platform.Integration.Aukro
 
                     if (Math.Max(image.Width, image.Height) > 1024)
                     {
-                        using (var stream2 = new MemoryStream())
+                        using (var resizedStream = new MemoryStream())
                         {
-                            image.ResizeImage(new Size(1024, 1024), true).Save(stream2, image.RawFormat);
+                            image.ResizeImage(new Size(1024, 1024), true).Save(resizedStream, image.RawFormat);
 
-                            return stream2.ToArray();
+                            return resizedStream.ToArray();
                         }
                     }
                     else
