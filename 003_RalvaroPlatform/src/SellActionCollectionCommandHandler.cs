@@ -30,11 +30,11 @@ namespace Ralvaro.Platform
         {
             var result = new SellActionCollectionResult();
 
-            foreach (var items in command)
+            foreach (var actionSells in command)
             {
-                foreach (var item in items.Value)
+                foreach (var sell in actionSells.Value)
                 {
-                    var actionResult = ExecuteAction(items.Key, item);
+                    var actionResult = ExecuteAction(actionSells.Key, sell);
 
                     if (actionResult.MailRequestCollection.Any())
                     {
@@ -46,7 +46,7 @@ namespace Ralvaro.Platform
                             {
                                 try
                                 {
-                                    mailer.Execute(mailRequest.Item1, mailRequest.Item2, mailRequest.Item3, items.Key);
+                                    mailer.Execute(mailRequest.Item1, mailRequest.Item2, mailRequest.Item3, actionSells.Key);
                                     context.SaveChanges();
 
                                     // Sends are spaced one second apart, so an order with several
@@ -58,13 +58,13 @@ namespace Ralvaro.Platform
                                     // A mail failure is recorded once per order as SendMail and
                                     // the loop continues with the next request instead of failing
                                     // the batch.
-                                    if (!result.ErrorCollection.ContainsKey(item))
+                                    if (!result.ErrorCollection.ContainsKey(sell))
                                     {
-                                        result.ErrorCollection[item] = new List<SellActionErrorType>();
+                                        result.ErrorCollection[sell] = new List<SellActionErrorType>();
                                     }
-                                    if (!result.ErrorCollection[item].Contains(SellActionErrorType.SendMail))
+                                    if (!result.ErrorCollection[sell].Contains(SellActionErrorType.SendMail))
                                     {
-                                        result.ErrorCollection[item].Add(SellActionErrorType.SendMail);
+                                        result.ErrorCollection[sell].Add(SellActionErrorType.SendMail);
                                     }
 
                                     Logger.LogException(ex, context);
@@ -85,8 +85,8 @@ namespace Ralvaro.Platform
                 var logId = Logger.Log(LogType.SellAction, string.Format
                     (
                         "{0}:{1}",
-                        items.Key.Id,
-                        string.Join(",", items.Value.Select(x => x.Id.ToString()))
+                        actionSells.Key.Id,
+                        string.Join(",", actionSells.Value.Select(x => x.Id.ToString()))
                     ), context);
 
                 result.LogIdCollection.Add(logId);
