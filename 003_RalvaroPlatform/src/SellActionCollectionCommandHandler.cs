@@ -106,7 +106,7 @@ namespace Ralvaro.Platform
             // invoices, payments, status, flag and parcel together. Execution strategy is
             // suspended first because a retrying strategy cannot wrap a transaction opened by the
             // caller.
-            using (var tr = context.Database.BeginTransaction())
+            using (var transaction = context.Database.BeginTransaction())
             {
                 //Smazani mustek v cache tabulce, je-li prazdna pak posledni AJAX request
                 //vrati 0 radku protoze ostatni command handleri jiz akci provedli
@@ -169,11 +169,11 @@ namespace Ralvaro.Platform
                             context.SaveChanges();
                         }
 
-                        tr.Commit();
+                        transaction.Commit();
                     }
                     catch (Exception ex)
                     {
-                        tr.Rollback();
+                        transaction.Rollback();
                         Logger.LogException(ex, context);
                         // The exception is rethrown after rollback, so Execute stops and the
                         // orders not yet processed are not run.
