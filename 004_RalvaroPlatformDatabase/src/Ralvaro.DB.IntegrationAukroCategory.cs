@@ -33,16 +33,16 @@ namespace Ralvaro.Platform.Database
         /// </summary>
         public IEnumerable<IntegrationAukroCategoryParameter> GetParameterFields()
         {
-            List<IntegrationAukroCategoryParameter> p = new List<IntegrationAukroCategoryParameter>();
+            List<IntegrationAukroCategoryParameter> parameters = new List<IntegrationAukroCategoryParameter>();
 
             if (Parent != null)
             {
-                p.AddRange(Parent.GetParameterFields());
+                parameters.AddRange(Parent.GetParameterFields());
             }
 
-            p.AddRange(CategoryParameterCollection);
+            parameters.AddRange(CategoryParameterCollection);
 
-            return p;
+            return parameters;
         }
     }
 }
