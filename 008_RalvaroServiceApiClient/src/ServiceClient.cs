@@ -103,12 +103,12 @@ namespace Ralvaro.Service.Api.Client
       {
         // The response is read as a flat string map, so a token response carrying a non-string
         // value such as a numeric expires_in may fail to deserialize.
-        var p = JsonConvert.DeserializeObject<Dictionary<string, string>>(response.Content.ReadAsStringAsync().GetAwaiter().GetResult());
-        if (p.ContainsKey("access_token"))
+        var tokenResponse = JsonConvert.DeserializeObject<Dictionary<string, string>>(response.Content.ReadAsStringAsync().GetAwaiter().GetResult());
+        if (tokenResponse.ContainsKey("access_token"))
         {
           // The token is stored on the shared default headers, so every later request from this
           // client sends it.
-          HttpClient.DefaultRequestHeaders.Authorization = new AuthenticationHeaderValue("Bearer", p["access_token"]);
+          HttpClient.DefaultRequestHeaders.Authorization = new AuthenticationHeaderValue("Bearer", tokenResponse["access_token"]);
           return true;
         }
       }
@@ -140,10 +140,10 @@ namespace Ralvaro.Service.Api.Client
 
       if (response.IsSuccessStatusCode)
       {
-        var p = JsonConvert.DeserializeObject<Dictionary<string, string>>(await response.Content.ReadAsStringAsync());
-        if (p.ContainsKey("access_token"))
+        var tokenResponse = JsonConvert.DeserializeObject<Dictionary<string, string>>(await response.Content.ReadAsStringAsync());
+        if (tokenResponse.ContainsKey("access_token"))
         {
-          HttpClient.DefaultRequestHeaders.Authorization = new AuthenticationHeaderValue("Bearer", p["access_token"]);
+          HttpClient.DefaultRequestHeaders.Authorization = new AuthenticationHeaderValue("Bearer", tokenResponse["access_token"]);
           return true;
         }
       }
