@@ -35,8 +35,7 @@ namespace Ralvaro.Service.Api.Client
         // Only the reason phrase is reported; the response body is not read on failure.
         throw new ApplicationException(response.ReasonPhrase);
       }
-      var platform = await response.Content.ReadAsAsync<Account>();
-      return platform;
+      return await response.Content.ReadAsAsync<Account>();
     }
 
     /// <summary>Registers an account asynchronously.</summary>
@@ -160,8 +159,7 @@ namespace Ralvaro.Service.Api.Client
       var response = await HttpClient.GetAsync($"api/customer/{id}");
       if (response.IsSuccessStatusCode)
       {
-        var customer = await response.Content.ReadAsAsync<Customer>();
-        return customer;
+        return await response.Content.ReadAsAsync<Customer>();
       }
 
       // Any failing status, including not found or unauthorized, gives null, so callers cannot
