@@ -13,9 +13,8 @@ namespace Ralvaro.Platform.Drawing.Template.Processing
             var family = ResolveFontFamily(node);
             var size = ResolveFontSize(node);
             var weight = ResolveFontWeight(node);
-            var font = new Font(family, size, weight);
 
-            return font;
+            return new Font(family, size, weight);
         }
 
         private FontFamily ResolveFontFamily(INode node)
