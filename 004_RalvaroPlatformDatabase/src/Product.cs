@@ -211,7 +211,7 @@ namespace Ralvaro.Platform.Database
                 // Stock minus confirmed open sells minus marketplace items with bids, floored at
                 // zero. Example: stock 10, open sells 3, 2 bid items gives 5. Stock 1 with the
                 // same sells gives 0, not -4.
-                decimal result = this.QuantityStockWithoutConfiguration - (decimal)this.QuantitySellOngoingWithoutConfiguration - this.QuantityIntegrationAukroItem;
+                decimal result = this.QuantityStockWithoutConfiguration - this.QuantitySellOngoingWithoutConfiguration - this.QuantityIntegrationAukroItem;
                 if (result > 0) return (result);
                 else return (0);
             }
@@ -222,7 +222,7 @@ namespace Ralvaro.Platform.Database
             {
                 // Open sells minus incoming buys minus stock, plus the optimal level. Example:
                 // open sells 5, incoming 2, stock 4, optimal 10 gives 9 to order.
-                decimal quantityToOrder = (decimal)(this.QuantitySellOngoingWithoutConfiguration - this.QuantityBuyOngoingWithoutConfiguration) - this.QuantityStockWithoutConfiguration + (decimal)this.QuantityOptimal;
+                decimal quantityToOrder = this.QuantitySellOngoingWithoutConfiguration - this.QuantityBuyOngoingWithoutConfiguration - this.QuantityStockWithoutConfiguration + this.QuantityOptimal;
                 if (quantityToOrder > 0)
                 {
                     return (quantityToOrder + this.ChildProductCollection.Sum(x => x.QuantityToOrder));

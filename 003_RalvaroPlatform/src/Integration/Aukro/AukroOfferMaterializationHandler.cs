@@ -310,7 +310,7 @@ namespace Ralvaro.Platform.Integration.Aukro
                 // parcel wins, for example bands of 2, 5 and 10 with a parcel of 3.5 pick the band
                 // of 5; a weight equal to a band's maximum falls in that band.
                 DeliveryTypeWeight deliveryTypeWeight = deliveryType.WeightCollection.OrderBy(x => x.MaximumWeight)
-                    .FirstOrDefault(x => (decimal)x.MaximumWeight >= product.ParcelWeight);
+                    .FirstOrDefault(x => x.MaximumWeight >= product.ParcelWeight);
                 // A parcel heavier than every band, or a delivery type with no bands, falls back
                 // to the delivery type's flat cost.
                 if (deliveryTypeWeight != null)
