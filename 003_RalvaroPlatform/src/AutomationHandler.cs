@@ -15,24 +15,24 @@ namespace Ralvaro.Platform
     {
         public void Execute(Ralvaro.Database.Setting setting)
         {
-            using (var c = new Context(setting))
+            using (var context = new Context(setting))
             {
 
                 // Loads the "sell_action" cache before it is read below, and blocks until that
                 // load finishes.
-                c.GetCacheGuidAsync("sell_action").Wait();
+                context.GetCacheGuidAsync("sell_action").Wait();
 
-                var actions = c.SellActionCache.Where(x => x.SellAction.Automatic == true && x.SellAction.PrintInvoiceTemplateId == null && x.SellAction.PrintInvoiceTemplateId == null).ToList();
+                var actions = context.SellActionCache.Where(x => x.SellAction.Automatic == true && x.SellAction.PrintInvoiceTemplateId == null && x.SellAction.PrintInvoiceTemplateId == null).ToList();
                 if (actions.Any() == true)
                 {
-                    var handler = new SellActionCollectionCommandHandler(c);
+                    var handler = new SellActionCollectionCommandHandler(context);
                     // Groups the cached rows into one entry per distinct action, each mapped to
                     // the orders it applies to.
                     var result = handler.Execute(actions.Select(x => x.SellAction).Distinct().ToDictionary(k => k, k => actions.Where(x => x.SellAction == k).Select(v => v.Sell).ToList().AsEnumerable()));
 
                     // Only reached when at least one automatic action matched, so no empty
                     // notification is written.
-                    this.CreateNotification(result, c);
+                    this.CreateNotification(result, context);
                 }
             }
         }
@@ -48,18 +48,18 @@ namespace Ralvaro.Platform
                 LogId = result.LogIdCollection.ToList(),
             };
 
-            var xml = new XmlSerializer(typeof(Model.SellAction));
+            var serializer = new XmlSerializer(typeof(Model.SellAction));
 
             using (var writer = new StringWriter())
             {
-                xml.Serialize(writer, model);
+                serializer.Serialize(writer, model);
 
-                var n = context.Notification.Create();
-                n.Type = "Sell.Action";
-                n.Message = writer.ToString();
+                var notification = context.Notification.Create();
+                notification.Type = "Sell.Action";
+                notification.Message = writer.ToString();
                 // Local time, not UTC.
-                n.Date = System.DateTime.Now;
-                context.Notification.Add(n);
+                notification.Date = System.DateTime.Now;
+                context.Notification.Add(notification);
             }
 
             context.SaveChanges();
