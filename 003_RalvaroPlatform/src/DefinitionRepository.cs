@@ -191,9 +191,9 @@ namespace Ralvaro.Platform
                 // those without a parent.
                 var aukroCategories = this.Context.IntegrationAukroCategory.ToList();
                 var result = new List<IntegrationAukroCategoryDefinition>();
-                foreach (var c in aukroCategories.Where(c => !c.ParentId.HasValue))
+                foreach (var category in aukroCategories.Where(x => !x.ParentId.HasValue))
                 {
-                    result.Add(this.GetIntegrationAukroCategoryDefinition(c, aukroCategories));
+                    result.Add(this.GetIntegrationAukroCategoryDefinition(category, aukroCategories));
                 }
 
                 return result;
