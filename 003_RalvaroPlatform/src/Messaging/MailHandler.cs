@@ -98,10 +98,10 @@ namespace Ralvaro.Platform.Messaging
                 x => x,
                 x => ComposeMessage(_textResolver.Resolve("[email]", x), x, template, action)
             );
-            foreach (var Sell in sells)
+            foreach (var sellMessage in sells)
             {
-                _smtpClient.Send(Sell.Value);
-                SaveMessage(Sell.Value, Sell.Key);
+                _smtpClient.Send(sellMessage.Value);
+                SaveMessage(sellMessage.Value, sellMessage.Key);
             }
         }
 
