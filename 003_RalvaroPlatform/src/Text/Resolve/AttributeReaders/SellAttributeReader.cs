@@ -294,20 +294,20 @@ namespace Ralvaro.Platform.Text.Resolve.AttributeReaders
 		/// <returns>Product delivery address</returns>
 		private Values.StringValue GetPostageAddressValue(Sell entity)
 		{
-			var ret = new List<string>();
+			var parts = new List<string>();
 
 			if (!string.IsNullOrWhiteSpace(entity.PostStreet))
-				ret.Add(entity.PostStreet);
+				parts.Add(entity.PostStreet);
 
 			if (!string.IsNullOrWhiteSpace(entity.PostCity))
-				ret.Add(entity.PostCity);
+				parts.Add(entity.PostCity);
 
 			if (!string.IsNullOrWhiteSpace(entity.PostZip))
-				ret.Add(entity.PostZip);
+				parts.Add(entity.PostZip);
 
 			// Empty or whitespace-only parts are skipped, so no stray separators appear. If all
 			// three parts are blank, the result is an empty string and not null.
-			return new Values.StringValue(string.Join(", ", ret));
+			return new Values.StringValue(string.Join(", ", parts));
 		}
 
 		/// <summary>
