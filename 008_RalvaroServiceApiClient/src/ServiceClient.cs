@@ -174,53 +174,53 @@ namespace Ralvaro.Service.Api.Client
       return response.StatusCode;
     }
 
-    public HttpStatusCode DeleteAssemblyCollection(IEnumerable<int> id)
+    public HttpStatusCode DeleteAssemblyCollection(IEnumerable<int> ids)
     {
       // Each id becomes a repeated "ids" query parameter, so { 3, 7 } yields
       // "api/assembly?ids=3&ids=7"; an empty sequence yields "ids=" with no value.
-      var url = "api/assembly?ids=" + String.Join("&ids=", id);
+      var url = "api/assembly?ids=" + String.Join("&ids=", ids);
       var response = HttpClient.DeleteAsync(url).Result;
       return response.StatusCode;
     }
 
-    public HttpStatusCode DeleteBuyCollection(IEnumerable<int> id)
+    public HttpStatusCode DeleteBuyCollection(IEnumerable<int> ids)
     {
-      var url = "api/buy?ids=" + String.Join("&ids=", id);
+      var url = "api/buy?ids=" + String.Join("&ids=", ids);
       var response = HttpClient.DeleteAsync(url).Result;
       return response.StatusCode;
     }
 
-    public HttpStatusCode DeleteCustomerCollection(IEnumerable<int> id)
+    public HttpStatusCode DeleteCustomerCollection(IEnumerable<int> ids)
     {
-      var url = "api/customer?ids=" + String.Join("&ids=", id);
+      var url = "api/customer?ids=" + String.Join("&ids=", ids);
       var response = HttpClient.DeleteAsync(url).Result;
       return response.StatusCode;
     }
 
-    public HttpStatusCode DeleteParcelCollection(IEnumerable<int> id)
+    public HttpStatusCode DeleteParcelCollection(IEnumerable<int> ids)
     {
-      var url = "api/parcel?ids=" + String.Join("&ids=", id);
+      var url = "api/parcel?ids=" + String.Join("&ids=", ids);
       var response = HttpClient.DeleteAsync(url).Result;
       return response.StatusCode;
     }
 
-    public HttpStatusCode DeletePaymentCollection(IEnumerable<int> id)
+    public HttpStatusCode DeletePaymentCollection(IEnumerable<int> ids)
     {
-      var url = "api/payment?ids=" + String.Join("&ids=", id);
+      var url = "api/payment?ids=" + String.Join("&ids=", ids);
       var response = HttpClient.DeleteAsync(url).Result;
       return response.StatusCode;
     }
 
-    public HttpStatusCode DeleteProductCollection(IEnumerable<int> id)
+    public HttpStatusCode DeleteProductCollection(IEnumerable<int> ids)
     {
-      var url = "api/product?ids=" + String.Join("&ids=", id);
+      var url = "api/product?ids=" + String.Join("&ids=", ids);
       var response = HttpClient.DeleteAsync(url).Result;
       return response.StatusCode;
     }
 
-    public HttpStatusCode DeleteSellCollection(IEnumerable<int> id)
+    public HttpStatusCode DeleteSellCollection(IEnumerable<int> ids)
     {
-      var url = "api/sell?ids=" + String.Join("&ids=", id);
+      var url = "api/sell?ids=" + String.Join("&ids=", ids);
       var response = HttpClient.DeleteAsync(url).Result;
       return response.StatusCode;
     }
@@ -232,45 +232,45 @@ namespace Ralvaro.Service.Api.Client
       return response.StatusCode;
     }
 
-    public HttpStatusCode DeleteServisCustomerCollection(IEnumerable<int> id)
+    public HttpStatusCode DeleteServisCustomerCollection(IEnumerable<int> ids)
     {
-      var url = $"api/serviscustomer?ids=" + String.Join("&ids=", id);
+      var url = $"api/serviscustomer?ids=" + String.Join("&ids=", ids);
       var response = HttpClient.DeleteAsync(url).Result;
       return response.StatusCode;
     }
 
-    public HttpStatusCode DeleteServisCustomerBulkCollection(IEnumerable<int> id)
+    public HttpStatusCode DeleteServisCustomerBulkCollection(IEnumerable<int> ids)
     {
-      var url = $"api/serviscustomerbulk?ids=" + String.Join("&ids=", id);
+      var url = $"api/serviscustomerbulk?ids=" + String.Join("&ids=", ids);
       var response = HttpClient.DeleteAsync(url).Result;
       return response.StatusCode;
     }
 
-    public HttpStatusCode DeleteServisDealerCollection(IEnumerable<int> id)
+    public HttpStatusCode DeleteServisDealerCollection(IEnumerable<int> ids)
     {
-      var url = $"api/servisdealer?ids=" + String.Join("&ids=", id);
+      var url = $"api/servisdealer?ids=" + String.Join("&ids=", ids);
       var response = HttpClient.DeleteAsync(url).Result;
       return response.StatusCode;
     }
 
-    public HttpStatusCode DeleteServisDealerBulkCollection(IEnumerable<int> id)
+    public HttpStatusCode DeleteServisDealerBulkCollection(IEnumerable<int> ids)
     {
-      var url = $"api/servisdealerbulk?ids=" + String.Join("&ids=", id);
+      var url = $"api/servisdealerbulk?ids=" + String.Join("&ids=", ids);
       var response = HttpClient.DeleteAsync(url).Result;
       return response.StatusCode;
     }
 
-    public HttpStatusCode DeleteIntegrationAukroItemCollection(IEnumerable<long> id)
+    public HttpStatusCode DeleteIntegrationAukroItemCollection(IEnumerable<long> ids)
     {
       // Takes long ids, unlike the other bulk deletes, which take int.
-      var url = $"api/integration/aukro/item?ids=" + String.Join("&ids=", id);
+      var url = $"api/integration/aukro/item?ids=" + String.Join("&ids=", ids);
       var response = HttpClient.DeleteAsync(url).Result;
       return response.StatusCode;
     }
 
-    public HttpStatusCode DeleteIntegrationAukroOfferCollection(IEnumerable<int> id)
+    public HttpStatusCode DeleteIntegrationAukroOfferCollection(IEnumerable<int> ids)
     {
-      var url = $"api/integration/aukro/offer?ids=" + String.Join("&ids=", id);
+      var url = $"api/integration/aukro/offer?ids=" + String.Join("&ids=", ids);
       var response = HttpClient.DeleteAsync(url).Result;
       return response.StatusCode;
     }
