@@ -90,9 +90,19 @@ Public Class BasicGridView
     End Sub
 
     Private Sub Me_CellMouseDoubleClick(sender As Object, e As DataGridViewCellMouseEventArgs) Handles Me.CellMouseDoubleClick
-        ' A double-click on a column header opens no row.
-        If e.RowIndex < 0 Then Return
         RaiseEvent RowOpen()
+    End Sub
+
+    ''' <summary>
+    ''' A double-click on a column header is no double-click on a row: the cell double-click events
+    ''' are raised for rows only, so no handler opens or edits the current row from a header.
+    ''' </summary>
+    Protected Overrides Sub OnCellDoubleClick(e As DataGridViewCellEventArgs)
+        If e.RowIndex >= 0 Then MyBase.OnCellDoubleClick(e)
+    End Sub
+
+    Protected Overrides Sub OnCellMouseDoubleClick(e As DataGridViewCellMouseEventArgs)
+        If e.RowIndex >= 0 Then MyBase.OnCellMouseDoubleClick(e)
     End Sub
 
 #End Region

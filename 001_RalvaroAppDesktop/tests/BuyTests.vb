@@ -118,6 +118,28 @@ Public Class BuyTests
     End Sub
 
     ''' <summary>
+    ''' A double-click on the item grid's column header edits no item, though an item is current.
+    ''' </summary>
+    <Fact>
+    Public Sub ADoubleClickOnAColumnHeaderEditsNoItem()
+        Try
+            Dim Seeded = SeedBuy("Myš T7", 1)
+            Dim Seen As List(Of String) = Nothing
+            Drive(Sub() Call New BuyModifyController().ShowDialog({Seeded.IdBuy}),
+                  ("BuyForm", Sub(Window)
+                                  Dim Grid = DirectCast(Window, Forms.BuyForm).ItemBGV
+                                  ' The protected OnCellDoubleClick raises the event as the mouse does.
+                                  Seen = TestDatabase.CloseWindows(Sub() GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Grid, {New DataGridViewCellEventArgs(0, -1)}))
+                                  DirectCast(Window, Forms.BuyForm).tsbOK.PerformClick()
+                              End Sub))
+
+            Assert.Empty(Seen)
+        Finally
+            Clean("Myš T7")
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Items of a buy in an Ongoing status are on the way; a status of type Stock puts them in stock.
     ''' </summary>
     <Fact>

@@ -67,7 +67,6 @@ Friend Class AssemblyForm
     End Sub
     Private Sub EditButton_Click(sender As Object, e As EventArgs) Handles ProductBGV.CellDoubleClick, EditButton.Click
         If Me.ProductBGV.CurrentRow Is Nothing Then Return
-        If TypeOf e Is DataGridViewCellEventArgs AndAlso DirectCast(e, DataGridViewCellEventArgs).RowIndex < 0 Then Return
         RaiseEvent EditRequest(Me, Me.ProductBGV.CurrentRow.DataBoundItem.Object)
         Me.LoadView()
     End Sub

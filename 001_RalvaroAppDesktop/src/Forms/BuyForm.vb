@@ -83,7 +83,6 @@ Partial Friend Class BuyForm
     End Sub
 
     Private Sub ItemEditButton_Click(sender As Object, e As EventArgs) Handles ItemEditButton.Click, ItemBGV.CellDoubleClick
-        If TypeOf e Is DataGridViewCellEventArgs AndAlso CType(e, DataGridViewCellEventArgs).RowIndex < 0 Then Return
         If ItemBGV.CurrentRow IsNot Nothing Then
             RaiseEvent ItemEditRequest(Me, ItemBGV.CurrentRow.DataBoundItem.Object)
             LoadView()

@@ -222,9 +222,8 @@ Friend Class InvoiceForm
 
     Private Sub EditItemButton_Click(sender As Object, e As EventArgs) Handles EditConfigurationButton.Click, ItemBGV.CellMouseDoubleClick
 
-        ' An empty grid leaves no current row, and a double-click on a header has no row index.
+        ' An empty grid leaves no current row.
         If ItemBGV.CurrentRow Is Nothing Then Return
-        If TypeOf e Is DataGridViewCellMouseEventArgs AndAlso DirectCast(e, DataGridViewCellMouseEventArgs).RowIndex < 0 Then Return
 
         SaveView()
         ' DataBoundItem is the BindingListView's row wrapper; .Object is the row view model

@@ -77,7 +77,6 @@ Friend Class ParcelCarrierForm
     Private Sub EditButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles EditButton.Click, TypeBGV.CellMouseDoubleClick
         ' With no current row, such as when the list is empty, nothing is raised.
         If Me.TypeBGV.CurrentRow Is Nothing Then Return
-        If TypeOf e Is DataGridViewCellMouseEventArgs AndAlso CType(e, DataGridViewCellMouseEventArgs).RowIndex < 0 Then Return
         ' BindingListView binds each row to a wrapper, so .Object is needed to get the view model
         ' itself.
         RaiseEvent EditRequest(Me, CType(Me.TypeBGV.CurrentRow.DataBoundItem.Object, ViewModels.ComboBoxItemViewModel))

@@ -129,7 +129,6 @@ Class ItemFormWithConfiguration
     End Sub
     Private Sub EditConfigurationButton_Click(sender As Object, e As EventArgs) Handles EditConfigurationButton.Click, ConfigurationBGV.CellMouseDoubleClick
         If Me.ConfigurationBGV.CurrentRow Is Nothing Then Return
-        If TypeOf e Is DataGridViewCellMouseEventArgs AndAlso DirectCast(e, DataGridViewCellMouseEventArgs).RowIndex < 0 Then Return
         ' DataBoundItem is the BindingListView's wrapper, and Object is the row view model inside
         ' it.
         RaiseEvent EditConfigurationRequest(Me.ConfigurationBGV.CurrentRow.DataBoundItem.Object, Me, e)

@@ -19,7 +19,6 @@ Partial Friend Class ProductSerialComposeToolbar
     ''' the same code.
     ''' </summary>
     Private Sub tsbEdit_Click(sender As Object, e As EventArgs) Handles tsbEdit.Click, Grid.CellDoubleClick
-        If TypeOf e Is DataGridViewCellEventArgs AndAlso CType(e, DataGridViewCellEventArgs).RowIndex < 0 Then Return
         Helpers.BasicGridViewHelper.EditRelatedForm("product_serial_compose", Database, Grid)
     End Sub
 

@@ -13,7 +13,6 @@ Namespace Forms.Entity
         ''' Clicking the button and double-clicking a row both open the selected sale.
         ''' </summary>
         Private Sub tsbEdit_Click(sender As Object, e As EventArgs) Handles tsbEdit.Click, Grid.CellDoubleClick
-            If TypeOf e Is DataGridViewCellEventArgs AndAlso CType(e, DataGridViewCellEventArgs).RowIndex < 0 Then Return
             Helpers.BasicGridViewHelper.EditRelatedForm("shop_aukro_deal", Me.Database, Me.Grid)
         End Sub
 

@@ -34,7 +34,6 @@ Friend Class ConfigurationPanel
     End Sub
 
     Private Sub ConfigurationBGV_CellMouseDoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles ConfigurationBGV.CellMouseDoubleClick
-        If CType(e, DataGridViewCellMouseEventArgs).RowIndex < 0 Then Return
         Dim SelectedEntity = BasicGridViewHelper.GetSelectedEntity(Of Ralvaro.Platform.Database.Product)(ConfigurationBGV)
         If Not SelectedEntity Is Nothing Then
             If Controller.ShowDialog(SelectedEntity) = DialogResult.OK Then

@@ -147,12 +147,11 @@ Class ItemFormWithConfiguration
 
 
     ''' <summary>
-    ''' Also runs on a grid double-click; with no current row, such as on an empty grid, or on a
-    ''' column header, nothing is raised.
+    ''' Also runs on a grid double-click; with no current row, such as on an empty grid, nothing is
+    ''' raised.
     ''' </summary>
     Private Sub EditConfigurationButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditConfigurationButton.Click, ConfigurationBGV.CellMouseDoubleClick
         If Me.ConfigurationBGV.CurrentRow Is Nothing Then Return
-        If TypeOf e Is DataGridViewCellMouseEventArgs AndAlso DirectCast(e, DataGridViewCellMouseEventArgs).RowIndex < 0 Then Return
         RaiseEvent EditConfigurationRequest(Me.ConfigurationBGV.CurrentRow.DataBoundItem.Object, Me, e)
         Me.LoadView()
     End Sub

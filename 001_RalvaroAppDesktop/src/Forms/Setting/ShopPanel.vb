@@ -60,7 +60,6 @@ Friend Class ShopPanel : Inherits UserControl
     End Sub
 
     Private Sub EditButton_Click(sender As Object, e As EventArgs) Handles ShopBGV.CellMouseDoubleClick, EditButton.Click
-        If TypeOf e Is DataGridViewCellMouseEventArgs AndAlso CType(e, DataGridViewCellMouseEventArgs).RowIndex < 0 Then Exit Sub
         ' Get model.
         Me.Model = BasicGridViewHelper.GetSelectedEntity(Of IntegrationShop)(ShopBGV)
         If Me.Model Is Nothing Then Exit Sub

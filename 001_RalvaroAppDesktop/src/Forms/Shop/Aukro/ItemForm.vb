@@ -55,7 +55,6 @@ Friend Class ItemForm
     ''' Double-clicking a row opens the same deal as the button.
     ''' </summary>
     Private Sub tsbEdit_Click(sender As Object, e As EventArgs) Handles tsbEdit.Click, BGV.CellMouseDoubleClick
-        If TypeOf e Is DataGridViewCellMouseEventArgs AndAlso CType(e, DataGridViewCellMouseEventArgs).RowIndex < 0 Then Return
         BasicGridViewHelper.EditRelatedForm("shop_aukro_deal", Me.Database, BGV)
     End Sub
 
