@@ -168,24 +168,38 @@ Public Class BuyTests
     End Sub
 
     ''' <summary>
-    ''' Rows are paired with products by title; the file is picked in the open-file dialog, which
-    ''' opens in a folder of the test's own (Mono's dialog fails to draw a crowded folder's list).
+    ''' Creates a buy and imports Content as its items' CSV file, confirming the pairing and the
+    ''' buy. The file is picked in the open-file dialog, which opens in a folder of the test's own
+    ''' (Mono's dialog fails to draw a crowded folder's list).
     ''' </summary>
-    <Fact>
-    Public Sub ImportsThreeItemsFromCsv()
+    Private Shared Sub ImportCsv(Content As String)
         Dim Folder = Directory.CreateDirectory(System.IO.Path.Combine(System.IO.Path.GetTempPath(), "ralvaro-buy-tests-" & Guid.NewGuid().ToString("N"))).FullName
         Dim Path As String = System.IO.Path.Combine(Folder, "items.csv")
         Dim Previous = TestDatabase.Settings.FileDialogPath, PreviousDialogFolder = TestDatabase.OpenFileDialogsIn(Folder)
         TestDatabase.Settings.FileDialogPath = Folder
         Try
-            Dim Product = SeedBuy("Myš T4", 1).IdProduct
-            File.WriteAllText(Path, "CODE;TITLE;QUANTITY;PRICE" & vbLf & "T4-1;Myš T4;3;450" & vbLf & "T4-2;Kabel T4;10;89" & vbLf & "T4-3;Adaptér T4;1;199" & vbLf)
+            File.WriteAllText(Path, Content)
             Drive(Sub() Call New BuyCreateController().Create(),
                   ("BuyForm", Sub(Window) DirectCast(Window, Forms.BuyForm).ItemImportButton.PerformClick()),
                   ("DialogForm", Sub(Window) PickFile(Window, Path)),
                   ("ItemPairForm", Sub(Window) DirectCast(Window, Forms.Buy.ItemPairForm).tsbOK.PerformClick()),
                   ("MessageBoxForm", Sub(Window) Window.DialogResult = DialogResult.Yes),
                   Confirm())
+        Finally
+            Directory.Delete(Folder, True)
+            TestDatabase.Settings.FileDialogPath = Previous
+            TestDatabase.OpenFileDialogsIn(PreviousDialogFolder)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Rows are paired with products by title.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportsThreeItemsFromCsv()
+        Try
+            Dim Product = SeedBuy("Myš T4", 1).IdProduct
+            ImportCsv("CODE;TITLE;QUANTITY;PRICE" & vbLf & "T4-1;Myš T4;3;450" & vbLf & "T4-2;Kabel T4;10;89" & vbLf & "T4-3;Adaptér T4;1;199" & vbLf)
 
             Using DB As New RalvaroContext
                 Dim Items = DB.BuyItem.Where(Function(x) x.Code.StartsWith("T4-")).OrderBy(Function(x) x.Code).ToList()
@@ -195,9 +209,6 @@ Public Class BuyTests
                 Assert.Single(Items.Select(Function(x) x.IdBuy).Distinct())
             End Using
         Finally
-            Directory.Delete(Folder, True)
-            TestDatabase.Settings.FileDialogPath = Previous
-            TestDatabase.OpenFileDialogsIn(PreviousDialogFolder)
             Clean("Myš T4")
             Clean("Kabel T4")
             Clean("Adaptér T4")
@@ -209,18 +220,8 @@ Public Class BuyTests
     ''' </summary>
     <Fact>
     Public Sub ImportsItemsFromCsvWithoutTitles()
-        Dim Folder = Directory.CreateDirectory(System.IO.Path.Combine(System.IO.Path.GetTempPath(), "ralvaro-buy-tests-" & Guid.NewGuid().ToString("N"))).FullName
-        Dim Path As String = System.IO.Path.Combine(Folder, "items.csv")
-        Dim Previous = TestDatabase.Settings.FileDialogPath, PreviousDialogFolder = TestDatabase.OpenFileDialogsIn(Folder)
-        TestDatabase.Settings.FileDialogPath = Folder
         Try
-            File.WriteAllText(Path, "CODE;QUANTITY;PRICE" & vbLf & "T6-1;2;50" & vbLf & "T6-2;5;20" & vbLf)
-            Drive(Sub() Call New BuyCreateController().Create(),
-                  ("BuyForm", Sub(Window) DirectCast(Window, Forms.BuyForm).ItemImportButton.PerformClick()),
-                  ("DialogForm", Sub(Window) PickFile(Window, Path)),
-                  ("ItemPairForm", Sub(Window) DirectCast(Window, Forms.Buy.ItemPairForm).tsbOK.PerformClick()),
-                  ("MessageBoxForm", Sub(Window) Window.DialogResult = DialogResult.Yes),
-                  Confirm())
+            ImportCsv("CODE;QUANTITY;PRICE" & vbLf & "T6-1;2;50" & vbLf & "T6-2;5;20" & vbLf)
 
             Using DB As New RalvaroContext
                 Dim Items = DB.BuyItem.Where(Function(x) x.Code.StartsWith("T6-")).OrderBy(Function(x) x.Code).ToList()
@@ -228,9 +229,6 @@ Public Class BuyTests
                 Assert.Equal({2, 5}, Items.Select(Function(x) x.QuantityWithoutUnit))
             End Using
         Finally
-            Directory.Delete(Folder, True)
-            TestDatabase.Settings.FileDialogPath = Previous
-            TestDatabase.OpenFileDialogsIn(PreviousDialogFolder)
             Clean("T6-")
         End Try
     End Sub
