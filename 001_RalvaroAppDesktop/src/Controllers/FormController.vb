@@ -22,6 +22,8 @@ Friend MustInherit Class FormController(Of TViewModel)
         DB.StoreChanges()
 
         Dim Form = CreateForm()
+        ' Disposed once closed; nothing reads the form after its view model is saved.
+        Using DirectCast(Form, System.Windows.Forms.Form)
 
         Form.ViewModel = GetViewModel()
 
@@ -34,16 +36,13 @@ Friend MustInherit Class FormController(Of TViewModel)
 
             DB.CancelChanges()
 
-            DirectCast(Form, System.Windows.Forms.Form).Dispose()
-
             Return DialogResult.OK
         Else
             DB.RevertChanges()
 
-            DirectCast(Form, System.Windows.Forms.Form).Dispose()
-
             Return DialogResult.Cancel
         End If
+        End Using
     End Function
 
     Protected MustOverride Sub SaveViewModel(ViewModel As TViewModel)
