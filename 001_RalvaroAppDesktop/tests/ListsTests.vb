@@ -115,6 +115,24 @@ Public Class ListsTests
     End Sub
 
     ''' <summary>
+    ''' The order's mail list (Emaily k objednávce) shows each mail's own date.
+    ''' </summary>
+    <Fact>
+    Public Sub OrdersMailListShowsTheMailsDate()
+        Using DB As New RalvaroContext
+            Try
+                Dim Sell = NewSell(DB, "test-maildate")
+                DB.Database.ExecuteSqlCommand("INSERT INTO mail (SellId, Recipient, Subject, Body, IsHtml, Date) VALUES (@p0, @p1, 'Potvrzeni', '', 0, @p2)", Sell.Id, Sell.Email, New Date(2020, 3, 15, 10, 30, 0))
+                Dim Shown As New List(Of String)
+                TestDatabase.CloseWindows(Sub() Call New Controllers.Form.Collection.Interim.Sell.MailCollectionFormController(DB).ShowDialog(Sell), Sub(Window) Shown.AddRange(GridRows(Window, "Date")))
+                Assert.StartsWith("15.3.2020", Shown.Single())
+            Finally
+                RemoveSells(DB)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Sending to several sells lists one mail a sell for review (a related list); OK sends them
     ''' and records each under its sell.
     ''' </summary>

@@ -21,7 +21,7 @@ Friend MustInherit Class MailCollectionFormController(Of TSource)
             .Subject = Model.Subject,
             .Recipient = Model.Recipient,
             .Attachment = String.Join(", ", Model.MailAttachmentCollection.Select(Function(x) x.Name)),
-            .Date = Date.Now
+            .Date = Model.Date
         }
     End Function
 End Class
