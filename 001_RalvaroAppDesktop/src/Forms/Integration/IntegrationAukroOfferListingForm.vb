@@ -29,9 +29,9 @@ Partial Friend Class IntegrationAukroOfferListingForm
     Public WriteOnly Property TimeInterval() As TimeSpan? Implements IIntegrationAukroOfferListingForm.TimeInterval
         Set(value As TimeSpan?)
             TimeIntervalCheckBox.Checked = value.HasValue
-            ' Minutes and Seconds are components of the span, not totals: 1:30:15 sets 30 and 15.
-            ' For a non-negative span both stay within 0 to 59, inside the controls' maximums.
-            MinutesIntervalTextBox.Value = If(value.HasValue, value.Value.Minutes, 0)
+            ' The minutes are the span's whole minutes, hours included: 1:30:15 sets 90 and 15, as
+            ' the form reports them back.
+            MinutesIntervalTextBox.Value = If(value.HasValue, Math.Truncate(value.Value.TotalMinutes), 0)
             SecondsIntervalTextBox.Value = If(value.HasValue, value.Value.Seconds, 0)
         End Set
     End Property

@@ -25,9 +25,9 @@ Class IntegrationAukroOfferRelistingForm
     Public WriteOnly Property TimeInterval As TimeSpan? Implements IIntegrationAukroOfferRelistingForm.TimeInterval
         Set(value As TimeSpan?)
             TimeIntervalCheckBox.Checked = value.HasValue
-            ' Minutes and Seconds are components, not totals: 1 min 30 s shows as 1 and 30. A
-            ' negative span fails against the boxes' zero minimum.
-            MinutesIntervalTextBox.Value = If(value.HasValue, value.Value.Minutes, 0)
+            ' The minutes are the span's whole minutes, hours included: 1 h 30 min 15 s shows as 90
+            ' and 15. A negative span fails against the boxes' zero minimum.
+            MinutesIntervalTextBox.Value = If(value.HasValue, Math.Truncate(value.Value.TotalMinutes), 0)
             SecondsIntervalTextBox.Value = If(value.HasValue, value.Value.Seconds, 0)
         End Set
     End Property
