@@ -181,6 +181,44 @@ Public Class PaymentTests
     End Sub
 
     ''' <summary>
+    ''' A saved cash payment of 509 to an invoice of 2509, opened again, shows in the invoice's box
+    ''' the 2000 still to pay with its caption.
+    ''' </summary>
+    <Fact>
+    Public Sub CashPaymentOfAnInvoiceShowsWhatRemainsToPay()
+        Dim Key = InvoiceTests.NewInvoice()
+        Try
+            Using DB As New RalvaroContext
+                Dim Payment = New Factories.CashPaymentFactory().Create(DB)
+                Payment.Amount = 509D
+                Payment.Invoice = DB.Invoice.Find(Key)
+                DB.Payment.Add(Payment)
+                DB.SaveChanges()
+                Dim Shown As List(Of String) = Nothing
+                Dialogs.Answer(Sub() Call New Controllers.Form.CashPaymentFormController(DB).ShowDialog(Payment),
+                               Sub(Window)
+                                   If TypeOf Window Is Forms.CashPaymentForm Then
+                                       Window.BeginInvoke(Sub()
+                                                              Shown = Window.Controls.Find("InvoiceGroupBox", True).Single().Controls.Find("gbOrder", True).Single().Controls.OfType(Of Label)().Where(Function(x) x.Visible).Select(Function(x) x.Text).ToList()
+                                                              Window.DialogResult = DialogResult.Cancel
+                                                          End Sub)
+                                   Else
+                                       Window.Close()
+                                   End If
+                               End Sub)
+                Assert.Contains("Zbývá uhradit:", Shown)
+                Assert.Contains(2000D.ToString("0.00") & " Kč", Shown)
+            End Using
+        Finally
+            Using DB As New RalvaroContext
+                DB.Database.ExecuteSqlCommand("DELETE c FROM cash_payment c JOIN payment p ON p.Id = c.Id WHERE p.IdInvoice = @p0 AND p.IdInvoicePrefix = @p1", Key)
+                DB.Database.ExecuteSqlCommand("DELETE FROM payment WHERE IdInvoice = @p0 AND IdInvoicePrefix = @p1", Key)
+            End Using
+            InvoiceTests.Delete(Key)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Whether some pixel of the label's area on screen is dark, that is, its text is painted.
     ''' </summary>
     Private Shared Function Painted(Window As Form, Label As Label) As Boolean

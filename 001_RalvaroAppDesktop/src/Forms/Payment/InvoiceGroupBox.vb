@@ -14,9 +14,10 @@ Public Class InvoiceGroupBox
             TitleLabel.Text = .Title
             NameLabel.Text = .Name
             PriceLabel.Text = $"{ .Price} Kč"
-            ' The designer starts this label and its caption hidden, so setting the text alone
-            ' does not show them.
+            ' The designer starts this label and its caption hidden; a loaded invoice shows them.
             AmountToPayLabel.Text = $"{ .AmountToPay} Kč"
+            AmountToPayLabel.Visible = True
+            Label18.Visible = True
 
         End With
 
