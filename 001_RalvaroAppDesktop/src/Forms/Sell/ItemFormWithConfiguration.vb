@@ -43,7 +43,7 @@ Class ItemFormWithConfiguration
 
 
             Me.QuantityWithoutConfigurationTextBox.Text = .QuantityWithoutConfiguration
-            Me.QuantityTextBox.Text = .QuantityWithoutConfiguration
+            Me.QuantityTextBox.Text = .QuantityWithoutConfiguration + .Configuration.Sum(Function(x) x.Quantity)
 
             ' Edit and Remove read the grid's CurrentRow, so they stay disabled while there are no
             ' configurations.
