@@ -378,6 +378,32 @@ Public Class ListsTests
     End Sub
 
     ''' <summary>
+    ''' A textrepeat in a legacy (version 1) template prints each related object of the item: here the
+    ''' claims of a claim bulk, their numbers set in bold by a font element.
+    ''' </summary>
+    <Fact>
+    Public Sub LegacyTextRepeatPrintsEachRelatedObjectInsideAFont()
+        Dim Text = PrintedBulk("<textrepeat source=""items"" separator="", ""><font style=""bold"">[identifier]</font></textrepeat>")
+        Assert.Contains("R-1", Text)
+        Assert.Contains("R-2", Text)
+    End Sub
+
+    ''' <summary>
+    ''' Prints a claim bulk H-1 with the claims R-1 and R-2 through a legacy template whose one text
+    ''' area holds Content.
+    ''' </summary>
+    Private Shared Function PrintedBulk(Content As String) As String
+        Dim Bulk As New CustomerServisBulk With {.Identifier = "H-1"}
+        Bulk.CustomerServisCollection.Add(New CustomerServis With {.Identifier = "R-1"})
+        Bulk.CustomerServisCollection.Add(New CustomerServis With {.Identifier = "R-2"})
+        Dim Template As New DocumentTemplate With {.Version = 1, .Scope = "servis_customer_bulk", .Title = "Tisk", .OutputTitle = "", .Copies = 1,
+            .Content = "<page scope=""servis_customer_bulk"" size=""827,1169""><textarea position=""100,100"" size=""600,300"">Reklamace " & Content & "</textarea></page>"}
+        Using DB As New RalvaroContext
+            Return PrintedText(Sub() Call New Platform.Drawing.PrintingController(DB).Execute(Bulk, Template))
+        End Using
+    End Function
+
+    ''' <summary>
     ''' A grid's list print (Tisk seznamu): the header and the rows as they stand.
     ''' </summary>
     <Fact>

@@ -1094,9 +1094,9 @@ Namespace Platform.Drawing.Legacy
                             Next
 
                             Dim NewFont As System.Drawing.Font = New System.Drawing.Font(NewFontFamily, NewFontSize, NewFontStyle)
-                            ' ReplaceTags is not passed on, so text inside a font element is
-                            ' resolved against PrintingItem, also within a textrepeat.
-                            GetTextFragments(N, NewFont, Fragments)
+                            ' ReplaceTags is passed on, so text inside a font element within a
+                            ' textrepeat is resolved per related object, like the text around it.
+                            GetTextFragments(N, NewFont, Fragments, ReplaceTags)
 
                         Case "textrepeat"
                             Dim Source As String = Nothing
