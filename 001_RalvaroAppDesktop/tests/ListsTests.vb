@@ -389,6 +389,16 @@ Public Class ListsTests
     End Sub
 
     ''' <summary>
+    ''' A textrepeat without a separator prints its related objects one after another.
+    ''' </summary>
+    <Fact>
+    Public Sub LegacyTextRepeatWithoutSeparatorPrints()
+        Dim Text = PrintedBulk("<textrepeat source=""items"">[identifier] </textrepeat>")
+        Assert.Contains("R-1", Text)
+        Assert.Contains("R-2", Text)
+    End Sub
+
+    ''' <summary>
     ''' Prints a claim bulk H-1 with the claims R-1 and R-2 through a legacy template whose one text
     ''' area holds Content.
     ''' </summary>

@@ -1100,7 +1100,7 @@ Namespace Platform.Drawing.Legacy
 
                         Case "textrepeat"
                             Dim Source As String = Nothing
-                            Dim Separator As String = Nothing
+                            Dim Separator As String = String.Empty
 
                             For Each Attribute As System.Xml.XmlAttribute In N.Attributes
 
@@ -1136,8 +1136,7 @@ Namespace Platform.Drawing.Legacy
 
                                     ' The separator follows every item, the last one included, and
                                     ' a literal \n in it becomes CRLF, which Print treats as a
-                                    ' line break. The separator attribute is required, since
-                                    ' Replace is called on it.
+                                    ' line break. Without a separator attribute it is empty.
                                     Fragments.Add(New TextFragment(Separator.Replace("\n", vbCrLf), ParentFont))
 
                                 Next
