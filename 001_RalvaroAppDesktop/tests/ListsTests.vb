@@ -317,6 +317,60 @@ Public Class ListsTests
     End Sub
 
     ''' <summary>
+    ''' An item quantity written with decimals, as a whole number ("2.0"), imports as that number.
+    ''' </summary>
+    <Fact>
+    Public Sub XmlImportReadsAWholeQuantityWrittenWithDecimals()
+        Dim Path = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(Path, "<winstrom><faktura-vydana><cisObj>TESTXML-4</cisObj><firma>code:TESTXML</firma><faktura-vydana-polozka><nazev>Kolo</nazev><mnozMj>2.0</mnozMj><cenaMj>1500</cenaMj></faktura-vydana-polozka></faktura-vydana></winstrom>")
+        Dim Task As New Tasks.Shop.Xml.ImportTask
+        AddHandler Task.FileDialogRequest, Sub(Sender, Dialog)
+                                               Dialog.FileName = Path
+                                               Sender.SetResponse(DialogResult.OK)
+                                           End Sub
+        Using DB As New RalvaroContext
+            Try
+                Task.Run()
+
+                Dim Order = DB.IntegrationXmlOrder.Where(Function(x) x.Id = "TESTXML-4").Select(Function(x) x.Sell).ToList().Cast(Of Sell).Single()
+                Assert.Equal(2S, Order.ItemCollection.Single().QuantityWithoutUnit)
+            Finally
+                DB.Database.ExecuteSqlCommand("DELETE i FROM sell_item i JOIN integration_xml_order o ON o.IdOrder = i.IdSell WHERE o.Id = 'TESTXML-4';" &
+                    " UPDATE sell s JOIN integration_xml_order o ON o.IdOrder = s.Id SET s.Identifier = 'test-xml' WHERE o.Id = 'TESTXML-4'; DELETE FROM integration_xml_order WHERE Id = 'TESTXML-4'")
+                RemoveSells(DB)
+                IO.File.Delete(Path)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' An item quantity with a fraction ("1.5") cannot be held by the whole-number quantity: the
+    ''' import stops with its error and saves nothing, instead of saving the item with quantity 0.
+    ''' </summary>
+    <Fact>
+    Public Sub XmlImportOfAFractionalQuantityStopsAndSavesNothing()
+        Dim Path = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(Path, "<winstrom><faktura-vydana><cisObj>TESTXML-5</cisObj><firma>code:TESTXML</firma><faktura-vydana-polozka><nazev>Kolo</nazev><mnozMj>1.5</mnozMj><cenaMj>1500</cenaMj></faktura-vydana-polozka></faktura-vydana></winstrom>")
+        Dim Task As New Tasks.Shop.Xml.ImportTask
+        AddHandler Task.FileDialogRequest, Sub(Sender, Dialog)
+                                               Dialog.FileName = Path
+                                               Sender.SetResponse(DialogResult.OK)
+                                           End Sub
+        Using DB As New RalvaroContext
+            Try
+                Assert.IsType(Of OverflowException)(Assert.Throws(Of Exception)(Sub() Task.Run()).InnerException)
+
+                Assert.False(DB.IntegrationXmlOrder.Any(Function(x) x.Id = "TESTXML-5"))
+            Finally
+                DB.Database.ExecuteSqlCommand("DELETE i FROM sell_item i JOIN integration_xml_order o ON o.IdOrder = i.IdSell WHERE o.Id = 'TESTXML-5';" &
+                    " UPDATE sell s JOIN integration_xml_order o ON o.IdOrder = s.Id SET s.Identifier = 'test-xml' WHERE o.Id = 'TESTXML-5'; DELETE FROM integration_xml_order WHERE Id = 'TESTXML-5'")
+                RemoveSells(DB)
+                IO.File.Delete(Path)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Runs Print, accepting any print dialog it opens, and gives the text of the PDF that the PDF
     ''' printer of CUPS (printer-driver-cups-pdf: queue "PDF", the default, its files in
     ''' RALVARO_PDF_DIR, else ~/PDF) wrote for it.

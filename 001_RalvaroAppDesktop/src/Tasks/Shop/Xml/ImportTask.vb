@@ -200,11 +200,15 @@ Friend Class ImportTask
         End If
         Return Nothing
     End Function
+    ''' <summary>
+    ''' The value is parsed like GetDecimalValue, so "2.0" gives 2. A missing or empty element gives
+    ''' 0; a fraction or other text throws, which aborts the whole import.
+    ''' </summary>
     Private Function GetIntegerValue(ByVal Element As System.Xml.XmlElement, ByVal Name As String) As Integer
         Dim Result As Integer
         Try
-            Result = Integer.Parse(GetChildValue(Element, Name))
-        Catch ex As Exception
+            Result = Integer.Parse(GetChildValue(Element, Name), System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.InvariantCulture)
+        Catch ex As NullReferenceException
             Result = 0
         End Try
         Return Result
