@@ -209,6 +209,61 @@ Public Class ProductTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Saving the selected images of the card's gallery into a folder: an image with only a Url
+    ''' (no stored picture) is told of and left out, the others are written.
+    ''' </summary>
+    <Fact>
+    Public Sub SavesTheSelectedImagesWithoutTheOneThatHasNoPicture()
+        Dim Id = NewProduct("ZP-I", "Obraz", 1D)
+        Dim Folder = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        IO.Directory.CreateDirectory(Folder)
+        Dim Picture As Byte()
+        Using Bitmap As New Drawing.Bitmap(2, 2), Stream As New IO.MemoryStream
+            Bitmap.Save(Stream, Drawing.Imaging.ImageFormat.Png)
+            Picture = Stream.ToArray()
+        End Using
+        Dim SavedPath = TestDatabase.Settings.frmProductImagePath
+        Try
+            Using DB As New RalvaroContext, Window As New System.Windows.Forms.Form, List As New ListView, Images As New ImageList
+                Dim Product = DB.Product.Find(Id)
+                Product.ImageCollection.Add(New ProductImage With {.Name = "a.png", .Url = "http://example.cz/a.png", .Sequence = 0})
+                DB.SaveChanges()
+                Dim Stored As New ProductImage With {.Name = "b.png", .Sequence = 1}
+                Product.ImageCollection.Add(Stored)
+                Ralvaro.Platform.ImageHelper.SaveImage(Stored, Picture, DB)
+                DB.SaveChanges()
+                Window.Controls.Add(List)
+                Window.Show()
+                Helpers.ImageHelper.LoadGallery(List, Images, Product)
+                For Each Item As ListViewItem In List.Items
+                    Item.Selected = True
+                Next
+                TestDatabase.Settings.frmProductImagePath = Folder
+                Dim Shown As New List(Of String)
+                Answer(Sub() Helpers.ImageHelper.DownloadImages(List, Product, DB), Sub(Dialog)
+                                                                                     Shown.Add(Dialog.Text)
+                                                                                     Dialog.DialogResult = DialogResult.OK
+                                                                                 End Sub)
+
+                Assert.Contains("Chyba", Shown)
+                Assert.Equal({"b.png"}, IO.Directory.GetFiles(Folder).Select(Function(x) IO.Path.GetFileName(x)))
+                Assert.Equal(Picture, IO.File.ReadAllBytes(IO.Path.Combine(Folder, "b.png")))
+            End Using
+        Finally
+            TestDatabase.Settings.frmProductImagePath = SavedPath
+            IO.Directory.Delete(Folder, True)
+            Dim Pictures As List(Of Integer)
+            Using DB As New RalvaroContext
+                Pictures = DB.Database.SqlQuery(Of Integer)("SELECT ImageId FROM product_image WHERE ProductId = @p0 AND ImageId IS NOT NULL", Id).ToList()
+            End Using
+            Delete(Id)
+            Using DB As New RalvaroContext
+                Pictures.ForEach(Sub(x) DB.Database.ExecuteSqlCommand("DELETE FROM image WHERE Id = @p0", x))
+            End Using
+        End Try
+    End Sub
+
     Private Shared Sub Fill(Form As ProductForm, Title As String, Price As Decimal)
         Form.TitleTextBox.Text = Title
         DirectCast(Form.DetailPanel.Controls.Find("PriceTextBox", True).Single(), Controls.DecimalTextBox).Value = Price

@@ -110,7 +110,12 @@ Class ImageHelper
             ' one target file already exists.
             If IsFileExist(FolderBrowserDialog.SelectedPath, FileNames) = False OrElse MessageBox.Show(ExistingFileWarning, "Varování", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
                 For Each Image As ProductImage In ToDownloadImages
-                    File.WriteAllBytes(FolderBrowserDialog.SelectedPath & "\" & Image.Name, Image.Image.Value)
+                    ' Images without data are left out, as in SaveTempImage.
+                    If Image.Image IsNot Nothing Then
+                        File.WriteAllBytes(FolderBrowserDialog.SelectedPath & "\" & Image.Name, Image.Image.Value)
+                    Else
+                        MessageBox.Show("Soubor " & Image.Name & " je poškozen a nelze uložit.", "Chyba", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    End If
                 Next Image
 
                 ' The folder is remembered only when the files were actually written.
