@@ -46,7 +46,7 @@ namespace Ralvaro.Platform.Integration.Money
         private byte fyzOsobaField;
         private string bankaField;
         private string ucetField;
-        private byte kodBankyField;
+        private ushort kodBankyField;
         private bool kodBankyFieldSpecified;
 
         public string Nazev
@@ -145,7 +145,7 @@ namespace Ralvaro.Platform.Integration.Money
             }
         }
 
-        public byte KodBanky
+        public ushort KodBanky
         {
             get
             {
