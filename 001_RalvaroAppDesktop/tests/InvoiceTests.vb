@@ -143,10 +143,6 @@ Public Class InvoiceTests
                 Assert.Equal(2509D, Payment.Amount)
             End Using
         Finally
-            Using DB As New RalvaroContext
-                DB.Database.ExecuteSqlCommand("DELETE c FROM cash_payment c JOIN payment p ON p.Id = c.Id WHERE p.IdInvoice = @p0 AND p.IdInvoicePrefix = @p1", Key)
-                DB.Database.ExecuteSqlCommand("DELETE FROM payment WHERE IdInvoice = @p0 AND IdInvoicePrefix = @p1", Key)
-            End Using
             Delete(Key)
         End Try
     End Sub
@@ -176,6 +172,8 @@ Public Class InvoiceTests
 
     Friend Shared Sub Delete(Key As Object())
         Using DB As New RalvaroContext
+            DB.Database.ExecuteSqlCommand("DELETE c FROM cash_payment c JOIN payment p ON p.Id = c.Id WHERE p.IdInvoice = @p0 AND p.IdInvoicePrefix = @p1", Key)
+            DB.Database.ExecuteSqlCommand("DELETE FROM payment WHERE IdInvoice = @p0 AND IdInvoicePrefix = @p1", Key)
             DB.Database.ExecuteSqlCommand("DELETE FROM invoice WHERE Id = @p0 AND IdPrefix = @p1", Key)
         End Using
     End Sub

@@ -291,29 +291,19 @@ Public Class ListsTests
     ''' </summary>
     <Fact>
     Public Sub XmlImportKeepsADecimalPriceOnACzechSystem()
-        Dim Path = IO.Path.GetTempFileName()
-        IO.File.WriteAllText(Path, "<winstrom><faktura-vydana><cisObj>TESTXML-3</cisObj><firma>code:TESTXML</firma><faktura-vydana-polozka><nazev>Kolo</nazev><mnozMj>1</mnozMj><cenaMj>1500.50</cenaMj></faktura-vydana-polozka></faktura-vydana></winstrom>")
-        Dim Task As New Tasks.Shop.Xml.ImportTask
-        AddHandler Task.FileDialogRequest, Sub(Sender, Dialog)
-                                               Dialog.FileName = Path
-                                               Sender.SetResponse(DialogResult.OK)
-                                           End Sub
         Dim Culture = Threading.Thread.CurrentThread.CurrentCulture
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("cs-CZ")
-        Using DB As New RalvaroContext
-            Try
-                Task.Run()
+        Try
+            ImportXml("TESTXML-3", "<mnozMj>1</mnozMj><cenaMj>1500.50</cenaMj>",
+                      Sub(DB, Task)
+                          Task.Run()
 
-                Dim Order = DB.IntegrationXmlOrder.Where(Function(x) x.Id = "TESTXML-3").Select(Function(x) x.Sell).ToList().Cast(Of Sell).Single()
-                Assert.Equal(1500.5D, Order.ItemCollection.Single().Price)
-            Finally
-                Threading.Thread.CurrentThread.CurrentCulture = Culture
-                DB.Database.ExecuteSqlCommand("DELETE i FROM sell_item i JOIN integration_xml_order o ON o.IdOrder = i.IdSell WHERE o.Id = 'TESTXML-3';" &
-                    " UPDATE sell s JOIN integration_xml_order o ON o.IdOrder = s.Id SET s.Identifier = 'test-xml' WHERE o.Id = 'TESTXML-3'; DELETE FROM integration_xml_order WHERE Id = 'TESTXML-3'")
-                RemoveSells(DB)
-                IO.File.Delete(Path)
-            End Try
-        End Using
+                          Dim Order = DB.IntegrationXmlOrder.Where(Function(x) x.Id = "TESTXML-3").Select(Function(x) x.Sell).ToList().Cast(Of Sell).Single()
+                          Assert.Equal(1500.5D, Order.ItemCollection.Single().Price)
+                      End Sub)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+        End Try
     End Sub
 
     ''' <summary>
@@ -321,26 +311,13 @@ Public Class ListsTests
     ''' </summary>
     <Fact>
     Public Sub XmlImportReadsAWholeQuantityWrittenWithDecimals()
-        Dim Path = IO.Path.GetTempFileName()
-        IO.File.WriteAllText(Path, "<winstrom><faktura-vydana><cisObj>TESTXML-4</cisObj><firma>code:TESTXML</firma><faktura-vydana-polozka><nazev>Kolo</nazev><mnozMj>2.0</mnozMj><cenaMj>1500</cenaMj></faktura-vydana-polozka></faktura-vydana></winstrom>")
-        Dim Task As New Tasks.Shop.Xml.ImportTask
-        AddHandler Task.FileDialogRequest, Sub(Sender, Dialog)
-                                               Dialog.FileName = Path
-                                               Sender.SetResponse(DialogResult.OK)
-                                           End Sub
-        Using DB As New RalvaroContext
-            Try
-                Task.Run()
+        ImportXml("TESTXML-4", "<mnozMj>2.0</mnozMj><cenaMj>1500</cenaMj>",
+                  Sub(DB, Task)
+                      Task.Run()
 
-                Dim Order = DB.IntegrationXmlOrder.Where(Function(x) x.Id = "TESTXML-4").Select(Function(x) x.Sell).ToList().Cast(Of Sell).Single()
-                Assert.Equal(2S, Order.ItemCollection.Single().QuantityWithoutUnit)
-            Finally
-                DB.Database.ExecuteSqlCommand("DELETE i FROM sell_item i JOIN integration_xml_order o ON o.IdOrder = i.IdSell WHERE o.Id = 'TESTXML-4';" &
-                    " UPDATE sell s JOIN integration_xml_order o ON o.IdOrder = s.Id SET s.Identifier = 'test-xml' WHERE o.Id = 'TESTXML-4'; DELETE FROM integration_xml_order WHERE Id = 'TESTXML-4'")
-                RemoveSells(DB)
-                IO.File.Delete(Path)
-            End Try
-        End Using
+                      Dim Order = DB.IntegrationXmlOrder.Where(Function(x) x.Id = "TESTXML-4").Select(Function(x) x.Sell).ToList().Cast(Of Sell).Single()
+                      Assert.Equal(2S, Order.ItemCollection.Single().QuantityWithoutUnit)
+                  End Sub)
     End Sub
 
     ''' <summary>
@@ -349,8 +326,22 @@ Public Class ListsTests
     ''' </summary>
     <Fact>
     Public Sub XmlImportOfAFractionalQuantityStopsAndSavesNothing()
+        ImportXml("TESTXML-5", "<mnozMj>1.5</mnozMj><cenaMj>1500</cenaMj>",
+                  Sub(DB, Task)
+                      Assert.IsType(Of OverflowException)(Assert.Throws(Of Exception)(Sub() Task.Run()).InnerException)
+
+                      Assert.False(DB.IntegrationXmlOrder.Any(Function(x) x.Id = "TESTXML-5"))
+                  End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Writes an XML file holding order Id of customer TESTXML with one item "Kolo" of the given
+    ''' quantity and price elements, hands Check an import task whose file dialog picks that file,
+    ''' and removes the imported order and the file afterwards.
+    ''' </summary>
+    Private Shared Sub ImportXml(Id As String, Values As String, Check As Action(Of RalvaroContext, Tasks.Shop.Xml.ImportTask))
         Dim Path = IO.Path.GetTempFileName()
-        IO.File.WriteAllText(Path, "<winstrom><faktura-vydana><cisObj>TESTXML-5</cisObj><firma>code:TESTXML</firma><faktura-vydana-polozka><nazev>Kolo</nazev><mnozMj>1.5</mnozMj><cenaMj>1500</cenaMj></faktura-vydana-polozka></faktura-vydana></winstrom>")
+        IO.File.WriteAllText(Path, $"<winstrom><faktura-vydana><cisObj>{Id}</cisObj><firma>code:TESTXML</firma><faktura-vydana-polozka><nazev>Kolo</nazev>{Values}</faktura-vydana-polozka></faktura-vydana></winstrom>")
         Dim Task As New Tasks.Shop.Xml.ImportTask
         AddHandler Task.FileDialogRequest, Sub(Sender, Dialog)
                                                Dialog.FileName = Path
@@ -358,12 +349,10 @@ Public Class ListsTests
                                            End Sub
         Using DB As New RalvaroContext
             Try
-                Assert.IsType(Of OverflowException)(Assert.Throws(Of Exception)(Sub() Task.Run()).InnerException)
-
-                Assert.False(DB.IntegrationXmlOrder.Any(Function(x) x.Id = "TESTXML-5"))
+                Check(DB, Task)
             Finally
-                DB.Database.ExecuteSqlCommand("DELETE i FROM sell_item i JOIN integration_xml_order o ON o.IdOrder = i.IdSell WHERE o.Id = 'TESTXML-5';" &
-                    " UPDATE sell s JOIN integration_xml_order o ON o.IdOrder = s.Id SET s.Identifier = 'test-xml' WHERE o.Id = 'TESTXML-5'; DELETE FROM integration_xml_order WHERE Id = 'TESTXML-5'")
+                DB.Database.ExecuteSqlCommand("DELETE i FROM sell_item i JOIN integration_xml_order o ON o.IdOrder = i.IdSell WHERE o.Id = @p0;" &
+                    " UPDATE sell s JOIN integration_xml_order o ON o.IdOrder = s.Id SET s.Identifier = 'test-xml' WHERE o.Id = @p0; DELETE FROM integration_xml_order WHERE Id = @p0", Id)
                 RemoveSells(DB)
                 IO.File.Delete(Path)
             End Try

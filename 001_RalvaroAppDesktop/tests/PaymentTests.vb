@@ -210,10 +210,6 @@ Public Class PaymentTests
                 Assert.Contains(2000D.ToString("0.00") & " Kč", Shown)
             End Using
         Finally
-            Using DB As New RalvaroContext
-                DB.Database.ExecuteSqlCommand("DELETE c FROM cash_payment c JOIN payment p ON p.Id = c.Id WHERE p.IdInvoice = @p0 AND p.IdInvoicePrefix = @p1", Key)
-                DB.Database.ExecuteSqlCommand("DELETE FROM payment WHERE IdInvoice = @p0 AND IdInvoicePrefix = @p1", Key)
-            End Using
             InvoiceTests.Delete(Key)
         End Try
     End Sub
